@@ -1,0 +1,49 @@
+Partial Class AfterSalesVoucherForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ed접수담당자 As System.Windows.Forms.TextBox
+    Friend WithEvents dt출고예정일시 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents chk출고완료여부 As System.Windows.Forms.CheckBox
+    Friend WithEvents dt출고일자 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents dt출고시간 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents ed출고전표번호 As System.Windows.Forms.TextBox
+    Friend WithEvents ed출고담당자 As System.Windows.Forms.TextBox
+    Friend WithEvents cb처리상태 As Infragistics.Win.UltraWinEditors.UltraComboEditor
+    Friend WithEvents dt처리일시 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents ed처리담당자 As System.Windows.Forms.TextBox
+    Friend WithEvents cb배송방법 As Infragistics.Win.UltraWinEditors.UltraComboEditor
+    Friend WithEvents ed운송장번호 As System.Windows.Forms.TextBox
+    Friend WithEvents dt접수시간 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents ed비고 As System.Windows.Forms.TextBox
+    Friend WithEvents ed수정일시 As System.Windows.Forms.TextBox
+    Friend WithEvents ed수정자 As System.Windows.Forms.TextBox
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents ed출고비고 As System.Windows.Forms.TextBox
+    Friend WithEvents ed교체전표번호 As System.Windows.Forms.TextBox
+    Friend WithEvents btn교체전표수정 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents btn선출고전표수정 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents btn환입전표수정 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents ed선출고전표번호 As System.Windows.Forms.TextBox
+    Friend WithEvents ed환입전표번호 As System.Windows.Forms.TextBox
+    Friend WithEvents dt선출고일자 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents dt환입일자 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents ed선출고담당자 As System.Windows.Forms.TextBox
+    Friend WithEvents ed환입담당자 As System.Windows.Forms.TextBox
+    Friend WithEvents chk환입완료여부 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk선출고완료여부 As System.Windows.Forms.CheckBox
+    Friend WithEvents grp출고내역 As System.Windows.Forms.GroupBox
+    Friend WithEvents grp처리내역 As System.Windows.Forms.GroupBox
+    Friend WithEvents pnl결제내역 As System.Windows.Forms.Panel
+    Friend WithEvents btn입고전표조회 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents bnt출고전표조회 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents UltraTabSharedControlsPage1 As Infragistics.Win.UltraWinTabControl.UltraTabSharedControlsPage
+    Friend WithEvents UltraTabPageControl1 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents UltraTabPageControl2 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents UltraTabPageControl3 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents UltraTabPageControl4 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents UltraTabPageControl5 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+End Class

@@ -1,0 +1,4 @@
+Imports System.Resources
+
+Partial Public Class AfterSalesVoucherForm : Inherits System.Windows.Forms.Form
+End Class

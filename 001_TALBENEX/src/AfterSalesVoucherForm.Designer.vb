@@ -1,0 +1,49 @@
+Partial Public Class AfterSalesVoucherForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+	Friend WithEvents llb거래처 As System.Windows.Forms.LinkLabel
+	Friend WithEvents llb외상잔액 As System.Windows.Forms.LinkLabel
+    Friend WithEvents btn저장후계속 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents btn저장후닫기 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents btn취소 As Infragistics.Win.Misc.UltraButton
+	Friend WithEvents chk거래처최근단가사용 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk품번 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk규격 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk모델명 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk단위 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk분류명 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk제조사 As System.Windows.Forms.CheckBox
+	Friend WithEvents chk상계후잔액 As System.Windows.Forms.CheckBox
+	Friend WithEvents StatusBarPanel1 As System.Windows.Forms.StatusBarPanel
+	Friend WithEvents MainStatusBar As System.Windows.Forms.StatusBar
+    Friend WithEvents cb거래처코드 As System.Windows.Forms.ComboBox
+    Friend WithEvents chk손익금액 As System.Windows.Forms.CheckBox
+    Friend WithEvents dt거래일자 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents ed전화 As System.Windows.Forms.TextBox
+    Friend WithEvents ed긴급전화 As System.Windows.Forms.TextBox
+    Friend WithEvents ed접수장소 As System.Windows.Forms.TextBox
+    Friend WithEvents ed접수내용 As System.Windows.Forms.RichTextBox
+    Friend WithEvents chk처리완료여부 As System.Windows.Forms.CheckBox
+    Friend WithEvents cb처리방법 As Infragistics.Win.UltraWinEditors.UltraComboEditor
+    Friend WithEvents ed고장원인 As System.Windows.Forms.RichTextBox
+    Friend WithEvents ed처리내용 As System.Windows.Forms.RichTextBox
+    Friend WithEvents ed폐기일시 As System.Windows.Forms.TextBox
+    Friend WithEvents ed폐기자 As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents btn우편번호 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents ed우편번호 As System.Windows.Forms.TextBox
+    Friend WithEvents ed주소 As System.Windows.Forms.TextBox
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents cb전표종류 As Infragistics.Win.UltraWinEditors.UltraComboEditor
+    Friend WithEvents ed이메일 As System.Windows.Forms.TextBox
+End Class

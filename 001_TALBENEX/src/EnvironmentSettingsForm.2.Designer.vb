@@ -1,0 +1,57 @@
+Partial Class EnvironmentSettingsForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents UltraTabSharedControlsPage1 As Infragistics.Win.UltraWinTabControl.UltraTabSharedControlsPage
+    Friend WithEvents utp회사정보 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents utp지역환경 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents utp공용환경 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents utp상품마스터 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents utp거래처마스터 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents utp사용자인증 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents UltraLabel3 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents ed인증키 As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents btn인증키확인 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents PrintPreviewDialog1 As System.Windows.Forms.PrintPreviewDialog
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents ed전자우편 As System.Windows.Forms.TextBox
+    Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
+    Friend WithEvents UltraLabel2 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents chkDB생성포함 As System.Windows.Forms.CheckBox
+    Friend WithEvents llb기존만상DB연결하기 As System.Windows.Forms.LinkLabel
+    Friend WithEvents btn기본값 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents utp플러그인인증 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents edG마켓인증키 As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents UltraLabel1 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents btnG마켓인증키확인 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents UltraLabel4 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents UltraLabel5 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents ed다나와인증키 As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents btn다나와인증키확인 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents ed에누리인증키 As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents btn에누리인증키확인 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents llb만상DB분리하기 As System.Windows.Forms.LinkLabel
+    Friend WithEvents llb자료복원 As System.Windows.Forms.LinkLabel
+    Friend WithEvents llbDB서버암호보기 As System.Windows.Forms.LinkLabel
+    Friend WithEvents ContextMenu1 As System.Windows.Forms.ContextMenu
+    Friend WithEvents pmDB서버암호변경 As System.Windows.Forms.MenuItem
+    Friend WithEvents pmDB서버포트변경 As System.Windows.Forms.MenuItem
+    Friend WithEvents lbDB서버암호 As System.Windows.Forms.Label
+    Friend WithEvents lbDB서버포트 As System.Windows.Forms.Label
+    Friend WithEvents llbDB서버포트보기 As System.Windows.Forms.LinkLabel
+    Friend WithEvents llb분리DB파일명변경 As System.Windows.Forms.LinkLabel
+    Friend WithEvents UltraLabel6 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents ed독립몰인증키 As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents UltraLabel7 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents ed디어몰인증키 As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents btn독립몰인증키확인 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents btn디어몰인증키확인 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents llb인증키요청 As System.Windows.Forms.LinkLabel
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,56 @@
+Partial Class EnvironmentSettingsForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents spread상품마스터_가져오기 As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents spread상품마스터_가져오기_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents Panel6 As System.Windows.Forms.Panel
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents edDB명_상품마스터_가져오기 As System.Windows.Forms.TextBox
+    Friend WithEvents edDB소유자_상품마스터_가져오기 As System.Windows.Forms.TextBox
+    Friend WithEvents ed테이블명_상품마스터_가져오기 As System.Windows.Forms.TextBox
+    Friend WithEvents spread상품분류_가져오기 As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents spread상품분류_가져오기_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents edDB명_상품분류_가져오기 As System.Windows.Forms.TextBox
+    Friend WithEvents edDB소유자_상품분류_가져오기 As System.Windows.Forms.TextBox
+    Friend WithEvents ed테이블명_상품분류_가져오기 As System.Windows.Forms.TextBox
+    Friend WithEvents edAS관리인증키 As Infragistics.Win.UltraWinEditors.UltraTextEditor
+    Friend WithEvents UltraLabel8 As Infragistics.Win.Misc.UltraLabel
+    Friend WithEvents lbStatus As System.Windows.Forms.Label
+    Friend WithEvents spread개인환경 As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents spread개인환경_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents spread회사환경 As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents spread회사환경_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents spread상품분류 As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents spread상품분류_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents Panel7 As System.Windows.Forms.Panel
+    Friend WithEvents edDB명_상품분류 As System.Windows.Forms.TextBox
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents edDB소유자_상품분류 As System.Windows.Forms.TextBox
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents ed테이블명_상품분류 As System.Windows.Forms.TextBox
+    Friend WithEvents chkDB분리_상품분류 As System.Windows.Forms.CheckBox
+    Friend WithEvents utp상품분류가져오기 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents utp상품정보가져오기 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents utp상품분류 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents edDB소유자_사업장정보 As System.Windows.Forms.TextBox
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents edDB명_사업장정보 As System.Windows.Forms.TextBox
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents ed담당부서명 As System.Windows.Forms.TextBox
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents ed담당자명 As System.Windows.Forms.TextBox
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents ed담당자전화번호 As System.Windows.Forms.TextBox
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents ed담당자이메일 As System.Windows.Forms.TextBox
+End Class

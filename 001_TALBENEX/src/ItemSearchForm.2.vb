@@ -1,0 +1,493 @@
+Imports Microsoft.VisualBasic
+Imports System.Math
+Imports FarPoint.Win.Spread
+Imports FarPoint.Win.Spread.CellType
+Imports Infragistics.Win.UltraWinEditors
+Imports Infragistics.Win.UltraWinToolbars
+Imports Microsoft.VisualBasic.Compatibility
+Imports CrystalDecisions.Shared
+Imports CrystalDecisions.CrystalReports.Engine
+Imports System.Drawing.Printing
+Partial Public Class ItemSearchForm
+    Inherits System.Windows.Forms.Form
+
+    Public Const SCR_ID As String = "4220-상품별 매출손익 집계표"
+
+    Public m_strCallerID As String
+    Public m_dt시작일자 As DateTime
+    Public m_dt종료일자 As DateTime
+    Public m_b오류발생 As Boolean
+
+    Protected m_bDoEvents As Boolean
+
+    Dim m_cls매입매출장 As cls매입매출장
+
+    Dim m_bFirstRun As Boolean
+
+    Public Enum COL_LIST As Integer
+        상품분류명 = 0
+        상품제조사
+        상품모델명
+        상품명
+        상품규격
+        상품단위
+        매입수량
+        평균매입단가
+        매입금액
+        매출수량
+        평균매출단가
+        매출금액
+        매출원가
+        매출이익
+        매출이익율
+        매출이익세액미포함
+        매출이익율2
+        비고
+        상품코드
+        COUNT
+    End Enum
+
+    Private Sub frm4220_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs)
+        setConfigValue()
+
+        cls작업상태.update작업상태(SCR_ID, "")
+    End Sub
+
+    Private Sub frm4220_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs)
+        cls작업상태.update작업상태(SCR_ID, "")
+    End Sub
+
+    Private Sub frmMain_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        g_작업환경.화면보호기_시작시간 = Date.Now()
+    End Sub
+
+    Private Sub frm4220_Activated(ByVal sender As Object, ByVal e As System.EventArgs)
+        g_작업환경.화면보호기_시작시간 = Date.Now()
+
+        cls작업상태.update작업상태(SCR_ID, "")
+
+        If m_bFirstRun = True Then
+            m_bFirstRun = False
+
+            If g_작업환경.b한글IME = True Then ed검색어.ImeMode = System.Windows.Forms.ImeMode.Hangul
+
+            cls공통.setMaximize(Me)
+
+            process검색()
+
+            If spread집계표.ActiveSheet.RowCount > 0 Then spread집계표.Focus() Else ed검색어.Focus()
+        End If
+    End Sub
+    Private Sub frm4220_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Try
+            m_bDoEvents = False
+
+            If initForm() = False Then
+                m_b오류발생 = True
+                Me.Close()
+                Exit Sub
+            End If
+
+            m_bDoEvents = True
+        Catch ex As Exception
+            m_b오류발생 = True
+            Call Common.disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex)
+            Me.Close()
+        End Try
+    End Sub
+    Private Sub spread집계표_LeaveCellEvent(ByVal sender As System.Object, ByVal e As FarPoint.Win.Spread.LeaveCellEventArgs) Handles spread집계표.LeaveCell
+        Try
+            If m_bDoEvents = False Then Exit Sub
+
+            g_작업환경.화면보호기_시작시간 = Date.Now()
+
+            If getValueSpreadRow기간별입출고집계표(e.NewRow) = True Then setDialogItems()
+        Catch ex As Exception
+            Call Common.disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex)
+        End Try
+    End Sub
+    Private Sub spread집계표_CellDoubleClick(ByVal sender As System.Object, ByVal e As FarPoint.Win.Spread.CellClickEventArgs) Handles spread집계표.CellDoubleClick
+        Try
+            If m_bDoEvents = False Then Exit Sub
+
+            If getValueSpreadRow기간별입출고집계표(e.Row) = True Then process상품별입출고내역()
+        Catch ex As Exception
+            Call Common.disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex)
+        End Try
+    End Sub
+    Private Sub spread집계표_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles spread집계표.KeyDown
+        Try
+            If m_bDoEvents = False Then Exit Sub
+
+            With spread집계표.ActiveSheet
+                If .RowCount <= 0 Then Exit Sub
+            End With
+
+            Select Case e.KeyValue
+                Case Keys.Space
+                    process상품별입출고내역()
+                Case Keys.Escape
+                    process닫기()
+                Case Keys.F7 : process분류별집계표()
+                Case Keys.F9 : process인쇄(False)
+            End Select
+        Catch ex As Exception
+            Call Common.disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex)
+        End Try
+    End Sub
+    Private Sub frm4100_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+        Try
+            If m_bDoEvents = False Then Exit Sub
+
+            Select Case e.KeyValue
+                Case Keys.F7 : process분류별집계표()
+                Case Keys.F9 : process인쇄(False)
+                Case Keys.Escape : process닫기()
+            End Select
+        Catch ex As Exception
+            Call Common.disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex)
+        End Try
+    End Sub
+    Private Sub btn검색_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles btn검색.KeyDown
+        Try
+            If m_bDoEvents = False Then Exit Sub
+
+            Select Case e.KeyValue
+                Case Keys.F7 : process분류별집계표()
+                Case Keys.F9 : process인쇄(False)
+                Case Keys.Escape : process닫기()
+            End Select
+        Catch ex As Exception
+            Call Common.disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex)
+        End Try
+    End Sub
+    Private Sub ed검색어_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ed검색어.KeyDown
+        Try
+            If m_bDoEvents = False Then Exit Sub
+
+            Select Case e.KeyValue
+                Case Keys.Enter : process검색()
+                Case Keys.F7 : process분류별집계표()
+                Case Keys.F9 : process인쇄(False)
+                Case Keys.Escape : process닫기()
+            End Select
+        Catch ex As Exception
+            Call Common.disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex)
+        End Try
+    End Sub
+    Private Sub pm상품별입출고현황_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pm상품별입출고내역.Click
+        If m_bDoEvents = False Then Exit Sub
+
+        process상품별입출고내역()
+    End Sub
+    Private Sub pm분류별집계표_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If m_bDoEvents = False Then Exit Sub
+
+        process분류별집계표()
+    End Sub
+    Private Sub pm인쇄_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If m_bDoEvents = False Then Exit Sub
+
+        process인쇄(False)
+    End Sub
+    Private Sub pm닫기_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If m_bDoEvents = False Then Exit Sub
+
+        process닫기()
+    End Sub
+    Private Sub chk모델명_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk모델명.CheckedChanged
+        If m_bDoEvents = False Then Exit Sub
+
+        setSpreadColumnVisible()
+    End Sub
+    Private Sub chk분류명_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk분류명.CheckedChanged
+        If m_bDoEvents = False Then Exit Sub
+
+        setSpreadColumnVisible()
+    End Sub
+    Private Sub chk규격_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk규격.CheckedChanged
+        If m_bDoEvents = False Then Exit Sub
+
+        setSpreadColumnVisible()
+    End Sub
+    Private Sub chk수량_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk수량.CheckedChanged
+        If m_bDoEvents = False Then Exit Sub
+
+        setSpreadColumnVisible()
+    End Sub
+    Private Sub btn검색_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn검색.Click
+        If m_bDoEvents = False Then Exit Sub
+
+        process검색()
+    End Sub
+    Private Sub process일결산보고서()
+        Try
+            Dim Frm2510일결산보고서 As New SettlementReportForm()
+            Frm2510일결산보고서.m_strCallerID = cls공통.getScrId(SCR_ID)
+            Frm2510일결산보고서.m_str작업종류 = "5"
+            Frm2510일결산보고서.m_dt기준일 = Me.dt종료일자.Value
+
+            Frm2510일결산보고서.Show()
+        Catch ex As Exception
+            Call Common.disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex)
+        End Try
+    End Sub
+    Private Sub process거래처별상품별집계표()
+        Try
+            Dim frm5700 As New DialogForm5700
+            frm5700.m_strCallerID = cls공통.getScrId(SCR_ID)
+            frm5700.m_dt시작일자 = Me.dt시작일자.Value
+            frm5700.m_dt종료일자 = Me.dt종료일자.Value
+
+            frm5700.Show()
+        Catch ex As Exception
+            Call Common.disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex)
+        End Try
+    End Sub
+    Private Sub process상품정보관리()
+        Try
+            Dim frm6100 As New ProductMasterForm
+            frm6100.m_strCallerID = cls공통.getScrId(SCR_ID)
+
+            frm6100.Show()
+        Catch ex As Exception
+            Call Common.disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex)
+        End Try
+    End Sub
+    Private Sub process상품별재고수불부()
+        Try
+            With spread집계표.ActiveSheet
+                If .RowCount <= 0 Then Exit Sub
+            End With
+
+            Dim frm4110 As New StockLedgerByProductForm
+            frm4110.m_strCallerID = cls공통.getScrId(SCR_ID)
+            frm4110.m_str재고종류 = cls재고종류.상품
+            frm4110.m_str상품코드 = m_cls매입매출장.상품코드
+            frm4110.m_n창고번호 = 0
+
+            frm4110.Show()
+        Catch ex As Exception
+            Call Common.disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex)
+        End Try
+    End Sub
+    Private Sub process조립품목관리()
+        Try
+            Dim frm6160 As New AssemblyInfoForm
+            frm6160.m_strCallerID = cls공통.getScrId(SCR_ID)
+
+            frm6160.Show()
+        Catch ex As Exception
+            Call Common.disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex)
+        End Try
+    End Sub
+    Private Sub process상품재고장()
+        Try
+            Dim frm4100 As New ProductStockLedgerForm()
+            frm4100.m_strCallerID = cls공통.getScrId(SCR_ID)
+            frm4100.m_n창고번호 = 0
+
+            frm4100.Show()
+        Catch ex As Exception
+            Call Common.disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex)
+        End Try
+    End Sub
+    Private Sub process상품별입출고집계표()
+        Try
+            Dim frm4200 As New DialogForm4200()
+            frm4200.m_strCallerID = cls공통.getScrId(SCR_ID)
+
+            frm4200.Show()
+        Catch ex As Exception
+            Call Common.disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex)
+        End Try
+    End Sub
+    Private Sub process상품별매출손익집계표()
+        Try
+            Dim frm4220 As New ItemSearchForm()
+            frm4220.m_strCallerID = cls공통.getScrId(SCR_ID)
+
+            frm4220.Show()
+        Catch ex As Exception
+            Call Common.disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex)
+        End Try
+    End Sub
+    Private Sub process상품별AS집계표()
+        Try
+            Dim frm4300 As New ProductAsSummaryForm
+            frm4300.m_strCallerID = cls공통.getScrId(SCR_ID)
+            frm4300.m_n창고번호 = 0
+
+            frm4300.Show()
+        Catch ex As Exception
+            Call Common.disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex)
+        End Try
+    End Sub
+    Private Sub process데모위탁상품집계표()
+        Try
+            Dim frm4330 As New DialogForm4330()
+            frm4330.m_strCallerID = cls공통.getScrId(SCR_ID)
+            frm4330.m_str전표종류 = cls전표종류.데모위탁
+            frm4330.m_n창고번호 = 0
+
+            frm4330.Show()
+        Catch ex As Exception
+            Call Common.disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex)
+        End Try
+    End Sub
+    Private Sub process판매위탁상품집계표()
+        Try
+            Dim frm4330 As New DialogForm4330()
+            frm4330.m_strCallerID = cls공통.getScrId(SCR_ID)
+            frm4330.m_str전표종류 = cls전표종류.판매위탁
+            frm4330.m_n창고번호 = 0
+
+            frm4330.Show()
+        Catch ex As Exception
+            Call Common.disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex)
+        End Try
+    End Sub
+    Private Sub process데모수탁상품재고장()
+        Try
+            Dim frm4330 As New DialogForm4330()
+            frm4330.m_strCallerID = cls공통.getScrId(SCR_ID)
+            frm4330.m_str전표종류 = cls전표종류.데모수탁
+            frm4330.m_n창고번호 = 0
+
+            frm4330.Show()
+        Catch ex As Exception
+            Call Common.disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex)
+        End Try
+    End Sub
+    Private Sub process판매수탁상품재고장()
+        Try
+            Dim frm4330 As New DialogForm4330()
+            frm4330.m_strCallerID = cls공통.getScrId(SCR_ID)
+            frm4330.m_str전표종류 = cls전표종류.판매수탁
+            frm4330.m_n창고번호 = 0
+
+            frm4330.Show()
+        Catch ex As Exception
+            Call Common.disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex)
+        End Try
+    End Sub
+    Private Sub utbm1_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles utbm1.ToolClick
+        Try
+            If m_bDoEvents = False Then Exit Sub
+
+            Select Case e.Tool.Key
+                Case "매출원가재계산" : process매출원가재계산()
+                Case "상품별입출고내역" : process상품별입출고내역()
+                Case "엑셀파일로저장" : process엑셀파일로저장()
+                Case "미리보기" : process인쇄(True)
+                Case "인쇄" : process인쇄(False)
+                Case "닫기" : process닫기()
+
+                Case clsMenuKey.일결산보고서 : process일결산보고서()
+                Case clsMenuKey.거래처별상품별집계표 : process거래처별상품별집계표()
+                Case clsMenuKey.상품별입출고집계표 : process상품별입출고집계표()
+                Case clsMenuKey.상품정보관리 : process상품정보관리()
+                Case clsMenuKey.조립품목관리 : process조립품목관리()
+                Case clsMenuKey.상품재고장 : process상품재고장()
+                Case clsMenuKey.상품별AS집계표 : process상품별AS집계표()
+                Case clsMenuKey.데모위탁상품집계표 : process데모위탁상품집계표()
+                Case clsMenuKey.판매위탁상품집계표 : process판매위탁상품집계표()
+                Case clsMenuKey.데모수탁상품재고장 : process데모수탁상품재고장()
+                Case clsMenuKey.판매수탁상품재고장 : process판매수탁상품재고장()
+            End Select
+        Catch ex As Exception
+            Call Common.disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex)
+        End Try
+    End Sub
+    Private Sub chk제조사_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk제조사.CheckedChanged
+        If m_bDoEvents = False Then Exit Sub
+
+        setSpreadColumnVisible()
+    End Sub
+    Private Sub dt시작일자_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dt시작일자.ValueChanged
+    End Sub
+    Private Sub chk품번_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If m_bDoEvents = False Then Exit Sub
+
+        setSpreadColumnVisible()
+    End Sub
+    Private Sub chk매입_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk매입.CheckedChanged
+        If m_bDoEvents = False Then Exit Sub
+
+        If chk매입.Checked = False Then chk매출.Checked = True
+
+        setSpreadColumnVisible()
+    End Sub
+    Private Sub chk매출_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk매출.CheckedChanged
+        If m_bDoEvents = False Then Exit Sub
+
+        If chk매출.Checked = False Then chk매입.Checked = True
+
+        setSpreadColumnVisible()
+    End Sub
+    Private Sub Panel1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pnl검색조건.Paint
+
+    End Sub
+    Private Sub chk단가_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk단가.CheckedChanged
+        If m_bDoEvents = False Then Exit Sub
+
+        setSpreadColumnVisible()
+    End Sub
+    Private Sub dt시작일자_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dt시작일자.KeyDown
+        If m_bDoEvents = False Then Exit Sub
+
+        Select Case e.KeyValue
+            Case Keys.Enter : dt종료일자.Focus()
+            Case Keys.Escape : process닫기()
+        End Select
+    End Sub
+    Private Sub dt종료일자_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dt종료일자.KeyDown
+        If m_bDoEvents = False Then Exit Sub
+
+        Select Case e.KeyValue
+            Case Keys.Enter : ed검색어.Focus()
+            Case Keys.Escape : process닫기()
+        End Select
+    End Sub
+    Private Sub chk고급_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk고급.CheckedChanged
+        If m_bDoEvents = False Then Exit Sub
+
+        pnl고급.Visible = chk고급.Checked
+    End Sub
+    Private Sub chk사업장입고_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk사업장입고.CheckedChanged
+        If m_bDoEvents = False Then Exit Sub
+
+        Try
+            m_bDoEvents = False
+
+            If chk사업장입고.Checked = True Then
+                chk매입.Checked = False
+                chk매출.Checked = False
+            Else
+                If chk사업장출고.Checked = False Then chk매출.Checked = True
+            End If
+        Catch ex As Exception
+            Common.disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+
+        m_bDoEvents = True
+    End Sub
+    Private Sub chk사업장출고_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk사업장출고.CheckedChanged
+        If m_bDoEvents = False Then Exit Sub
+
+        Try
+            m_bDoEvents = False
+
+            If chk사업장출고.Checked = True Then
+                chk매입.Checked = False
+                chk매출.Checked = False
+            Else
+                If chk사업장입고.Checked = False Then chk매출.Checked = True
+            End If
+        Catch ex As Exception
+            Common.disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+
+        m_bDoEvents = True
+    End Sub
+End Class

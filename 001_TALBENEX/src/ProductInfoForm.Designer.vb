@@ -1,0 +1,444 @@
+Option Strict Off
+Option Explicit On
+
+Partial Class ProductInfoForm
+#Region "Windows Form 디자이너에 필요한 코드를 제어"
+
+	Inherits System.Windows.Forms.Form
+
+	'폼이 Windows Form 디자이너에 필요합니다.
+	Private components As System.ComponentModel.IContainer
+
+    Protected Overloads Overrides Sub Dispose( _
+    ByVal disposing As Boolean)
+        If disposing Then
+            If Not components Is Nothing Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    Friend WithEvents toolbarsManager As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager
+	Friend WithEvents _frm2002_Toolbars_Dock_Area_Top As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+	Friend WithEvents _frm2002_Toolbars_Dock_Area_Bottom As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+	Friend WithEvents _frm2002_Toolbars_Dock_Area_Left As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _frm2002_Toolbars_Dock_Area_Right As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents StatusBar2 As System.Windows.Forms.StatusBar
+    Friend WithEvents btn검색 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents ed검색어 As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents chk상품코드 As System.Windows.Forms.CheckBox
+    Friend WithEvents spread상품목록 As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents spread상품목록_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents chk전체 As System.Windows.Forms.CheckBox
+    Friend WithEvents ed자료개수 As System.Windows.Forms.TextBox
+    Friend WithEvents chk상품분류 As System.Windows.Forms.CheckBox
+    Friend WithEvents pnl검색조건 As System.Windows.Forms.Panel
+    Friend WithEvents chk매핑 As System.Windows.Forms.CheckBox
+#End Region
+
+
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Dim Appearance1 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
+        Dim UltraToolbar1 As Infragistics.Win.UltraWinToolbars.UltraToolbar = New Infragistics.Win.UltraWinToolbars.UltraToolbar("UltraToolbar1")
+        Dim ButtonTool1 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("상품정보가져오기")
+        Dim ButtonTool7 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("만상상품찾기")
+        Dim ButtonTool8 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("만상상품으로등록하기")
+        Dim ButtonTool9 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("품명정리")
+        Dim ButtonTool10 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("닫기")
+        Dim ButtonTool11 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("만상상품으로등록하기")
+        Dim Appearance2 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
+        Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(ProductInfoForm))
+        Dim ButtonTool2 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("전표수정")
+        Dim Appearance3 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
+        Dim ButtonTool3 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("엑셀파일로저장")
+        Dim Appearance4 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
+        Dim ButtonTool4 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("인쇄")
+        Dim Appearance5 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
+        Dim ButtonTool5 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("닫기")
+        Dim Appearance6 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
+        Dim ButtonTool6 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("미리보기")
+        Dim Appearance7 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
+        Dim ButtonTool12 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("만상상품찾기")
+        Dim Appearance8 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
+        Dim ButtonTool13 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("허브메카상품정보")
+        Dim Appearance9 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
+        Dim ButtonTool14 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("허브메카은행계좌")
+        Dim Appearance10 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
+        Dim ButtonTool15 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("허브메카카드정보")
+        Dim Appearance11 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
+        Dim ButtonTool16 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("품명정리")
+        Dim Appearance12 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
+        Dim ButtonTool17 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("상품정보가져오기")
+        Dim Appearance13 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
+        Me.toolbarsManager = New Infragistics.Win.UltraWinToolbars.UltraToolbarsManager(Me.components)
+        Me._frm2002_Toolbars_Dock_Area_Top = New Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+        Me._frm2002_Toolbars_Dock_Area_Bottom = New Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+        Me._frm2002_Toolbars_Dock_Area_Left = New Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+        Me._frm2002_Toolbars_Dock_Area_Right = New Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+        Me.pnl검색조건 = New System.Windows.Forms.Panel
+        Me.chk매핑 = New System.Windows.Forms.CheckBox
+        Me.Label7 = New System.Windows.Forms.Label
+        Me.chk상품코드 = New System.Windows.Forms.CheckBox
+        Me.btn검색 = New Infragistics.Win.Misc.UltraButton
+        Me.ed검색어 = New System.Windows.Forms.TextBox
+        Me.Label3 = New System.Windows.Forms.Label
+        Me.chk전체 = New System.Windows.Forms.CheckBox
+        Me.ed자료개수 = New System.Windows.Forms.TextBox
+        Me.chk상품분류 = New System.Windows.Forms.CheckBox
+        Me.StatusBar2 = New System.Windows.Forms.StatusBar
+        Me.spread상품목록 = New FarPoint.Win.Spread.FpSpread
+        Me.spread상품목록_Sheet1 = New FarPoint.Win.Spread.SheetView
+        CType(Me.toolbarsManager, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.pnl검색조건.SuspendLayout()
+        CType(Me.spread상품목록, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.spread상품목록_Sheet1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'toolbarsManager
+        '
+        Appearance1.Image = 7
+        Me.toolbarsManager.Appearance = Appearance1
+        Me.toolbarsManager.DesignerFlags = 1
+        Me.toolbarsManager.DockWithinContainer = Me
+        Me.toolbarsManager.ShowFullMenusDelay = 500
+        Me.toolbarsManager.Style = Infragistics.Win.UltraWinToolbars.ToolbarStyle.Office2003
+        UltraToolbar1.DockedColumn = 0
+        UltraToolbar1.DockedRow = 0
+        UltraToolbar1.Text = "UltraToolbar1"
+        ButtonTool9.InstanceProps.IsFirstInGroup = True
+        ButtonTool10.InstanceProps.IsFirstInGroup = True
+        UltraToolbar1.Tools.AddRange(New Infragistics.Win.UltraWinToolbars.ToolBase() {ButtonTool1, ButtonTool7, ButtonTool8, ButtonTool9, ButtonTool10})
+        Me.toolbarsManager.Toolbars.AddRange(New Infragistics.Win.UltraWinToolbars.UltraToolbar() {UltraToolbar1})
+        Appearance2.Image = CType(resources.GetObject("Appearance2.Image"), Object)
+        ButtonTool11.SharedProps.AppearancesSmall.Appearance = Appearance2
+        ButtonTool11.SharedProps.Caption = "만상 상품으로 등록하기"
+        ButtonTool11.SharedProps.DisplayStyle = Infragistics.Win.UltraWinToolbars.ToolDisplayStyle.TextOnlyAlways
+        ButtonTool11.SharedProps.Shortcut = System.Windows.Forms.Shortcut.F8
+        ButtonTool11.SharedProps.ToolTipText = "선택한 상품을 만상의 상품으로  등록합니다."
+        Appearance3.Image = CType(resources.GetObject("Appearance3.Image"), Object)
+        ButtonTool2.SharedProps.AppearancesSmall.Appearance = Appearance3
+        ButtonTool2.SharedProps.Caption = "전표수정(Ent)"
+        ButtonTool2.SharedProps.DisplayStyle = Infragistics.Win.UltraWinToolbars.ToolDisplayStyle.TextOnlyAlways
+        ButtonTool2.SharedProps.ToolTipText = "선택된 자료의 전표를 수정합니다."
+        Appearance4.Image = CType(resources.GetObject("Appearance4.Image"), Object)
+        ButtonTool3.SharedProps.AppearancesSmall.Appearance = Appearance4
+        ButtonTool3.SharedProps.Caption = "엑셀파일로저장"
+        ButtonTool3.SharedProps.DisplayStyle = Infragistics.Win.UltraWinToolbars.ToolDisplayStyle.TextOnlyAlways
+        ButtonTool3.SharedProps.ToolTipText = "자료를 엑셀파일로 저장합니다."
+        Appearance5.Image = CType(resources.GetObject("Appearance5.Image"), Object)
+        ButtonTool4.SharedProps.AppearancesSmall.Appearance = Appearance5
+        ButtonTool4.SharedProps.Caption = "인쇄(F9)"
+        ButtonTool4.SharedProps.DisplayStyle = Infragistics.Win.UltraWinToolbars.ToolDisplayStyle.TextOnlyAlways
+        ButtonTool4.SharedProps.ToolTipText = "자료를 인쇄합니다."
+        Appearance6.Image = CType(resources.GetObject("Appearance6.Image"), Object)
+        ButtonTool5.SharedProps.AppearancesSmall.Appearance = Appearance6
+        ButtonTool5.SharedProps.Caption = "닫기"
+        ButtonTool5.SharedProps.DisplayStyle = Infragistics.Win.UltraWinToolbars.ToolDisplayStyle.TextOnlyAlways
+        ButtonTool5.SharedProps.ToolTipText = "이 화면을 종료합니다."
+        Appearance7.Image = CType(resources.GetObject("Appearance7.Image"), Object)
+        ButtonTool6.SharedProps.AppearancesSmall.Appearance = Appearance7
+        ButtonTool6.SharedProps.Caption = "미리보기"
+        ButtonTool6.SharedProps.DisplayStyle = Infragistics.Win.UltraWinToolbars.ToolDisplayStyle.TextOnlyAlways
+        Appearance8.Image = CType(resources.GetObject("Appearance8.Image"), Object)
+        ButtonTool12.SharedProps.AppearancesSmall.Appearance = Appearance8
+        ButtonTool12.SharedProps.Caption = "만상 상품 매칭"
+        ButtonTool12.SharedProps.DisplayStyle = Infragistics.Win.UltraWinToolbars.ToolDisplayStyle.TextOnlyAlways
+        ButtonTool12.SharedProps.Shortcut = System.Windows.Forms.Shortcut.F12
+        ButtonTool12.SharedProps.ToolTipText = "만상의 상품에서 같은 상품명인 것을 찾아 해당 상품에 대입합니다."
+        Appearance9.Image = CType(resources.GetObject("Appearance9.Image"), Object)
+        ButtonTool13.SharedProps.AppearancesSmall.Appearance = Appearance9
+        ButtonTool13.SharedProps.Caption = "허브메카상품정보"
+        ButtonTool13.SharedProps.DisplayStyle = Infragistics.Win.UltraWinToolbars.ToolDisplayStyle.TextOnlyAlways
+        Appearance10.Image = CType(resources.GetObject("Appearance10.Image"), Object)
+        ButtonTool14.SharedProps.AppearancesSmall.Appearance = Appearance10
+        ButtonTool14.SharedProps.Caption = "허브메카은행계좌"
+        ButtonTool14.SharedProps.DisplayStyle = Infragistics.Win.UltraWinToolbars.ToolDisplayStyle.TextOnlyAlways
+        Appearance11.Image = CType(resources.GetObject("Appearance11.Image"), Object)
+        ButtonTool15.SharedProps.AppearancesSmall.Appearance = Appearance11
+        ButtonTool15.SharedProps.Caption = "허브메카카드정보"
+        ButtonTool15.SharedProps.DisplayStyle = Infragistics.Win.UltraWinToolbars.ToolDisplayStyle.TextOnlyAlways
+        Appearance12.Image = CType(resources.GetObject("Appearance12.Image"), Object)
+        ButtonTool16.SharedProps.AppearancesSmall.Appearance = Appearance12
+        ButtonTool16.SharedProps.Caption = "품명 정리"
+        ButtonTool16.SharedProps.DisplayStyle = Infragistics.Win.UltraWinToolbars.ToolDisplayStyle.TextOnlyAlways
+        Appearance13.Image = CType(resources.GetObject("Appearance13.Image"), Object)
+        ButtonTool17.SharedProps.AppearancesSmall.Appearance = Appearance13
+        ButtonTool17.SharedProps.Caption = "상품정보 가져오기"
+        ButtonTool17.SharedProps.DisplayStyle = Infragistics.Win.UltraWinToolbars.ToolDisplayStyle.TextOnlyAlways
+        Me.toolbarsManager.Tools.AddRange(New Infragistics.Win.UltraWinToolbars.ToolBase() {ButtonTool11, ButtonTool2, ButtonTool3, ButtonTool4, ButtonTool5, ButtonTool6, ButtonTool12, ButtonTool13, ButtonTool14, ButtonTool15, ButtonTool16, ButtonTool17})
+        '
+        '_frm2002_Toolbars_Dock_Area_Top
+        '
+        Me._frm2002_Toolbars_Dock_Area_Top.AccessibleRole = System.Windows.Forms.AccessibleRole.Grouping
+        Me._frm2002_Toolbars_Dock_Area_Top.BackColor = System.Drawing.Color.FromArgb(CType(CType(229, Byte), Integer), CType(CType(229, Byte), Integer), CType(CType(215, Byte), Integer))
+        Me._frm2002_Toolbars_Dock_Area_Top.DockedPosition = Infragistics.Win.UltraWinToolbars.DockedPosition.Top
+        Me._frm2002_Toolbars_Dock_Area_Top.ForeColor = System.Drawing.SystemColors.ControlText
+        Me._frm2002_Toolbars_Dock_Area_Top.Location = New System.Drawing.Point(0, 0)
+        Me._frm2002_Toolbars_Dock_Area_Top.Name = "_frm2002_Toolbars_Dock_Area_Top"
+        Me._frm2002_Toolbars_Dock_Area_Top.Size = New System.Drawing.Size(1016, 27)
+        Me._frm2002_Toolbars_Dock_Area_Top.ToolbarsManager = Me.toolbarsManager
+        '
+        '_frm2002_Toolbars_Dock_Area_Bottom
+        '
+        Me._frm2002_Toolbars_Dock_Area_Bottom.AccessibleRole = System.Windows.Forms.AccessibleRole.Grouping
+        Me._frm2002_Toolbars_Dock_Area_Bottom.BackColor = System.Drawing.Color.FromArgb(CType(CType(229, Byte), Integer), CType(CType(229, Byte), Integer), CType(CType(215, Byte), Integer))
+        Me._frm2002_Toolbars_Dock_Area_Bottom.DockedPosition = Infragistics.Win.UltraWinToolbars.DockedPosition.Bottom
+        Me._frm2002_Toolbars_Dock_Area_Bottom.ForeColor = System.Drawing.SystemColors.ControlText
+        Me._frm2002_Toolbars_Dock_Area_Bottom.Location = New System.Drawing.Point(0, 572)
+        Me._frm2002_Toolbars_Dock_Area_Bottom.Name = "_frm2002_Toolbars_Dock_Area_Bottom"
+        Me._frm2002_Toolbars_Dock_Area_Bottom.Size = New System.Drawing.Size(1016, 0)
+        Me._frm2002_Toolbars_Dock_Area_Bottom.ToolbarsManager = Me.toolbarsManager
+        '
+        '_frm2002_Toolbars_Dock_Area_Left
+        '
+        Me._frm2002_Toolbars_Dock_Area_Left.AccessibleRole = System.Windows.Forms.AccessibleRole.Grouping
+        Me._frm2002_Toolbars_Dock_Area_Left.BackColor = System.Drawing.Color.FromArgb(CType(CType(229, Byte), Integer), CType(CType(229, Byte), Integer), CType(CType(215, Byte), Integer))
+        Me._frm2002_Toolbars_Dock_Area_Left.DockedPosition = Infragistics.Win.UltraWinToolbars.DockedPosition.Left
+        Me._frm2002_Toolbars_Dock_Area_Left.ForeColor = System.Drawing.SystemColors.ControlText
+        Me._frm2002_Toolbars_Dock_Area_Left.Location = New System.Drawing.Point(0, 27)
+        Me._frm2002_Toolbars_Dock_Area_Left.Name = "_frm2002_Toolbars_Dock_Area_Left"
+        Me._frm2002_Toolbars_Dock_Area_Left.Size = New System.Drawing.Size(0, 545)
+        Me._frm2002_Toolbars_Dock_Area_Left.ToolbarsManager = Me.toolbarsManager
+        '
+        '_frm2002_Toolbars_Dock_Area_Right
+        '
+        Me._frm2002_Toolbars_Dock_Area_Right.AccessibleRole = System.Windows.Forms.AccessibleRole.Grouping
+        Me._frm2002_Toolbars_Dock_Area_Right.BackColor = System.Drawing.Color.FromArgb(CType(CType(229, Byte), Integer), CType(CType(229, Byte), Integer), CType(CType(215, Byte), Integer))
+        Me._frm2002_Toolbars_Dock_Area_Right.DockedPosition = Infragistics.Win.UltraWinToolbars.DockedPosition.Right
+        Me._frm2002_Toolbars_Dock_Area_Right.ForeColor = System.Drawing.SystemColors.ControlText
+        Me._frm2002_Toolbars_Dock_Area_Right.Location = New System.Drawing.Point(1016, 27)
+        Me._frm2002_Toolbars_Dock_Area_Right.Name = "_frm2002_Toolbars_Dock_Area_Right"
+        Me._frm2002_Toolbars_Dock_Area_Right.Size = New System.Drawing.Size(0, 545)
+        Me._frm2002_Toolbars_Dock_Area_Right.ToolbarsManager = Me.toolbarsManager
+        '
+        'pnl검색조건
+        '
+        Me.pnl검색조건.Controls.Add(Me.chk매핑)
+        Me.pnl검색조건.Controls.Add(Me.Label7)
+        Me.pnl검색조건.Controls.Add(Me.chk상품코드)
+        Me.pnl검색조건.Controls.Add(Me.btn검색)
+        Me.pnl검색조건.Controls.Add(Me.ed검색어)
+        Me.pnl검색조건.Controls.Add(Me.Label3)
+        Me.pnl검색조건.Controls.Add(Me.chk전체)
+        Me.pnl검색조건.Controls.Add(Me.ed자료개수)
+        Me.pnl검색조건.Controls.Add(Me.chk상품분류)
+        Me.pnl검색조건.Dock = System.Windows.Forms.DockStyle.Top
+        Me.pnl검색조건.Location = New System.Drawing.Point(0, 27)
+        Me.pnl검색조건.Name = "pnl검색조건"
+        Me.pnl검색조건.Size = New System.Drawing.Size(1016, 37)
+        Me.pnl검색조건.TabIndex = 8
+        '
+        'chk매핑
+        '
+        Me.chk매핑.Location = New System.Drawing.Point(100, 10)
+        Me.chk매핑.Name = "chk매핑"
+        Me.chk매핑.Size = New System.Drawing.Size(84, 20)
+        Me.chk매핑.TabIndex = 2
+        Me.chk매핑.Text = "매핑 상품"
+        '
+        'Label7
+        '
+        Me.Label7.Location = New System.Drawing.Point(436, 12)
+        Me.Label7.Name = "Label7"
+        Me.Label7.Size = New System.Drawing.Size(64, 16)
+        Me.Label7.TabIndex = 12
+        Me.Label7.Text = "자료개수:"
+        '
+        'chk상품코드
+        '
+        Me.chk상품코드.ForeColor = System.Drawing.Color.Green
+        Me.chk상품코드.Location = New System.Drawing.Point(584, 8)
+        Me.chk상품코드.Name = "chk상품코드"
+        Me.chk상품코드.Size = New System.Drawing.Size(76, 20)
+        Me.chk상품코드.TabIndex = 20
+        Me.chk상품코드.Text = "상품코드"
+        '
+        'btn검색
+        '
+        Me.btn검색.ButtonStyle = Infragistics.Win.UIElementButtonStyle.Office2000Button
+        Me.btn검색.Location = New System.Drawing.Point(348, 8)
+        Me.btn검색.Name = "btn검색"
+        Me.btn검색.Size = New System.Drawing.Size(75, 24)
+        Me.btn검색.TabIndex = 4
+        Me.btn검색.Text = "검색"
+        '
+        'ed검색어
+        '
+        Me.ed검색어.Location = New System.Drawing.Point(244, 8)
+        Me.ed검색어.Name = "ed검색어"
+        Me.ed검색어.TabIndex = 3
+        Me.ed검색어.Text = "TextBox1"
+        '
+        'Label3
+        '
+        Me.Label3.Location = New System.Drawing.Point(192, 12)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(52, 16)
+        Me.Label3.TabIndex = 10
+        Me.Label3.Text = "검색어:"
+        '
+        'chk전체
+        '
+        Me.chk전체.Location = New System.Drawing.Point(12, 10)
+        Me.chk전체.Name = "chk전체"
+        Me.chk전체.Size = New System.Drawing.Size(84, 20)
+        Me.chk전체.TabIndex = 1
+        Me.chk전체.Text = "전체 상품"
+        '
+        'ed자료개수
+        '
+        Me.ed자료개수.Location = New System.Drawing.Point(500, 8)
+        Me.ed자료개수.Name = "ed자료개수"
+        Me.ed자료개수.ReadOnly = True
+        Me.ed자료개수.Size = New System.Drawing.Size(52, 21)
+        Me.ed자료개수.TabIndex = 5
+        Me.ed자료개수.TabStop = False
+        Me.ed자료개수.Text = ""
+        '
+        'chk상품분류
+        '
+        Me.chk상품분류.ForeColor = System.Drawing.Color.Green
+        Me.chk상품분류.Location = New System.Drawing.Point(664, 8)
+        Me.chk상품분류.Name = "chk상품분류"
+        Me.chk상품분류.Size = New System.Drawing.Size(76, 20)
+        Me.chk상품분류.TabIndex = 21
+        Me.chk상품분류.Text = "상품분류"
+        '
+        'StatusBar2
+        '
+        Me.StatusBar2.Location = New System.Drawing.Point(0, 572)
+        Me.StatusBar2.Name = "StatusBar2"
+        Me.StatusBar2.ShowPanels = True
+        Me.StatusBar2.Size = New System.Drawing.Size(1016, 22)
+        Me.StatusBar2.TabIndex = 9
+        '
+        'spread상품목록
+        '
+        Me.spread상품목록.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.spread상품목록.HorizontalScrollBarPolicy = FarPoint.Win.Spread.ScrollBarPolicy.AsNeeded
+        Me.spread상품목록.Location = New System.Drawing.Point(0, 64)
+        Me.spread상품목록.Name = "spread상품목록"
+        Me.spread상품목록.Sheets.AddRange(New FarPoint.Win.Spread.SheetView() {Me.spread상품목록_Sheet1})
+        Me.spread상품목록.Size = New System.Drawing.Size(1016, 508)
+        Me.spread상품목록.TabIndex = 20
+        Me.spread상품목록.VerticalScrollBarPolicy = FarPoint.Win.Spread.ScrollBarPolicy.AsNeeded
+        '
+        'spread상품목록_Sheet1
+        '
+        Me.spread상품목록_Sheet1.Reset()
+        Me.spread상품목록_Sheet1.ColumnCount = 16
+        Me.spread상품목록_Sheet1.RowCount = 1
+        Me.spread상품목록_Sheet1.ColumnHeader.Cells.Get(0, 0).Text = "매칭여부"
+        Me.spread상품목록_Sheet1.ColumnHeader.Cells.Get(0, 1).Text = "만상등록"
+        Me.spread상품목록_Sheet1.ColumnHeader.Cells.Get(0, 2).Text = "분류코드"
+        Me.spread상품목록_Sheet1.ColumnHeader.Cells.Get(0, 3).Text = "분류명"
+        Me.spread상품목록_Sheet1.ColumnHeader.Cells.Get(0, 4).Text = "상품코드"
+        Me.spread상품목록_Sheet1.ColumnHeader.Cells.Get(0, 5).Text = "통신사"
+        Me.spread상품목록_Sheet1.ColumnHeader.Cells.Get(0, 6).Text = "상품명"
+        Me.spread상품목록_Sheet1.ColumnHeader.Cells.Get(0, 7).Text = "약정"
+        Me.spread상품목록_Sheet1.ColumnHeader.Cells.Get(0, 8).Text = "옵션"
+        Me.spread상품목록_Sheet1.ColumnHeader.Cells.Get(0, 9).Text = "분류명(만상)"
+        Me.spread상품목록_Sheet1.ColumnHeader.Cells.Get(0, 10).Text = "제조사(만상)"
+        Me.spread상품목록_Sheet1.ColumnHeader.Cells.Get(0, 11).Text = "품명(만상)"
+        Me.spread상품목록_Sheet1.ColumnHeader.Cells.Get(0, 12).Text = "규격(만상)"
+        Me.spread상품목록_Sheet1.ColumnHeader.Cells.Get(0, 13).Text = "단위(만상)"
+        Me.spread상품목록_Sheet1.ColumnHeader.Cells.Get(0, 14).Text = "품번(만상)"
+        Me.spread상품목록_Sheet1.ColumnHeader.Cells.Get(0, 15).Text = "수정여부"
+        Me.spread상품목록_Sheet1.ColumnHeader.Rows.Get(0).Height = 35.0!
+        Me.spread상품목록_Sheet1.Columns.Get(0).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.spread상품목록_Sheet1.Columns.Get(0).Label = "매칭여부"
+        Me.spread상품목록_Sheet1.Columns.Get(0).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.spread상품목록_Sheet1.Columns.Get(0).Width = 37.0!
+        Me.spread상품목록_Sheet1.Columns.Get(1).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.spread상품목록_Sheet1.Columns.Get(1).Label = "만상등록"
+        Me.spread상품목록_Sheet1.Columns.Get(1).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.spread상품목록_Sheet1.Columns.Get(1).Width = 36.0!
+        Me.spread상품목록_Sheet1.Columns.Get(2).BackColor = System.Drawing.Color.FromArgb(CType(CType(230, Byte), Integer), CType(CType(230, Byte), Integer), CType(CType(230, Byte), Integer))
+        Me.spread상품목록_Sheet1.Columns.Get(2).Label = "분류코드"
+        Me.spread상품목록_Sheet1.Columns.Get(2).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.spread상품목록_Sheet1.Columns.Get(2).Width = 62.0!
+        Me.spread상품목록_Sheet1.Columns.Get(3).BackColor = System.Drawing.Color.FromArgb(CType(CType(230, Byte), Integer), CType(CType(230, Byte), Integer), CType(CType(230, Byte), Integer))
+        Me.spread상품목록_Sheet1.Columns.Get(3).Label = "분류명"
+        Me.spread상품목록_Sheet1.Columns.Get(3).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.spread상품목록_Sheet1.Columns.Get(3).Width = 85.0!
+        Me.spread상품목록_Sheet1.Columns.Get(4).BackColor = System.Drawing.Color.FromArgb(CType(CType(230, Byte), Integer), CType(CType(230, Byte), Integer), CType(CType(230, Byte), Integer))
+        Me.spread상품목록_Sheet1.Columns.Get(4).Label = "상품코드"
+        Me.spread상품목록_Sheet1.Columns.Get(4).Locked = True
+        Me.spread상품목록_Sheet1.Columns.Get(4).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.spread상품목록_Sheet1.Columns.Get(4).Width = 70.0!
+        Me.spread상품목록_Sheet1.Columns.Get(5).BackColor = System.Drawing.Color.FromArgb(CType(CType(230, Byte), Integer), CType(CType(230, Byte), Integer), CType(CType(230, Byte), Integer))
+        Me.spread상품목록_Sheet1.Columns.Get(5).Label = "통신사"
+        Me.spread상품목록_Sheet1.Columns.Get(5).Width = 80.0!
+        Me.spread상품목록_Sheet1.Columns.Get(6).BackColor = System.Drawing.Color.FromArgb(CType(CType(230, Byte), Integer), CType(CType(230, Byte), Integer), CType(CType(230, Byte), Integer))
+        Me.spread상품목록_Sheet1.Columns.Get(6).Label = "상품명"
+        Me.spread상품목록_Sheet1.Columns.Get(6).Locked = True
+        Me.spread상품목록_Sheet1.Columns.Get(6).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.spread상품목록_Sheet1.Columns.Get(6).Width = 147.0!
+        Me.spread상품목록_Sheet1.Columns.Get(7).BackColor = System.Drawing.Color.FromArgb(CType(CType(230, Byte), Integer), CType(CType(230, Byte), Integer), CType(CType(230, Byte), Integer))
+        Me.spread상품목록_Sheet1.Columns.Get(7).Label = "약정"
+        Me.spread상품목록_Sheet1.Columns.Get(7).Locked = True
+        Me.spread상품목록_Sheet1.Columns.Get(7).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.spread상품목록_Sheet1.Columns.Get(7).Width = 49.0!
+        Me.spread상품목록_Sheet1.Columns.Get(8).BackColor = System.Drawing.Color.FromArgb(CType(CType(230, Byte), Integer), CType(CType(230, Byte), Integer), CType(CType(230, Byte), Integer))
+        Me.spread상품목록_Sheet1.Columns.Get(8).Label = "옵션"
+        Me.spread상품목록_Sheet1.Columns.Get(8).Locked = True
+        Me.spread상품목록_Sheet1.Columns.Get(8).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.spread상품목록_Sheet1.Columns.Get(8).Width = 149.0!
+        Me.spread상품목록_Sheet1.Columns.Get(9).BackColor = System.Drawing.Color.FromArgb(CType(CType(250, Byte), Integer), CType(CType(228, Byte), Integer), CType(CType(214, Byte), Integer))
+        Me.spread상품목록_Sheet1.Columns.Get(9).Label = "분류명(만상)"
+        Me.spread상품목록_Sheet1.Columns.Get(9).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.spread상품목록_Sheet1.Columns.Get(9).Width = 110.0!
+        Me.spread상품목록_Sheet1.Columns.Get(10).BackColor = System.Drawing.Color.FromArgb(CType(CType(250, Byte), Integer), CType(CType(228, Byte), Integer), CType(CType(214, Byte), Integer))
+        Me.spread상품목록_Sheet1.Columns.Get(10).Label = "제조사(만상)"
+        Me.spread상품목록_Sheet1.Columns.Get(10).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.spread상품목록_Sheet1.Columns.Get(10).Width = 75.0!
+        Me.spread상품목록_Sheet1.Columns.Get(11).Label = "품명(만상)"
+        Me.spread상품목록_Sheet1.Columns.Get(11).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.spread상품목록_Sheet1.Columns.Get(11).Width = 237.0!
+        Me.spread상품목록_Sheet1.Columns.Get(12).BackColor = System.Drawing.Color.FromArgb(CType(CType(250, Byte), Integer), CType(CType(228, Byte), Integer), CType(CType(214, Byte), Integer))
+        Me.spread상품목록_Sheet1.Columns.Get(12).Label = "규격(만상)"
+        Me.spread상품목록_Sheet1.Columns.Get(12).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.spread상품목록_Sheet1.Columns.Get(12).Width = 113.0!
+        Me.spread상품목록_Sheet1.Columns.Get(13).BackColor = System.Drawing.Color.FromArgb(CType(CType(250, Byte), Integer), CType(CType(228, Byte), Integer), CType(CType(214, Byte), Integer))
+        Me.spread상품목록_Sheet1.Columns.Get(13).Label = "단위(만상)"
+        Me.spread상품목록_Sheet1.Columns.Get(13).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.spread상품목록_Sheet1.Columns.Get(14).BackColor = System.Drawing.Color.FromArgb(CType(CType(250, Byte), Integer), CType(CType(228, Byte), Integer), CType(CType(214, Byte), Integer))
+        Me.spread상품목록_Sheet1.Columns.Get(14).Label = "품번(만상)"
+        Me.spread상품목록_Sheet1.Columns.Get(14).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.spread상품목록_Sheet1.Columns.Get(14).Width = 136.0!
+        Me.spread상품목록_Sheet1.Columns.Get(15).BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me.spread상품목록_Sheet1.Columns.Get(15).Label = "수정여부"
+        Me.spread상품목록_Sheet1.Columns.Get(15).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.spread상품목록_Sheet1.OperationMode = FarPoint.Win.Spread.OperationMode.RowMode
+        Me.spread상품목록_Sheet1.RowHeader.Columns.Default.Resizable = False
+        Me.spread상품목록_Sheet1.SheetName = "Sheet1"
+        '
+        'ProductInfoForm
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(6, 14)
+        Me.ClientSize = New System.Drawing.Size(1016, 594)
+        Me.Controls.Add(Me.spread상품목록)
+        Me.Controls.Add(Me.pnl검색조건)
+        Me.Controls.Add(Me._frm2002_Toolbars_Dock_Area_Right)
+        Me.Controls.Add(Me._frm2002_Toolbars_Dock_Area_Left)
+        Me.Controls.Add(Me._frm2002_Toolbars_Dock_Area_Top)
+        Me.Controls.Add(Me._frm2002_Toolbars_Dock_Area_Bottom)
+        Me.Controls.Add(Me.StatusBar2)
+        Me.Font = New System.Drawing.Font("굴림체", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(129, Byte))
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.Name = "ProductInfoForm"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "2711-selvitia 상품정보"
+        CType(Me.toolbarsManager, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.pnl검색조건.ResumeLayout(False)
+        CType(Me.spread상품목록, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.spread상품목록_Sheet1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+
+End Class

@@ -1,0 +1,635 @@
+Imports FarPoint.Win
+Imports FarPoint.Win.Spread
+Imports FarPoint.Win.Spread.CellType
+
+Partial Public Class ProductStockLedgerForm
+    Inherits System.Windows.Forms.Form
+    Public Const SCR_ID As String = "4100-상품재고장"
+
+    Private Sub frm4100_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+        If m_b기초재고변경됨 Then
+            If process기초재고및현재고집계() = False Then
+                Dim strMessage As String
+                strMessage = "오류가 발생되어 집계작업을 정상적으로 수행하지 못하였습니다." + vbCrLf + "기초재고집계 및 현재고집계 작업을 수행하여 주십시오." + vbCrLf + "계속하여 오류가 발생되면 만상을 종료한 후에 다시 실행하여" + vbCrLf + "본 작업을 진행하여 주십시오."
+                MsgBox(strMessage, MsgBoxStyle.Exclamation)
+                e.Cancel = True
+                Exit Sub
+            Else
+                m_b기초재고변경됨 = False
+            End If
+        End If
+        save환경설정()
+        cls작업상태.update작업상태(SCR_ID, "")
+    End Sub
+
+    Private Sub frm4100_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
+        cls작업상태.update작업상태(SCR_ID, "")
+    End Sub
+
+    Private Sub frmMain_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
+        g_작업환경.화면보호기_시작시간 = Now
+    End Sub
+
+    Private Sub frm4100_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+        If m_bFirstRun Then
+            m_bFirstRun = False
+            cls공통.setMaximize(Me)
+            Me.ed검색어.Focus()
+            System.Windows.Forms.Application.DoEvents()
+            System.Threading.Thread.Sleep(200)
+            process검색()
+        End If
+        g_작업환경.화면보호기_시작시간 = Now
+        cls작업상태.update작업상태(SCR_ID, "")
+    End Sub
+
+    Private Sub frm4100_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Try
+            m_bDoEvents = False
+            If initForm() = False Then
+                m_b오류발생 = True
+                Me.Close()
+                Exit Sub
+            Else
+            End If
+        Catch ex As Exception
+            m_b오류발생 = True
+            Call disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+            Me.Close()
+        End Try
+        m_bDoEvents = True
+    End Sub
+
+    Private Sub spread상품재고장_LeaveCell(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.LeaveCellEventArgs) Handles spread상품재고장.LeaveCell
+        Try
+            If m_bDoEvents = False Then Exit Sub
+            g_작업환경.화면보호기_시작시간 = Now
+            StatusBar.Panels(0).Text = ""
+            If getValueSpreadRow상품재고장(e.NewRow) = True Then
+                Call setDialogItems()
+                StatusBar.Panels(0).Text = Trim(spread상품재고장.ActiveSheet.Cells(e.NewRow, 4).Text)
+            End If
+        Catch ex As Exception
+            Call disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+    Private Sub spread상품재고장_CellDoubleClick(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.CellClickEventArgs) Handles spread상품재고장.CellDoubleClick
+    End Sub
+
+    Private Sub spread상품재고장_ButtonClicked(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.EditorNotifyEventArgs) Handles spread상품재고장.ButtonClicked
+        Dim str작업내용 As String
+        Dim str작업상세 As String
+        If m_bDoEvents = False Then Exit Sub
+
+        Dim bRet As Boolean = True
+        Dim bTrans As Boolean = False
+        Try
+            With spread상품재고장.ActiveSheet
+                Select Case e.Column
+                    Case 8
+
+                        Dim strValue As String = .Cells(e.Row, e.Column).Text
+                        .SetFormula(e.Row, e.Column, strValue)
+
+                        Dim cls상품매입가격 As New cls상품매입가격(SCR_ID)
+                        Dim str상품코드 As String = _
+                            Trim(cls공통.checknull(.Cells(e.Row, 4).Text, "S"))
+                        cls상품매입가격.상품코드 = Trim(cls공통.checknull(.Cells(e.Row, 5).Text, "S"))
+                        cls상품매입가격.매입가격 = CDbl(cls공통.checknull(.Cells(e.Row, 9).Text, "S"))
+                        cls상품매입가격.매입가격세액포함 = "N"
+                        If .Cells(e.Row, 8).Text = "True" Then
+                            cls상품매입가격.매입가격세액포함 = "Y"
+                        End If
+
+                        If g_작업환경.b로그기록여부_등록 = True Then
+                            str작업상세 = "자료 갱신"
+                            str작업내용 = "품목 매입가격 세액포함여부 갱신 [" + str상품코드 + "," + cls상품매입가격.상품코드 + "]"
+                            Call cls작업이벤트.write레코드(SCR_ID, g_작업환경.작업자아이디, str작업내용 & " 시작", str작업상세, "1", "", 0)
+                        End If
+                        Call beginTrans()
+                        bTrans = True
+                        bRet = cls상품매입가격.write레코드()
+                        If bRet = False Then GoTo functionExit
+                        If bTrans = True Then Call commitTrans()
+                        bTrans = False
+
+                        If g_작업환경.b로그기록여부_등록 = True Then
+                            Call cls작업이벤트.write레코드(SCR_ID, g_작업환경.작업자아이디, str작업내용 & " 성공", str작업상세, "1", "", 0)
+                        End If
+                    Case Else
+                End Select
+            End With
+        Catch ex As Exception
+            bRet = False
+            If bTrans = True Then Call rollbackTrans()
+            bTrans = False
+            Call disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+functionExit:
+        If bTrans = True And bRet = False Then
+            Call rollbackTrans()
+        End If
+        bTrans = False
+
+        If bRet = False And g_작업환경.b로그기록여부_등록 = True Then
+            Call cls작업이벤트.write레코드(SCR_ID, g_작업환경.작업자아이디, str작업내용 & " 실패", str작업상세, "1", "", 0)
+        End If
+    End Sub
+
+    Private Sub spread상품재고장_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles spread상품재고장.KeyUp
+        If m_bDoEvents = False Then Exit Sub
+
+        Dim key As Int32 = e.KeyValue
+        Select Case key
+            Case 32
+                process거래조회()
+                '================================================
+            Case Else
+        End Select
+    End Sub
+
+    Private Sub spread상품재고장_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles spread상품재고장.KeyDown
+        Try
+            If m_bDoEvents = False Then Exit Sub
+
+            If spread상품재고장.ActiveSheet.RowCount <= 0 Then Exit Sub
+
+            Dim key As Int32 = e.KeyValue
+            With spread상품재고장.ActiveSheet
+                Select Case key
+                    Case 13
+                        Dim n As Integer
+                        If .Columns(12).Locked = False Then
+                            n = .ActiveRowIndex
+                            If n < .RowCount - 1 Then
+                                n = n + 1
+                                .ActiveRowIndex = n
+                            End If
+                            Exit Sub
+                        End If
+                        Call process재고조정()
+                        '================================================
+                    Case 27
+                        Call process닫기()
+                        '================================================
+                    Case 120
+                        Call process인쇄(False)
+                        '================================================
+                    Case 123
+                        If e.Control = True Then
+                            With ToolbarsManager.Tools("재고일괄조정")
+                                .SharedProps.Visible = Not .SharedProps.Visible
+                            End With
+                            Call setSpreadColumnVisible()
+                            process검색()
+                            Exit Sub
+                        End If
+                        Call process현재고집계()
+                        '================================================
+                    Case Else
+                End Select
+            End With
+        Catch ex As Exception
+            MsgBox(ex.ToString, MsgBoxStyle.Critical)
+        End Try
+    End Sub
+
+    Private Sub frm4100_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+        Try
+            If m_bDoEvents = False Then Exit Sub
+
+            Dim key As Int32 = e.KeyValue
+            Select Case key
+                Case 120 '인쇄
+                    Call process인쇄(False)
+                    '================================================
+                Case 123 '현재고집계
+                    Call process현재고집계()
+                    '================================================
+                Case 27 '닫기
+                    process닫기()
+                    '================================================
+            End Select
+        Catch ex As Exception
+            MsgBox(ex.ToString, MsgBoxStyle.Critical)
+        End Try
+    End Sub
+    Private Sub btn검색_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+        Try
+            If m_bDoEvents = False Then Exit Sub
+
+            Dim key As Int32 = e.KeyValue
+            Select Case key
+                Case 120 '인쇄
+                    Call process인쇄(False)
+                    '================================================
+                Case 123 '현재고집계
+                    Call process현재고집계()
+                    '================================================
+                Case 27 '닫기
+                    process닫기()
+                    '================================================
+            End Select
+        Catch ex As Exception
+            MsgBox(ex.ToString, MsgBoxStyle.Critical)
+        End Try
+    End Sub
+
+    Private Sub ed검색어_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ed검색어.KeyDown
+        Try
+            If m_bDoEvents = False Then Exit Sub
+
+            Dim key As Int32 = e.KeyValue
+            Select Case key
+                Case 13 '검색
+                    Call process검색()
+                    '================================================
+                Case 120 '인쇄
+                    Call process인쇄(False)
+                    '================================================
+                Case 123 '현재고집계
+                    Call process현재고집계()
+                    '================================================
+                Case 27 '닫기
+                    process닫기()
+                    '================================================
+            End Select
+
+        Catch ex As Exception
+            MsgBox(ex.ToString, MsgBoxStyle.Critical)
+        End Try
+    End Sub
+
+    Private Sub chk세액포함_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles chk세액포함.KeyDown
+        Try
+            If m_bDoEvents = False Then Exit Sub
+
+            Dim key As Int32 = e.KeyValue
+            Select Case key
+                Case 120 '인쇄
+                    Call process인쇄(False)
+                    '================================================
+                Case 123 '현재고집계
+                    Call process현재고집계()
+                    '================================================
+                Case 27 '닫기
+                    process닫기()
+                    '================================================
+            End Select
+
+        Catch ex As Exception
+            MsgBox(ex.ToString, MsgBoxStyle.Critical)
+        End Try
+    End Sub
+
+
+    Private Sub MenuItem1_Click_1(ByVal sender As Object, ByVal e As System.EventArgs)
+        If m_bDoEvents = False Then Exit Sub
+
+        process재고조정()
+    End Sub
+
+    Private Sub pm거래조회_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If m_bDoEvents = False Then Exit Sub
+
+        process거래조회()
+    End Sub
+
+    Private Sub pm집계_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If m_bDoEvents = False Then Exit Sub
+
+        process현재고집계()
+    End Sub
+
+    Private Sub pm인쇄_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If m_bDoEvents = False Then Exit Sub
+
+        process인쇄(False)
+    End Sub
+
+    Private Sub chk모델명_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk모델명.CheckedChanged
+        If m_bDoEvents = False Then Exit Sub
+
+        Call setSpreadColumnVisible()
+    End Sub
+
+    Private Sub chk분류명_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk분류명.CheckedChanged
+        If m_bDoEvents = False Then Exit Sub
+
+        Call setSpreadColumnVisible()
+    End Sub
+
+    Private Sub chk규격_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk규격.CheckedChanged
+        If m_bDoEvents = False Then Exit Sub
+
+        Call setSpreadColumnVisible()
+    End Sub
+
+    Private Sub chk재고금액_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk재고금액.CheckedChanged
+        If m_bDoEvents = False Then Exit Sub
+
+        Call setSpreadColumnVisible()
+    End Sub
+
+    Private Sub chk세액포함_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk세액포함.CheckedChanged
+        If m_bDoEvents = False Then Exit Sub
+
+        Try
+            Call process검색()
+        Catch ex As Exception
+            Call disErrMsg(SCR_ID, "", ex, 0)
+        End Try
+    End Sub
+
+    Private Sub spread상품재고장_EditModeOff(ByVal sender As Object, ByVal e As System.EventArgs) Handles spread상품재고장.EditModeOff
+        If m_bDoEvents = False Then Exit Sub
+
+        Dim bRet As Boolean
+        Dim bTrans As Boolean = False
+        bRet = True
+        Dim str상세 As String = ""
+        Dim str내역 As String
+        Dim dblInput실사재고 As Double
+        Try
+            Dim n행 As Integer = spread상품재고장.ActiveSheet.ActiveRowIndex
+            Dim n열 As Integer = spread상품재고장.ActiveSheet.ActiveColumnIndex
+            Dim n창고번호 As Integer = CInt(cls공통.getSplitValue(spread상품재고장.ActiveSheet.Cells(n행, 13).Text, 1))
+            If n창고번호 = 0 Then n창고번호 = 1
+            Call beginTrans()
+            bTrans = True
+
+            With m_cls상품
+                .창고번호 = n창고번호
+                .상품코드 = Trim(cls공통.checknull(spread상품재고장.ActiveSheet.Cells(n행, 5).Text, "S"))
+                .상품명 = Trim(cls공통.checknull(spread상품재고장.ActiveSheet.Cells(n행, 4).Text, "S"))
+                .매입가격 = CDbl(cls공통.checknull(spread상품재고장.ActiveSheet.Cells(n행, 9).Text, "D"))
+                .매입가격세액포함여부 = "N"
+                If spread상품재고장.ActiveSheet.Cells(n행, 8).Text = "True" Then
+                    .매입가격세액포함여부 = "Y"
+                End If
+                .기초매입가격 = CDbl(cls공통.checknull(spread상품재고장.ActiveSheet.Cells(n행, 11).Text, "D"))
+                .상품기초재고 = CDbl(cls공통.checknull(spread상품재고장.ActiveSheet.Cells(n행, 12).Text, "D"))
+            End With
+
+            Select Case n열
+                Case 9
+                    '매입단가 =================================================
+                    Dim cls상품매입가격 As New cls상품매입가격(SCR_ID)
+                    With cls상품매입가격
+                        .상품코드 = m_cls상품.상품코드
+                        .매입가격 = m_cls상품.매입가격
+                        .매입가격세액포함 = m_cls상품.매입가격세액포함여부
+                    End With
+
+                    If g_작업환경.b로그기록여부_등록 = True Then
+                        str상세 = "자료 갱신"
+                        Dim str내용 As String = "품목 매입가격 갱신 [" & m_cls상품.상품명 & "," & m_cls상품.상품코드 & "]"
+                        str내역 = str내용
+                    End If
+                    bRet = cls상품매입가격.write레코드()
+                    If bRet = False Then GoTo functionExit
+
+                    If m_cls상품.기초매입가격 = 0 And cls상품매입가격.매입가격 <> 0 Then
+                        spread상품재고장.ActiveSheet.SetValue(n행, 11, cls상품매입가격.매입가격)
+                        m_cls상품.기초매입가격 = m_cls상품.매입가격
+                        If g_작업환경.b로그기록여부_등록 = True Then
+                            Dim str내용 As String = str내역 & ", 품목 기초매입가격 갱신 [" & m_cls상품.상품명 & "," & m_cls상품.상품코드 & "]"
+                            str내역 = str내용
+                        End If
+                        bRet = m_cls상품.update상품기초재고(SCR_ID)
+                        If bRet = False Then GoTo functionExit
+                        m_b기초재고변경됨 = True
+                    End If
+
+                Case 11, 12
+                    If g_작업환경.b로그기록여부_등록 = True Then
+                        str상세 = "자료 갱신"
+                        Dim str내용 As String = "품목 기초재고/기초매입가격 갱신 [" & m_cls상품.상품명 & "," & m_cls상품.상품코드 & "]"
+                        str내역 = str내용
+                    End If
+                    bRet = m_cls상품.update상품기초재고(SCR_ID)
+                    If bRet = False Then GoTo functionExit
+
+                    If n열 = 11 And m_cls상품.매입가격 = 0 And m_cls상품.기초매입가격 <> 0 Then
+                        spread상품재고장.ActiveSheet.SetValue(n행, 9, m_cls상품.기초매입가격)
+                        Dim cls상품매입가격 As New cls상품매입가격(SCR_ID)
+                        With cls상품매입가격
+                            .상품코드 = m_cls상품.상품코드
+                            .매입가격 = m_cls상품.기초매입가격
+                            .매입가격세액포함 = m_cls상품.매입가격세액포함여부
+                        End With
+                        If g_작업환경.b로그기록여부_등록 = True Then
+                            Dim str내용 As String = str내역 & ", 품목 매입가격 갱신 [" & m_cls상품.상품명 & "," & m_cls상품.상품코드 & "]"
+                            str내역 = str내용
+                        End If
+                        bRet = cls상품매입가격.write레코드()
+                        If bRet = False Then GoTo functionExit
+                    End If
+                    m_b기초재고변경됨 = True
+
+                Case 15
+                    Dim str실사재고 As String = _
+                        Trim(cls공통.checknull(spread상품재고장.ActiveSheet.Cells(n행, n열).Text, "S"))
+                    Dim dbl재고합 As Double
+                    If str실사재고 = "" Then
+                        dbl재고합 = 0
+                    Else
+                        Dim dbl현재고 As Double = CDbl(cls공통.checknull(spread상품재고장.ActiveSheet.Cells(n행, 14).Text, "D"))
+                        dblInput실사재고 = CDbl(cls공통.checknull(str실사재고, "D"))
+                        dbl재고합 = dblInput실사재고 - dbl현재고
+                    End If
+
+                    spread상품재고장.ActiveSheet.Cells(n행, 16).Text = cls작업환경.format_internal_qty(dbl재고합)
+
+                    Dim str조정완료 As String = ""
+                    If dbl재고합 = 0 Then
+                        str조정완료 = "N"
+                    Else
+                        str조정완료 = ""
+                    End If
+
+                    spread상품재고장.ActiveSheet.Cells(n행, 17).Text = str조정완료
+
+                    If dbl재고합 <> 0 Then
+                        With m_cls실사
+                            .상품코드 = m_cls상품현재고.상품코드
+                            .창고번호 = n창고번호
+                            .현재고 = m_cls상품현재고.상품현재고
+
+                            If g_작업환경.b로그기록여부_등록 = True Then
+                                str상세 = "자료 갱신"
+                                Dim str내용 As String = "품목 실사재고 기록 [" & m_cls상품.상품명 & "," & m_cls상품.상품코드 & "]"
+                                str내역 = str내용
+                            End If
+                            bRet = .write실사재고(g_작업환경.작업일자, dblInput실사재고, dbl재고합, str조정완료)
+                            If bRet = False Then GoTo functionExit
+                        End With
+                    End If
+                Case 10, 13, 14
+                    GoTo functionExit
+                Case Else
+                    GoTo functionExit
+            End Select
+
+            If bTrans = True Then Call commitTrans()
+            bTrans = False
+
+        Catch ex As Exception
+            bRet = False
+            If bTrans = True Then Call rollbackTrans()
+            bTrans = False
+            Call disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+functionExit:
+        If bTrans = True Then
+            Call rollbackTrans()
+        End If
+        If g_작업환경.b로그기록여부_등록 = True And str상세 <> "" Then
+            If bRet = True Then
+                Call cls작업이벤트.write레코드(SCR_ID, g_작업환경.작업자아이디, str내역 & " 성공", str상세, "1", "", 0)
+            Else
+                Call cls작업이벤트.write레코드(SCR_ID, g_작업환경.작업자아이디, str내역 & " 실패", str상세, "1", "", 0)
+            End If
+        End If
+        Exit Sub
+    End Sub
+
+    Private Sub btn분류갱신_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If m_bDoEvents = False Then Exit Sub
+
+        Cursor = Cursors.WaitCursor
+
+        Call m_cls상품.update분류코드(SCR_ID)
+
+        Cursor = Cursors.Default
+    End Sub
+
+
+    '================================================
+    Private Sub btn검색_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn검색.Click
+        If m_bDoEvents = False Then Exit Sub
+
+        process검색()
+        spread상품재고장.Focus()
+    End Sub
+
+
+    Private Sub chk분류코드_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk분류코드.CheckedChanged
+        If m_bDoEvents = False Then Exit Sub
+
+        Call setSpreadColumnVisible()
+    End Sub
+
+
+    Private Sub chk양수수량_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk양수수량.CheckedChanged
+    End Sub
+
+    Private Sub chk수량0포함_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk수량0포함.CheckedChanged
+    End Sub
+
+    Private Sub chk음수수량_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk음수수량.CheckedChanged
+    End Sub
+
+    Private Sub process기초재고등록()
+        If ToolbarsManager.Tools("기초재고등록").SharedProps.Enabled <> True Then Exit Sub
+
+        If chk세액포함.Checked <> g_작업환경.b부가세포함매입단가 Then
+            If g_작업환경.b부가세포함매입단가 Then
+                MsgBox("[세액포함단가]를 체크한 후 본 기능을 실행하시기 바랍니다.", MsgBoxStyle.Exclamation)
+                Exit Sub
+            Else
+                MsgBox("[세액포함단가]를 언체크한 후 본 기능을 실행하시기 바랍니다.", MsgBoxStyle.Exclamation)
+                Exit Sub
+            End If
+        End If
+        ToolbarsManager.Tools("기초재고등록").SharedProps.AccessibleRole = AccessibleRole.PushButton
+        With spread상품재고장.ActiveSheet
+            .Columns(8).Locked = Not (.Columns(8).Locked)
+            If g_작업환경.b매입단가_변경가능여부 = True Then
+                .Columns(9).Locked = Not (.Columns(9).Locked)
+            End If
+            .Columns(11).Locked = Not (.Columns(11).Locked)
+            .Columns(12).Locked = Not (.Columns(12).Locked)
+            If .Columns(11).Locked Then
+                .Columns(11).BackColor = Color.White
+            Else
+                .Columns(11).BackColor = Color.Linen
+            End If
+            If .Columns(12).Locked Then
+                .Columns(12).BackColor = Color.White
+            Else
+                .Columns(12).BackColor = Color.Linen
+            End If
+
+            If .Columns(9).Locked Then
+                .Columns(9).BackColor = Color.White
+            Else
+                .Columns(9).BackColor = Color.Linen
+            End If
+
+            lb기초재고등록_주의.Visible = (.Columns(12).Locked = False)
+        End With
+    End Sub
+
+
+    Private Sub processDialog(ByVal key As String)
+        Select Case key
+            Case clsMenuKey.상품정보관리
+                Dim frm As New ProductMasterForm
+                frm.m_strCallerID = cls공통.getScrId(SCR_ID)
+                frm.Show()
+            Case clsMenuKey.조립품목관리
+                Dim frm As New AssemblyInfoForm
+                frm.m_strCallerID = cls공통.getScrId(SCR_ID)
+                frm.Show()
+            Case clsMenuKey.상품별입출고집계표
+                Dim frm As New DialogForm4200
+                frm.m_strCallerID = cls공통.getScrId(SCR_ID)
+                frm.Show()
+            Case clsMenuKey.상품별입출고내역
+                Dim frm As New DialogForm4210
+                If Me.spread상품재고장.ActiveSheet.RowCount > 0 Then
+                    Call getValueSpreadRow상품재고장(Me.spread상품재고장.ActiveSheet.ActiveRowIndex)
+                    frm.m_str상품코드 = m_cls상품현재고.상품코드
+                    frm.m_n창고번호 = m_cls상품현재고.창고번호
+                End If
+                frm.Show()
+            Case clsMenuKey.상품별매출손익집계표
+                Dim frm As New ItemSearchForm
+                frm.m_strCallerID = cls공통.getScrId(SCR_ID)
+                frm.Show()
+            Case clsMenuKey.상품별AS집계표
+                Dim frm As New ProductAsSummaryForm
+                frm.m_strCallerID = cls공통.getScrId(SCR_ID)
+                frm.m_n창고번호 = CInt(cls공통.getSplitValue(Me.cb창고.Text, 1))
+                frm.Show()
+            Case clsMenuKey.데모위탁상품집계표
+                Dim frm As New DialogForm4330
+                frm.m_strCallerID = cls공통.getScrId(SCR_ID)
+                frm.m_str전표종류 = cls전표종류.데모위탁
+                frm.m_n창고번호 = CInt(cls공통.getSplitValue(Me.cb창고.Text, 1))
+                frm.Show()
+            Case clsMenuKey.판매위탁상품집계표
+                Dim frm As New DialogForm4330
+                frm.m_strCallerID = cls공통.getScrId(SCR_ID)
+                frm.m_str전표종류 = cls전표종류.판매위탁
+                frm.m_n창고번호 = CInt(cls공통.getSplitValue(Me.cb창고.Text, 1))
+                frm.Show()
+            Case clsMenuKey.데모수탁상품재고장
+                Dim frm As New DialogForm4330
+                frm.m_strCallerID = cls공통.getScrId(SCR_ID)
+                frm.m_str전표종류 = cls전표종류.데모수탁
+                frm.m_n창고번호 = CInt(cls공통.getSplitValue(Me.cb창고.Text, 1))
+                frm.Show()
+            Case clsMenuKey.판매수탁상품재고장
+                Dim frm As New DialogForm4330
+                frm.m_strCallerID = cls공통.getScrId(SCR_ID)
+                frm.m_str전표종류 = cls전표종류.판매수탁
+                frm.m_n창고번호 = CInt(cls공통.getSplitValue(Me.cb창고.Text, 1))
+                frm.Show()
+        End Select
+
+    End Sub
+
+End Class

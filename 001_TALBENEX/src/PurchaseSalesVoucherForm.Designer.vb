@@ -1,0 +1,50 @@
+Partial Class PurchaseSalesVoucherForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btn취소 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents chk거래처최근단가사용 As System.Windows.Forms.CheckBox
+    Friend WithEvents ucb전표종류 As Infragistics.Win.UltraWinEditors.UltraComboEditor
+    Friend WithEvents chk품번 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk규격 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk모델명 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk단위 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk분류명 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk제조사 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk상계후잔액 As System.Windows.Forms.CheckBox
+    Friend WithEvents StatusBarPanel1 As System.Windows.Forms.StatusBarPanel
+    Friend WithEvents MainStatusBar As System.Windows.Forms.StatusBar
+    Friend WithEvents lb품명 As System.Windows.Forms.Label
+    Friend WithEvents lb상태 As System.Windows.Forms.Label
+    Friend WithEvents ed내부전달사항 As System.Windows.Forms.TextBox
+    Friend WithEvents cb거래처코드 As System.Windows.Forms.ComboBox
+    Friend WithEvents chk손익금액 As System.Windows.Forms.CheckBox
+    Friend WithEvents ed매출손익 As System.Windows.Forms.TextBox
+    Friend WithEvents lb매출손익 As System.Windows.Forms.Label
+    Friend WithEvents cb영업담당자 As System.Windows.Forms.ComboBox
+    Friend WithEvents chk툴팁표시 As System.Windows.Forms.CheckBox
+    Friend WithEvents lb영업담당자 As System.Windows.Forms.Label
+    Friend WithEvents lb적요 As System.Windows.Forms.Label
+    Friend WithEvents lb비고 As System.Windows.Forms.Label
+    Friend WithEvents lb전달사항 As System.Windows.Forms.Label
+    Friend WithEvents lb공급가액 As System.Windows.Forms.Label
+    Friend WithEvents lb세액 As System.Windows.Forms.Label
+    Friend WithEvents lb합계금액 As System.Windows.Forms.Label
+    Friend WithEvents pnl고급 As System.Windows.Forms.Panel
+    Friend WithEvents chk고급 As System.Windows.Forms.CheckBox
+    Friend WithEvents lb창고번호 As System.Windows.Forms.Label
+    Friend WithEvents cb창고번호 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents cb창고번호2 As System.Windows.Forms.ComboBox
+    Friend WithEvents lb창고번호2 As System.Windows.Forms.Label
+    Friend WithEvents chk바코드사용 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk단가열에서다음행으로이동 As System.Windows.Forms.CheckBox
+    Friend WithEvents cb계정코드 As System.Windows.Forms.ComboBox
+    Friend WithEvents ed계좌번호 As System.Windows.Forms.TextBox
+    Friend WithEvents ed카드번호 As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents ed어음번호 As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+End Class

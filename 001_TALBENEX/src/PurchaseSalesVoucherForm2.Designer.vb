@@ -1,0 +1,53 @@
+Partial Class PurchaseSalesVoucherForm2
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btn어음금액대입 As System.Windows.Forms.Button
+    Friend WithEvents chk부가세계산 As System.Windows.Forms.CheckBox
+    Friend WithEvents cb계좌번호 As System.Windows.Forms.ComboBox
+    Friend WithEvents cb카드번호 As System.Windows.Forms.ComboBox
+    Friend WithEvents lb카드수수료율 As System.Windows.Forms.Label
+    Friend WithEvents chk폐기여부 As System.Windows.Forms.CheckBox
+    Friend WithEvents MainToolbarsManager As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager
+    Friend WithEvents _frm2100_Toolbars_Dock_Area_Top As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _frm2100_Toolbars_Dock_Area_Bottom As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _frm2100_Toolbars_Dock_Area_Left As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _frm2100_Toolbars_Dock_Area_Right As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents llb은행금액 As System.Windows.Forms.LinkLabel
+    Friend WithEvents llb카드금액 As System.Windows.Forms.LinkLabel
+    Friend WithEvents llb어음금액 As System.Windows.Forms.LinkLabel
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents llb거래처 As System.Windows.Forms.LinkLabel
+    Friend WithEvents llb외상잔액 As System.Windows.Forms.LinkLabel
+    Friend WithEvents btn저장후계속 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents btn저장후닫기 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents btn취소 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents chk거래처최근단가사용 As System.Windows.Forms.CheckBox
+    Friend WithEvents ucb전표종류 As Infragistics.Win.UltraWinEditors.UltraComboEditor
+    Friend WithEvents chk품번 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk규격 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk모델명 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk단위 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk분류명 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk제조사 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk상계후잔액 As System.Windows.Forms.CheckBox
+    Friend WithEvents StatusBarPanel1 As System.Windows.Forms.StatusBarPanel
+    Friend WithEvents MainStatusBar As System.Windows.Forms.StatusBar
+    Friend WithEvents lb품명 As System.Windows.Forms.Label
+    Friend WithEvents lb상태 As System.Windows.Forms.Label
+    Friend WithEvents ed내부전달사항 As System.Windows.Forms.TextBox
+    Friend WithEvents cb거래처코드 As System.Windows.Forms.ComboBox
+    Friend WithEvents chk손익금액 As System.Windows.Forms.CheckBox
+    Friend WithEvents ed매출손익 As System.Windows.Forms.TextBox
+    Friend WithEvents ed매출손익2 As System.Windows.Forms.TextBox
+    Friend WithEvents lb매출손익 As System.Windows.Forms.Label
+    Friend WithEvents lb매출손익2 As System.Windows.Forms.Label
+    Friend WithEvents lb2매출손익2 As System.Windows.Forms.Label
+    Friend WithEvents lb2매출손익 As System.Windows.Forms.Label
+    Friend WithEvents cb영업담당자 As System.Windows.Forms.ComboBox
+    Friend WithEvents chk툴팁표시 As System.Windows.Forms.CheckBox
+    Friend WithEvents lb매출손익3 As System.Windows.Forms.Label
+    Friend WithEvents ed매출손익3 As System.Windows.Forms.TextBox
+    Friend WithEvents lb매출손익3_2 As System.Windows.Forms.Label
+    Friend WithEvents chk매입세금계산서수령여부 As System.Windows.Forms.CheckBox
+    Friend WithEvents cb상대계정코드 As System.Windows.Forms.ComboBox
+End Class

@@ -1,0 +1,534 @@
+#Region "Import"
+
+Imports Infragistics.Win.UltraWinToolbars
+
+
+#End Region
+Partial Public Class SalesMarginSummaryForm
+    Inherits System.Windows.Forms.Form
+
+
+#Region "상수선언"
+
+    Public Const SCR_ID As String = "4222-상품별 매출손익 집계표(통합)"
+
+#End Region
+
+#Region "변수선언"
+    Public m_strCallerID As String
+    Public m_dt시작일자 As Date                           '폼이 열릴때 받아온다.
+    Public m_dt종료일자 As Date                                                         '폼이 열릴때 받아온다.
+    Public m_b오류발생 As Boolean
+    Protected m_bDoEvents As Boolean
+    Private m_cls매입매출장 As cls매입매출장
+    Private m_bFirstRun As Boolean
+
+    Friend WithEvents ed검색어 As System.Windows.Forms.TextBox
+    Friend WithEvents dt시작일자 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents dt종료일자 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents chk매입 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk매출 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk고급 As System.Windows.Forms.CheckBox
+    Friend WithEvents pnl고급 As System.Windows.Forms.Panel
+
+
+#End Region
+
+#Region "Form Activate, Deactivate, Closing Event"
+
+    Private Sub frm4222_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+        setConfigValue()
+        Call cls작업상태.update작업상태(SCR_ID, "")
+    End Sub
+
+    Private Sub frm4222_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs)
+        Call cls작업상태.update작업상태(SCR_ID, "")
+    End Sub
+
+    Private Sub frmMain_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        g_작업환경.화면보호기_시작시간 = Date.Now    '마우스 움직이면 작업 시작.
+    End Sub
+
+    Private Sub frm4222_Activated(ByVal sender As Object, ByVal e As System.EventArgs)
+        g_작업환경.화면보호기_시작시간 = Date.Now
+        Call cls작업상태.update작업상태(SCR_ID, "")
+
+
+        If m_bFirstRun = True Then
+            m_bFirstRun = False
+
+            If g_작업환경.b한글IME Then ed검색어.ImeMode = ImeMode.Hangul               '한글입력모드로 설정
+
+            Call cls공통.setMaximize(Me)
+
+            process검색()
+
+            If spread집계표.ActiveSheet.RowCount > 0 Then
+                spread집계표.Focus()
+            Else
+                ed검색어.Focus()
+            End If
+        End If
+    End Sub
+
+    Private Sub frm4222_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+        Try
+            m_bDoEvents = False
+            If initForm() = False Then
+                m_b오류발생 = True : Me.Close() : Exit Sub
+            End If
+            m_bDoEvents = True
+        Catch ex As Exception
+            m_b오류발생 = True
+            Call disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+            Me.Close()
+        End Try
+    End Sub
+
+    Private Sub spread집계표_LeaveCellEvent(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.LeaveCellEventArgs) _
+    Handles spread집계표.LeaveCell
+        Try
+            If m_bDoEvents = False Then Exit Sub
+            g_작업환경.화면보호기_시작시간 = Date.Now
+            If getValueSpreadRow기간별입출고집계표(e.NewRow) Then
+                Call setDialogItems()
+            End If
+        Catch ex As Exception
+            Call disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+    Private Sub spread집계표_CellDoubleClick(ByVal sender As Object,
+            ByVal e As FarPoint.Win.Spread.CellClickEventArgs) _
+    Handles spread집계표.CellDoubleClick
+
+        Try
+            If m_bDoEvents = False Then Exit Sub
+            If getValueSpreadRow기간별입출고집계표(e.Row) Then process상품별입출고내역()
+        Catch ex As Exception
+            Call disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+
+    Private Sub spread집계표_KeyDown(ByVal sender As Object, _
+            ByVal e As System.Windows.Forms.KeyEventArgs) _
+    Handles spread집계표.KeyDown
+
+        Try
+            If m_bDoEvents = False Then Exit Sub
+            If spread집계표.ActiveSheet.RowCount <= 0 Then Exit Sub
+            Select Case e.KeyValue
+
+                Case Keys.Space                                                         '<SPACE>
+                    process상품별입출고내역()
+
+                Case Keys.Escape                                                        'ESC
+                    process닫기()
+
+                Case Keys.F7                                                            'F7
+                    process분류별집계표()
+
+                Case Keys.F9                                                            'F9
+                    process인쇄(False)
+            End Select
+
+        Catch ex As Exception
+            Call disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+    Private Sub frm4100_KeyDown(ByVal sender As Object, _
+           ByVal e As System.Windows.Forms.KeyEventArgs)
+
+        Try
+            If m_bDoEvents = False Then Exit Sub
+            Select Case e.KeyValue
+                Case Keys.F7                                                            'F7
+                    process분류별집계표()
+
+                Case Keys.F9                                                            'F9
+                    process인쇄(False)
+
+                Case Keys.Escape                                                        'ESC
+                    process닫기()
+
+            End Select
+
+        Catch ex As Exception
+            Call disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+    Private Sub btn검색_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+        Try
+            If m_bDoEvents = False Then Exit Sub
+            Select Case e.KeyValue
+                Case Keys.F7                                                            'F7
+                    process분류별집계표()
+
+                Case Keys.F9                                                            'F9
+                    process인쇄(False)
+
+                Case Keys.Escape                                                        'ESC
+                    process닫기()
+            End Select
+
+        Catch ex As Exception
+            Call disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+
+    End Sub
+
+
+    Private Sub ed검색어_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+        Try
+            If m_bDoEvents = False Then Exit Sub
+            Select Case e.KeyValue
+                Case Keys.Enter                                                            'ENTER
+                    process검색()
+                Case Keys.F7                                                            'F7
+                    process분류별집계표()
+
+                Case Keys.F9                                                            'F9
+                    process인쇄(False)
+
+                Case Keys.Escape                                                        'ESC
+                    process닫기()
+            End Select
+
+        Catch ex As Exception
+            Call disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+
+    Private Sub pm상품별입출고현황_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If m_bDoEvents = False Then Exit Sub
+        process상품별입출고내역()
+    End Sub
+
+    Private Sub pm분류별집계표_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If m_bDoEvents = False Then Exit Sub
+        process분류별집계표()
+    End Sub
+
+    Private Sub pm인쇄_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If m_bDoEvents = False Then Exit Sub
+        process인쇄(False)
+    End Sub
+
+    Private Sub pm닫기_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If m_bDoEvents = False Then Exit Sub
+        process닫기()
+    End Sub
+
+
+#End Region
+
+#Region " CheckBox Changed Event "
+
+    Private Sub chk모델명_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If m_bDoEvents = False Then Exit Sub
+        setSpreadColumnVisible()
+    End Sub
+
+    Private Sub chk분류명_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If m_bDoEvents = False Then Exit Sub
+        setSpreadColumnVisible()
+    End Sub
+
+    Private Sub chk규격_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If m_bDoEvents = False Then Exit Sub
+        setSpreadColumnVisible()
+    End Sub
+    Private Sub chk수량_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If m_bDoEvents = False Then Exit Sub
+        setSpreadColumnVisible()
+    End Sub
+
+    'mod20090229 >>
+    Private Sub btn검색_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If m_bDoEvents = False Then Exit Sub
+        process검색()
+    End Sub
+    'mod20090229 <<
+
+    Private Sub process일결산보고서()
+        Try
+            Dim frm As New SettlementReportForm                                                        ' mod20090508
+            frm.m_strCallerID = cls공통.getScrId(SCR_ID)                                                 'mod20090605
+
+            ' mod20090515 >>
+            frm.m_str작업종류 = "5"                                                                      'mod20090508
+            frm.m_dt기준일 = dt종료일자.Value
+            ' mod20090515 <<
+
+            frm.Show()
+        Catch ex As Exception
+            Call disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+    Private Sub process거래처별상품별집계표()
+        Try
+            Dim frm As New DialogForm5700                                                        ' mod20090508
+            frm.m_strCallerID = cls공통.getScrId(SCR_ID)                                                 'mod20090605
+            frm.m_dt시작일자 = dt시작일자.Value
+            frm.m_dt종료일자 = dt종료일자.Value
+            frm.Show()
+        Catch ex As Exception
+            Call disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+    Private Sub process상품정보관리()
+        Try
+            Dim frm As New ProductMasterForm                                                        ' mod20090508
+
+            frm.m_strCallerID = cls공통.getScrId(SCR_ID)                                                 'mod20090605
+            frm.Show()
+        Catch ex As Exception
+            Call disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+
+
+    Private Sub process상품별재고수불부()
+        Try
+
+            With Me.spread집계표.ActiveSheet
+                If .RowCount <= 0 Then Exit Sub
+            End With
+
+            Dim frm As New StockLedgerByProductForm
+
+            frm.m_strCallerID = cls공통.getScrId(SCR_ID)                                                 'mod20090605
+
+            frm.m_str재고종류 = cls재고종류.상품
+            frm.m_str상품코드 = m_cls매입매출장.상품코드
+            frm.m_n창고번호 = 0
+
+            frm.Show()
+        Catch ex As Exception
+            Call disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+    Private Sub process조립품목관리()
+        Try
+            Dim frm As New AssemblyInfoForm                                                        ' mod20090508
+
+            frm.m_strCallerID = cls공통.getScrId(SCR_ID)                                                 'mod20090605
+            frm.Show()
+        Catch ex As Exception
+            Call disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+    Private Sub process상품재고장()
+        Try
+            Dim frm As New ProductStockLedgerForm
+            frm.m_strCallerID = cls공통.getScrId(SCR_ID)                                                 'mod20090605
+            frm.m_n창고번호 = 0
+
+            frm.Show()
+        Catch ex As Exception
+            Call disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+    Private Sub process상품별입출고집계표()
+        Try
+            Dim frm As New DialogForm4200
+            frm.m_strCallerID = cls공통.getScrId(SCR_ID)                                                 'mod20090605
+
+            frm.Show()
+        Catch ex As Exception
+            Call disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+
+    Private Sub process상품별매출손익집계표()
+        Try
+            Dim frm As New SalesMarginSummaryForm
+            frm.m_strCallerID = cls공통.getScrId(SCR_ID)                                                 'mod20090605
+
+            frm.Show()
+        Catch ex As Exception
+            Call disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+    Private Sub process상품별AS집계표()
+        Try
+            Dim frm As New ProductAsSummaryForm
+            frm.m_strCallerID = cls공통.getScrId(SCR_ID)
+            frm.m_n창고번호 = 0
+
+            frm.Show()
+        Catch ex As Exception
+            Call disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+    Private Sub process데모위탁상품집계표()
+        Try
+            Dim frm As New DialogForm4330
+            frm.m_strCallerID = cls공통.getScrId(SCR_ID)
+            frm.m_str전표종류 = cls전표종류.데모위탁
+
+            frm.m_n창고번호 = 0
+
+            frm.Show()
+        Catch ex As Exception
+            Call disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+    Private Sub process판매위탁상품집계표()
+        Try
+            Dim frm As New DialogForm4330
+            frm.m_strCallerID = cls공통.getScrId(SCR_ID)
+            frm.m_str전표종류 = cls전표종류.판매위탁
+
+            frm.m_n창고번호 = 0
+
+            frm.Show()
+        Catch ex As Exception
+            Call disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+    Private Sub process데모수탁상품재고장()
+        Try
+            Dim frm As New DialogForm4330
+            frm.m_strCallerID = cls공통.getScrId(SCR_ID)
+            frm.m_str전표종류 = cls전표종류.데모수탁
+
+            frm.m_n창고번호 = 0
+
+            frm.Show()
+        Catch ex As Exception
+            Call disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+    Private Sub process판매수탁상품재고장()
+        Try
+            Dim frm As New DialogForm4330
+            frm.m_strCallerID = cls공통.getScrId(SCR_ID)
+            frm.m_str전표종류 = cls전표종류.판매수탁
+
+            frm.m_n창고번호 = 0
+
+            frm.Show()
+        Catch ex As Exception
+            Call disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+    Private Sub utbm1_ToolClick(ByVal sender As Object, ByVal e As ToolClickEventArgs)
+        Try
+            If m_bDoEvents = False Then Exit Sub
+            Select Case e.Tool.Key
+                Case "매출원가재계산" : process매출원가재계산()
+                Case "상품별입출고내역" : process상품별입출고내역()
+                Case "엑셀파일로저장" : process엑셀파일로저장()
+                Case "미리보기" : process인쇄(True)
+                Case "인쇄" : process인쇄(False)
+                Case "닫기" : process닫기()
+
+                    'mod20090420 >>
+                Case clsMenuKey.일결산보고서 : process일결산보고서()
+                    'mod20090420 <<
+
+                Case clsMenuKey.거래처별상품별집계표 : process거래처별상품별집계표()
+                Case clsMenuKey.상품별입출고집계표 : process상품별입출고집계표()
+                Case clsMenuKey.상품정보관리 : process상품정보관리()
+                Case clsMenuKey.조립품목관리 : process조립품목관리()
+                Case clsMenuKey.상품재고장 : process상품재고장()
+                Case clsMenuKey.상품별AS집계표 : process상품별AS집계표()
+
+                Case clsMenuKey.데모위탁상품집계표 : process데모위탁상품집계표()
+                Case clsMenuKey.판매위탁상품집계표 : process판매위탁상품집계표()
+                Case clsMenuKey.데모수탁상품재고장 : process데모수탁상품재고장()
+                Case clsMenuKey.판매수탁상품재고장 : process판매수탁상품재고장()
+
+            End Select
+
+        Catch ex As Exception
+            Call disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+    Private Sub chk제조사_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        If m_bDoEvents = False Then Exit Sub
+        setSpreadColumnVisible()
+    End Sub
+
+    Private Sub dt시작일자_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+
+    End Sub
+
+    Private Sub chk품번_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If m_bDoEvents = False Then Exit Sub
+        setSpreadColumnVisible()
+    End Sub
+
+    Private Sub chk매입_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        If m_bDoEvents = False Then Exit Sub
+        If chk매입.Checked = False Then chk매출.Checked = True
+        setSpreadColumnVisible()
+    End Sub
+
+    Private Sub chk매출_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        If m_bDoEvents = False Then Exit Sub
+        If chk매출.Checked = False Then chk매입.Checked = True
+        setSpreadColumnVisible()
+    End Sub
+
+    Private Sub Panel1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+
+    End Sub
+
+    Private Sub chk단가_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        If m_bDoEvents = False Then Exit Sub
+        setSpreadColumnVisible()
+    End Sub
+
+    Private Sub dt시작일자_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+        If m_bDoEvents = False Then Exit Sub
+        Select Case e.KeyValue
+            Case Keys.Enter                                                            'ENTER
+                dt종료일자.Focus()
+            Case Keys.Escape                                                        'ESC
+                process닫기()
+        End Select
+    End Sub
+
+    Private Sub dt종료일자_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+        If m_bDoEvents = False Then Exit Sub
+        Select Case e.KeyValue
+            Case Keys.Enter                                                            'ENTER
+                ed검색어.Focus()
+            Case Keys.Escape                                                        'ESC
+                process닫기()
+        End Select
+    End Sub
+
+    Private Sub chk고급_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        If m_bDoEvents = False Then Exit Sub
+        pnl고급.Visible = chk고급.Checked
+    End Sub
+
+#End Region
+
+
+    Private Sub cb사업장_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+    Handles cb사업장.SelectedIndexChanged
+        If m_bDoEvents = False Then Exit Sub
+        process검색()
+    End Sub
+End Class

@@ -1,0 +1,713 @@
+Imports System.Data.Odbc
+Imports System.Drawing.Printing
+Imports System.Threading
+Imports FarPoint.Win.Spread
+Imports FarPoint.Win.Spread.Model
+Imports Infragistics.Win.UltraWinToolbars
+Imports Infragistics.Win
+
+Partial Public Class StockComparisonForm
+    Inherits System.Windows.Forms.Form
+
+    '화면 ID
+    Public Const ScreenId As String = "4120-상품재고비교"
+
+    '호출폼 ID
+
+    '오류발생여부
+
+    '창고번호	
+
+    '윈도우메시지 진행/대기 모드 (False 면 DoEvents 수행대기)
+
+    '클래스 객체 선언
+
+    '변수선언
+
+    Private Sub frm4120_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+        '창고재고 수량 자동집계처리
+        If m_b기초재고변경됨 Then
+            If Not process기초재고및현재고집계() Then
+                MsgBox("오류가 발생되어 집계작업을 정상적으로 수행하지 못하였습니다." & vbCrLf _
+                        & "기초재고집계 및 현재고집계 작업을 수행하여 주십시오." & vbCrLf _
+                        & "계속하여 오류가 발생되면 만상을 종료한 후에 다시 실행하여" & vbCrLf _
+                        & "본 작업을 진행하여 주십시오.", MsgBoxStyle.Exclamation)
+                e.Cancel = True
+                Exit Sub
+            Else
+                m_b기초재고변경됨 = False
+            End If
+        End If
+
+        '환경설정 저장
+        save환경설정()
+
+        '작업상태 Upate(정상종료)
+        cls작업상태.update작업상태(ScreenId, "")
+    End Sub
+
+    Private Sub frm4120_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
+        '작업상태 Upate
+        cls작업상태.update작업상태(ScreenId, "")
+    End Sub
+
+    Private Sub frmMain_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
+        g_작업환경.화면보호기_시작시간 = Date.Now
+    End Sub
+
+    Private Sub frm4120_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+        If m_bFirstRun Then
+            m_bFirstRun = False
+
+            setMaximize(Me)
+
+            ed검색어.Focus()
+            Application.DoEvents()
+            System.Threading.Thread.Sleep(200)
+
+            process검색()
+        End If
+
+        g_작업환경.화면보호기_시작시간 = Date.Now
+
+        '작업상태 Upate
+        cls작업상태.update작업상태(ScreenId, "")
+    End Sub
+
+    Private Sub frm4120_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Try
+            m_bDoEvents = False
+
+            If Not initForm() Then
+                m_b오류발생 = True
+                Me.Close()
+                Exit Sub
+            End If
+
+        Catch ex As Exception
+            m_b오류발생 = True
+
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+
+            Me.Close()
+        End Try
+
+        m_bDoEvents = True
+    End Sub
+
+    Private Sub spread상품재고장_LeaveCell(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.LeaveCellEventArgs) Handles spread상품재고장.LeaveCell
+
+        Try
+            If Not m_bDoEvents Then Exit Sub
+
+            g_작업환경.화면보호기_시작시간 = Date.Now
+
+            FooterStatusBar.Panels(0).Text = ""
+
+            If getValueSpreadRow상품재고장(e.NewRow) Then
+                setDialogItems()
+                FooterStatusBar.Panels(0).Text = Trim(spread상품재고장.ActiveSheet.Cells(e.NewRow, 4).Text)
+            End If
+        Catch ex As Exception
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+        End Try
+
+    End Sub
+
+    Private Sub spread상품재고장_CellDoubleClick(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.CellClickEventArgs) Handles spread상품재고장.CellDoubleClick
+    End Sub
+
+    Private Sub spread상품재고장_ButtonClicked(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.EditorNotifyEventArgs) Handles spread상품재고장.ButtonClicked
+        Dim strDesc As String
+        Dim strText As String
+
+        If Not m_bDoEvents Then Exit Sub
+
+        Dim r_valid As Boolean = True
+        Dim r_doedTrans As Boolean = False
+
+        Try
+            Dim sheet1 As FarPoint.Win.Spread.SheetView = spread상품재고장.ActiveSheet
+
+            Select Case e.Column
+                Case 8 '매입가격 세액포함여부
+                    Dim strPreValue As String = sheet1.Cells(e.Row, e.Column).Text
+                    sheet1.SetFormula(e.Row, e.Column, strPreValue)
+
+                    Dim cls매입가격 As New cls상품매입가격(ScreenId)
+
+                    Dim str상품코드 As String = Trim(checknull(sheet1.Cells(e.Row, 4).Text, "S"))
+
+                    cls매입가격.상품코드 = Trim(checknull(sheet1.Cells(e.Row, 5).Text, "S"))
+                    cls매입가격.매입가격 = checknull(sheet1.Cells(e.Row, 9).Text, "S")
+                    cls매입가격.매입가격세액포함 = "N"
+                    If sheet1.Cells(e.Row, 8).Text = "True" Then
+                        cls매입가격.매입가격세액포함 = "Y"
+                    End If
+
+                    If g_작업환경.b로그기록여부_등록 Then
+                        strText = "자료 갱신"
+                        strDesc = "품목 매입가격 세액포함여부 갱신 [" & str상품코드 & "," & cls매입가격.상품코드 & "]"
+                        write레코드(ScreenId, g_작업환경.작업자아이디, strDesc & " 시작", strText, "1", "", 0)
+                    End If
+
+                    '트랜젝션 시작
+                    beginTrans()
+                    r_doedTrans = True
+
+                    If Not cls매입가격.write레코드() Then r_valid = False : GoTo EndTrans
+
+                    If r_doedTrans Then commitTrans()
+                    r_doedTrans = False
+
+                    If g_작업환경.b로그기록여부_등록 Then
+                        write레코드(ScreenId, g_작업환경.작업자아이디, strDesc & " 성공", strText, "1", "", 0)
+                    End If
+            End Select
+
+        Catch ex As Exception
+            r_valid = False
+
+            If r_doedTrans Then rollbackTrans()
+            r_doedTrans = False
+
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+        End Try
+
+EndTrans:
+        If r_doedTrans And Not r_valid Then rollbackTrans()
+        r_doedTrans = False
+
+        '로그기록(실패건을 기록한다.)
+        If (Not r_valid) And g_작업환경.b로그기록여부_등록 Then
+            write레코드(ScreenId, g_작업환경.작업자아이디, strDesc & " 실패", strText, "1", "", 0)
+        End If
+    End Sub
+
+    Private Sub spread상품재고장_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles spread상품재고장.KeyUp
+        If Not m_bDoEvents Then Exit Sub
+
+        Select Case e.KeyValue
+            Case Keys.Space '조회
+                process거래조회()
+        End Select
+    End Sub
+
+    Private Sub spread상품재고장_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles spread상품재고장.KeyDown
+        Dim intPreRow As Integer                                   '이전로우
+
+        Try
+            If Not m_bDoEvents Then Exit Sub
+
+            If spread상품재고장.ActiveSheet.RowCount <= 0 Then
+                Exit Sub
+            End If
+
+            Select Case e.KeyValue
+                Case Keys.Enter
+                    Dim sheet As FarPoint.Win.Spread.SheetView
+                    sheet = spread상품재고장.ActiveSheet
+
+                    If Not sheet.Columns(12).Locked Then
+                        intPreRow = sheet.ActiveRowIndex
+
+                        If intPreRow < sheet.RowCount - 1 Then
+                            intPreRow = intPreRow + 1
+                            sheet.ActiveRowIndex = intPreRow
+                        End If
+                        Exit Sub
+                    End If
+
+                    sheet = Nothing
+
+                    process재고조정()
+
+                Case Keys.Escape
+                    process닫기()
+
+                Case Keys.F9
+                    process인쇄(False)
+
+                Case Keys.F12
+                    If e.Control Then
+                        ToolbarManager.Tools.Item("재고일괄조정").SharedProps.Visible = Not ToolbarManager.Tools.Item("재고일괄조정").SharedProps.Visible
+                        setSpreadColumnVisible()
+                        process검색()
+                    Else
+                        process현재고집계()
+                    End If
+            End Select
+        Catch ex As Exception
+            MsgBox(ex.ToString, MsgBoxStyle.Critical)
+        End Try
+    End Sub
+
+    Private Sub frm4120_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+        Try
+            If Not m_bDoEvents Then Exit Sub
+
+            Select Case e.KeyValue
+                Case Keys.F9
+                    process인쇄(False)
+
+                Case Keys.F12
+                    process현재고집계()
+
+                Case Keys.Escape
+                    process닫기()
+            End Select
+        Catch ex As Exception
+            MsgBox(ex.ToString, MsgBoxStyle.Critical)
+        End Try
+    End Sub
+
+    Private Sub btn검색_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+        Try
+            If Not m_bDoEvents Then Exit Sub
+
+            Select Case e.KeyValue
+                Case Keys.F9
+                    process인쇄(False)
+
+                Case Keys.F12
+                    process현재고집계()
+
+                Case Keys.Escape
+                    process닫기()
+            End Select
+        Catch ex As Exception
+            MsgBox(ex.ToString, MsgBoxStyle.Critical)
+        End Try
+    End Sub
+
+    Private Sub ed검색어_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ed검색어.KeyDown
+        Try
+            If Not m_bDoEvents Then Exit Sub
+
+            Select Case e.KeyValue
+                Case Keys.Enter
+                    process검색()
+
+                Case Keys.F9
+                    process인쇄(False)
+
+                Case Keys.F12
+                    process현재고집계()
+
+                Case Keys.Escape
+                    process닫기()
+            End Select
+        Catch ex As Exception
+            MsgBox(ex.ToString, MsgBoxStyle.Critical)
+        End Try
+    End Sub
+
+    Private Sub chk세액포함_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles chk세액포함.KeyDown
+        Try
+            If Not m_bDoEvents Then Exit Sub
+
+            Select Case e.KeyValue
+                Case Keys.F9
+                    process인쇄(False)
+
+                Case Keys.F12
+                    process현재고집계()
+
+                Case Keys.Escape
+                    process닫기()
+            End Select
+        Catch ex As Exception
+            MsgBox(ex.ToString, MsgBoxStyle.Critical)
+        End Try
+    End Sub
+
+    Private Sub MenuItem1_Click_1(ByVal sender As Object, ByVal e As System.EventArgs)
+        If Not m_bDoEvents Then Exit Sub
+
+        process재고조정()
+    End Sub
+
+    Private Sub pm거래조회_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        If Not m_bDoEvents Then Exit Sub
+
+        process거래조회()
+    End Sub
+
+    Private Sub pm집계_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        If Not m_bDoEvents Then Exit Sub
+
+        process현재고집계()
+    End Sub
+
+    Private Sub pm인쇄_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        If Not m_bDoEvents Then Exit Sub
+
+        process인쇄(False)
+    End Sub
+
+    Private Sub chk모델명_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk모델명.CheckedChanged
+        If Not m_bDoEvents Then Exit Sub
+
+        setSpreadColumnVisible()
+    End Sub
+
+    Private Sub chk분류명_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk분류명.CheckedChanged
+        If Not m_bDoEvents Then Exit Sub
+
+        setSpreadColumnVisible()
+    End Sub
+
+    Private Sub chk규격_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk규격.CheckedChanged
+        If Not m_bDoEvents Then Exit Sub
+
+        setSpreadColumnVisible()
+    End Sub
+
+    Private Sub chk재고금액_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk재고금액.CheckedChanged
+        If Not m_bDoEvents Then Exit Sub
+
+        setSpreadColumnVisible()
+    End Sub
+
+    Private Sub chk세액포함_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk세액포함.CheckedChanged
+        If Not m_bDoEvents Then Exit Sub
+
+        Try
+            process검색()
+        Catch ex As Exception
+            disErrMsg(ScreenId, "", ex, 0)
+        End Try
+    End Sub
+
+    Private Sub spread상품재고장_EditModeOff(ByVal sender As Object, ByVal e As System.EventArgs) Handles spread상품재고장.EditModeOff
+        Dim strDesc As String
+
+        If Not m_bDoEvents Then Exit Sub
+
+        Dim r_valid As Boolean = True
+        Dim r_doedTrans As Boolean = False
+        Dim strText As String = ""
+
+        Try
+            Dim row As Integer
+            Dim col As Integer
+            Dim n창고번호 As Integer
+
+            Dim cls매입가격 As cls상품매입가격
+            Dim cls기초매입가격 As cls상품매입가격
+
+            row = spread상품재고장.ActiveSheet.ActiveRowIndex
+            col = spread상품재고장.ActiveSheet.ActiveColumnIndex
+            n창고번호 = getSplitValue(spread상품재고장.ActiveSheet.Cells(row, 13).Text, 1)
+
+            If n창고번호 = 0 Then n창고번호 = 1
+
+            '트랜젝션 시작
+            beginTrans()
+            r_doedTrans = True
+
+            With m_cls상품
+                .창고번호 = n창고번호
+                .상품코드 = Trim(checknull(spread상품재고장.ActiveSheet.Cells(row, 5).Text, "S"))
+                .상품명 = Trim(checknull(spread상품재고장.ActiveSheet.Cells(row, 4).Text, "S"))
+                .매입가격 = checknull(spread상품재고장.ActiveSheet.Cells(row, 9).Text, "D")
+                .매입가격세액포함여부 = "N"
+                If spread상품재고장.ActiveSheet.Cells(row, 8).Text = "True" Then
+                    .매입가격세액포함여부 = "Y"
+                End If
+                .기초매입가격 = checknull(spread상품재고장.ActiveSheet.Cells(row, 11).Text, "D")
+                .상품기초재고 = checknull(spread상품재고장.ActiveSheet.Cells(row, 12).Text, "D")
+
+                Select Case col
+                    Case 9 '매입가격
+                        cls매입가격 = New cls상품매입가격(ScreenId)
+
+                        With cls매입가격
+                            .상품코드 = m_cls상품.상품코드
+                            .매입가격 = m_cls상품.매입가격
+                            .매입가격세액포함 = m_cls상품.매입가격세액포함여부
+
+                            If g_작업환경.b로그기록여부_등록 Then
+                                strText = "자료 갱신"
+                                strDesc = "품목 매입가격 갱신 [" & m_cls상품.상품명 & "," & m_cls상품.상품코드 & "]"
+                            End If
+
+                            If Not .write레코드() Then r_valid = False : GoTo EndTrans
+                        End With
+
+                        '매입가격을 조정하는 경우, 기초매입가격이 0 원이면 매입가격을 기초매입가격에 설정한다.
+                        If m_cls상품.기초매입가격 = 0 And Not cls매입가격.매입가격 = 0 Then
+                            spread상품재고장.ActiveSheet.SetValue(row, 11, cls매입가격.매입가격)
+                            m_cls상품.기초매입가격 = m_cls상품.매입가격
+
+                            If g_작업환경.b로그기록여부_등록 Then
+                                strDesc = strDesc & ", 품목 기초매입가격 갱신 [" & m_cls상품.상품명 & "," & m_cls상품.상품코드 & "]"
+                            End If
+
+                            If Not .update상품기초재고(ScreenId) Then r_valid = False : GoTo EndTrans
+                            m_b기초재고변경됨 = True
+                        End If
+
+                    Case 11, 12 '기초재고/기초매입가격
+                        If g_작업환경.b로그기록여부_등록 Then
+                            strText = "자료 갱신"
+                            strDesc = "품목 기초재고/기초매입가격 갱신 [" & m_cls상품.상품명 & "," & m_cls상품.상품코드 & "]"
+                        End If
+
+                        If Not .update상품기초재고(ScreenId) Then r_valid = False : GoTo EndTrans
+
+                        '기초매입가격을 조정하는 경우, 매입가격이 0 원이면 기초매입가격을  매입가격에 설정한다.
+                        If col = 11 And m_cls상품.매입가격 = 0 And Not m_cls상품.기초매입가격 = 0 Then
+                            spread상품재고장.ActiveSheet.SetValue(row, 9, m_cls상품.기초매입가격)
+
+                            cls기초매입가격 = New cls상품매입가격(ScreenId)
+
+                            With cls기초매입가격
+                                .상품코드 = m_cls상품.상품코드
+                                .매입가격 = m_cls상품.기초매입가격
+                                .매입가격세액포함 = m_cls상품.매입가격세액포함여부
+
+                                If g_작업환경.b로그기록여부_등록 Then
+                                    strDesc = strDesc & ", 품목 매입가격 갱신 [" & m_cls상품.상품명 & "," & m_cls상품.상품코드 & "]"
+                                End If
+
+                                If Not .write레코드() Then r_valid = False : GoTo EndTrans
+                            End With
+                        End If
+
+                        m_b기초재고변경됨 = True
+
+                    Case 16 '실사수량
+
+                        '실사수량 금액을 설정한다.
+                        Dim str실사수량 As String = Trim(checknull(spread상품재고장.ActiveSheet.Cells(row, col).Text, "S"))
+                        Dim db실사수량 As Double
+                        Dim db현재고 As Double
+                        Dim db실사수량금액 As Double
+
+                        If str실사수량 = "" Then
+                            db실사수량금액 = 0
+                        Else
+                            db현재고 = checknull(spread상품재고장.ActiveSheet.Cells(row, 15).Text, "D")
+                            db실사수량 = checknull(str실사수량, "D")
+                            db실사수량금액 = db실사수량 - db현재고
+                        End If
+
+                        spread상품재고장.ActiveSheet.Cells(row, 17).Text = format_internal_qty(db실사수량금액)
+
+                        Dim str조정여부 As String = ""
+
+                        If db실사수량금액 = 0 Then str조정여부 = "N"
+                        spread상품재고장.ActiveSheet.Cells(row, 18).Text = str조정여부
+
+                        '실사수량과 전산현재고가 다른 경우에만 실사재고 테이블 업데이트한다.
+                        If Not db실사수량금액 = 0 Then
+                            With m_cls실사
+                                .상품코드 = m_cls상품현재고.상품코드
+                                .창고번호 = n창고번호
+                                .현재고 = m_cls상품현재고.상품현재고
+
+                                If g_작업환경.b로그기록여부_등록 Then
+                                    strText = "자료 갱신"
+                                    strDesc = "품목 실사재고 기록 [" & m_cls상품.상품명 & "," & m_cls상품.상품코드 & "]"
+                                End If
+
+                                If Not .write실사재고(g_작업환경.작업일자, db실사수량, db실사수량금액, str조정여부) Then r_valid = False : GoTo EndTrans
+                            End With
+                        End If
+
+                    Case Else
+                        GoTo EndTrans
+                End Select
+            End With
+
+            If r_doedTrans Then commitTrans()
+            r_doedTrans = False
+
+EndTrans:
+        Catch ex As Exception
+            r_valid = False
+
+            If r_doedTrans Then rollbackTrans()
+            r_doedTrans = False
+
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+        End Try
+
+        If r_doedTrans Then rollbackTrans()
+
+        '로그기록(실패건을 기록한다.)
+        If g_작업환경.b로그기록여부_등록 And Not (strText = "") Then
+            If r_valid Then
+                write레코드(ScreenId, g_작업환경.작업자아이디, strDesc & " 성공", strText, "1", "", 0)
+            Else
+                write레코드(ScreenId, g_작업환경.작업자아이디, strDesc & " 실패", strText, "1", "", 0)
+            End If
+        End If
+    End Sub
+
+    Private Sub btn분류갱신_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        If Not m_bDoEvents Then Exit Sub
+
+        Me.Cursor = Cursors.WaitCursor
+
+        m_cls상품.update분류코드(ScreenId)
+
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    Private Sub btn검색_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn검색.Click
+        If Not m_bDoEvents Then Exit Sub
+
+        process검색()
+        spread상품재고장.Focus()
+    End Sub
+
+    Private Sub chk분류코드_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk분류코드.CheckedChanged
+        If Not m_bDoEvents Then Exit Sub
+
+        setSpreadColumnVisible()
+    End Sub
+
+    Private Sub chk양수수량_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk양수수량.CheckedChanged
+
+    End Sub
+
+    Private Sub chk수량0포함_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk수량0포함.CheckedChanged
+
+    End Sub
+
+    Private Sub chk음수수량_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk음수수량.CheckedChanged
+
+    End Sub
+
+    '기초재고 등록버튼 클릭시 처리
+    Private Sub process기초재고등록()
+        With ToolbarManager.Tools("기초재고등록")
+            If Not .SharedProps.Enabled Then Exit Sub
+
+            If Not (chk세액포함.Checked = g_작업환경.b부가세포함매입단가) Then
+                If g_작업환경.b부가세포함매입단가 Then
+                    MsgBox("[세액포함단가]를 체크한 후 본 기능을 실행하시기 바랍니다.", MsgBoxStyle.Exclamation)
+                Else
+                    MsgBox("[세액포함단가]를 언체크한 후 본 기능을 실행하시기 바랍니다.", MsgBoxStyle.Exclamation)
+                End If
+
+                Exit Sub
+            End If
+
+            .SharedProps.AccessibleRole = AccessibleRole.PushButton
+
+            With spread상품재고장.ActiveSheet
+                .Columns(8).Locked = Not .Columns(8).Locked
+
+                If g_작업환경.b매입단가_변경가능여부 Then .Columns(9).Locked = Not .Columns(9).Locked
+
+                .Columns(11).Locked = Not .Columns(11).Locked
+                .Columns(12).Locked = Not .Columns(12).Locked
+
+                If .Columns(11).Locked Then
+                    .Columns(11).BackColor = Color.White
+                Else
+                    .Columns(11).BackColor = Color.Linen
+                End If
+
+                If .Columns(12).Locked Then
+                    .Columns(12).BackColor = Color.White
+                Else
+                    .Columns(12).BackColor = Color.Linen
+                End If
+
+                If .Columns(9).Locked Then
+                    .Columns(9).BackColor = Color.White
+                Else
+                    .Columns(9).BackColor = Color.Linen
+                End If
+
+                lb기초재고등록_주의.Visible = Not .Columns(12).Locked
+            End With
+        End With
+    End Sub
+
+    Private Sub processDialog(ByVal [key] As String)
+        Select Case [key]
+            Case clsMenuKey.상품정보관리
+                Dim frm상품 As ProductMasterForm
+                frm상품 = New ProductMasterForm
+                frm상품.m_strCallerID = getScrId(ScreenId)
+                frm상품.Show()
+
+            Case clsMenuKey.조립품목관리
+                Dim frm상품 As AssemblyInfoForm
+                frm상품 = New AssemblyInfoForm
+                frm상품.m_strCallerID = getScrId(ScreenId)
+                frm상품.Show()
+
+            Case clsMenuKey.상품별입출고집계표
+                Dim frm상품 As DialogForm4200
+                frm상품 = New DialogForm4200
+                frm상품.m_strCallerID = getScrId(ScreenId)
+                frm상품.Show()
+
+            Case clsMenuKey.상품별입출고내역
+                Dim frm내역 As DialogForm4210
+                frm내역 = New DialogForm4210
+
+                If spread상품재고장.ActiveSheet.RowCount > 0 Then
+                    getValueSpreadRow상품재고장(spread상품재고장.ActiveSheet.ActiveRowIndex)
+
+                    frm내역.m_str상품코드 = m_cls상품현재고.상품코드
+                    frm내역.m_n창고번호 = m_cls상품현재고.창고번호
+                End If
+
+                frm내역.Show()
+
+            Case clsMenuKey.상품별매출손익집계표
+                Dim frm집계 As ItemSearchForm
+                frm집계 = New ItemSearchForm
+                frm집계.m_strCallerID = getScrId(ScreenId)
+                frm집계.Show()
+
+            Case clsMenuKey.상품별AS집계표
+                Dim frmAS As ProductAsSummaryForm
+                frmAS = New ProductAsSummaryForm
+                frmAS.m_strCallerID = getScrId(ScreenId)
+                frmAS.m_n창고번호 = getSplitValue(cb창고.Text, 1)
+                frmAS.Show()
+
+            Case clsMenuKey.데모위탁상품집계표
+                Dim frm폼 As DialogForm4330
+                frm폼 = New DialogForm4330
+                frm폼.m_strCallerID = getScrId(ScreenId)
+                frm폼.m_str전표종류 = cls전표종류.데모위탁
+                frm폼.m_n창고번호 = getSplitValue(cb창고.Text, 1)
+                frm폼.Show()
+
+            Case clsMenuKey.판매위탁상품집계표
+                Dim frm폼 As DialogForm4330
+                frm폼 = New DialogForm4330
+                frm폼.m_strCallerID = getScrId(ScreenId)
+                frm폼.m_str전표종류 = cls전표종류.판매위탁
+                frm폼.m_n창고번호 = getSplitValue(cb창고.Text, 1)
+                frm폼.Show()
+
+            Case clsMenuKey.데모수탁상품재고장
+                Dim frm폼 As DialogForm4330
+                frm폼 = New DialogForm4330
+                frm폼.m_strCallerID = getScrId(ScreenId)
+                frm폼.m_str전표종류 = cls전표종류.데모수탁
+                frm폼.m_n창고번호 = getSplitValue(cb창고.Text, 1)
+                frm폼.Show()
+
+            Case clsMenuKey.판매수탁상품재고장
+                Dim frm폼 As DialogForm4330
+                frm폼 = New DialogForm4330
+                frm폼.m_strCallerID = getScrId(ScreenId)
+                frm폼.m_str전표종류 = cls전표종류.판매수탁
+                frm폼.m_n창고번호 = getSplitValue(cb창고.Text, 1)
+                frm폼.Show()
+
+        End Select
+    End Sub
+
+End Class

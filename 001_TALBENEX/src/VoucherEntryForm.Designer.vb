@@ -1,0 +1,54 @@
+Partial Class VoucherEntryForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ed상대계정금액 As System.Windows.Forms.TextBox
+    Friend WithEvents btn은행금액대입 As System.Windows.Forms.Button
+    Friend WithEvents btn카드금액대입 As System.Windows.Forms.Button
+    Friend WithEvents btn어음금액대입 As System.Windows.Forms.Button
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents lb상태 As System.Windows.Forms.Label
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents ed외상매출잔액 As System.Windows.Forms.TextBox
+    Friend WithEvents ed카드외상매출잔액 As System.Windows.Forms.TextBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents ed외상매입잔액 As System.Windows.Forms.TextBox
+    Friend WithEvents ed카드수수료율 As System.Windows.Forms.TextBox
+    Friend WithEvents rb카드거래 As System.Windows.Forms.RadioButton
+    Friend WithEvents rb대금입금결제 As System.Windows.Forms.RadioButton
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents cb카드번호 As System.Windows.Forms.ComboBox
+    Friend WithEvents cb계좌번호 As System.Windows.Forms.ComboBox
+    Friend WithEvents lb은행명 As System.Windows.Forms.Label
+    Friend WithEvents lb카드은행명 As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents btn계정코드 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents btn상대계정 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents btn카드수수료계산 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents lb합계금액 As System.Windows.Forms.Label
+    Friend WithEvents lb전표종류 As System.Windows.Forms.Label
+    Friend WithEvents btn저장후계속 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents btn저장후닫기 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents btn취소 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents ucb전표종류 As Infragistics.Win.UltraWinEditors.UltraComboEditor
+    Friend WithEvents llb거래처 As System.Windows.Forms.LinkLabel
+    Friend WithEvents llb외상잔액 As System.Windows.Forms.LinkLabel
+    Friend WithEvents ed외상잔액 As System.Windows.Forms.TextBox
+    Friend WithEvents lb외상매출금잔액 As System.Windows.Forms.Label
+    Friend WithEvents llb이전전표 As System.Windows.Forms.LinkLabel
+    Friend WithEvents ed이전전표 As System.Windows.Forms.TextBox
+    Friend WithEvents lb대상1 As System.Windows.Forms.Label
+    Friend WithEvents lb대상3 As System.Windows.Forms.Label
+    Friend WithEvents pnl대상계정 As System.Windows.Forms.Panel
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents lb전화 As System.Windows.Forms.Label
+    Friend WithEvents chk세액 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk툴팁표시 As System.Windows.Forms.CheckBox
+    Friend WithEvents btn현금대입 As System.Windows.Forms.Button
+    Friend WithEvents btn대체금액대입 As System.Windows.Forms.Button
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents pnl지급수수료 As System.Windows.Forms.Panel
+    Friend WithEvents ContextMenu1 As System.Windows.Forms.ContextMenu
+End Class

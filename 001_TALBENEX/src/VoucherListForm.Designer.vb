@@ -1,0 +1,69 @@
+Partial Class VoucherListForm
+    Inherits System.Windows.Forms.Form
+#Region " Windows Form Designer generated code "
+
+    Friend WithEvents spread전표리스트 As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents spread전표리스트_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents schk현금 As System.Windows.Forms.CheckBox
+    Friend WithEvents schk은행 As System.Windows.Forms.CheckBox
+    Friend WithEvents schk카드 As System.Windows.Forms.CheckBox
+    Friend WithEvents schk어음 As System.Windows.Forms.CheckBox
+    Friend WithEvents schk외상 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents ed계정과목 As System.Windows.Forms.TextBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents ed전표번호 As System.Windows.Forms.TextBox
+    Friend WithEvents ed적요 As System.Windows.Forms.TextBox
+    Friend WithEvents ed비고 As System.Windows.Forms.TextBox
+    Friend WithEvents ed운반비 As System.Windows.Forms.TextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents MenuItem16 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem17 As System.Windows.Forms.MenuItem
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents sed검색어 As System.Windows.Forms.TextBox
+    Friend WithEvents schk상품 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents lb전표개수 As System.Windows.Forms.Label
+    Friend WithEvents spread상품리스트 As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents spread상품리스트_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents splt상품리스트 As System.Windows.Forms.Splitter
+    Friend WithEvents dt종료일자 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents ed계좌번호 As System.Windows.Forms.TextBox
+    Friend WithEvents ed카드번호 As System.Windows.Forms.TextBox
+    Friend WithEvents ed어음번호 As System.Windows.Forms.TextBox
+    Friend WithEvents ed카드수수료 As System.Windows.Forms.TextBox
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents rb거래 As System.Windows.Forms.RadioButton
+    Friend WithEvents ed카드수수료율 As System.Windows.Forms.TextBox
+    Friend WithEvents rb입출 As System.Windows.Forms.RadioButton
+    Friend WithEvents pm입금전표 As System.Windows.Forms.MenuItem
+    Friend WithEvents pm출금전표 As System.Windows.Forms.MenuItem
+    Friend WithEvents pm매입전표 As System.Windows.Forms.MenuItem
+    Friend WithEvents pm매출전표 As System.Windows.Forms.MenuItem
+    Friend WithEvents pm대체전표 As System.Windows.Forms.MenuItem
+    Friend WithEvents pmAS입고 As System.Windows.Forms.MenuItem
+    Friend WithEvents pmAS출고 As System.Windows.Forms.MenuItem
+    Friend WithEvents pmAS교체 As System.Windows.Forms.MenuItem
+    Friend WithEvents pmAS선출고 As System.Windows.Forms.MenuItem
+    Friend WithEvents pm데모입고 As System.Windows.Forms.MenuItem
+    Friend WithEvents pm데모출고 As System.Windows.Forms.MenuItem
+    Friend WithEvents pm수탁입고 As System.Windows.Forms.MenuItem
+    Friend WithEvents pm위탁출고 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem18 As System.Windows.Forms.MenuItem
+    Friend WithEvents pm재고조정 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem20 As System.Windows.Forms.MenuItem
+    Friend WithEvents ContextMenu2 As System.Windows.Forms.ContextMenu
+    Friend WithEvents pm전표수정 As System.Windows.Forms.MenuItem
+    Friend WithEvents pm전표조회 As System.Windows.Forms.MenuItem
+    Friend WithEvents pm전표폐기 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem5 As System.Windows.Forms.MenuItem
+    Friend WithEvents pm수정전전표조회 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem7 As System.Windows.Forms.MenuItem
+    Friend WithEvents pm속성 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
+    Friend WithEvents chk폐기여부 As System.Windows.Forms.CheckBox
+    Friend WithEvents btn일괄수정 As System.Windows.Forms.Button
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+#End Region
+End Class

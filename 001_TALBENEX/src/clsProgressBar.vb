@@ -1,0 +1,5 @@
+Option Strict Off
+Option Explicit On 
+Public Class clsProgressBar
+
+End Class

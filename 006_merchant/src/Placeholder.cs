@@ -1,0 +1,10 @@
+namespace merchant
+{
+    public class Placeholder
+    {
+        public Placeholder()
+        {
+
+        }
+    }
+}
