@@ -1,0 +1,38 @@
+#!/bin/bash
+# Run once as root: installs what the build and the programs need, registers the ODBC driver
+# under the name the program asks for, and starts MariaDB and a virtual display when none runs.
+set -e
+PKGS="mono-devel libmono-system-windows-forms4.0-cil libmono-system-data4.0-cil libmono-i18n4.0-all
+ libmono-sqlite4.0-cil libgdiplus xvfb xauth fonts-nanum mariadb-server unixodbc odbc-mariadb xdg-utils"
+missing=""
+for p in $PKGS; do dpkg -s "$p" >/dev/null 2>&1 || missing="$missing $p"; done
+if [ -n "$missing" ]; then
+  apt-get update -q
+  DEBIAN_FRONTEND=noninteractive apt-get install -y -q --no-install-recommends $missing
+fi
+
+# The program's connection string names {MySQL ODBC 3.51 Driver}: register MariaDB's driver under it.
+DRIVER=$(dpkg -L odbc-mariadb | grep 'libmaodbc\.so$' | head -1)
+if ! grep -q '^\[MySQL ODBC 3.51 Driver\]' /etc/odbcinst.ini 2>/dev/null; then
+  printf '\n[MySQL ODBC 3.51 Driver]\nDescription=MariaDB Connector/ODBC\nDriver=%s\nThreading=0\n' "$DRIVER" >> /etc/odbcinst.ini
+fi
+
+# MariaDB on 127.0.0.1:3306, with the user that the settings screen, runs and tests log in with.
+if ! mysqladmin ping >/dev/null 2>&1; then
+  (service mariadb start || (mysqld_safe >/dev/null 2>&1 &)) >/dev/null 2>&1 || true
+  for i in $(seq 1 30); do mysqladmin ping >/dev/null 2>&1 && break; sleep 1; done
+fi
+mysql -u root <<'SQL'
+CREATE USER IF NOT EXISTS 'talbenex'@'localhost' IDENTIFIED BY 'talbenex';
+CREATE USER IF NOT EXISTS 'talbenex'@'127.0.0.1' IDENTIFIED BY 'talbenex';
+GRANT ALL PRIVILEGES ON *.* TO 'talbenex'@'localhost' WITH GRANT OPTION;
+GRANT ALL PRIVILEGES ON *.* TO 'talbenex'@'127.0.0.1' WITH GRANT OPTION;
+FLUSH PRIVILEGES;
+SQL
+
+# A virtual display :99 for Windows Forms.
+if ! xdpyinfo -display :99 >/dev/null 2>&1 && ! [ -e /tmp/.X11-unix/X99 ]; then
+  (Xvfb :99 -screen 0 1280x1024x24 -nolisten tcp >/dev/null 2>&1 &)
+  sleep 1
+fi
+echo "setup done: DISPLAY=:99, MariaDB on 3306 (user talbenex / talbenex)"
