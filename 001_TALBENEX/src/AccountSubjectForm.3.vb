@@ -13,7 +13,7 @@ Partial Public Class AccountSubjectForm
 
     '-------------------------------------------------------------------------------
     Private m_strCallerID As String = ""
-    Private m_b오류발생 As Boolean = False
+    Public m_b오류발생 As Boolean = False
     Private m_bDoEvents As Boolean = False
     Private m_cls계정과목 As New cls계정과목("cls계정과목")
     Private m_사용권한 As New cls사용권한("")

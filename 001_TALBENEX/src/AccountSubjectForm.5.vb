@@ -221,7 +221,7 @@ err_exit:
         End With
     End Sub
 
-    Private Sub utbm1_ToolClick(ByVal sender As System.Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles utbm1.ToolClick
+    Private Sub utbm1_ToolClick(ByVal sender As System.Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles MainToolbarsManager.ToolClick
         If m_bDoEvents = False Then Exit Sub
         Select Case e.Tool.Key
             Case "추가" : Call process추가()

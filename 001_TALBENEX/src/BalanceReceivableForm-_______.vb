@@ -493,7 +493,7 @@ EXIT_PROC:
         Call f.Show()
     End Sub
 
-    Private Sub utbm1_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles utbm1.ToolClick
+    Private Sub utbm1_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles ToolbarManager.ToolClick
         If Not Me.m_bDoEvents Then Exit Sub
 
         Select Case e.Tool.Key

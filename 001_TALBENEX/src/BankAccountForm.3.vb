@@ -43,9 +43,9 @@ Partial Public Class BankAccountForm
     'Do not modify it using the code editor.
 #End Region
 
-    Private m_strCallerID As String = ""
+    Public m_strCallerID As String = ""
 
-    Private m_b오류발생 As Boolean = False
+    Public m_b오류발생 As Boolean = False
     Private m_bModified As Boolean = False
 
     Private m_bDoEvents As Boolean = False

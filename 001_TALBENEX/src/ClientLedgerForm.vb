@@ -123,6 +123,13 @@ Partial Public Class ClientLedgerForm
     Private components As System.ComponentModel.IContainer
     Private m_bFirstRun As Boolean
 
+    ' b당일기간: True이면 조회기간을 작업일자 당일로, False이면 작업월의 1일부터로 초기화한다.
+    Public Sub New(ByVal b당일기간 As Boolean)
+        MyBase.New()
+        InitializeComponent()
+        m_b당일기간 = b당일기간
+    End Sub
+
     Private Sub setColumnInvisible()
         Dim w As SheetView = Me.spread거래처원장.ActiveSheet
         w.Columns(7).Visible = Me.chk품목포함.Checked

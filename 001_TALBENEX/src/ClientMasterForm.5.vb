@@ -31,7 +31,7 @@ Partial Public Class ClientMasterForm
     Private strFieldArray() As String = {"사용자아이디", "거래처코드", "거래처명", "사업자번호", "상호", "대표자명", "대표자긴급전화", "담당자명", "담당자긴급전화", "전화", "긴급전화", "팩스", "전자우편", "전자우편2", "상가명_동", "외상잔액", "미수금잔액", "주소", "사업장우편번호", "사업장주소", "업태", "업종", "ID"}
 
     Public m_strCallerID As String = ""
-    Private m_b오류발생 As Boolean = False
+    Public m_b오류발생 As Boolean = False
     ''' <summary>
     ''' The form starts in query mode.
     ''' </summary>

@@ -159,7 +159,7 @@ Module Common
 	''' The logged detail is ex0.ToString, including the stack, while the dialog shows only
 	''' ex0.Message. When ex0 is Nothing, strMsg is used for both.
 	''' </summary>
-	Public Sub disErrMsg(ByVal scrid As String, ByVal strMsg As String, ByVal ex0 As Exception, Optional ByVal nMsgKind As Integer = 0)
+	Public Sub disErrMsg(ByVal scrid As String, Optional ByVal strMsg As String = "", Optional ByVal ex0 As Exception = Nothing, Optional ByVal nMsgKind As Integer = 0)
 		Try
 		Dim dlg As New MessageDialog
 		

@@ -936,4 +936,55 @@ Partial Class CustomerBalanceForm
         Me.ResumeLayout(False)
 
     End Sub
+    Private components As System.ComponentModel.IContainer
+    Friend WithEvents pnl검색조건 As System.Windows.Forms.Panel
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents cb검색항목 As System.Windows.Forms.ComboBox
+    Friend WithEvents chk사업장포함 As System.Windows.Forms.CheckBox
+    Friend WithEvents cb사업장 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents chk담당자별합계 As System.Windows.Forms.CheckBox
+    Friend WithEvents cb영업담당자 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents chk잔액기준 As System.Windows.Forms.CheckBox
+    Friend WithEvents dt기준일자 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents btn검색 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents cb거래처구분 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents ed여신한도일수기본값 As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents chk대표자 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk기초잔액 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk외상매출 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk외상매입 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk카드외상매출 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk여신한도 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk상호 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk거래처코드 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk수금예정액 As System.Windows.Forms.CheckBox
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents StatusBar2 As System.Windows.Forms.StatusBar
+    Friend WithEvents spread거래처외상잔액_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents ContextMenu1 As System.Windows.Forms.ContextMenu
+    Friend WithEvents pm거래처원장조회 As System.Windows.Forms.MenuItem
+    Friend WithEvents pm기초잔액수정 As System.Windows.Forms.MenuItem
+    Friend WithEvents pm인쇄 As System.Windows.Forms.MenuItem
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents spread외상잔액 As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents spread외상잔액_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents toolbarsManager As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager
+    Friend WithEvents _frm3010_Toolbars_Dock_Area_Top As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _frm3010_Toolbars_Dock_Area_Bottom As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _frm3010_Toolbars_Dock_Area_Left As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _frm3010_Toolbars_Dock_Area_Right As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents PrintDialog1 As System.Windows.Forms.PrintDialog
+    Friend WithEvents PrintPreviewDialog1 As System.Windows.Forms.PrintPreviewDialog
+    Friend WithEvents PageSetupDialog1 As System.Windows.Forms.PageSetupDialog
+    Friend WithEvents UltraPrintDocument1 As Infragistics.Win.Printing.UltraPrintDocument
+    Friend WithEvents timerFirstTime As System.Windows.Forms.Timer
+    Friend WithEvents chk담당자 As System.Windows.Forms.CheckBox
 End Class

@@ -908,7 +908,8 @@ Module DatabaseManager
 					odbcRd = odbcCmd.ExecuteReader()
 					If odbcRd.HasRows Then
 						odbcRd.Read()
-						If Mid(cls공통.checknull(odbcRd("Value"), "S"), 1, 3) = "4.0" Then
+						' MariaDB's ODBC driver refuses SET NAMES: it sets the connection's charset itself.
+						If Mid(cls공통.checknull(odbcRd("Value"), "S"), 1, 3) = "4.0" Or InStr(cls공통.checknull(odbcRd("Value"), "S"), "MariaDB") > 0 Then
 							bSetNames = False
 						End If
 					End If
@@ -1901,7 +1902,7 @@ Module DatabaseManager
 					odbcRd = odbcCmd.ExecuteReader()
 					If odbcRd.HasRows Then
 						odbcRd.Read()
-						If Mid(cls공통.checknull(odbcRd("Value"), "S"), 1, 3) = "4.0" Then
+						If Mid(cls공통.checknull(odbcRd("Value"), "S"), 1, 3) = "4.0" Or InStr(cls공통.checknull(odbcRd("Value"), "S"), "MariaDB") > 0 Then
 							bSetNames = False
 						End If
 					End If

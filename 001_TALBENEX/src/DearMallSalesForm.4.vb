@@ -113,7 +113,7 @@ Partial Public Class DearMallSalesForm
         Call process검색()
     End Sub
 
-    Private Sub utbm1_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles utbm1.ToolClick
+    Private Sub utbm1_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles ToolbarsManager.ToolClick
         If Not m_bDoEvents Then Exit Sub
 
         Dim toolKey As String = e.Tool.Key

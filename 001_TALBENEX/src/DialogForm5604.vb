@@ -6,7 +6,6 @@ Imports System.Drawing.Printing
 Imports System
 Imports System.Linq
 Imports System.Data.SqlClient
-Imports System.Data.SqlDbType
 Imports Infragistics.Win
 Imports Infragistics.Win.Misc
 Imports Infragistics.Win.UltraWinToolbars

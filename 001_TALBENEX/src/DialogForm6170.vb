@@ -104,6 +104,9 @@ Partial Public Class DialogForm6170
     Dim lgBrush As SolidBrush '로고넣기
     Dim demoBrush As SolidBrush
     Private 인쇄종류 As enum인쇄종류
+    Enum enum인쇄종류
+        가격등급 = 1
+    End Enum
     '----------------------------------------------------------------------------------------
 
     Const 행자료_개수 As Integer = 20

@@ -21,8 +21,8 @@ Partial Public Class ElectronicDocumentForm
     Public m_b오류발생 As Boolean
     Public m_str검색어 As String
     Private m_bDoEvents As Boolean
-    Private m_cls계산서발행대장 As cls계산서발행대장
-    Private m_cls계산서품목 As cls계산서품목리스트
+    Private m_cls계산서발행대장 As New cls계산서발행대장(ScreenId)
+    Private m_cls계산서품목 As New cls계산서품목리스트(ScreenId)
     Private m_사용권한 As cls사용권한
     Private textcell As FarPoint.Win.Spread.CellType.TextCellType
 

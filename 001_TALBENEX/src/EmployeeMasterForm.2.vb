@@ -9,7 +9,7 @@ Partial Public Class EmployeeMasterForm
 #Region "  properties and variables  "
 
 	Private m_strCallerID As String = ""
-	Private m_b오류발생 As Boolean = False
+	Public m_b오류발생 As Boolean = False
 	Private m_직원마스터 As New cls직원마스터
 	Private m_사용권한 As cls사용권한 = New cls사용권한("")
 	Private m_bDoEvents As Boolean = False
@@ -206,7 +206,6 @@ Partial Public Class EmployeeMasterForm
     Private brush As New SolidBrush(Color.Black)
     Private lgBrush As New SolidBrush(Color.LightGray)
     Private demoBrush As New SolidBrush(Color.LightPink)
-    Private Const 행자료_개수 = 19
     Private str행자료(20) As String
 
     ''' <summary>

@@ -4,7 +4,7 @@ Partial Public Class EnvironmentSettingsForm
 
 #Region "변수 정의"
     Public m_strCallerID As String = ""
-    Dim m_b오류발생 As Boolean = False
+    Public m_b오류발생 As Boolean = False
     Dim m_bModified As Boolean = False
     Public m_bFirstRun As Boolean = False
     Dim m_bCanLoadConfig As Boolean = True

@@ -314,7 +314,7 @@ Partial Public Class EnvironmentSettingsForm
     btn적용.Enabled = True
   End Sub
 
-  Private Sub edDB_PWD_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles edDB_PWD.TextChanged
+  Private Sub edDB_PWD_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DbPasswordTextBox.TextChanged
     If Not m_bDoEvents Then Exit Sub
     btn적용.Enabled = True
   End Sub

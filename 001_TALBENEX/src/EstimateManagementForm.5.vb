@@ -84,7 +84,7 @@ Partial Public Class EstimateManagementForm
 #End Region 'MDI 툴바 - 메뉴 PROCESS
 
 #Region " MDI 툴바 - 메뉴 EVENT "
-    Private Sub utbm1_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles toolbarsManager2.ToolClick
+    Private Sub utbm1_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles ToolbarsManager.ToolClick
         ' While m_bDoEvents is False, every handler in this form returns at once, so toolbar and
         ' control events do no work.
         If m_bDoEvents = False Then Exit Sub

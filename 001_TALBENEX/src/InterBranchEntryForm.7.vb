@@ -143,7 +143,7 @@ Partial Public Class InterBranchEntryForm
             Dim strSelectedCode As String = ""
             ' 바코드 사용 유무 확인
             If Me.chk바코드사용.Checked Then
-                Dim cls바코드 As New DatabaseManager.cls상품바코드(ScreenId)
+                Dim cls바코드 As New cls상품바코드(ScreenId)
                 cls바코드.read레코드(str검색어)
                 strSelectedCode = cls바코드.품번
             End If

@@ -1096,4 +1096,8 @@ Partial Public Class ItemSearchForm
         Me.ResumeLayout(False)
 
     End Sub
+    Private components As System.ComponentModel.IContainer
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents lb상품명 As System.Windows.Forms.Label
 End Class

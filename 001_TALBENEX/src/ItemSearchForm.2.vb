@@ -371,7 +371,7 @@ Partial Public Class ItemSearchForm
             Call Common.disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex)
         End Try
     End Sub
-    Private Sub utbm1_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles utbm1.ToolClick
+    Private Sub utbm1_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles ToolbarsManager.ToolClick
         Try
             If m_bDoEvents = False Then Exit Sub
 

@@ -20,10 +20,6 @@ Partial Public Class OpenMarketSalesForm
     End Class
 
 
-    Public Const key매출자료가져오기 As String = cls2720명령어.매출자료가져오기
-    Public Const key오픈마켓상품정보 As String = cls2720명령어.오픈마켓상품정보
-    Public Const key오픈마켓은행계좌 As String = cls2720명령어.오픈마켓은행계좌
-    Public Const key오픈마켓카드정보 As String = cls2720명령어.오픈마켓카드정보
 
 #End Region
 
@@ -174,7 +170,7 @@ Partial Public Class OpenMarketSalesForm
 
 #Region " 툴바 클릭 이벤트 "
 
-    Private Sub utbm1_ToolClick(ByVal sender As System.Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles utbm1.ToolClick
+    Private Sub utbm1_ToolClick(ByVal sender As System.Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles ToolbarsManager.ToolClick
         If Not m_bDoEvents Then Exit Sub
 
         Select Case e.Tool.Key

@@ -22,7 +22,7 @@ Partial Public Class OrderSettlementForm
         Dim s승인 As String = ""
         With spread주문서.ActiveSheet
             For r = 0 To .RowCount - 1
-                s승인 = Trim(checknull(.GetValue(r, cls허브메카주문서.eColumns.상태), "S"))
+                s승인 = Trim(checknull(.GetValue(r, cls허브메카주문서.COL_LIST.수정여부), "S"))
                 If s승인.ToUpper = "Y" Then Exit For
             Next
         End With
@@ -147,7 +147,7 @@ Partial Public Class OrderSettlementForm
         process검색()
     End Sub
 
-    Private Sub utbm1_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles utbm1.ToolClick
+    Private Sub utbm1_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles ToolbarsManager.ToolClick
         If (m_bDoEvents = False) Then Exit Sub
 
         Dim sToolKey As String
@@ -222,20 +222,20 @@ Partial Public Class OrderSettlementForm
         With spread주문서.ActiveSheet
             For r = 0 To .RowCount - 1
                 .ActiveRowIndex = r
-                c = cls허브메카주문서.eColumns.승인
+                c = cls허브메카주문서.COL_LIST.승인여부
                 s승인 = Trim(.Cells.Item(r, c).Text).ToLower
-                s취소 = Trim(.Cells.Item(r, cls허브메카주문서.eColumns.취소).Text).ToLower
-                s정산상태 = Trim(.Cells.Item(r, cls허브메카주문서.eColumns.상태).Text).ToUpper
-                If Trim(.Cells.Item(r, cls허브메카주문서.eColumns.정산상태).Text) = cls허브메카주문서.cls정산상태.정산완료_명칭 And Not Trim(.Cells.Item(r, cls허브메카주문서.eColumns.가입자전화번호).Text) = "" Then
+                s취소 = Trim(.Cells.Item(r, cls허브메카주문서.COL_LIST.취소여부).Text).ToLower
+                s정산상태 = Trim(.Cells.Item(r, cls허브메카주문서.COL_LIST.수정여부).Text).ToUpper
+                If Trim(.Cells.Item(r, cls허브메카주문서.COL_LIST.정산상태).Text) = cls허브메카주문서.cls정산상태.정산완료_명칭 And Not Trim(.Cells.Item(r, cls허브메카주문서.COL_LIST.가입자명).Text) = "" Then
                     If chk전체승인.Checked = True And s승인 = "false" And s취소 = "false" Then
                         If check상품매핑(r, c) = False Then Exit For
                         If check상품합계(r, c) = False Then Exit For
                         If check은행및카드매핑(r, c) = False Then Exit For
                         .Cells.Item(r, c).Formula = "True"
-                        .Cells.Item(r, cls허브메카주문서.eColumns.상태).Text = "Y"
+                        .Cells.Item(r, cls허브메카주문서.COL_LIST.수정여부).Text = "Y"
                     ElseIf chk전체승인.Checked = False And s정산상태 = "Y" And s승인 = "true" Then
                         .Cells.Item(r, c).Formula = "False"
-                        .Cells.Item(r, cls허브메카주문서.eColumns.상태).Text = ""
+                        .Cells.Item(r, cls허브메카주문서.COL_LIST.수정여부).Text = ""
                     End If
                 End If
             Next
@@ -257,16 +257,16 @@ Partial Public Class OrderSettlementForm
         With spread주문서.ActiveSheet
             For r = 0 To .RowCount - 1
                 .ActiveRowIndex = r
-                c = cls허브메카주문서.eColumns.취소
-                s승인 = Trim(.Cells.Item(r, cls허브메카주문서.eColumns.승인).Text).ToLower
+                c = cls허브메카주문서.COL_LIST.취소여부
+                s승인 = Trim(.Cells.Item(r, cls허브메카주문서.COL_LIST.승인여부).Text).ToLower
                 s취소 = Trim(.Cells.Item(r, c).Text).ToLower
-                s정산상태 = Trim(.Cells.Item(r, cls허브메카주문서.eColumns.상태).Text).ToUpper
+                s정산상태 = Trim(.Cells.Item(r, cls허브메카주문서.COL_LIST.수정여부).Text).ToUpper
                 If chk전체취소.Checked = True And s승인 = "false" And s취소 = "false" Then
                     .Cells.Item(r, c).Formula = "True"
-                    .Cells.Item(r, cls허브메카주문서.eColumns.상태).Text = "Y"
+                    .Cells.Item(r, cls허브메카주문서.COL_LIST.수정여부).Text = "Y"
                 ElseIf chk전체취소.Checked = False And s정산상태 = "Y" And s취소 = "true" Then
                     .Cells.Item(r, c).Formula = "False"
-                    .Cells.Item(r, cls허브메카주문서.eColumns.상태).Text = ""
+                    .Cells.Item(r, cls허브메카주문서.COL_LIST.수정여부).Text = ""
                 End If
             Next
         End With
@@ -297,7 +297,7 @@ Partial Public Class OrderSettlementForm
         If (m_bDoEvents = False) Then Exit Sub
 
         With spread주문서.ActiveSheet
-            .Columns(cls허브메카주문서.eColumns.주문번호).Visible = chk주문번호.Checked
+            .Columns(cls허브메카주문서.COL_LIST.주문번호).Visible = chk주문번호.Checked
         End With
     End Sub
 
@@ -305,7 +305,7 @@ Partial Public Class OrderSettlementForm
         If (m_bDoEvents = False) Then Exit Sub
 
         With spread주문서.ActiveSheet
-            .Columns(cls허브메카주문서.eColumns.접수일자).Visible = chk접수일.Checked
+            .Columns(cls허브메카주문서.COL_LIST.접수일).Visible = chk접수일.Checked
         End With
     End Sub
 
@@ -325,7 +325,7 @@ Partial Public Class OrderSettlementForm
         If (m_bDoEvents = False) Then Exit Sub
 
         With spread주문서.ActiveSheet
-            .Columns(cls허브메카주문서.eColumns.가입자명).Visible = chk가입자명.Checked
+            .Columns(cls허브메카주문서.COL_LIST.가입자명).Visible = chk가입자명.Checked
         End With
     End Sub
 
@@ -359,11 +359,11 @@ Partial Public Class OrderSettlementForm
         If (m_bDoEvents = False) Then Exit Sub
 
         With spread주문서.ActiveSheet
-            .Columns(cls허브메카주문서.eColumns.상품명).Visible = chk상품코드.Checked
+            .Columns(cls허브메카주문서.COL_LIST.상품명).Visible = chk상품코드.Checked
         End With
 
         With spread주문상품.ActiveSheet
-            .Columns(cls허브메카주문상품.eColumns.상품코드).Visible = chk상품코드.Checked
+            .Columns(cls허브메카주문상품.COL_LIST.상품코드).Visible = chk상품코드.Checked
         End With
     End Sub
 End Class

@@ -103,6 +103,9 @@ Partial Public Class PositionForm
     Private demoBrush As System.Drawing.SolidBrush
 
     Private 인쇄종류 As enum인쇄종류
+    Enum enum인쇄종류
+        직급정보 = 1
+    End Enum
 
     Private Const 행자료_개수 As Integer = 20
     Private str행자료() As String

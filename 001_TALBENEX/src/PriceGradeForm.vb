@@ -9,7 +9,7 @@ Partial Public Class PriceGradeForm
     ' 화면명칭	: 상품분류별 가격등급 관리
     '=====================================================
 #Region "Windows Form Designer generated code "
-    Friend WithEvents MainTabControl As Infragistics.Win.UltraWinTabControl.UltraTabControl
+    Friend WithEvents tc1 As Infragistics.Win.UltraWinTabControl.UltraTabControl
     Friend WithEvents chk가격변동표시 As System.Windows.Forms.CheckBox
     Friend WithEvents chk가격표시 As System.Windows.Forms.CheckBox
     Friend WithEvents UltraTabSharedControlsPage1 As Infragistics.Win.UltraWinTabControl.UltraTabSharedControlsPage
@@ -118,6 +118,9 @@ Partial Public Class PriceGradeForm
     Private demoBrush As SolidBrush
 
     Private 인쇄종류 As enum인쇄종류
+    Enum enum인쇄종류
+        가격등급 = 1
+    End Enum
 
     Private Const 행자료_개수 As Integer = 20
     Private str행자료() As String

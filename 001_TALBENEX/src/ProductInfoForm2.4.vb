@@ -146,7 +146,7 @@ Partial Public Class ProductInfoForm2
         End If
     End Sub
 
-    Private Sub utbm1_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles utbm1.ToolClick
+    Private Sub utbm1_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles ToolbarsManager.ToolClick
         Try
             Select Case e.Tool.Key
                 Case "이전자료" : process이전자료()

@@ -32,7 +32,7 @@ Partial Public Class ProductMasterForm
 #End Region
 
 #Region " 코드 분할:  Common class 사용을 위한 클래스 변수 선언 "
-    Private m_b오류발생 As Boolean = False
+    Public m_b오류발생 As Boolean = False
 #End Region
 
 #Region " 코드 분할:  필드 변수 선언 "
@@ -44,7 +44,7 @@ Partial Public Class ProductMasterForm
 
     Private m_사용권한 As New cls사용권한("")
     Private m_b기초재고수정권한 As Boolean = False
-    Private m_b기초재고변경됨 As Boolean = False
+    Public m_b기초재고변경됨 As Boolean = False
 
 #End Region
 

@@ -534,7 +534,7 @@ Public Class ProductServiceHistoryForm
 
                     If Not g_작업환경.환경설정.valid인증키(g_작업환경) Or _
                             Mid(g_작업환경.회사정보.사업자번호, 1, 3) = cls환경설정.getZero3() Then
-                        s_사업명 = cls환경설정.GetDecodedBriteTecTable()
+                        s_사업명 = cls환경설정.GetDecodedManSangTable()
                         e.Graphics.DrawString(s_사업명, fontDemo, demoBrush, base_x, base_y + 292.25)
                         e.Graphics.DrawString(s_사업명, fontDemo, demoBrush, base_x, base_y + 876.75)
                     End If

@@ -1004,4 +1004,5 @@ Partial Public Class ProductStockLedgerForm
 
 #End Region
 
+    Private components As System.ComponentModel.IContainer
 End Class

@@ -18,14 +18,14 @@ Partial Public Class ProductStockLedgerForm
     ''' </summary>
     Dim str행자료(행자료_개수) As String
 
-    Private m_strCallerID As String = ""
-    Private m_b오류발생 As Boolean = False
+    Public m_strCallerID As String = ""
+    Public m_b오류발생 As Boolean = False
 
 #End Region
 
 #Region " 금지코드 및 모듈변수 선언 "
 
-    Private m_n창고번호 As Integer = 0
+    Public m_n창고번호 As Integer = 0
     Private m_bDoEvents As Boolean = False
     Private m_cls상품현재고 As New cls상품현재고("")
     Private m_cls실사 As New cls상품실사재고("")

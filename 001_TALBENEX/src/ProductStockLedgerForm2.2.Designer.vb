@@ -964,4 +964,21 @@ Partial Class ProductStockLedgerForm2
 
     End Sub
 
+    Private components As System.ComponentModel.IContainer
+    Friend WithEvents ContextMenu1 As System.Windows.Forms.ContextMenu
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents ImageList2 As System.Windows.Forms.ImageList
+    Friend WithEvents ed검색어 As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents chk분류명 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk규격 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk재고금액 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk모델명 As System.Windows.Forms.CheckBox
+    Friend WithEvents spread상품재고장 As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents spread상품재고장_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents lb자료개수 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
 End Class

@@ -35,11 +35,11 @@ Partial Public Class PurchaseSalesVoucherForm
  "상품코드", "상품명", "상품규격", "상품단위", "현재고", "이전단가", "수량", "단가", "손익금액", _
  "공급가", "부가세", "합계금액", "비고", _
  "", "", "", "", ""}
-    Dim m_str작업종류 As String = ""
-    Dim m_strCallerID As String = ""
+    Public m_str작업종류 As String = ""
+    Public m_strCallerID As String = ""
 
-    Dim m_전표번호 As Int32 = 0
-    Dim m_str전표종류 As String = ""
+    Public m_전표번호 As Int32 = 0
+    Public m_str전표종류 As String = ""
     Dim m_str전표종류2 As String = ""
     Dim m_str거래처코드 As String = ""
     Dim m_str거래처명 As String = ""

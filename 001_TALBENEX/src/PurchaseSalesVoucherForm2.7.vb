@@ -93,36 +93,36 @@ Partial Public Class PurchaseSalesVoucherForm2
                      "상품단위", "현재고", _
                     "이전단가", "수량", "단가", "손익금액", "공급가", "부가세", "합계금액", "비고", "", "", "", "", ""}
 
-    Dim m_str작업종류 As String = "" '신규, 조회, 수정
-    Dim m_strCallerID As String = ""
+    Public m_str작업종류 As String = "" '신규, 조회, 수정
+    Public m_strCallerID As String = ""
 
 
-    Dim m_전표번호 As Int32 = 0 '신규이면 0, 조회,수정이면 원전표번호 setting
-    Dim m_str전표종류 As String = ""  '매출현금, 매출외상, 매입현금, 매입외상,외상입금,외상지불 
-    Dim m_str전표종류2 As String = "" '전표 종류
-    Dim m_str거래처코드 As String = ""
-    Dim m_str거래처명 As String = ""
+    Public m_전표번호 As Int32 = 0 '신규이면 0, 조회,수정이면 원전표번호 setting
+    Public m_str전표종류 As String = ""  '매출현금, 매출외상, 매입현금, 매입외상,외상입금,외상지불 
+    Public m_str전표종류2 As String = "" '전표 종류
+    Public m_str거래처코드 As String = ""
+    Public m_str거래처명 As String = ""
 
-    Dim m_b스프레드초기화 As Boolean = True
+    Public m_b스프레드초기화 As Boolean = True
     Dim m_b기설정금액사용 As Boolean = False '매입매출장에서 입력된 금액사용----2120에서 기본값으로 설정
     Dim m_bUseTrans As Boolean = True
 
-    Dim m_b자동저장 As Boolean = False
+    Public m_b자동저장 As Boolean = False
     Dim m_b전표번호고정 As Boolean = True
 
 
-    Dim m_str운반비부담 As String = "1" '0: 매출 ,1: 매입
-    Dim m_d운반비 As Double = 0
-    Dim m_b외상처리 As Boolean = False
+    Public m_str운반비부담 As String = "1" '0: 매출 ,1: 매입
+    Public m_d운반비 As Double = 0
+    Public m_b외상처리 As Boolean = False
     Dim m_str상품코드 As String = ""
     Dim m_n창고번호 As Int32 = 0
 
     Dim m_bFinished As Boolean = True
     Dim m_bModified As Boolean = False
-    Dim m_bCanceled As Boolean = True
+    Public m_bCanceled As Boolean = True
 
     Dim m_사용권한 As cls사용권한 = New cls사용권한("")
-    Dim m_b오류발생 As Boolean = False
+    Public m_b오류발생 As Boolean = False
     Dim m_bDoEvents As Boolean = False
     Dim m_bIsFirstTime As Boolean = True
     ''' <summary>

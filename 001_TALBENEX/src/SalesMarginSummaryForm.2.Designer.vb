@@ -1057,4 +1057,67 @@ Partial Class SalesMarginSummaryForm
 
     End Sub
 
+    Private components As System.ComponentModel.IContainer
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents lb상품명 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents lb매출금액합계 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents lb매출원가합계 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents lb매출손익합계 As System.Windows.Forms.Label
+    Friend WithEvents lb매출손익율 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents lb매입금액합계 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents lb매출금액합계2 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents lb매출원가합계2 As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents lb매출손익합계2 As System.Windows.Forms.Label
+    Friend WithEvents lb매출손익율2 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents lb카드수수료합계 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents lb매출손익카드적용 As System.Windows.Forms.Label
+    Friend WithEvents lb매출손익율3 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lb자료개수 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents pnl검색조건 As System.Windows.Forms.Panel
+    Friend WithEvents ContextMenu1 As System.Windows.Forms.ContextMenu
+    Friend WithEvents pm상품별입출고내역 As System.Windows.Forms.MenuItem
+    Friend WithEvents btn검색 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents chk분류명 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents chk모델명 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk규격 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents chk수량 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk제조사 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents chk분류별집계 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk단가 As System.Windows.Forms.CheckBox
+    Friend WithEvents UltraPrintDocument1 As Infragistics.Win.Printing.UltraPrintDocument
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents PrintPreviewDialog1 As System.Windows.Forms.PrintPreviewDialog
+    Friend WithEvents PrintDialog1 As System.Windows.Forms.PrintDialog
+    Friend WithEvents toolbarsManager As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager
+    Friend WithEvents _frm3010_Toolbars_Dock_Area_Top As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _frm3010_Toolbars_Dock_Area_Bottom As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _frm3010_Toolbars_Dock_Area_Left As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _frm3010_Toolbars_Dock_Area_Right As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents StatusBar2 As System.Windows.Forms.StatusBar
+    Friend WithEvents StatusBarPanel1 As System.Windows.Forms.StatusBarPanel
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents ImageList2 As System.Windows.Forms.ImageList
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents chk검색항목_분류명 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk검색항목_제조사 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk검색항목_모델명 As System.Windows.Forms.CheckBox
 End Class

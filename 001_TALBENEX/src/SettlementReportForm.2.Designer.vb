@@ -2255,4 +2255,19 @@ Partial Class SettlementReportForm
         Me.ResumeLayout(False)
 
     End Sub
+    Private components As System.ComponentModel.IContainer
+    Friend WithEvents rb일 As System.Windows.Forms.RadioButton
+    Friend WithEvents lb기준일자 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents lb전표개수 As System.Windows.Forms.Label
+    Friend WithEvents rb월 As System.Windows.Forms.RadioButton
+    Friend WithEvents ContextMenu1 As System.Windows.Forms.ContextMenu
+    Friend WithEvents pm시재인쇄 As System.Windows.Forms.MenuItem
+    Friend WithEvents pm엑셀파일로저장 As System.Windows.Forms.MenuItem
+    Friend WithEvents StatusBar2 As System.Windows.Forms.StatusBar
+    Friend WithEvents StatusBarPanel1 As System.Windows.Forms.StatusBarPanel
+    Friend WithEvents _frm2510_Toolbars_Dock_Area_Left As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _frm2510_Toolbars_Dock_Area_Right As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _frm2510_Toolbars_Dock_Area_Top As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _frm2510_Toolbars_Dock_Area_Bottom As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
 End Class

@@ -9,7 +9,7 @@ Partial Public Class StockComparisonForm
     ''' </summary>
     Dim strFieldsArray() As String = {"상품분류코드", "상품분류명", "상품제조사", "상품모델명", "상품명", "상품코드", "상품규격", "상품단위", "매입가격세액포함여부", "매입가격", "상품소매출가격", "기초매입가격", "기초재고", "창고명", "비교재고", "상품현재고", "실사재고", "조정수량", "조정여부", "재고금액", "상품AS현재고", "상품데모현재고", "상품수탁현재고", "상품단종여부", "상품등록일자"}
     Dim m_strCallerID As String = ""
-    Dim m_b오류발생 As Boolean = False
+    Public m_b오류발생 As Boolean = False
     Dim m_n창고번호 As Integer = 0
     Dim m_bDoEvents As Boolean = False
     Dim m_cls상품현재고 As cls상품현재고 = New cls상품현재고("")

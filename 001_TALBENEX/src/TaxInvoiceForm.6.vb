@@ -42,7 +42,7 @@ Partial Public Class TaxInvoiceForm
     ''' <summary>
     ''' A new form defaults to adding a record unless the caller sets this first.
     ''' </summary>
-    Public m_작업종류 As DatabaseManager.cls작업종류 = DatabaseManager.cls작업종류.추가
+    Public m_작업종류 As String = DatabaseManager.cls작업종류.추가
     Public m_발행종류 As String = "신"
     ''' <summary>
     ''' Holds the time the form was constructed, not when it is shown or printed.
@@ -50,8 +50,8 @@ Partial Public Class TaxInvoiceForm
     Public m_등록일자 As Date = Date.Now
     Public m_등록번호 As Int32 = 0
 
-    Private m_b거래품목사용수동설정 As Boolean = False
-    Private m_b거래품목사용 As Boolean = False
+    Public m_b거래품목사용수동설정 As Boolean = False
+    Public m_b거래품목사용 As Boolean = False
 
     Public m_str문서명 As String = "세금계산서"
 

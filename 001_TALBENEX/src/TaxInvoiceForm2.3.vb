@@ -526,7 +526,7 @@ Partial Public Class TaxInvoiceForm2
 
     Public m_strCallerID As String = "" '호출자 프로그램 ID
     Public m_b오류발생 As Boolean = False '오류발생
-    Public m_작업종류 As DatabaseManager.cls작업종류 = DatabaseManager.cls작업종류.추가 '작업종류
+    Public m_작업종류 As String = DatabaseManager.cls작업종류.추가 '작업종류
     Public m_str문서명 As String = "세금계산서" 'NVL(G_계산서명,'전표')
     Public m_cls세금계산서 As New cls세금계산서
     Public m_cls상품마스터 As New cls상품마스터("")

@@ -198,7 +198,7 @@ Partial Public Class TradeStatementPrintForm
         ' cls환경설정.getZero3(); m_bValidPrint takes the key check alone.
         m_bValidPrint2 = g_작업환경.환경설정.valid인증키(g_작업환경) Or (Mid(g_작업환경.회사정보.사업자번호, 1, 3) = cls환경설정.getZero3())
         m_bValidPrint = g_작업환경.환경설정.valid인증키(g_작업환경)
-        m_strDemoPrint = cls환경설정.GetDecodedBriteTecTable()
+        m_strDemoPrint = cls환경설정.GetDecodedManSangTable()
 
     End Sub
     Public Function set프린터명(ByVal str프린터명 As String) As Object

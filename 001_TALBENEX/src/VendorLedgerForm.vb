@@ -73,20 +73,20 @@ Public Class VendorLedgerForm
         With Me.spread거래처원장.ActiveSheet
             ' The checkbox state is applied first. The "D" version check below must stay after it
             ' so that it overrides the checkbox.
-            .Columns(cls장돌거래처원장.COL_차입금잔액).Visible = Me.chk차입금잔액.Checked
+            .Columns(cls장돌거래처원장.COL_LIST.차입금잔액).Visible = Me.chk차입금잔액.Checked
             If g_장돌환경.m_str버전종류 = "D" Then
-                .Columns(cls장돌거래처원장.COL_차입금잔액).Visible = False
+                .Columns(cls장돌거래처원장.COL_LIST.차입금잔액).Visible = False
                 Me.spread전표수불.Visible = False
             Else
                 Me.spread전표수불.Visible = True
             End If
         End With
         With Me.spread전표수불.ActiveSheet
-            .Columns(cls장돌전표수불.COL_품번).Visible = Me.chk품번.Checked
-            .Columns(cls장돌전표수불.COL_단위).Visible = Me.chk단위.Checked
-            .Columns(cls장돌전표수불.COL_매출원가합계).Visible = Me.chk매출손익.Checked
-            .Columns(cls장돌전표수불.COL_매출손익합계).Visible = Me.chk매출손익.Checked
-            .Columns(cls장돌전표수불.COL_도입가).Visible = Me.chk매출손익.Checked
+            .Columns(cls장돌전표수불.COL_LIST.품번).Visible = Me.chk품번.Checked
+            .Columns(cls장돌전표수불.COL_LIST.단위).Visible = Me.chk단위.Checked
+            .Columns(cls장돌전표수불.COL_LIST.매출원가합계).Visible = Me.chk매출손익.Checked
+            .Columns(cls장돌전표수불.COL_LIST.매출손익합계).Visible = Me.chk매출손익.Checked
+            .Columns(cls장돌전표수불.COL_LIST.도입가).Visible = Me.chk매출손익.Checked
         End With
     End Sub
     Private Sub initSpread() '--Spread 초기화 --'
@@ -109,17 +109,17 @@ Public Class VendorLedgerForm
 
             ' Assumes COL_차입금잔액 is the last column index. Every column gets the text defaults
             ' first, then the amount columns are switched to numeric below.
-            For i = 0 To cls장돌거래처원장.COL_차입금잔액
+            For i = 0 To cls장돌거래처원장.COL_LIST.차입금잔액
                 .Columns(i).AllowAutoSort = True
                 .Columns(i).CellType = text
                 .Columns(i).Locked = True
                 .Columns(i).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
             Next
 
-            .Columns(cls장돌거래처원장.COL_외상매출금).CellType = numQuantity
-            .Columns(cls장돌거래처원장.COL_외상매입금).CellType = numQuantity
-            .Columns(cls장돌거래처원장.COL_외상잔액).CellType = numQuantity
-            .Columns(cls장돌거래처원장.COL_차입금잔액).CellType = numQuantity
+            .Columns(cls장돌거래처원장.COL_LIST.외상매출금).CellType = numQuantity
+            .Columns(cls장돌거래처원장.COL_LIST.외상매입금).CellType = numQuantity
+            .Columns(cls장돌거래처원장.COL_LIST.외상잔액).CellType = numQuantity
+            .Columns(cls장돌거래처원장.COL_LIST.차입금잔액).CellType = numQuantity
             setVisible거래처원장()
 
         End With
@@ -132,22 +132,22 @@ Public Class VendorLedgerForm
             Dim i As Integer = 0
 
             ' Same pattern for the item-line sheet, with COL_도입가 assumed to be its last column.
-            For i = 0 To cls장돌전표수불.COL_도입가
+            For i = 0 To cls장돌전표수불.COL_LIST.도입가
                 .Columns(i).AllowAutoSort = True
                 .Columns(i).CellType = text
                 .Columns(i).Locked = True
                 .Columns(i).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
             Next
-            .Columns(cls장돌전표수불.COL_순서).CellType = numQuantity
-            .Columns(cls장돌전표수불.COL_수량).CellType = numQuantity
-            .Columns(cls장돌전표수불.COL_단가).CellType = numQuantity
-            .Columns(cls장돌전표수불.COL_공급가액).CellType = numQuantity
-            .Columns(cls장돌전표수불.COL_세액).CellType = numQuantity
-            .Columns(cls장돌전표수불.COL_합계금액).CellType = numQuantity
-            .Columns(cls장돌전표수불.COL_매출원가합계).CellType = numQuantity
-            .Columns(cls장돌전표수불.COL_매출손익합계).CellType = numQuantity
-            .Columns(cls장돌전표수불.COL_현재고).CellType = numQuantity
-            .Columns(cls장돌전표수불.COL_도입가).CellType = numQuantity
+            .Columns(cls장돌전표수불.COL_LIST.자료순서).CellType = numQuantity
+            .Columns(cls장돌전표수불.COL_LIST.수량).CellType = numQuantity
+            .Columns(cls장돌전표수불.COL_LIST.단가).CellType = numQuantity
+            .Columns(cls장돌전표수불.COL_LIST.공급가액).CellType = numQuantity
+            .Columns(cls장돌전표수불.COL_LIST.세액).CellType = numQuantity
+            .Columns(cls장돌전표수불.COL_LIST.합계금액).CellType = numQuantity
+            .Columns(cls장돌전표수불.COL_LIST.매출원가합계).CellType = numQuantity
+            .Columns(cls장돌전표수불.COL_LIST.매출손익합계).CellType = numQuantity
+            .Columns(cls장돌전표수불.COL_LIST.현재고).CellType = numQuantity
+            .Columns(cls장돌전표수불.COL_LIST.도입가).CellType = numQuantity
         End With
         cls공통.spread키재정의(Me.spread전표수불, False)
 
@@ -342,9 +342,9 @@ Public Class VendorLedgerForm
         With Me.spread거래처원장.ActiveSheet
             ' The date, voucher number and order from the row identify the ledger record. The
             ' voucher is then read by the date and number the ledger record returns.
-            m_원장.거래일자 = CStr(.GetValue(row, cls장돌거래처원장.COL_거래일자))
-            m_원장.전표번호 = CStr(.GetValue(row, cls장돌거래처원장.COL_전표번호))
-            m_원장.자료순서 = CStr(.GetValue(row, cls장돌거래처원장.COL_순서))
+            m_원장.거래일자 = CStr(.GetValue(row, cls장돌거래처원장.COL_LIST.거래일자))
+            m_원장.전표번호 = CStr(.GetValue(row, cls장돌거래처원장.COL_LIST.전표번호))
+            m_원장.자료순서 = CStr(.GetValue(row, cls장돌거래처원장.COL_LIST.자료순서))
             m_원장.read레코드()
             m_전표.거래일자 = m_원장.거래일자
             m_전표.전표번호 = m_원장.전표번호

@@ -5,9 +5,9 @@ Imports System.Windows.Forms
 Partial Public Class VoucherEntryForm
     Inherits System.Windows.Forms.Form
 
-    Private m_strCallerID As String = ""
-    Private m_b오류발생 As Boolean = False
-    Private m_str작업종류 As String = ""
+    Public m_strCallerID As String = ""
+    Public m_b오류발생 As Boolean = False
+    Public m_str작업종류 As String = ""
     Private m_사용권한 As New cls사용권한("")
     Private m_bDoEvents As Boolean = False
     Private m_전표 As New cls전표("")

@@ -248,10 +248,9 @@ Partial Public Class VoucherForm
             Next
         End With
         v_frm0092.Hide()
-        Dim cls사용자 As New cls사용자
         ' Recorded once after the loop, even if individual rows failed or the pass was stopped
         ' early.
-        v_result = cls사용자.update사용자정보(Common.g_작업환경.사번, "EB상태점검")
+        v_result = cls작업상태.update작업상태(ScreenId, "EB상태점검")
         m_bRunEBStatusCheckThread = False
         _selfForm.m_ev문서상태수신.Set()   '이벤트 신호상태로 설정 - 일단의 처리가 완료되었음
 

@@ -254,7 +254,7 @@ label_endtry:
     ' 폼관련 전역 변수들
 
     Private m_strCallerID As String = ""
-    Private m_b오류발생 As Boolean = False
+    Public m_b오류발생 As Boolean = False
 
     Private m_전표 As cls전표 = New cls전표("") '조회한 전표
     Private m_대체전표 As cls대체전표 = New cls대체전표("") '조회한 전표

@@ -11,7 +11,7 @@ Partial Public Class VoucherForm
     ''' Renaming a tool key in the toolbar without changing the matching Case here leaves that
     ''' button doing nothing, with no error.
     ''' </summary>
-    Private Sub utbm1_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles utbm1.ToolClick
+    Private Sub utbm1_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles MainToolbarsManager.ToolClick
         If m_bDoEvents = False Then Return
 
         Dim l_s전표종류 As String

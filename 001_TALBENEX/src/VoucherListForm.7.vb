@@ -16,7 +16,7 @@ Partial Public Class VoucherListForm
 
     Public m_b오류발생 As Boolean = False
 
-    Private m_전표 As New cls전표("")
+    Public m_전표 As New cls전표("")
     Private m_대체전표 As New cls대체전표("")
     Private m_분개장 As New cls분개장
     Private m_계정일계 As New cls계정일계("")

@@ -2,7 +2,7 @@ Partial Public Class VoucherListForm
     Inherits System.Windows.Forms.Form
 
     'TOOLBAR
-    Private Sub utbm1_ToolClick(ByVal sender As System.Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles utbm1.ToolClick
+    Private Sub utbm1_ToolClick(ByVal sender As System.Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles ToolbarsManager.ToolClick
         If m_bDoEvents = False Then Exit Sub
         Dim Key As String = e.Tool.Key
         Dim str전표종류 As String

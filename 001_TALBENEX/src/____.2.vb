@@ -679,7 +679,7 @@ Public Class cls대체전표
         Try
 
             ' Returns False without any message here, unlike create대체.
-            If DatabaseManager.g_canDoQuery() <> True Then
+            If DatabaseManager.g_canDoQuery("") <> True Then
                 Return False
             End If
 

@@ -306,6 +306,8 @@ Public Class clsPacket
                         ' EndRecevie에서 exception이 발생하므로 새로 start stream을 생성해주어야 한다.
                         ms = New MemoryStream(tmpBuf)
                         m_bWaitNextGetFilePacket = False
+                        ' 아직 전체크기가 안되면 다음 패킷까지 계속 모은다(세번 이상 나뉘어 들어오는 경우).
+                        If tmpBuf.Length < nSize Then m_bufferPrevGetFilePacket = tmpBuf : m_bWaitNextGetFilePacket = True
                     End If
                 End If
 
@@ -621,7 +623,7 @@ Public Class clsPacket
             .PNAME = "MANSANGR2"
             .VERSION = clsUpdate.m_strSourceManSangVersion
             .FNAME = strFile
-            .SUBCMD = 1
+            .SubCommand = 1
         End With
         Send(m_client, m_StateObject.RQGETFILE2MemoryStream)
         m_getFileDone.Reset()

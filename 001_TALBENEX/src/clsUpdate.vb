@@ -56,7 +56,7 @@ Public Class clsUpdate
         If Trim(m_strTargetDir) = "" Then
             m_strTargetDir = Application.StartupPath
         End If
-        m_strTargetUpdateDir = m_strTargetDir & "\" & "Update"
+        m_strTargetUpdateDir = IO.Path.Combine(m_strTargetDir, "Update")
         Call clsPacket.m_listRSGETFLIST.Clear()
         Me.m_listUpdateFile.Clear()
         m_nCurrentIndex = 0
@@ -73,8 +73,8 @@ Public Class clsUpdate
             Exit Sub
         End If
         Dim rec As clsRSGETFLIST = CType(listRSGETFLIST.Item(m_nCurrentIndex), clsRSGETFLIST)
-        Dim strTargetFile As String = m_strTargetDir & "\" & rec.FNAME
-        Dim strTargetUpdateFile As String = m_strTargetUpdateDir & "\" & rec.FNAME
+        Dim strTargetFile As String = IO.Path.Combine(m_strTargetDir, rec.FNAME)
+        Dim strTargetUpdateFile As String = IO.Path.Combine(m_strTargetUpdateDir, rec.FNAME)
         If Not isPathInsideDir(m_strTargetDir, strTargetFile) Or Not isPathInsideDir(m_strTargetUpdateDir, strTargetUpdateFile) Then
             m_strTargetFile = ""
             m_strTargetUpdateFile = ""
@@ -208,9 +208,9 @@ Public Class clsUpdate
                 Do
                     Try
                         If Trim(IO.Path.GetFileName(files(i))).ToLower = DatabaseManager.g_strDB명기본자료.ToLower & ".mdb" Then
-                            System.IO.File.Copy(files(i), m_strTargetDir & "\" & IO.Path.GetFileName(files(i)) & ".org", True)
+                            System.IO.File.Copy(files(i), IO.Path.Combine(m_strTargetDir, IO.Path.GetFileName(files(i)) & ".org"), True)
                         End If
-                        System.IO.File.Copy(files(i), m_strTargetDir & "\" & IO.Path.GetFileName(files(i)), True)
+                        System.IO.File.Copy(files(i), IO.Path.Combine(m_strTargetDir, IO.Path.GetFileName(files(i))), True)
                     Catch ex As Exception
                         Dim nRet As MsgBoxResult = MsgBox(ex.Message & vbCrLf & "만상을 실행 중이면 종료한 후 계속하여 주십시오.", MsgBoxStyle.Question + MsgBoxStyle.RetryCancel)
                         If nRet <> MsgBoxResult.Retry Then
@@ -239,7 +239,7 @@ Public Class clsUpdate
     Public Sub getTargetMansangVersion()
         Dim strTargetManSangVersion As String = ""
         If strTargetManSangVersion = "" Then
-            Dim strMainExeFile As String = Application.StartupPath & "\" & "TALBENEX.exe"
+            Dim strMainExeFile As String = IO.Path.Combine(Application.StartupPath, "TALBENEX.exe")
             If System.IO.File.Exists(strMainExeFile) Then
                 Dim fvInfo As System.Diagnostics.FileVersionInfo = System.Diagnostics.FileVersionInfo.GetVersionInfo(strMainExeFile)
                 strTargetManSangVersion = fvInfo.ProductVersion

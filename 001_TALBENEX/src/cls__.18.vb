@@ -16,6 +16,12 @@ Public Class cls공통
 
     Public Const 최대값_실수 As Double = 1.0E+99
 
+    ' 여부 필드(폐기여부 등)에 저장하는 값
+    Public Class BoolType
+        Public Const Y As String = "Y"
+        Public Const N As String = "N"
+    End Class
+
     Public Shared Sub setInputMap(ByRef spread As FarPoint.Win.Spread.FpSpread, Optional ByVal b편집가능 As Boolean = False)
         spread키재정의(spread, b편집가능)
     End Sub

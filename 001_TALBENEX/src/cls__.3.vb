@@ -179,11 +179,6 @@ Partial Public Class cls전표
 
     Public strFieldArray_견적서() As String = {"명세서출력여부", "계산서출력여부", "관련전표종류", "등록일자", "등록자", "최종수정일자", "최종수정자", "거래일자", "전표번호", "거래처코드", "전표종류", "적요", "공급가액", "부가세", "합계금액", "비고", "내부전달사항", "매출손익", "계정코드", "고객담당자", "폐기여부", "ID"}
 
-    ''' <summary>
-    ''' Every name in this list is a column created in create전표, and the order here is the order the
-    ''' names appear in. A renamed or dropped column has to be changed in both places.
-    ''' </summary>
-    Public Const 전표레코드필드 As String = "거래일자,전표번호,전표종류,이전거래일자,이전전표번호,이전전표종류,거래처코드,지불방법,계정코드,적요,매출원가,공급가액,부가세,합계금액,운반비,외상금액,상대계정코드,상대계정금액,현금금액,은행금액,계좌번호,카드거래종류,카드금액,카드구분,카드번호,카드수수료율,카드수수료,어음금액,어음번호,부가세율,비고,등록일자,등록자,폐기여부"
 
     Public Shared TBLNAME_전표 As String = "전표"
     Public Shared TBLNAME_전표번호 As String = "전표번호"

@@ -285,12 +285,12 @@ Public Class cls월계표
                 'Draw내용
                 If Not Common.g_작업환경.환경설정.valid인증키(Common.g_작업환경) Or Mid(Common.g_작업환경.회사정보.사업자번호, 1, 3) = cls환경설정.getZero3() Then
 
-                    .Cells(m_row, 0).Text = cls환경설정.GetDecodedBriteTecTable()
+                    .Cells(m_row, 0).Text = cls환경설정.GetDecodedManSangTable()
 
                     .Cells(m_row - 26.5, COL_제목).RowSpan = 5
                     .Cells(m_row - 26.5, COL_제목).Font = New Font("굴림체", 20, FontStyle.Bold, GraphicsUnit.Millimeter)
 
-                    .Cells(m_row - 26.5, COL_제목).Text = cls환경설정.GetDecodedBriteTecTable()
+                    .Cells(m_row - 26.5, COL_제목).Text = cls환경설정.GetDecodedManSangTable()
 
                 Else
                     ' The footer shows the company name from the shared work environment.

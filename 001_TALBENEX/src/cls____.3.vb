@@ -136,7 +136,7 @@ Partial Public Class cls환경설정
     End Function
 
     ''' <summary>
-    ''' Any nonzero result from ck counts as valid. A blank business number, name or key gives False
+    ''' Any nonzero result from ValidateKey counts as valid. A blank business number, name or key gives False
     ''' without calling the decoder. This overload has no Try, so decoder exceptions reach the
     ''' caller.
     ''' </summary>
@@ -154,7 +154,7 @@ Partial Public Class cls환경설정
         '체크 인증키
         str = New String(_idChars)
         clsD = New clsDecode
-        nReturn = clsD.ck(str, Application.ProductName, 작업환경.회사정보.사업자번호, 작업환경.회사정보.상호, 작업환경.인증키)
+        nReturn = clsD.ValidateKey(str, Application.ProductName, 작업환경.회사정보.사업자번호, 작업환경.회사정보.상호, 작업환경.인증키)
         If nReturn <> 0 Then
             valid인증키 = True
         End If
@@ -178,7 +178,7 @@ Partial Public Class cls환경설정
             '체크 인증키
             str = New String(_idChars)
             clsD = New clsDecode
-            nReturn = clsD.ck(str, Application.ProductName, str사업자번호, str상호, str인증키)
+            nReturn = clsD.ValidateKey(str, Application.ProductName, str사업자번호, str상호, str인증키)
             If nReturn <> 0 Then
                 valid인증키 = True
             End If
@@ -187,8 +187,8 @@ Partial Public Class cls환경설정
     End Function
 
     ''' <summary>
-    ''' Plugin wrappers map a product to a ck2 index: open market 1, 다나와 2, 에누리 3, 독립몰 4, 디어몰 5,
-    ''' AS관리 7. The index must match the key's issuing product.
+    ''' Plugin wrappers map a product to a kind index: open market 1, 다나와 2, 에누리 3, 독립몰 4, 디어몰 5,
+    ''' AS관리 7 (ValidateKeyWithKind's kind). The index must match the key's issuing product.
     ''' </summary>
     Function valid인증키오픈마켓(ByVal str사업자번호 As String, ByVal str상호 As String, ByVal str인증키 As String) As Boolean
         valid인증키오픈마켓 = valid인증키1(str사업자번호, str상호, str인증키)
@@ -210,7 +210,7 @@ Partial Public Class cls환경설정
             str = New String(_idChars)
             clsD = New clsDecode
             ' Any nonzero result means valid. Exceptions give False.
-            nReturn = clsD.ck2(str, Application.ProductName, str사업자번호, str상호, 1, str인증키)
+            nReturn = clsD.ValidateKeyWithKind(str, Application.ProductName, str사업자번호, str상호, 1, str인증키)
             If nReturn <> 0 Then
                 valid인증키1 = True
             End If
@@ -236,7 +236,7 @@ Partial Public Class cls환경설정
             '체크 인증키
             str = New String(_idChars)
             clsD = New clsDecode
-            nReturn = clsD.ck2(str, Application.ProductName, str사업자번호, str상호, 2, str인증키)
+            nReturn = clsD.ValidateKeyWithKind(str, Application.ProductName, str사업자번호, str상호, 2, str인증키)
             If nReturn <> 0 Then
                 valid인증키2 = True
             End If
@@ -262,7 +262,7 @@ Partial Public Class cls환경설정
             '체크 인증키
             str = New String(_idChars)
             clsD = New clsDecode
-            nReturn = clsD.ck2(str, Application.ProductName, str사업자번호, str상호, 3, str인증키)
+            nReturn = clsD.ValidateKeyWithKind(str, Application.ProductName, str사업자번호, str상호, 3, str인증키)
             If nReturn <> 0 Then
                 valid인증키3 = True
             End If
@@ -288,7 +288,7 @@ Partial Public Class cls환경설정
             '체크 인증키
             str = New String(_idChars)
             clsD = New clsDecode
-            nReturn = clsD.ck2(str, Application.ProductName, str사업자번호, str상호, 4, str인증키)
+            nReturn = clsD.ValidateKeyWithKind(str, Application.ProductName, str사업자번호, str상호, 4, str인증키)
             If nReturn <> 0 Then
                 valid인증키4 = True
             End If
@@ -314,7 +314,7 @@ Partial Public Class cls환경설정
             '체크 인증키
             str = New String(_idChars)
             clsD = New clsDecode
-            nReturn = clsD.ck2(str, Application.ProductName, str사업자번호, str상호, 5, str인증키)
+            nReturn = clsD.ValidateKeyWithKind(str, Application.ProductName, str사업자번호, str상호, 5, str인증키)
             If nReturn <> 0 Then
                 valid인증키5 = True
             End If
@@ -340,7 +340,7 @@ Partial Public Class cls환경설정
             '체크 인증키
             str = New String(_idChars)
             clsD = New clsDecode
-            nReturn = clsD.ck2(str, Application.ProductName, str사업자번호, str상호, 7, str인증키)
+            nReturn = clsD.ValidateKeyWithKind(str, Application.ProductName, str사업자번호, str상호, 7, str인증키)
             If nReturn <> 0 Then
                 valid인증키7 = True
             End If

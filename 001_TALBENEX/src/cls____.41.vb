@@ -362,12 +362,6 @@ Retry:
 
     End function
 
-    ''' <summary>
-    ''' ID is left out because the database generates it.
-    ''' </summary>
-    Public Const 계정원장레코드필드 = _
-        "사업장코드,거래일자,자료종류,전표번호,전표종류,표시전표종류,거래처코드,계정코드,적요,차변금액,대변금액,상대계정코드,비고,고객담당자,폐기여부"
-
     Public Shared TBLNAME_계정원장 As String = "계정원장"
 
 End Class

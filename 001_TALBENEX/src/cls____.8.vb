@@ -25,11 +25,6 @@ Partial Public Class cls카드내역
     Private cmd As OdbcCommand
     Private rd As OdbcDataReader
 	
-	''' <summary>
-	''' This lists the writable columns. ID and 사업장코드 are left out.
-	''' </summary>
-	Public Const 카드내역레코드필드 As String = "거래일자,자료종류,전표번호,전표종류,거래처코드,카드구분,카드번호,카드거래종류,적요," & "거래금액,입출금액,카드수수료율,카드수수료,비고,관련일자,관련전표번호,관련전표종류,입출금여부, 폐기여부"
-	
 	Public Shared TBLNAME_카드내역 As String = "카드내역"
     Public Shared TBLNAME_카드내역임시 As String = "카드내역_임시" ''엑셀불러오기를 처리하기 위해서/2017년2월2일
 

@@ -24,6 +24,8 @@ Partial Public Class cls데이터테이블
     ''' it again switches all of them at once.
     ''' </summary>
     Public Sub 테이블명변경(strDB종류 As String)
+        ' The column types and charset of the CREATE TABLE statements follow the DB kind as well.
+        initFirst()
 
         ' Every member set in one branch is also set in the other. A new table needs a line in
         ' both branches, or it keeps whatever value it had before this call.

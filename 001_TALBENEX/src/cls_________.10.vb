@@ -179,7 +179,7 @@ Partial Public Class cls오픈마켓매출주문서
     ''' COUNT starts at 0 until a sheet is read.
     ''' </summary>
     Private Sub init_COL_LIST_ESM옥션지마켓()
-        With EXCEL_COL_LIST_ESM옥션지마켓
+        With New EXCEL_COL_LIST_ESM옥션지마켓
             .아이디 = -1
             .상품번호 = -1
             .주문번호 = -1
@@ -382,7 +382,7 @@ Partial Public Class cls오픈마켓매출주문서
     ''' layouts.
     ''' </summary>
     Private Sub init_COL_LIST_11번가()
-        With EXCEL_COL_LIST_11번가
+        With New EXCEL_COL_LIST_11번가
             .번호 = -1
             .주문일시 = -1
             .결제일시 = -1

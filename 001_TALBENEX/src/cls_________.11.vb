@@ -15,7 +15,7 @@ Partial Public Class cls오픈마켓매출주문서
         ' An empty sheet is rejected before any header search.
         If fpSheet.RowCount <= 0 Then Return False  '//빈시트면...
 
-        With EXCEL_COL_LIST_11번가
+        With New EXCEL_COL_LIST_11번가
 
             .COUNT = fpSheet.ColumnCount
             boolFlg = False
@@ -174,7 +174,7 @@ Partial Public Class cls오픈마켓매출주문서
     ''' </summary>
     Private Sub init_COL_LIST_인터파크()
 
-        With EXCEL_COL_LIST_인터파크
+        With New EXCEL_COL_LIST_인터파크
             .주문번호 = -1
             .주문순번 = -1
             .상품번호 = -1

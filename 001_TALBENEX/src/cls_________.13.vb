@@ -190,7 +190,7 @@ Partial Public Class cls오픈마켓매출주문서
         ' From here the result depends only on the required titles.
         ret = True
 
-        With EXCEL_COL_LIST_이셀러스2
+        With New EXCEL_COL_LIST_이셀러스2
             ' 배송일 counts as found if either 배송일 or 발송일자 was present.
             If .사이트 = -1 Or .결제일 = -1 Or .배송일 = -1 Or .낙찰구매번호 = -1 Or .실결제금액 = -1 Or .정산금액 = -1 Or .주문선택사항 = -1 Then
                 ret = False

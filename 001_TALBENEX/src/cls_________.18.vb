@@ -114,7 +114,7 @@ Partial Public Class cls오픈마켓매출주문서
                 End With
 
                 str주문번호 = ""
-                With EXCEL_COL_LIST_인터파크
+                With New EXCEL_COL_LIST_인터파크
                     If .주문번호 <> -1 Then
                         str주문번호 = cls공통.checknull(spread.ActiveSheet.GetValue(nRow, .주문번호), "S").Replace("&nbsp;", "")
                     End If
@@ -141,7 +141,7 @@ Partial Public Class cls오픈마켓매출주문서
 
                         ' With no completion-date column, va stays at the sentinel.
                         va = "0001-01-01"
-                        With EXCEL_COL_LIST_인터파크
+                        With New EXCEL_COL_LIST_인터파크
                             '배송완료일 *
                             If .발송완료일 <> -1 Then
                                 va = cls공통.checknull(spread.ActiveSheet.GetValue(nRow, .발송완료일), "S").Replace("&nbsp;", "")
@@ -166,7 +166,7 @@ Partial Public Class cls오픈마켓매출주문서
                             ' Non-numeric text makes CDbl throw, and the whole import rolls back.
                             .배송일자 = Date.FromOADate(CDbl(va))
                         End If
-                        With EXCEL_COL_LIST_인터파크
+                        With New EXCEL_COL_LIST_인터파크
 
                             '배송업체
                             If .택배사 <> -1 Then
@@ -230,7 +230,7 @@ Partial Public Class cls오픈마켓매출주문서
                         ' always see the same year-1 test.
                         .주문일자 = .결제일자   '결제일자와 주문일자는 동일
 
-                        With EXCEL_COL_LIST_인터파크
+                        With New EXCEL_COL_LIST_인터파크
                             If .실제주문금액 <> -1 Then
                                 str금액 = cls공통.checknull(spread.ActiveSheet.GetValue(nRow, .실제주문금액), "S").Replace("&nbsp;", "")
                                 Me.주문금액 = CDbl(cls공통.checknull(str금액, "D"))
@@ -240,7 +240,7 @@ Partial Public Class cls오픈마켓매출주문서
                         ' Defaults the paid amount to the order amount. The cost-price column
                         ' replaces it when present.
                         .결제금액 = .주문금액
-                        With EXCEL_COL_LIST_인터파크
+                        With New EXCEL_COL_LIST_인터파크
                             If .판매원가 <> -1 Then
                                 va = cls공통.checknull(spread.ActiveSheet.GetValue(nRow, .판매원가), "S").Replace("&nbsp;", "")
                                 Me.결제금액 = CDbl(cls공통.checknull(va, "D"))
@@ -248,14 +248,14 @@ Partial Public Class cls오픈마켓매출주문서
                         End With
 
                         .서비스이용료 = 0
-                        With EXCEL_COL_LIST_인터파크
+                        With New EXCEL_COL_LIST_인터파크
                             If .기본판매수수료 <> -1 Then
                                 va = cls공통.checknull(spread.ActiveSheet.GetValue(nRow, .기본판매수수료), "S").Replace("&nbsp;", "")
                                 Me.서비스이용료 = CDbl(cls공통.checknull(va, "D"))
                             End If
                         End With
                         .후불광고비 = 0
-                        With EXCEL_COL_LIST_인터파크
+                        With New EXCEL_COL_LIST_인터파크
                             If .후불광고비 <> -1 Then
                                 va = cls공통.checknull(spread.ActiveSheet.GetValue(nRow, .후불광고비), "S").Replace("&nbsp;", "")
                                 Me.후불광고비 = CDbl(cls공통.checknull(va, "D"))
@@ -277,7 +277,7 @@ Partial Public Class cls오픈마켓매출주문서
                             If .주문상태 <> "" Then .결제상태 = cls오픈마켓_결제상태.입금대기
                         End If
 
-                        With EXCEL_COL_LIST_인터파크
+                        With New EXCEL_COL_LIST_인터파크
                             '주문자명
                             If .주문자 <> -1 Then
                                 Me.주문자명 = cls공통.checknull(spread.ActiveSheet.GetValue(nRow, .주문자), "S").Replace("&nbsp;", "")
@@ -374,14 +374,14 @@ Partial Public Class cls오픈마켓매출주문서
                 End If
 
                 '사이트에서 서비스하는 상품번호
-                With EXCEL_COL_LIST_인터파크
+                With New EXCEL_COL_LIST_인터파크
                     If .상품번호 <> -1 Then
                         Me.상품번호 = cls공통.checknull(spread.ActiveSheet.GetValue(nRow, .상품번호), "S").Replace("&nbsp;", "")
                     End If
                     Me.상품번호 = ""
                 End With
                 '사이트에서 판매하였던 상품명
-                With EXCEL_COL_LIST_인터파크
+                With New EXCEL_COL_LIST_인터파크
                     If .상품명 <> -1 Then
                         Me.상품명 = cls공통.checknull(spread.ActiveSheet.GetValue(nRow, .상품명), "S").Replace("&nbsp;", "")
                     End If
@@ -399,14 +399,14 @@ Partial Public Class cls오픈마켓매출주문서
                 End With
 
                 '제조사
-                With EXCEL_COL_LIST_인터파크
+                With New EXCEL_COL_LIST_인터파크
                     If .제조사출판사 <> -1 Then
                         Me.제조사 = cls공통.checknull(spread.ActiveSheet.GetValue(nRow, .제조사출판사), "S").Replace("&nbsp;", "")
                     End If
                 End With
 
                 '수량
-                With EXCEL_COL_LIST_인터파크
+                With New EXCEL_COL_LIST_인터파크
                     If .수량 <> -1 Then
                         va = cls공통.checknull(spread.ActiveSheet.GetValue(nRow, .수량), "S").Replace("&nbsp;", "")
                         Me.수량 = CDbl(cls공통.checknull(va, "D"))
@@ -414,7 +414,7 @@ Partial Public Class cls오픈마켓매출주문서
                 End With
 
                 '상품합계금액
-                With EXCEL_COL_LIST_인터파크
+                With New EXCEL_COL_LIST_인터파크
                     If .실제주문금액 <> -1 Then
                         va = cls공통.checknull(spread.ActiveSheet.GetValue(nRow, .실제주문금액), "S").Replace("&nbsp;", "")
                         Me.합계금액 = CDbl(cls공통.checknull(va, "D"))

@@ -253,7 +253,7 @@ Public Class cls계정일계
             End If
             조건_기간 = " 거래일자 >=" & cls기준일자종류.get기초일자() & _
                          " and 거래일자 <= " & cls공통.getStrDate(dt거래일자, True) & _
-                         " and 자료종류 <='" & cls자료종류.일계누계 & "'"
+                         " and 자료종류 <='" & cls자료종류.일계 & "'"
             If 조건계정들 <> "" Then
                 조건_기간 = 조건_기간 & " and " & 조건계정들
             End If
@@ -367,7 +367,7 @@ Public Class cls계정일계
             End If
             조건계정들 = " 거래일자 >= " & strDate시작일자 & _
                          " and 거래일자  " & 조건_날짜포함연산자_start & DATE_QT & dt기준일자.ToShortDateString & DATE_QT & _
-                         " and 자료종류 " & 조건_날짜포함연산자_end & "'" & cls자료종류.일계누계 & "'"
+                         " and 자료종류 " & 조건_날짜포함연산자_end & "'" & cls자료종류.일계 & "'"
             If 조건_기간 <> "" Then
                 조건계정들 = 조건계정들 & " and " & 조건_기간
             End If
@@ -475,7 +475,7 @@ Public Class cls계정일계
                             " and 일계.거래일자 " & 조건_날짜포함연산자_end & _
                             " " & DATE_QT & dt기준일자.ToShortDateString & DATE_QT & _
                             " and 일계.자료종류 " & 조건_날짜포함연산자_start & _
-                            "'" & cls자료종류.일계누계 & "'"
+                            "'" & cls자료종류.일계 & "'"
             ' Grouping by 차대변구분 means a group that spans debit-side and credit-side accounts
             ' returns several rows, and only the first row read is used. An empty result leaves
             ' both sums at 0 and the balance at 0.
@@ -548,7 +548,7 @@ Public Class cls계정일계
             ' the 현재 date.
             odbcCmd.CommandText = "delete from " & TBLNAME_계정일계 & _
                                    " where 거래일자 =" & DATE_QT & cls기준일자종류.현재 & DATE_QT & _
-                                   " and 자료종류='" & cls자료종류.현재누계 & "'"
+                                   " and 자료종류='" & cls자료종류.현재 & "'"
             odbcCmd.ExecuteNonQuery()
 
             Call setodbcCmd(odbcCmd_update, odbcReader_update)
@@ -563,7 +563,7 @@ Public Class cls계정일계
                                 " left join " & cls계정과목.TBLNAME_계정과목 & " as 계정 on 일계.계정코드=계정.계정코드" & _
                                 " where 일계.거래일자 >=" & dbcmd_date기초 & _
                                 " and 일계.거래일자 <=" & dbcmd_date현재 & _
-                                " and 일계.자료종류 <= '" & cls자료종류.일계누계 & "'" & _
+                                " and 일계.자료종류 <= '" & cls자료종류.일계 & "'" & _
                                 " group by 일계.계정코드,계정.차대변구분"
                 odbcDaptor_load.SelectCommand = odbcCmd
                 odbcDaptor_load.Fill(odbcDS_load, "계정일계")
@@ -588,7 +588,7 @@ Public Class cls계정일계
                                             " (계정코드, 거래일자, 자료종류, 차변금액, 대변금액, 잔액, 일마감여부)" & _
                                             " values (?" & _
                                             "," & DATE_QT & cls기준일자종류.현재 & DATE_QT & _
-                                            ", '" & cls자료종류.현재누계 & "'" & _
+                                            ", '" & cls자료종류.현재 & "'" & _
                                             ", " & d차변누계금액 & _
                                             ", " & d대변누계금액 & _
                                             ", " & d잔액 & _
@@ -617,7 +617,7 @@ Public Class cls계정일계
         Return b_result
     End Function
     ''' <summary>
-    ''' The closed flag lives in a marker row with 계정코드 cls계정코드.일마감 and 자료종류 cls자료종류.일마감; no row
+    ''' The closed flag lives in a marker row with 계정코드 cls계정코드.일마감 and 자료종류 cls자료종류.일마감여부; no row
     ''' means 'N'. Errors are shown and give False instead of being thrown.
     ''' </summary>
     Public Function get일마감여부(ByVal dt거래일자 As Date, ByRef str일마감여부 As String) As Boolean
@@ -635,7 +635,7 @@ Public Class cls계정일계
             ' ToShortDateString follows the current culture, so that format must be one the DB
             ' accepts as a date literal.
             sqlstring = sqlstring & " and 거래일자=" & DATE_QT & dt거래일자.ToShortDateString & DATE_QT
-            sqlstring = sqlstring & " and 자료종류='" & cls자료종류.일마감 & "'"
+            sqlstring = sqlstring & " and 자료종류='" & cls자료종류.일마감여부 & "'"
             odbcCmd.CommandText = sqlstring
             odbcReader = odbcCmd.ExecuteReader()
             If odbcReader.HasRows = True Then
@@ -712,7 +712,7 @@ Public Class cls계정일계
             sqlstring = sqlstring & " set 일마감여부='N'"
             sqlstring = sqlstring & " where 계정코드='" & cls계정코드.일마감 & "'"
             sqlstring = sqlstring & " and 거래일자=" & DATE_QT & dt거래일자.ToShortDateString & DATE_QT
-            sqlstring = sqlstring & " and 자료종류='" & cls자료종류.일마감 & "'"
+            sqlstring = sqlstring & " and 자료종류='" & cls자료종류.일마감여부 & "'"
             odbcCmd.CommandText = sqlstring
             odbcCmd.ExecuteNonQuery()
 
@@ -743,7 +743,7 @@ Public Class cls계정일계
             sqlstring = "select 일마감여부 from " & strDB명 & TBLNAME_계정일계
             sqlstring = sqlstring & " where 계정코드='" & cls계정코드.일마감 & "'"
             sqlstring = sqlstring & " and 거래일자=" & cls공통.getStrDate(dt거래일자, True)
-            sqlstring = sqlstring & " and 자료종류='" & cls자료종류.일마감 & "'"
+            sqlstring = sqlstring & " and 자료종류='" & cls자료종류.일마감여부 & "'"
             odbcCmd.CommandText = sqlstring
             odbcReader = odbcCmd.ExecuteReader()
             bData_exists = False
@@ -758,14 +758,14 @@ Public Class cls계정일계
                 sqlstring = sqlstring & " set 일마감여부='Y'"
                 sqlstring = sqlstring & " where 계정코드='" & cls계정코드.일마감 & "'"
                 sqlstring = sqlstring & " and 거래일자=" & cls공통.getStrDate(dt거래일자, True)
-                sqlstring = sqlstring & " and 자료종류='" & cls자료종류.일마감 & "'"
+                sqlstring = sqlstring & " and 자료종류='" & cls자료종류.일마감여부 & "'"
             Else
                 sqlstring = "insert into " & strDB명 & TBLNAME_계정일계
                 sqlstring = sqlstring & "(계정코드, 거래일자, 자료종류, 차변금액, 대변금액, 잔액, 일마감여부, 폐기여부)"
                 sqlstring = sqlstring & "values ("
                 sqlstring = sqlstring & "'" & cls계정코드.일마감 & "'"
                 sqlstring = sqlstring & "," & cls공통.getStrDate(dt거래일자, True)
-                sqlstring = sqlstring & ",'" & cls자료종류.일마감 & "'"
+                sqlstring = sqlstring & ",'" & cls자료종류.일마감여부 & "'"
                 sqlstring = sqlstring & ", 0, 0, 0"
                 sqlstring = sqlstring & ",'Y', 'N'"
                 sqlstring = sqlstring & ")"
@@ -1623,7 +1623,7 @@ Public Class cls계정일계
                 dbCmd = dbCmd & " LEFT JOIN " & TBLNAME_계정일계 & " B"
                 dbCmd = dbCmd & " ON (A.거래일자=B.거래일자"
                 dbCmd = dbCmd & "    AND B.계정코드='" & cls계정코드.일마감 & "'"
-                dbCmd = dbCmd & "    AND B.자료종류='" & cls자료종류.일마감 & "'"
+                dbCmd = dbCmd & "    AND B.자료종류='" & cls자료종류.일마감여부 & "'"
                 dbCmd = dbCmd & "    )"
                 dbCmd = dbCmd & " WHERE A.거래일자 >=" & DATE_QT & cls기준일자종류.기초 & DATE_QT
                 dbCmd = dbCmd & " AND A.거래일자 <=" & DATE_QT & cls기준일자종류.현재 & DATE_QT

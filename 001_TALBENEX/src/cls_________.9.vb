@@ -7,7 +7,7 @@ Partial Public Class cls오픈마켓매출주문서
     ''' earlier sheet cannot carry over.
     ''' </summary>
     Private Sub init_COL_LIST_G마켓()
-        With EXCEL_COL_LIST_G마켓
+        With New EXCEL_COL_LIST_G마켓
             .선택 = -1
             .배송상태 = -1
             .배송완료사유 = -1
@@ -197,7 +197,7 @@ Partial Public Class cls오픈마켓매출주문서
     ''' Same reset as for G마켓: -1 marks each 옥션 column as not found.
     ''' </summary>
     Private Sub init_COL_LIST_옥션()
-        With EXCEL_COL_LIST_옥션
+        With New EXCEL_COL_LIST_옥션
             .순번 = -1
             .구분 = -1
             .낙찰구분 = -1

@@ -8,7 +8,7 @@ Partial Public Class cls종합쇼핑몰매출주문서
     ''' Sets every sales-column index to -1, the marker for a header that was not found.
     ''' </summary>
     Private Sub initCOL_LIST()
-        With EXCEL_COL_LIST
+        With New EXCEL_COL_LIST
             .마켓종류 = -1
             .마켓주문번호 = -1
             .솔루션주문번호 = -1
@@ -195,7 +195,7 @@ Partial Public Class cls종합쇼핑몰매출주문서
             If .RowCount <= 0 Then Return False
 
             '열 변수 초기화
-            With EXCEL_COL_LIST_매입
+            With New EXCEL_COL_LIST_매입
                 .고유번호 = -1
                 .매입날짜 = -1
                 .상품분류코드 = -1

@@ -121,7 +121,7 @@ Partial Public Class cls거래처원장
             cmd.CommandTimeout = 900
 
             If 검색조건_b수금예정액표시 = True Then
-                s_SQL = "SELECT MAX(여신일수) AS 최대여신한도일수 FROM " & cls거래처여신한도.TBLNAME_거래처여신한도()
+                s_SQL = "SELECT MAX(여신일수) AS 최대여신한도일수 FROM " & cls거래처여신한도.TBLNAME_거래처여신한도
                 cmd.CommandText = s_SQL
                 cmd_read = cmd.ExecuteReader()
 
@@ -404,7 +404,7 @@ Partial Public Class cls거래처원장
                 If 검색조건_검색어 = "" Then   '2009-03-19 검색어가 있을 때와 없을 때를 구분
 
                     s_SQL = s_SQL & " FROM (SELECT 거래처코드, 외상매출차변, 외상매출대변, 외상매입차변, 외상매입대변"
-                    s_SQL = s_SQL & "                , 카드외상매출차변, 카드외상매출대변 FROM " & TBLNAME_거래처원장()
+                    s_SQL = s_SQL & "                , 카드외상매출차변, 카드외상매출대변 FROM " & TBLNAME_거래처원장
                     s_SQL = s_SQL & "       WHERE "
                     s_SQL = s_SQL & "            자료종류='4'"
                     s_SQL = s_SQL & "        AND 거래일자=" & s_현재일자
@@ -457,13 +457,13 @@ Partial Public Class cls거래처원장
                     ' Without a search term, the ledger drives the query and the master is LEFT
                     ' JOINed, so partners missing from the master still appear with empty names.
                     ' With a search term, only master rows matching the term are used.
-                    s_SQL = s_SQL & " LEFT JOIN " & cls거래처마스터.TBLNAME_거래처마스터() & " as 거래처 "
+                    s_SQL = s_SQL & " LEFT JOIN " & cls거래처마스터.TBLNAME_거래처마스터 & " as 거래처 "
                     s_SQL = s_SQL & "    ON 원장집계.거래처코드 = 거래처." & s_생산발주
 
-                    s_SQL = s_SQL & " LEFT JOIN " & cls거래처여신한도.TBLNAME_거래처여신한도() & " AS 여신 ON 원장집계.거래처코드=여신.거래처코드"
+                    s_SQL = s_SQL & " LEFT JOIN " & cls거래처여신한도.TBLNAME_거래처여신한도 & " AS 여신 ON 원장집계.거래처코드=여신.거래처코드"
 
                     '기초거래금액 기본값 설정
-                    s_SQL = s_SQL & " LEFT JOIN " & TBLNAME_거래처원장() & " 기초"
+                    s_SQL = s_SQL & " LEFT JOIN " & TBLNAME_거래처원장 & " 기초"
                     s_SQL = s_SQL & "    ON 원장집계.거래처코드 = 기초.거래처코드"
                     s_SQL = s_SQL & "        AND 기초.자료종류='1'"
                     s_SQL = s_SQL & "        AND 기초.거래일자=" & s_기초일자
@@ -471,14 +471,14 @@ Partial Public Class cls거래처원장
                     If 검색조건_b담당자별합계 <> True Then    '검색조건 변경
                         '담당자별합계(true) -> 그룹은 담당자별로 함
                         s_SQL = s_SQL & " LEFT JOIN (SELECT 거래처코드, MAX(거래일자) AS 확인일자, MAX(전표번호) AS 확인전표"
-                        s_SQL = s_SQL & "        FROM " & TBLNAME_거래처원장()
+                        s_SQL = s_SQL & "        FROM " & TBLNAME_거래처원장
                         s_SQL = s_SQL & "        WHERE 자료종류=" & cls자료종류.get잔액확인여부()
                         s_SQL = s_SQL & "        AND 거래일자 >= " & cls기준일자종류.get기초일자()
                         s_SQL = s_SQL & "        AND 거래일자 <= " & cls기준일자종류.get현재일자()
                         s_SQL = s_SQL & "        GROUP BY 거래처코드) AS 확인"
                         s_SQL = s_SQL & "    ON 원장집계.거래처코드=확인.거래처코드"
 
-                        s_SQL = s_SQL & " LEFT JOIN " & cls전표.TBLNAME_전표() & " AS 전표"
+                        s_SQL = s_SQL & " LEFT JOIN " & cls전표.TBLNAME_전표 & " AS 전표"
                         s_SQL = s_SQL & "    ON 확인.확인일자=전표.거래일자"
                         s_SQL = s_SQL & "        AND 확인.확인전표=전표.전표번호"
                     End If
@@ -510,8 +510,8 @@ Partial Public Class cls거래처원장
                         s_SQL = s_SQL & ", SUM(CASE WHEN A.자료종류='0' AND A.거래일자 > " & str여신SUBDATE
                         s_SQL = s_SQL & "            AND (A.전표종류='" & cls전표종류.입금 & "' OR A.전표종류='" & cls전표종류.출금 & "')"
                         s_SQL = s_SQL & "        THEN (A.외상매출대변 - A.외상매출차변) - (A.외상매입차변 - A.외상매입대변) ELSE 0 END) AS 여신기준일입금액"
-                        s_SQL = s_SQL & " FROM " & TBLNAME_거래처원장() & " A"
-                        s_SQL = s_SQL & " LEFT JOIN " & cls거래처여신한도.TBLNAME_거래처여신한도() & " B ON A.거래처코드=B.거래처코드"
+                        s_SQL = s_SQL & " FROM " & TBLNAME_거래처원장 & " A"
+                        s_SQL = s_SQL & " LEFT JOIN " & cls거래처여신한도.TBLNAME_거래처여신한도 & " B ON A.거래처코드=B.거래처코드"
                         s_SQL = s_SQL & " WHERE "
                         ' 자료종류 is compared as a string, so <= '1' takes both '0' and '1' rows.
                         s_SQL = s_SQL & "     A.자료종류 <= '1'"
@@ -532,13 +532,13 @@ Partial Public Class cls거래처원장
                     End If
 
                     s_SQL = s_SQL & " FROM "
-                    s_SQL = s_SQL & " (SELECT * FROM " & cls거래처마스터.TBLNAME_거래처마스터() & " 거래처 WHERE " & strS_SQL_WHERE & ") AS 거래처"
+                    s_SQL = s_SQL & " (SELECT * FROM " & cls거래처마스터.TBLNAME_거래처마스터 & " 거래처 WHERE " & strS_SQL_WHERE & ") AS 거래처"
                     If b검색어조건 = True Then
                         lst_Param.Add(s_검색어LIKE)
                     End If
 
                     '기초거래금액
-                    s_SQL = s_SQL & " INNER JOIN " & TBLNAME_거래처원장() & " AS 원장집계"
+                    s_SQL = s_SQL & " INNER JOIN " & TBLNAME_거래처원장 & " AS 원장집계"
                     s_SQL = s_SQL & "    ON 거래처." & s_생산발주 & "=원장집계.거래처코드"
                     s_SQL = s_SQL & "        AND 원장집계.자료종류='4'"
                     s_SQL = s_SQL & "        AND 원장집계.거래일자=" & s_현재일자
@@ -577,10 +577,10 @@ Partial Public Class cls거래처원장
                             End If
                     End Select
 
-                    s_SQL = s_SQL & " LEFT JOIN " & cls거래처여신한도.TBLNAME_거래처여신한도() & " AS 여신 ON 거래처." & s_생산발주 & "=여신.거래처코드"
+                    s_SQL = s_SQL & " LEFT JOIN " & cls거래처여신한도.TBLNAME_거래처여신한도 & " AS 여신 ON 거래처." & s_생산발주 & "=여신.거래처코드"
 
                     '기초거래금액 기본값 설정
-                    s_SQL = s_SQL & " LEFT JOIN " & TBLNAME_거래처원장() & " 기초"
+                    s_SQL = s_SQL & " LEFT JOIN " & TBLNAME_거래처원장 & " 기초"
                     s_SQL = s_SQL & "        ON 거래처." & s_생산발주 & "=기초.거래처코드"
                     s_SQL = s_SQL & "        AND 기초.자료종류='1'"
                     s_SQL = s_SQL & "        AND 기초.거래일자=" & s_기초일자
@@ -588,14 +588,14 @@ Partial Public Class cls거래처원장
                     If 검색조건_b담당자별합계 <> True Then    '검색조건 변경
                         '담당자별합계(true) -> 그룹은 담당자별로 함
                         s_SQL = s_SQL & " LEFT JOIN (SELECT 거래처코드, MAX(거래일자) AS 확인일자, MAX(전표번호) AS 확인전표"
-                        s_SQL = s_SQL & "        FROM " & TBLNAME_거래처원장()
+                        s_SQL = s_SQL & "        FROM " & TBLNAME_거래처원장
                         s_SQL = s_SQL & "        WHERE 자료종류=" & cls자료종류.get잔액확인여부()
                         s_SQL = s_SQL & "        AND 거래일자 >= " & cls기준일자종류.get기초일자()
                         s_SQL = s_SQL & "        AND 거래일자 <= " & cls기준일자종류.get현재일자()
                         s_SQL = s_SQL & "        GROUP BY 거래처코드) 확인"
                         s_SQL = s_SQL & "    ON 원장집계.거래처코드=확인.거래처코드"
 
-                        s_SQL = s_SQL & " LEFT JOIN " & cls전표.TBLNAME_전표() & " 전표"
+                        s_SQL = s_SQL & " LEFT JOIN " & cls전표.TBLNAME_전표 & " 전표"
                         s_SQL = s_SQL & "    ON 확인.확인일자=전표.거래일자"
                         s_SQL = s_SQL & "        AND 확인.확인전표=전표.전표번호"
                     End If
@@ -620,8 +620,8 @@ Partial Public Class cls거래처원장
                         s_SQL = s_SQL & " , SUM(CASE WHEN A.거래일자 > " & str여신SUBDATE & " AND A.자료종류='" & "0" & "'"
                         s_SQL = s_SQL & "            AND (A.전표종류='" & cls전표종류.입금 & "' OR A.전표종류='" & cls전표종류.출금 & "')"
                         s_SQL = s_SQL & "        THEN (A.외상매출대변 - A.외상매출차변) - (A.외상매입차변 - A.외상매입대변) ELSE 0 END) AS 여신기준일입금액"
-                        s_SQL = s_SQL & " FROM " & TBLNAME_거래처원장() & " A"
-                        s_SQL = s_SQL & " LEFT JOIN " & cls거래처여신한도.TBLNAME_거래처여신한도() & " B ON A.거래처코드=B.거래처코드"
+                        s_SQL = s_SQL & " FROM " & TBLNAME_거래처원장 & " A"
+                        s_SQL = s_SQL & " LEFT JOIN " & cls거래처여신한도.TBLNAME_거래처여신한도 & " B ON A.거래처코드=B.거래처코드"
                         s_SQL = s_SQL & " WHERE "
                         s_SQL = s_SQL & "        A.자료종류 <= '1'"
                         s_SQL = s_SQL & "    AND A.거래일자 >= " & s_기초일자
@@ -725,7 +725,7 @@ Partial Public Class cls거래처원장
                     s_SQL = s_SQL & ", SUM(CASE WHEN 전표종류<>'" & cls전표종류.대체 & "' OR 계정코드<>'미수' THEN 카드외상매출차변 ELSE 0 END) AS 카드외상매출차변누계"
                     s_SQL = s_SQL & ", SUM(CASE WHEN 전표종류<>'" & cls전표종류.대체 & "' OR 계정코드<>'미수' THEN 카드외상매출대변 ELSE 0 END) AS 카드외상매출대변누계"
 
-                    s_SQL = s_SQL & "        FROM " & TBLNAME_거래처원장()
+                    s_SQL = s_SQL & "        FROM " & TBLNAME_거래처원장
                     s_SQL = s_SQL & "       WHERE "
                     s_SQL = s_SQL & "        ("
                     s_SQL = s_SQL & "            (자료종류 ='1' AND 거래일자=" & s_기초일자
@@ -769,11 +769,11 @@ Partial Public Class cls거래처원장
                     s_SQL = s_SQL & "            OR SUM( 카드외상매출차변 - 카드외상매출대변 ) <> 0"
                     s_SQL = s_SQL & "    ) AS 원장집계"
 
-                    s_SQL = s_SQL & " LEFT JOIN " & cls거래처마스터.TBLNAME_거래처마스터() & " as 거래처 ON 원장집계.거래처코드=거래처." & s_생산발주
+                    s_SQL = s_SQL & " LEFT JOIN " & cls거래처마스터.TBLNAME_거래처마스터 & " as 거래처 ON 원장집계.거래처코드=거래처." & s_생산발주
 
-                    s_SQL = s_SQL & " LEFT JOIN " & cls거래처여신한도.TBLNAME_거래처여신한도() & " AS 여신 ON 원장집계.거래처코드=여신.거래처코드"
+                    s_SQL = s_SQL & " LEFT JOIN " & cls거래처여신한도.TBLNAME_거래처여신한도 & " AS 여신 ON 원장집계.거래처코드=여신.거래처코드"
 
-                    s_SQL = s_SQL & " LEFT JOIN " & TBLNAME_거래처원장() & " AS 기초"
+                    s_SQL = s_SQL & " LEFT JOIN " & TBLNAME_거래처원장 & " AS 기초"
 
                     s_SQL = s_SQL & "    ON 원장집계.거래처코드=기초.거래처코드"
                     s_SQL = s_SQL & "       AND 기초.자료종류='1'"
@@ -785,14 +785,14 @@ Partial Public Class cls거래처원장
                     If 검색조건_b담당자별합계 <> True Then    '검색조건 변경
                         '담당자별합계(true) -> 그룹은 담당자별로 함
                         s_SQL = s_SQL & " LEFT JOIN (SELECT 거래처코드, MAX(거래일자) AS 확인일자, MAX(전표번호) AS 확인전표"
-                        s_SQL = s_SQL & "        FROM " & TBLNAME_거래처원장()
+                        s_SQL = s_SQL & "        FROM " & TBLNAME_거래처원장
                         s_SQL = s_SQL & "        WHERE 자료종류=" & cls자료종류.get잔액확인여부()   '2014-03-21
                         s_SQL = s_SQL & "        AND 거래일자 >= " & cls기준일자종류.get기초일자()
                         s_SQL = s_SQL & "        AND 거래일자 <= " & cls기준일자종류.get현재일자()
                         s_SQL = s_SQL & "        GROUP BY 거래처코드) AS 확인"
                         s_SQL = s_SQL & "    ON 원장집계.거래처코드=확인.거래처코드"
 
-                        s_SQL = s_SQL & " LEFT JOIN " & cls전표.TBLNAME_전표() & " AS 전표"
+                        s_SQL = s_SQL & " LEFT JOIN " & cls전표.TBLNAME_전표 & " AS 전표"
                         s_SQL = s_SQL & "    ON 확인.확인일자=전표.거래일자"
                         s_SQL = s_SQL & "        AND 확인.확인전표=전표.전표번호"
                     End If
@@ -816,8 +816,8 @@ Partial Public Class cls거래처원장
                         s_SQL = s_SQL & ", SUM(CASE WHEN A.거래일자 > " & str여신SUBDATE & _
                             "        AND (A.전표종류='" & cls전표종류.입금 & "' OR A.전표종류='" & cls전표종류.출금 & "')" & _
                             "        THEN (A.외상매출대변 - A.외상매출차변) - (A.외상매입차변 - A.외상매입대변) ELSE 0 END) AS 여신기준일입금액"
-                        s_SQL = s_SQL & " FROM " & TBLNAME_거래처원장() & " A"
-                        s_SQL = s_SQL & " LEFT JOIN " & cls거래처여신한도.TBLNAME_거래처여신한도() & " B ON A.거래처코드=B.거래처코드"
+                        s_SQL = s_SQL & " FROM " & TBLNAME_거래처원장 & " A"
+                        s_SQL = s_SQL & " LEFT JOIN " & cls거래처여신한도.TBLNAME_거래처여신한도 & " B ON A.거래처코드=B.거래처코드"
                         s_SQL = s_SQL & " WHERE "
                         s_SQL = s_SQL & "     A.자료종류 <= '1'"
                         s_SQL = s_SQL & " AND A.거래일자 >= " & s_기초일자
@@ -831,7 +831,7 @@ Partial Public Class cls거래처원장
 
                     '검색어가 있을 때
                     s_SQL = s_SQL & " FROM "
-                    s_SQL = s_SQL & " (SELECT * FROM " & cls거래처마스터.TBLNAME_거래처마스터() & " 거래처 WHERE " & strS_SQL_WHERE & ") AS 거래처"
+                    s_SQL = s_SQL & " (SELECT * FROM " & cls거래처마스터.TBLNAME_거래처마스터 & " 거래처 WHERE " & strS_SQL_WHERE & ") AS 거래처"
                     If b검색어조건 = True Then
                         lst_Param.Add(s_검색어LIKE)
                     End If
@@ -847,7 +847,7 @@ Partial Public Class cls거래처원장
                     s_SQL = s_SQL & "        , SUM( 카드외상매출차변 ) AS 카드외상매출차변누계"
                     s_SQL = s_SQL & "        , SUM( 카드외상매출대변 ) AS 카드외상매출대변누계"
 
-                    s_SQL = s_SQL & "        FROM " & TBLNAME_거래처원장()
+                    s_SQL = s_SQL & "        FROM " & TBLNAME_거래처원장
                     s_SQL = s_SQL & "        WHERE "
                     s_SQL = s_SQL & "        ("
                     s_SQL = s_SQL & "            (자료종류 ='1' AND 거래일자=" & s_기초일자
@@ -885,10 +885,10 @@ Partial Public Class cls거래처원장
                     s_SQL = s_SQL & "    ) AS 원장집계"
 
                     s_SQL = s_SQL & "    ON 거래처." & s_생산발주 & "=원장집계.거래처코드"
-                    s_SQL = s_SQL & " LEFT JOIN " & cls거래처여신한도.TBLNAME_거래처여신한도() & " AS 여신 ON 거래처." & s_생산발주 & "=여신.거래처코드"
+                    s_SQL = s_SQL & " LEFT JOIN " & cls거래처여신한도.TBLNAME_거래처여신한도 & " AS 여신 ON 거래처." & s_생산발주 & "=여신.거래처코드"
 
                     '2010-03-11, 기초거래금액 기본값 설정
-                    s_SQL = s_SQL & " LEFT JOIN " & TBLNAME_거래처원장() & " AS 기초"
+                    s_SQL = s_SQL & " LEFT JOIN " & TBLNAME_거래처원장 & " AS 기초"
                     s_SQL = s_SQL & "    ON 거래처." & s_생산발주 & "=기초.거래처코드"
                     s_SQL = s_SQL & "        AND 기초.자료종류='1'"
                     s_SQL = s_SQL & "        AND 기초.거래일자=" & s_기초일자
@@ -898,14 +898,14 @@ Partial Public Class cls거래처원장
                     If 검색조건_b담당자별합계 <> True Then    '검색조건 변경
                         '담당자별합계(true) -> 그룹은 담당자별로 함
                         s_SQL = s_SQL & " LEFT JOIN (SELECT 거래처코드, MAX(거래일자) AS 확인일자, MAX(전표번호) AS 확인전표"
-                        s_SQL = s_SQL & "        FROM " & TBLNAME_거래처원장()
+                        s_SQL = s_SQL & "        FROM " & TBLNAME_거래처원장
                         s_SQL = s_SQL & "        WHERE 자료종류=" & cls자료종류.get잔액확인여부()
                         s_SQL = s_SQL & "        AND 거래일자 >= " & cls기준일자종류.get기초일자()
                         s_SQL = s_SQL & "        AND 거래일자 <= " & cls기준일자종류.get현재일자()
                         s_SQL = s_SQL & "        GROUP BY 거래처코드) AS 확인"
                         s_SQL = s_SQL & "    ON 원장집계.거래처코드=확인.거래처코드"
 
-                        s_SQL = s_SQL & " LEFT JOIN " & cls전표.TBLNAME_전표() & " AS 전표"
+                        s_SQL = s_SQL & " LEFT JOIN " & cls전표.TBLNAME_전표 & " AS 전표"
                         s_SQL = s_SQL & "    ON 확인.확인일자=전표.거래일자"
                         s_SQL = s_SQL & "        AND 확인.확인전표=전표.전표번호"
                     End If
@@ -929,8 +929,8 @@ Partial Public Class cls거래처원장
                         s_SQL = s_SQL & ", SUM(CASE WHEN A.거래일자 > " & str여신SUBDATE & _
                             " AND (A.전표종류='" & cls전표종류.입금 & "' OR A.전표종류='" & cls전표종류.출금 & "')" & _
                             "        THEN (A.외상매출대변 - A.외상매출차변) - (A.외상매입차변 - A.외상매입대변) ELSE 0 END) AS 여신기준일입금액"
-                        s_SQL = s_SQL & " FROM " & TBLNAME_거래처원장() & " A"
-                        s_SQL = s_SQL & " LEFT JOIN " & cls거래처여신한도.TBLNAME_거래처여신한도() & " B ON A.거래처코드=B.거래처코드"
+                        s_SQL = s_SQL & " FROM " & TBLNAME_거래처원장 & " A"
+                        s_SQL = s_SQL & " LEFT JOIN " & cls거래처여신한도.TBLNAME_거래처여신한도 & " B ON A.거래처코드=B.거래처코드"
                         s_SQL = s_SQL & " WHERE "
                         s_SQL = s_SQL & "     A.자료종류 <= '1'"
                         s_SQL = s_SQL & " AND A.거래일자 >= " & s_기초일자
@@ -1270,7 +1270,7 @@ Partial Public Class cls거래처원장
             s_SQL = s_SQL & ", sum(case when 카드외상매출차변 <> 0 or 카드외상매출대변 <> 0 then 1 else 0 end) as 카드외상매출처수"
             s_SQL = s_SQL & ", sum(case when 외상매입차변 <> 0 or 외상매입대변 <> 0 then 1 else 0 end) as 외상매입처수"
 
-            s_SQL = s_SQL & " from " & TBLNAME_거래처원장()
+            s_SQL = s_SQL & " from " & TBLNAME_거래처원장
             s_SQL = s_SQL & " where "
             s_SQL = s_SQL & "     자료종류='1'"
             s_SQL = s_SQL & " and 거래일자=" & s_기초일자

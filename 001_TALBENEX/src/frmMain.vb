@@ -61,7 +61,7 @@ Partial Public Class frmMain
     Friend WithEvents ContextMenu1 As ContextMenu
     Friend WithEvents lb인증키설명 As Infragistics.Win.Misc.UltraLabel
     Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
-    Friend WithEvents timer_시간표시 As Timer
+    Friend WithEvents timer_시간표시 As System.Windows.Forms.Timer
     Public WithEvents pnl작업상태_검색조건 As System.Windows.Forms.Panel
     Friend WithEvents StatusBarPanel1 As System.Windows.Forms.StatusBarPanel
     ''' <summary>
@@ -77,7 +77,7 @@ Partial Public Class frmMain
     Private WithEvents GroupBox5 As GroupBox
     Friend WithEvents _frmMain_Toolbars_Dock_Area_Right As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
     Friend WithEvents lbClientName As Label
-    Friend WithEvents timer_작업상태갱신 As Timer
+    Friend WithEvents timer_작업상태갱신 As System.Windows.Forms.Timer
     Friend WithEvents lb서버상태 As Infragistics.Win.Misc.UltraLabel
     Friend WithEvents lb서버종류 As Infragistics.Win.Misc.UltraLabel
     Friend WithEvents lb서버버전 As Infragistics.Win.Misc.UltraLabel

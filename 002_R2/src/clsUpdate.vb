@@ -68,7 +68,7 @@ Public Class clsUpdate
         If Trim(m_strTargetDir) = "" Then
             m_strTargetDir = Application.StartupPath
         End If
-        m_strTargetUpdateDir = m_strTargetDir & "\" & "Update"
+        m_strTargetUpdateDir = System.IO.Path.Combine(m_strTargetDir, "Update")
 
         m_listRSGETFLIST.Clear()
         m_listUpdateFile.Clear()
@@ -85,8 +85,8 @@ Public Class clsUpdate
         If m_nCurrentIndex < 0 Or m_nCurrentIndex >= listRSGETFLIST.Count Then Exit Sub
 
         Dim getList As clsRSGETFLIST = CType(listRSGETFLIST.Item(m_nCurrentIndex), clsRSGETFLIST)
-        m_strTargetFile = m_strTargetDir & "\" & getList.FNAME
-        m_strTargetUpdateFile = m_strTargetUpdateDir & "\" & getList.FNAME
+        m_strTargetFile = System.IO.Path.Combine(m_strTargetDir, getList.FNAME)
+        m_strTargetUpdateFile = System.IO.Path.Combine(m_strTargetUpdateDir, getList.FNAME)
 
         If Not isPathInsideDir(m_strTargetDir, m_strTargetFile) _
             Or Not isPathInsideDir(m_strTargetUpdateDir, m_strTargetUpdateFile) Then
@@ -117,7 +117,7 @@ Public Class clsUpdate
 
     Private Shared Function isPathInsideDir(ByVal strDir As String, ByVal strPath As String) As Boolean
         Try
-            Dim strBase As String = System.IO.Path.GetFullPath(strDir).TrimEnd("\"c) & "\"
+            Dim strBase As String = System.IO.Path.GetFullPath(strDir).TrimEnd(System.IO.Path.DirectorySeparatorChar) & System.IO.Path.DirectorySeparatorChar
             Dim strFull As String = System.IO.Path.GetFullPath(strPath)
             Return strFull.StartsWith(strBase, StringComparison.OrdinalIgnoreCase)
         Catch
@@ -246,10 +246,10 @@ Public Class clsUpdate
                     Do While True
                         Try
                             If Trim(System.IO.Path.GetFileName(aryFiles(i))).ToLower = (DatabaseManager.g_strDB명기본자료.ToLower & ".mdb") Then
-                                System.IO.File.Copy(aryFiles(i), m_strTargetDir & "\" & System.IO.Path.GetFileName(aryFiles(i)) & ".org", True)
+                                System.IO.File.Copy(aryFiles(i), System.IO.Path.Combine(m_strTargetDir, System.IO.Path.GetFileName(aryFiles(i)) & ".org"), True)
                             End If
 
-                            System.IO.File.Copy(aryFiles(i), m_strTargetDir & "\" & System.IO.Path.GetFileName(aryFiles(i)), True)
+                            System.IO.File.Copy(aryFiles(i), System.IO.Path.Combine(m_strTargetDir, System.IO.Path.GetFileName(aryFiles(i))), True)
 
                         Catch exp As Exception
                             Dim rtnDlg As MsgBoxResult
@@ -287,7 +287,7 @@ Public Class clsUpdate
 
         Dim strVer As String = ""
         If strVer = "" Then
-            Dim strPathManSangSetup As String = Application.StartupPath & "\TALBENEX.exe"
+            Dim strPathManSangSetup As String = System.IO.Path.Combine(Application.StartupPath, "TALBENEX.exe")
             If System.IO.File.Exists(strPathManSangSetup) Then
                 Dim fi As FileVersionInfo = FileVersionInfo.GetVersionInfo(strPathManSangSetup)
                 strVer = fi.ProductVersion
@@ -310,7 +310,7 @@ Public Class clsUpdate
                     .PNAME = m_StateObject.m_rqGetFile.PNAME
                     .VERSION = m_StateObject.m_rqGetFile.VERSION
                     .FNAME = m_StateObject.m_rqGetFile.FNAME
-                    .SUBCMD = 2
+                    .SubCommand = 2
                 End With
                 Send(state.workSocket, state.RQGETFILE2MemoryStream, True)
             ElseIf state.workSocket.Connected Then
@@ -320,7 +320,7 @@ Public Class clsUpdate
                     .PNAME = m_StateObject.m_rqGetFile.PNAME
                     .VERSION = m_StateObject.m_rqGetFile.VERSION
                     .FNAME = m_StateObject.m_rqGetFile.FNAME
-                    .SUBCMD = 8
+                    .SubCommand = 8
                 End With
                 Send(state.workSocket, state.RQGETFILE2MemoryStream, True)
 
@@ -561,7 +561,7 @@ Public Class clsUpdate
                                 nPercent = CInt(CDbl(m_nPositionGetFile) / CDbl(m_nSizeGetFile) * 100)
                                 If nPercent > 100 Then nPercent = 100
 
-                                m_dlgMain.pb1.Value = nPercent
+                                m_dlgMain.BeginInvoke(Sub() m_dlgMain.pb1.Value = nPercent)
                             End If
 
 
@@ -574,7 +574,7 @@ Public Class clsUpdate
                                 .PNAME = m_StateObject.m_rqGetFile.PNAME
                                 .VERSION = m_StateObject.m_rqGetFile.VERSION
                                 .FNAME = m_StateObject.m_rqGetFile.FNAME
-                                .SUBCMD = 4
+                                .SubCommand = 4
                             End With
                             Send(state.workSocket, state.RQGETFILE2MemoryStream, True)
                             m_getFileDone.Reset()
@@ -583,12 +583,12 @@ Public Class clsUpdate
                                 .PNAME = m_StateObject.m_rqGetFile.PNAME
                                 .VERSION = m_StateObject.m_rqGetFile.VERSION
                                 .FNAME = m_StateObject.m_rqGetFile.FNAME
-                                .SUBCMD = 8
+                                .SubCommand = 8
                             End With
                             Send(state.workSocket, state.RQGETFILE2MemoryStream, True)
 
                             frmUpdate.addlog("다운로드 완료.", True)
-                            m_dlgMain.pb1.Value = 0
+                            m_dlgMain.BeginInvoke(Sub() m_dlgMain.pb1.Value = 0)
 
                             m_bGetFileDone = True
                         Case Else
@@ -603,13 +603,13 @@ Public Class clsUpdate
 
                 Dim src As String = System.Text.Encoding.Unicode.GetString(buffText)
                 Dim strKind As String
-                With state.m_rsChkANo
+                With state.CheckAccountNoResponse
                     .PNAME = Trim(Mid(src, 1, 32))
                     .VERSION = Trim(Mid(src, 33, 32))
                     .BIZNO = Trim(Mid(src, 65, 16))
                     .COMPANY = Trim(Mid(src, 81, 32))
                     .KIND = Trim(Mid(src, 113, 1))
-                    .ANO = Trim(Mid(src, 114, 256))
+                    .AnoBlock = Trim(Mid(src, 114, 256))
                     .RESULT = Trim(Mid(src, 370, 256))
 
                     strKind = .KIND
@@ -628,13 +628,13 @@ Public Class clsUpdate
                             m_str업데이트가능여부 = .RESULT
                     End Select
 
-                    m_StateObject.m_rsChkANo.PNAME = .PNAME
-                    m_StateObject.m_rsChkANo.VERSION = .VERSION
-                    m_StateObject.m_rsChkANo.BIZNO = .BIZNO
-                    m_StateObject.m_rsChkANo.COMPANY = .COMPANY
-                    m_StateObject.m_rsChkANo.KIND = .KIND
-                    m_StateObject.m_rsChkANo.ANO = .ANO
-                    m_StateObject.m_rsChkANo.RESULT = .RESULT
+                    m_StateObject.CheckAccountNoResponse.PNAME = .PNAME
+                    m_StateObject.CheckAccountNoResponse.VERSION = .VERSION
+                    m_StateObject.CheckAccountNoResponse.BIZNO = .BIZNO
+                    m_StateObject.CheckAccountNoResponse.COMPANY = .COMPANY
+                    m_StateObject.CheckAccountNoResponse.KIND = .KIND
+                    m_StateObject.CheckAccountNoResponse.AnoBlock = .AnoBlock
+                    m_StateObject.CheckAccountNoResponse.RESULT = .RESULT
 
 
                 End With
@@ -654,7 +654,7 @@ Public Class clsUpdate
                     .BIZNO = Trim(Mid(src, 65, 16))
                     .COMPANY = Trim(Mid(src, 81, 32))
                     .KIND = Trim(Mid(src, 113, 1))
-                    .ANO = Trim(Mid(src, 114, 256))
+                    .AnoBlock = Trim(Mid(src, 114, 256))
                     .STR_DATE = Trim(Mid(src, 370, 20))
                     .CUR_DATE = Trim(Mid(src, 390, 20))
                     .END_DATE = Trim(Mid(src, 410, 20))
@@ -664,7 +664,7 @@ Public Class clsUpdate
                     m_StateObject.m_rsNetuseEDate.BIZNO = .BIZNO
                     m_StateObject.m_rsNetuseEDate.COMPANY = .COMPANY
                     m_StateObject.m_rsNetuseEDate.KIND = .KIND
-                    m_StateObject.m_rsNetuseEDate.ANO = .ANO
+                    m_StateObject.m_rsNetuseEDate.AnoBlock = .AnoBlock
                     m_StateObject.m_rsNetuseEDate.STR_DATE = .STR_DATE
                     m_StateObject.m_rsNetuseEDate.CUR_DATE = .CUR_DATE
                     m_StateObject.m_rsNetuseEDate.END_DATE = .END_DATE

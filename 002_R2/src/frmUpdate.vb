@@ -36,7 +36,7 @@ Public Class frmUpdate
 
         m_update = New clsUpdate(Me, strStartupPath)
         If Not m_update Is Nothing Then
-            m_update.getTargetBritetecVersion()
+            m_update.getTargetMansangVersion()
         End If
     End Sub
 
@@ -50,7 +50,7 @@ Public Class frmUpdate
 
         btnUpdate.Enabled = False
         ' This must run after newUpdate, which reads the target version shown in the title.
-        Me.Text = "TALBENEX 업데이트 (TALBENEX 버전: " & clsUpdate.m_strTargetBriteTecVersion & ")"
+        Me.Text = "TALBENEX 업데이트 (TALBENEX 버전: " & clsUpdate.m_strTargetManSangVersion & ")"
     End Sub
 
     Private Function isInstalled만상() As Boolean
@@ -79,16 +79,13 @@ Public Class frmUpdate
 
         '' 환경파일 읽어오기-시작-
         Dim strHost As String = g_작업환경.제품업데이트서버
+        ' The saved server (registry UpdateServer, "host" or "host:port") is used when there is one.
+        If cls환경설정.getUpdateServer() <> "" Then strHost = cls환경설정.getUpdateServer()
         Dim strServer As String = strHost
 
         Dim nPort As Integer
         nPort = 1502
-
-        ' Whatever host the settings hold, the fixed update host is used. That host is also the
-        ' one saved below.
-        If strHost <> "update.example" Then
-            strHost = "update.example"
-        End If
+        If strHost.Contains(":") Then nPort = CInt(strHost.Split(":"c)(1)) : strHost = strHost.Split(":"c)(0)
 
         m_ipHostInfo = Dns.Resolve(strHost)
         ' Only the first resolved address is tried.
@@ -104,7 +101,7 @@ Public Class frmUpdate
         End If
 
         '' 서버정보를 기억한다
-        cls환경설정.setUpdateServer(strHost)
+        cls환경설정.setUpdateServer(strServer)
     End Sub
 
     Private Shared Sub startGetFileTimer()
@@ -225,7 +222,7 @@ L_설치:
                 Me.lbMsg.Text = cMSG_업데이트_정상수행
 
                 '' 정상업데이트일때 업데이트된 버전을 셋팅한다. --> 업데이트된 파일이 있는 경우에는 적용되지 않는다. 별도로 처리한다.
-                cls환경설정.setLastUpdateVersion(clsUpdate.m_strSourceBriteTecVersion)
+                cls환경설정.setLastUpdateVersion(clsUpdate.m_strSourceManSangVersion)
 
             End If
         Catch exp As Exception
@@ -248,6 +245,8 @@ ext_:
 
         ' Log calls made before Load sets dlgMain are dropped.
         If dlgMain Is Nothing Then Exit Sub
+        ' A call from the socket thread is handed to the form's thread.
+        If dlgMain.InvokeRequired Then dlgMain.BeginInvoke(New Action(Of String, Boolean)(AddressOf addlog), strMsg, bCRLF) : Exit Sub
         With dlgMain
             .txtBox.AppendText(strMsg)
 

@@ -30,7 +30,7 @@ namespace NorlaTia
 
         public void Dispose()
         {
-            Finalize();
+            Unadvise();
             // Cleanup already ran above, so the finalizer must not repeat it.
             GC.SuppressFinalize(this);
         }

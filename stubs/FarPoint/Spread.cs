@@ -1,0 +1,1 @@
+namespace FarPoint.Win.Spread { public class FpSpread : System.Windows.Forms.Control {} }

@@ -1,0 +1,78 @@
+' The updater against the update server stand-in (stubs/UpdateServer) on a loopback port.
+Public Class UpdateServerFixture
+    Implements IDisposable
+    Public ReadOnly m_strServed As String = Path.Combine(Path.GetTempPath(), "r2tests-served")
+    Public ReadOnly m_strInstall As String = Path.Combine(Path.GetTempPath(), "r2tests-install")
+    Public ReadOnly m_bytesData(2500000) As Byte
+    Public ReadOnly m_frm As frmUpdate
+    Public ReadOnly m_upd As clsUpdate
+
+    Public Sub New()
+        For Each strDir As String In {m_strServed, m_strInstall}
+            If Directory.Exists(strDir) Then Directory.Delete(strDir, True)
+            Directory.CreateDirectory(strDir)
+        Next
+        ' Served and installed: this build's TALBENEX.exe; served only: a file of three 1 MiB chunks.
+        For Each strDir As String In {m_strServed, m_strInstall}
+            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "TALBENEX.exe"), Path.Combine(strDir, "TALBENEX.exe"))
+        Next
+        Dim rnd As New Random(12) : rnd.NextBytes(m_bytesData)
+        File.WriteAllBytes(Path.Combine(m_strServed, "data.bin"), m_bytesData)
+
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0) : listener.Start()
+        Dim nPort As Integer = CType(listener.LocalEndpoint, Net.IPEndPoint).Port : listener.Stop()
+        Dim server = Reflection.Assembly.Load("UpdateServer").EntryPoint
+        Dim t As New Threading.Thread(Sub() server.Invoke(Nothing, New Object() {New String() {m_strServed, CStr(nPort)}}))
+        t.IsBackground = True : t.Start()
+
+        ' As frmUpdate.Load and initForms do, with the form's handle on this thread.
+        m_frm = New frmUpdate : frmUpdate.dlgMain = m_frm : m_frm.CreateControl()
+        Dim h = m_frm.Handle
+        m_upd = New clsUpdate(m_frm, m_strInstall)
+        ' What getTargetMansangVersion reads when the updater runs from the install folder.
+        clsUpdate.m_strTargetManSangVersion = FileVersionInfo.GetVersionInfo(Path.Combine(m_strInstall, "TALBENEX.exe")).ProductVersion
+        clsUpdate.m_bViewErrorMsg = False
+        Dim ep As New Net.IPEndPoint(Net.IPAddress.Loopback, nPort)
+        For i As Integer = 1 To 50
+            ' A small receive buffer, as on a slow link: each 1 MiB chunk reply comes in many reads.
+            Dim client As New Net.Sockets.Socket(Net.Sockets.AddressFamily.InterNetwork, Net.Sockets.SocketType.Stream, Net.Sockets.ProtocolType.Tcp)
+            client.ReceiveBufferSize = 8192
+            m_upd.connect(ep, client)
+            If clsPacket.m_bConnectDone Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_upd.logout()
+        m_frm.Dispose()
+    End Sub
+End Class
+
+Public Class UpdateTests
+    Implements IClassFixture(Of UpdateServerFixture)
+    Private ReadOnly f As UpdateServerFixture
+
+    Public Sub New(ByVal fixture As UpdateServerFixture)
+        f = fixture
+        f.m_upd.loginToUpdateServer(f.m_upd, True)
+    End Sub
+
+    <Fact>
+    Public Sub AccountCheckRefusesTheUpdate()
+        Assert.Equal("불가", clsUpdate.m_str업데이트가능여부)
+        Assert.True(clsPacket.m_bUpdateError)
+        Assert.EndsWith("업데이트 검토 결과 사용 가능한 업데이트가 없습니다." & vbCrLf, f.m_frm.Controls("txtBox").Text)
+    End Sub
+
+    <Fact>
+    Public Sub DownloadsAndInstallsBehindTheAccountCheck()
+        ' The test's own calls do what frmUpdate.processUpdate does past the refused check.
+        f.m_upd.m_nCurrentIndex = 0
+        f.m_upd.setFileInfo(f.m_upd.m_listUpdateFile)
+        Assert.True(f.m_upd.downloadFile(f.m_upd))
+        f.m_upd.copyFileFromUpdateDir()
+        f.m_upd.deleteFileFromUpdateDir()
+        Assert.Equal(f.m_bytesData, File.ReadAllBytes(Path.Combine(f.m_strInstall, "data.bin")))
+    End Sub
+End Class
