@@ -3,7 +3,8 @@
 # under the name the program asks for, and starts MariaDB and a virtual display when none runs.
 set -e
 PKGS="mono-devel libmono-system-windows-forms4.0-cil libmono-system-data4.0-cil libmono-i18n4.0-all
- libmono-sqlite4.0-cil libgdiplus xvfb xauth fonts-nanum mariadb-server unixodbc odbc-mariadb xdg-utils"
+ libmono-sqlite4.0-cil libgdiplus xvfb xauth fonts-nanum mariadb-server unixodbc odbc-mariadb xdg-utils
+ cups cups-pdf cups-bsd"
 missing=""
 for p in $PKGS; do dpkg -s "$p" >/dev/null 2>&1 || missing="$missing $p"; done
 if [ -n "$missing" ]; then
@@ -29,6 +30,11 @@ GRANT ALL PRIVILEGES ON *.* TO 'talbenex'@'localhost' WITH GRANT OPTION;
 GRANT ALL PRIVILEGES ON *.* TO 'talbenex'@'127.0.0.1' WITH GRANT OPTION;
 FLUSH PRIVILEGES;
 SQL
+
+# Printing under Mono needs a printer queue: a PDF printer, made the default.
+pgrep -x cupsd >/dev/null || cupsd
+lpstat -p PDF >/dev/null 2>&1 || lpadmin -p PDF -v cups-pdf:/ -E -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd
+lpoptions -d PDF >/dev/null
 
 # A virtual display :99 for Windows Forms.
 if ! xdpyinfo -display :99 >/dev/null 2>&1 && ! [ -e /tmp/.X11-unix/X99 ]; then

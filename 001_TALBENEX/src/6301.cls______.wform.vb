@@ -15,7 +15,6 @@ Imports FarPoint.Win
 Imports Microsoft.VisualBasic.Interaction
 Imports TALBENEX.Common
 Imports TALBENEX.cls공통
-Imports System.String
 
 Public Class CreditCardSelectForm
     Public Const SCR_ID As String = "6301-신용카드 관리"
@@ -42,6 +41,13 @@ Public Class CreditCardSelectForm
 
     '******************************************************
     Private m_n자료개수 As Integer
+
+    ' 작업상태 테이블에 기록하는 화면의 작업동작
+    Private Class 작업상태
+        Public Const 화면닫기 As String = "화면닫기"
+        Public Const 화면다른곳으로이동 As String = "화면다른곳으로이동"
+        Public Const 화면활성화 As String = "화면활성화"
+    End Class
 
 
     Public Enum COL_LIST

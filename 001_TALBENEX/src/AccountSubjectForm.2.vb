@@ -188,7 +188,7 @@ Partial Public Class AccountSubjectForm
                     ' With logging on, every attempt writes a start record and then either a
                     ' success or a failure record. The failure record is written at ENDPROC, which
                     ' both a false result and an exception reach.
-                    write레코드(ScreenId, g_작업환경.작업자아이디, str로그 & " 시작", str작업내역, "1", "", 0)
+                    cls작업이벤트.write레코드(ScreenId, g_작업환경.작업자아이디, str로그 & " 시작", str작업내역, "1", "", 0)
                 End If
 
                 b_result = m_cls계정과목.update폐기여부(str수정코드, b_폐기여부)
@@ -200,7 +200,7 @@ Partial Public Class AccountSubjectForm
                     .RemoveRows(.ActiveRowIndex, 1)
                 End With
 
-                If g_작업환경.b로그기록여부_폐기 = True Then write레코드(ScreenId, g_작업환경.작업자아이디, str로그 & " 성공", str작업내역, "1", "", 0)
+                If g_작업환경.b로그기록여부_폐기 = True Then cls작업이벤트.write레코드(ScreenId, g_작업환경.작업자아이디, str로그 & " 성공", str작업내역, "1", "", 0)
 
             End With
 
@@ -209,7 +209,7 @@ Partial Public Class AccountSubjectForm
             disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
         End Try
 ENDPROC:
-        If (b_result = False) And g_작업환경.b로그기록여부_폐기 = True Then write레코드(ScreenId, g_작업환경.작업자아이디, str로그 & " 실패", str작업내역, "1", "", 0)
+        If (b_result = False) And g_작업환경.b로그기록여부_폐기 = True Then cls작업이벤트.write레코드(ScreenId, g_작업환경.작업자아이디, str로그 & " 실패", str작업내역, "1", "", 0)
     End Sub
     Private Function process검색() As Boolean
         Dim b As Boolean = True
@@ -272,7 +272,7 @@ ENDPROC:
             If g_작업환경.b로그기록여부_출력 = True Then
                 str작업내역 = "자료 엑셀저장"
                 str로그 = "계정과목 엑셀저장 [" & str엑셀파일 & "]"
-                write레코드(ScreenId, g_작업환경.작업자아이디, str로그 & " 시작", str작업내역, "1", "", 0)
+                cls작업이벤트.write레코드(ScreenId, g_작업환경.작업자아이디, str로그 & " 시작", str작업내역, "1", "", 0)
             End If
 
             With Me.spread계정과목
@@ -286,7 +286,7 @@ ENDPROC:
             If b_result = False Then GoTo ENDPROC
 
             If g_작업환경.b로그기록여부_출력 = True Then
-                write레코드(ScreenId, g_작업환경.작업자아이디, str로그 & " 성공", str작업내역, "1", "", 0)
+                cls작업이벤트.write레코드(ScreenId, g_작업환경.작업자아이디, str로그 & " 성공", str작업내역, "1", "", 0)
             End If
         Catch ex As Exception
             b_result = False
@@ -294,7 +294,7 @@ ENDPROC:
         End Try
 ENDPROC:
         If (b_result = False) And g_작업환경.b로그기록여부_출력 = True Then
-            write레코드(ScreenId, g_작업환경.작업자아이디, str로그 & " 실패", str작업내역, "1", "", 0)
+            cls작업이벤트.write레코드(ScreenId, g_작업환경.작업자아이디, str로그 & " 실패", str작업내역, "1", "", 0)
         End If
     End Sub
 #Region "프린트"

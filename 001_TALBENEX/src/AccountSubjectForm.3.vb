@@ -72,14 +72,14 @@ Partial Public Class AccountSubjectForm
                     strActionInfo = "계정과목 인쇄"
                     ' The start record is written before Print(), so a print that throws still
                     ' leaves a start record followed by a failure record.
-                    write레코드(ScreenId, g_작업환경.작업자아이디, strActionInfo & " 시작", strActionType, "1", "", 0)
+                    cls작업이벤트.write레코드(ScreenId, g_작업환경.작업자아이디, strActionInfo & " 시작", strActionType, "1", "", 0)
                 End If
 
                 UltraPrintDocument1.Print()
 
 
                 If g_작업환경.b로그기록여부_출력 = True Then
-                    write레코드(ScreenId, g_작업환경.작업자아이디, strActionInfo & " 성공", strActionType, "1", "", 0)
+                    cls작업이벤트.write레코드(ScreenId, g_작업환경.작업자아이디, strActionInfo & " 성공", strActionType, "1", "", 0)
                 End If
             End If
 
@@ -102,7 +102,7 @@ Partial Public Class AccountSubjectForm
         ' When print logging is on, any exception caught above writes a failure record, even one
         ' raised before the action text was set.
         If (Not bRet) And g_작업환경.b로그기록여부_출력 = True Then
-            write레코드(ScreenId, g_작업환경.작업자아이디, strActionInfo & " 실패", strActionType, "1", "", 0)
+            cls작업이벤트.write레코드(ScreenId, g_작업환경.작업자아이디, strActionInfo & " 실패", strActionType, "1", "", 0)
         End If
 
     End Sub

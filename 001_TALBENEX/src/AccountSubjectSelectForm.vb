@@ -218,11 +218,11 @@ Public Class AccountSubjectSelectForm
 
 
     Private Sub AccountSubjectSelectForm_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        update작업상태(SCR_ID, "")
+        cls작업상태.update작업상태(SCR_ID, "")
     End Sub
 
     Private Sub AccountSubjectSelectForm_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Deactivate
-        update작업상태(SCR_ID, "")
+        cls작업상태.update작업상태(SCR_ID, "")
     End Sub
 
     Private Sub frmMain_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
@@ -231,7 +231,7 @@ Public Class AccountSubjectSelectForm
     Private Sub AccountSubjectSelectForm_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         g_작업환경.화면보호기_시작시간 = Now
 
-        update작업상태(SCR_ID, "")
+        cls작업상태.update작업상태(SCR_ID, "")
 
         If m_bFirstRun = True Then
             m_bFirstRun = False

@@ -1,5 +1,4 @@
 #Region "0096-관리자 암호 등록"
-Imports System.String
 Imports System.ComponentModel
 
 Public Class AdminPasswordRegistrationForm

@@ -520,7 +520,7 @@ exit_function:
         Dim bRet As Boolean = False
 
         With spread관리대장.ActiveSheet
-            m_대장.ID = CLng(cls공통.checknull(.GetValue(row, eA.ID), "L"))
+            m_대장.ID = CLng(cls공통.checknull(.GetValue(row, clsAS관리대장.COL_LIST.ID), "L"))
         End With
 
         bRet = m_대장.read레코드(m_대장.ID)
@@ -621,61 +621,61 @@ exit_function:
 
             대장.get출력여부()
 
-            .SetValue(row, eA.ID, 대장.ID)
+            .SetValue(row, clsAS관리대장.COL_LIST.ID, 대장.ID)
 
             ' Y/N flags become "True"/"False" text for the checkbox columns; any value other than
             ' "Y" shows unchecked.
             str = "False"
             If 대장.접수증출력여부 = "Y" Then str = "True"
-            .SetFormula(row, eA.접수증출력여부, str)
+            .SetFormula(row, clsAS관리대장.COL_LIST.접수증출력여부, str)
 
             str = "False"
             If 대장.거래명세서출력여부 = "Y" Then str = "True"
-            .SetFormula(row, eA.거래명세서출력여부, str)
+            .SetFormula(row, clsAS관리대장.COL_LIST.거래명세서출력여부, str)
 
             str = "False"
             If 대장.세금계산서출력여부 = "Y" Then str = "True"
-            .SetFormula(row, eA.세금계산서출력여부, str)
+            .SetFormula(row, clsAS관리대장.COL_LIST.세금계산서출력여부, str)
 
             str = "False"
             If 대장.출고완료여부 = "Y" Then str = "True"
-            .SetFormula(row, eA.출고완료여부, str)
+            .SetFormula(row, clsAS관리대장.COL_LIST.출고완료여부, str)
 
             str = "False"
             If 대장.환입완료여부 = "Y" Then str = "True"
-            .SetFormula(row, eA.환입완료여부, str)
+            .SetFormula(row, clsAS관리대장.COL_LIST.환입완료여부, str)
 
 
             str = "False"
             If 대장.선출고완료여부 = "Y" Then str = "True"
-            .SetFormula(row, eA.선출고완료여부, str)
+            .SetFormula(row, clsAS관리대장.COL_LIST.선출고완료여부, str)
 
             str = "False"
             If 대장.처리완료여부 = "Y" Then str = "True"
-            .SetFormula(row, eA.처리완료여부, str)
+            .SetFormula(row, clsAS관리대장.COL_LIST.처리완료여부, str)
 
             ' Code columns hold "name=code", the display name then "=" then the stored code.
-            .SetValue(row, eA.처리상태, clsAS처리상태.get명칭(대장.처리상태) + "=" + 대장.처리상태)
-            .SetValue(row, eA.처리방법, clsAS처리상태.get명칭(대장.처리방법) + "=" + 대장.처리방법)
-            .SetValue(row, eA.처리장소, clsAS처리장소.get명칭(대장.처리장소) + "=" + 대장.처리장소)
+            .SetValue(row, clsAS관리대장.COL_LIST.처리상태, clsAS처리상태.get명칭(대장.처리상태) + "=" + 대장.처리상태)
+            .SetValue(row, clsAS관리대장.COL_LIST.처리방법, clsAS처리상태.get명칭(대장.처리방법) + "=" + 대장.처리방법)
+            .SetValue(row, clsAS관리대장.COL_LIST.처리장소, clsAS처리장소.get명칭(대장.처리장소) + "=" + 대장.처리장소)
 
-            .SetValue(row, eA.접수번호, 대장.접수번호)
-            .SetValue(row, eA.접수일자, 대장.접수일자.ToShortDateString)
-            .SetValue(row, eA.접수전표번호, 대장.접수전표번호)
-            .SetValue(row, eA.접수전표종류, cls전표.get전표종류명(대장.접수전표종류) + "=" + 대장.접수전표종류)
+            .SetValue(row, clsAS관리대장.COL_LIST.접수번호, 대장.접수번호)
+            .SetValue(row, clsAS관리대장.COL_LIST.접수일자, 대장.접수일자.ToShortDateString)
+            .SetValue(row, clsAS관리대장.COL_LIST.접수전표번호, 대장.접수전표번호)
+            .SetValue(row, clsAS관리대장.COL_LIST.접수전표종류, cls전표.get전표종류명(대장.접수전표종류) + "=" + 대장.접수전표종류)
 
-            .SetValue(row, eA.접수시간, 대장.접수시간.ToShortTimeString)
-            .SetValue(row, eA.접수담당자, 대장.접수담당자)
-            .SetValue(row, eA.접수장소, 대장.접수장소)
-            .SetValue(row, eA.접수내용, 대장.접수내용)
-            .SetValue(row, eA.거래처코드, 대장.거래처코드)
-            .SetValue(row, eA.거래처명, 대장.거래처명)
-            .SetValue(row, eA.전화, 대장.전화)
-            .SetValue(row, eA.긴급전화, 대장.긴급전화)
-            .SetValue(row, eA.이메일, 대장.이메일)
+            .SetValue(row, clsAS관리대장.COL_LIST.접수시간, 대장.접수시간.ToShortTimeString)
+            .SetValue(row, clsAS관리대장.COL_LIST.접수담당자, 대장.접수담당자)
+            .SetValue(row, clsAS관리대장.COL_LIST.접수장소, 대장.접수장소)
+            .SetValue(row, clsAS관리대장.COL_LIST.접수내용, 대장.접수내용)
+            .SetValue(row, clsAS관리대장.COL_LIST.거래처코드, 대장.거래처코드)
+            .SetValue(row, clsAS관리대장.COL_LIST.거래처명, 대장.거래처명)
+            .SetValue(row, clsAS관리대장.COL_LIST.전화, 대장.전화)
+            .SetValue(row, clsAS관리대장.COL_LIST.긴급전화, 대장.긴급전화)
+            .SetValue(row, clsAS관리대장.COL_LIST.이메일, 대장.이메일)
 
-            .SetValue(row, eA.우편번호, 대장.우편번호)
-            .SetValue(row, eA.주소, 대장.주소)
+            .SetValue(row, clsAS관리대장.COL_LIST.우편번호, 대장.우편번호)
+            .SetValue(row, clsAS관리대장.COL_LIST.주소, 대장.주소)
 
             If 대장.처리완료여부 = "Y" Then
                 ' "u" gives "yyyy-MM-dd HH:mm:ssZ"; removing the Z leaves "yyyy-MM-dd HH:mm:ss".
@@ -684,90 +684,90 @@ exit_function:
             Else
                 str = ""
             End If
-            .SetValue(row, eA.처리일시, str)
+            .SetValue(row, clsAS관리대장.COL_LIST.처리일시, str)
 
-            .SetValue(row, eA.고장원인, 대장.고장원인)
-            .SetValue(row, eA.처리방법, clsAS처리방법.get명칭(대장.처리방법) + "=" + 대장.처리방법)
-            .SetValue(row, eA.처리내용, 대장.처리내용)
-            .SetValue(row, eA.처리담당자, 대장.처리담당자)
-            .SetValue(row, eA.수리비, 대장.수리비)
+            .SetValue(row, clsAS관리대장.COL_LIST.고장원인, 대장.고장원인)
+            .SetValue(row, clsAS관리대장.COL_LIST.처리방법, clsAS처리방법.get명칭(대장.처리방법) + "=" + 대장.처리방법)
+            .SetValue(row, clsAS관리대장.COL_LIST.처리내용, 대장.처리내용)
+            .SetValue(row, clsAS관리대장.COL_LIST.처리담당자, 대장.처리담당자)
+            .SetValue(row, clsAS관리대장.COL_LIST.수리비, 대장.수리비)
 
-            .SetValue(row, eA.배송방법, cls배송방법.get명칭(대장.배송방법) + "=" + 대장.배송방법)
-            .SetValue(row, eA.운반비부담, cls운반비부담.get명칭(대장.운반비부담) + "=" + 대장.운반비부담)
-            .SetValue(row, eA.운반비, 대장.운반비)
-            .SetValue(row, eA.운송장번호, 대장.운송장번호)
+            .SetValue(row, clsAS관리대장.COL_LIST.배송방법, cls배송방법.get명칭(대장.배송방법) + "=" + 대장.배송방법)
+            .SetValue(row, clsAS관리대장.COL_LIST.운반비부담, cls운반비부담.get명칭(대장.운반비부담) + "=" + 대장.운반비부담)
+            .SetValue(row, clsAS관리대장.COL_LIST.운반비, 대장.운반비)
+            .SetValue(row, clsAS관리대장.COL_LIST.운송장번호, 대장.운송장번호)
             ' Always written, even when no planned shipment time is set.
-            .SetValue(row, eA.출고예정일시, 대장.출고예정일시.ToString("u").Replace("Z", ""))
+            .SetValue(row, clsAS관리대장.COL_LIST.출고예정일시, 대장.출고예정일시.ToString("u").Replace("Z", ""))
 
             ' Shipment details appear only once shipment is complete; otherwise the cells are
             ' blanked so a previous value in the row doesn't remain.
             If 대장.출고완료여부 = "Y" Then
                 str = 대장.출고일자.ToShortDateString
-                .SetValue(row, eA.출고일자, str)
+                .SetValue(row, clsAS관리대장.COL_LIST.출고일자, str)
                 str = 대장.출고시간.ToShortTimeString
-                .SetValue(row, eA.출고시간, str)
-                .SetValue(row, eA.출고전표번호, 대장.출고전표번호)
-                .SetValue(row, eA.출고전표종류, 대장.출고전표종류)
-                .SetValue(row, eA.출고담당자, 대장.출고담당자)
+                .SetValue(row, clsAS관리대장.COL_LIST.출고시간, str)
+                .SetValue(row, clsAS관리대장.COL_LIST.출고전표번호, 대장.출고전표번호)
+                .SetValue(row, clsAS관리대장.COL_LIST.출고전표종류, 대장.출고전표종류)
+                .SetValue(row, clsAS관리대장.COL_LIST.출고담당자, 대장.출고담당자)
             Else
-                .SetValue(row, eA.출고일자, "")
-                .SetValue(row, eA.출고시간, "")
-                .SetValue(row, eA.출고전표번호, "")
-                .SetValue(row, eA.출고전표종류, "")
-                .SetValue(row, eA.출고담당자, "")
+                .SetValue(row, clsAS관리대장.COL_LIST.출고일자, "")
+                .SetValue(row, clsAS관리대장.COL_LIST.출고시간, "")
+                .SetValue(row, clsAS관리대장.COL_LIST.출고전표번호, "")
+                .SetValue(row, clsAS관리대장.COL_LIST.출고전표종류, "")
+                .SetValue(row, clsAS관리대장.COL_LIST.출고담당자, "")
             End If
 
             ' Replacement is shown by document number, since there is no completion flag for it; 0
             ' means none.
             If 대장.교체전표번호 <> 0 Then
-                .SetValue(row, eA.교체전표번호, 대장.교체전표번호)
-                .SetValue(row, eA.교체전표종류, 대장.교체전표종류)
+                .SetValue(row, clsAS관리대장.COL_LIST.교체전표번호, 대장.교체전표번호)
+                .SetValue(row, clsAS관리대장.COL_LIST.교체전표종류, 대장.교체전표종류)
             Else
-                .SetValue(row, eA.교체전표번호, "")
-                .SetValue(row, eA.교체전표종류, "")
+                .SetValue(row, clsAS관리대장.COL_LIST.교체전표번호, "")
+                .SetValue(row, clsAS관리대장.COL_LIST.교체전표종류, "")
             End If
 
             ' Advance shipment, return and discard below follow the same rule: filled only when
             ' the flag is "Y", blanked otherwise.
             If 대장.선출고완료여부 = "Y" Then
                 str = 대장.선출고일자.ToShortDateString
-                .SetValue(row, eA.선출고일자, str)
-                .SetValue(row, eA.선출고전표번호, 대장.선출고전표번호)
-                .SetValue(row, eA.선출고전표종류, 대장.선출고전표종류)
-                .SetValue(row, eA.선출고담당자, 대장.선출고담당자)
+                .SetValue(row, clsAS관리대장.COL_LIST.선출고일자, str)
+                .SetValue(row, clsAS관리대장.COL_LIST.선출고전표번호, 대장.선출고전표번호)
+                .SetValue(row, clsAS관리대장.COL_LIST.선출고전표종류, 대장.선출고전표종류)
+                .SetValue(row, clsAS관리대장.COL_LIST.선출고담당자, 대장.선출고담당자)
             Else
-                .SetValue(row, eA.선출고일자, "")
-                .SetValue(row, eA.선출고전표번호, "")
-                .SetValue(row, eA.선출고전표종류, "")
-                .SetValue(row, eA.선출고담당자, "")
+                .SetValue(row, clsAS관리대장.COL_LIST.선출고일자, "")
+                .SetValue(row, clsAS관리대장.COL_LIST.선출고전표번호, "")
+                .SetValue(row, clsAS관리대장.COL_LIST.선출고전표종류, "")
+                .SetValue(row, clsAS관리대장.COL_LIST.선출고담당자, "")
             End If
 
             If 대장.환입완료여부 = "Y" Then
                 str = 대장.환입일자.ToShortDateString
-                .SetValue(row, eA.환입일자, str)
-                .SetValue(row, eA.환입전표번호, 대장.환입전표번호)
-                .SetValue(row, eA.환입전표종류, 대장.환입전표종류)
-                .SetValue(row, eA.환입담당자, 대장.환입담당자)
+                .SetValue(row, clsAS관리대장.COL_LIST.환입일자, str)
+                .SetValue(row, clsAS관리대장.COL_LIST.환입전표번호, 대장.환입전표번호)
+                .SetValue(row, clsAS관리대장.COL_LIST.환입전표종류, 대장.환입전표종류)
+                .SetValue(row, clsAS관리대장.COL_LIST.환입담당자, 대장.환입담당자)
             Else
-                .SetValue(row, eA.환입일자, "")
-                .SetValue(row, eA.환입전표번호, "")
-                .SetValue(row, eA.환입전표종류, "")
-                .SetValue(row, eA.환입담당자, "")
+                .SetValue(row, clsAS관리대장.COL_LIST.환입일자, "")
+                .SetValue(row, clsAS관리대장.COL_LIST.환입전표번호, "")
+                .SetValue(row, clsAS관리대장.COL_LIST.환입전표종류, "")
+                .SetValue(row, clsAS관리대장.COL_LIST.환입담당자, "")
             End If
-            .SetValue(row, eA.비고, 대장.비고)
+            .SetValue(row, clsAS관리대장.COL_LIST.비고, 대장.비고)
 
             str = "False"
             If 대장.폐기여부 = "Y" Then
                 str = "True"
             End If
 
-            .SetValue(row, eA.폐기여부, str)
+            .SetValue(row, clsAS관리대장.COL_LIST.폐기여부, str)
             If 대장.폐기여부 = "Y" Then
-                .SetValue(row, eA.폐기일시, 대장.폐기일시.ToString("u").Replace("Z", ""))
-                .SetValue(row, eA.폐기자, 대장.폐기자)
+                .SetValue(row, clsAS관리대장.COL_LIST.폐기일시, 대장.폐기일시.ToString("u").Replace("Z", ""))
+                .SetValue(row, clsAS관리대장.COL_LIST.폐기자, 대장.폐기자)
             Else
-                .SetValue(row, eA.폐기일시, "")
-                .SetValue(row, eA.폐기자, "")
+                .SetValue(row, clsAS관리대장.COL_LIST.폐기일시, "")
+                .SetValue(row, clsAS관리대장.COL_LIST.폐기자, "")
             End If
 
         End With

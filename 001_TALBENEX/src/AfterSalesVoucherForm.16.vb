@@ -246,4 +246,51 @@ Partial Public Class AfterSalesVoucherForm
     End Sub
 #End Region
 
+#Region " 연결 전표 "
+
+    ''' <summary>
+    ''' A/S 대장에 연결된 전표 하나(입고=접수, 출고, 교체, 선출고, 환입)를 2120-매입/매출전표에서 수정한다.
+    ''' 대장 값은 호출하기 전에 getDialogItems로 화면에서 읽어 둔다. 아직 전표가 없으면 알리고 그친다.
+    ''' </summary>
+    Private Sub process출고전표수정(ByVal 전표종류 As ENUM_전표종류)
+        Try
+            Dim dt거래일자 As Date
+            Dim n전표번호 As Integer
+            Dim str전표종류 As String
+            With m_대장
+                Select Case 전표종류
+                    Case ENUM_전표종류.입고
+                        dt거래일자 = .접수일자 : n전표번호 = .접수전표번호 : str전표종류 = .접수전표종류
+                    Case ENUM_전표종류.교체
+                        dt거래일자 = .출고일자 : n전표번호 = .교체전표번호 : str전표종류 = .교체전표종류
+                    Case ENUM_전표종류.선출고
+                        dt거래일자 = .선출고일자 : n전표번호 = .선출고전표번호 : str전표종류 = .선출고전표종류
+                    Case ENUM_전표종류.환입
+                        dt거래일자 = .환입일자 : n전표번호 = .환입전표번호 : str전표종류 = .환입전표종류
+                    Case Else
+                        dt거래일자 = .출고일자 : n전표번호 = .출고전표번호 : str전표종류 = .출고전표종류
+                End Select
+            End With
+
+            If n전표번호 = 0 Then
+                MsgBox("등록된 전표가 없습니다.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly)
+                Exit Sub
+            End If
+
+            Using frm2120 As New PurchaseSalesVoucherForm2
+                frm2120.Text = "2120-매입/매출전표 " & DatabaseManager.cls작업종류.수정
+                frm2120.m_거래일자 = dt거래일자.Date
+                frm2120.m_전표번호 = n전표번호
+                frm2120.m_str전표종류 = str전표종류
+                frm2120.m_str작업종류 = DatabaseManager.cls작업종류.수정
+                frm2120.m_strCallerID = cls공통.getScrId(ScreenId)
+                frm2120.ShowDialog()
+            End Using
+        Catch ex As Exception
+            Call disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+#End Region
+
 End Class

@@ -344,7 +344,7 @@ finished:
                                 ", " + m_이전전표.거래처명 + _
                                 "(" + m_이전전표.거래처코드 + ")] 시작"
 
-                    write레코드(ScreenId, g_작업환경.작업자아이디, s, _
+                    cls작업이벤트.write레코드(ScreenId, g_작업환경.작업자아이디, s, _
                                 str작업내용, "1", "", 0)
                 End If
 
@@ -700,7 +700,7 @@ DID:
                 s += " 실패."
             End If
 
-            write레코드(ScreenId, g_작업환경.작업자아이디, s, _
+            cls작업이벤트.write레코드(ScreenId, g_작업환경.작업자아이디, s, _
                         str작업내용, "1", "", 0)
         End If
 

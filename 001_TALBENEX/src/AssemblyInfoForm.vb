@@ -246,7 +246,7 @@ Public Class AssemblyInfoForm
                 If g_작업환경.b로그기록여부_등록 Then
                     log_type = "자료 폐기"
                     log_msg = "조립품 폐기[" & m_cls조립품정보.조립품명 & "," & m_cls조립품정보.조립품코드 & "]"
-                    Call write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 시작", log_type, "1", "", 0)
+                    Call cls작업이벤트.write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 시작", log_type, "1", "", 0)
                 End If
                 beginTrans()
                 bTrans = True
@@ -265,7 +265,7 @@ Public Class AssemblyInfoForm
                     Call process검색_부품(nRow)
                 End If
                 If g_작업환경.b로그기록여부_등록 Then
-                    Call write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 성공", log_type, "1", "", 0)
+                    Call cls작업이벤트.write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 성공", log_type, "1", "", 0)
                 End If
             End With
 
@@ -275,7 +275,7 @@ Public Class AssemblyInfoForm
             bTrans = False
             Cursor = Cursors.Default
             If g_작업환경.b로그기록여부_등록 Then
-                Call write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 실패", log_type, "1", "", 0)
+                Call cls작업이벤트.write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 실패", log_type, "1", "", 0)
             End If
             disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
         End Try
@@ -326,7 +326,7 @@ Public Class AssemblyInfoForm
                 If g_작업환경.b로그기록여부_등록 Then
                     log_type = "자료 폐기"
                     log_msg = "조립품의 부품 폐기[" & m_cls조립품정보.부품명 & "," & m_cls조립품정보.부품코드 & "]"
-                    Call write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 시작", log_type, "1", "", 0)
+                    Call cls작업이벤트.write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 시작", log_type, "1", "", 0)
                 End If
                 beginTrans()
                 bTrans = True
@@ -355,7 +355,7 @@ Public Class AssemblyInfoForm
                 End If
                 Call calc매출단가(Me.spread조립품.ActiveSheet.ActiveRowIndex)
                 If g_작업환경.b로그기록여부_등록 Then
-                    Call write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 갱신", log_type, "1", "", 0)
+                    Call cls작업이벤트.write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 갱신", log_type, "1", "", 0)
                 End If
             End With
 
@@ -365,7 +365,7 @@ Public Class AssemblyInfoForm
             bTrans = False
             Cursor = Cursors.Default
             If g_작업환경.b로그기록여부_등록 Then
-                Call write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 실패", log_type, "1", "", 0)
+                Call cls작업이벤트.write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 실패", log_type, "1", "", 0)
             End If
             disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
         End Try
@@ -527,11 +527,11 @@ Public Class AssemblyInfoForm
     End Sub
 
     Private Sub frm6160_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        update작업상태(SCR_ID, "")
+        cls작업상태.update작업상태(SCR_ID, "")
     End Sub
 
     Private Sub frm6160_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Deactivate
-        update작업상태(SCR_ID, "")
+        cls작업상태.update작업상태(SCR_ID, "")
     End Sub
 
     Private Sub frmMain_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
@@ -540,7 +540,7 @@ Public Class AssemblyInfoForm
 
     Private Sub frm6160_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         g_작업환경.화면보호기_시작시간 = DateTime.Now
-        update작업상태(SCR_ID, "")
+        cls작업상태.update작업상태(SCR_ID, "")
         If m_bFirstRun Then
             setMaximize(Me)
             m_bFirstRun = False
@@ -910,7 +910,7 @@ Public Class AssemblyInfoForm
                             If g_작업환경.b로그기록여부_등록 Then
                                 log_type = "자료 추가"
                                 log_msg = "조립품 추가[" & m_cls조립품정보.조립품명 & "," & m_cls조립품정보.조립품코드 & "," & m_cls조립품정보.부품명 & "," & m_cls조립품정보.부품코드 & "]"
-                                Call write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 시작", log_type, "1", "", 0)
+                                Call cls작업이벤트.write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 시작", log_type, "1", "", 0)
                             End If
                             beginTrans()
                             bTrans = True
@@ -927,7 +927,7 @@ Public Class AssemblyInfoForm
                             If g_작업환경.b로그기록여부_등록 Then
                                 log_type = "자료 갱신"
                                 log_msg = "조립품 갱신[" & m_cls조립품정보.조립품명 & "," & m_cls조립품정보.조립품코드 & "," & m_cls조립품정보.부품명 & "," & m_cls조립품정보.부품코드 & "]"
-                                Call write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 시작", log_type, "1", "", 0)
+                                Call cls작업이벤트.write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 시작", log_type, "1", "", 0)
                             End If
                             beginTrans()
                             bTrans = True
@@ -940,13 +940,13 @@ Public Class AssemblyInfoForm
                             End If
                         End If
                         If g_작업환경.b로그기록여부_등록 Then
-                            Call write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 성공", log_type, "1", "", 0)
+                            Call cls작업이벤트.write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 성공", log_type, "1", "", 0)
                         End If
                         '조립품 매출 단가 갱신
                         If g_작업환경.b로그기록여부_등록 Then
                             log_type = "자료 갱신"
                             log_msg = "조립품 매출단가 갱신[" & m_cls조립품정보.조립품명 & "," & m_cls조립품정보.조립품코드 & "]"
-                            Call write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 시작", log_type, "1", "", 0)
+                            Call cls작업이벤트.write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 시작", log_type, "1", "", 0)
                         End If
                         beginTrans()
                         bTrans = True
@@ -960,21 +960,21 @@ Public Class AssemblyInfoForm
                         If bTrans Then commitTrans()
                         bTrans = False
                         If g_작업환경.b로그기록여부_등록 Then
-                            Call write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 성공", log_type, "1", "", 0)
+                            Call cls작업이벤트.write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 성공", log_type, "1", "", 0)
                         End If
                     Catch ex As Exception
                         bDbState = False
                         If bTrans Then rollbackTrans()
                         bTrans = False
                         If g_작업환경.b로그기록여부_등록 Then
-                            Call write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 실패", log_type, "1", "", 0)
+                            Call cls작업이벤트.write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 실패", log_type, "1", "", 0)
                         End If
                         Throw New Exception(ex.ToString)
                     End Try
                     If bTrans And bDbState = False Then rollbackTrans()
                     If Not bDbState Then
                         If g_작업환경.b로그기록여부_등록 Then
-                            Call write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 실패", log_type, "1", "", 0)
+                            Call cls작업이벤트.write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 실패", log_type, "1", "", 0)
                         End If
                     End If
 
@@ -1153,7 +1153,7 @@ FUNC_END:
                                             If g_작업환경.b로그기록여부_등록 Then
                                                 log_type = "자료 추가"
                                                 log_msg = "조립품 추가[" & m_cls조립품정보.조립품명 & "," & m_cls조립품정보.조립품코드 & "," & m_cls조립품정보.부품명 & "," & m_cls조립품정보.부품코드 & "]"
-                                                Call write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 시작", log_type, "1", "", 0)
+                                                Call cls작업이벤트.write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 시작", log_type, "1", "", 0)
                                             End If
                                             beginTrans()
                                             bTrans = True
@@ -1170,7 +1170,7 @@ FUNC_END:
                                             If g_작업환경.b로그기록여부_등록 Then
                                                 log_type = "자료 갱신"
                                                 log_msg = "조립품 갱신[" & m_cls조립품정보.조립품명 & "," & m_cls조립품정보.조립품코드 & "," & m_cls조립품정보.부품명 & "," & m_cls조립품정보.부품코드 & "]"
-                                                Call write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 시작", log_type, "1", "", 0)
+                                                Call cls작업이벤트.write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 시작", log_type, "1", "", 0)
                                             End If
                                             beginTrans()
                                             bTrans = True
@@ -1183,13 +1183,13 @@ FUNC_END:
                                             End If
                                         End If
                                         If g_작업환경.b로그기록여부_등록 Then
-                                            Call write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 성공", log_type, "1", "", 0)
+                                            Call cls작업이벤트.write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 성공", log_type, "1", "", 0)
                                         End If
                                         '조립품 매출 단가 갱신
                                         If g_작업환경.b로그기록여부_등록 Then
                                             log_type = "자료 갱신"
                                             log_msg = "조립품 매출단가 갱신[" & m_cls조립품정보.조립품명 & "," & m_cls조립품정보.조립품코드 & "]"
-                                            Call write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 시작", log_type, "1", "", 0)
+                                            Call cls작업이벤트.write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 시작", log_type, "1", "", 0)
                                         End If
                                         beginTrans()
                                         bTrans = True
@@ -1203,21 +1203,21 @@ FUNC_END:
                                         If bTrans Then commitTrans()
                                         bTrans = False
                                         If g_작업환경.b로그기록여부_등록 Then
-                                            Call write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 성공", log_type, "1", "", 0)
+                                            Call cls작업이벤트.write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 성공", log_type, "1", "", 0)
                                         End If
                                     Catch ex As Exception
                                         bDbState = False
                                         If bTrans Then rollbackTrans()
                                         bTrans = False
                                         If g_작업환경.b로그기록여부_등록 Then
-                                            Call write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 실패", log_type, "1", "", 0)
+                                            Call cls작업이벤트.write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 실패", log_type, "1", "", 0)
                                         End If
                                         Throw New Exception(ex.ToString)
                                     End Try
                                     If bTrans And bDbState = False Then rollbackTrans()
                                     If Not bDbState Then
                                         If g_작업환경.b로그기록여부_등록 Then
-                                            Call write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 실패", log_type, "1", "", 0)
+                                            Call cls작업이벤트.write레코드(SCR_ID, g_작업환경.작업자아이디, log_msg & " 실패", log_type, "1", "", 0)
                                         End If
                                     End If
                                 End With

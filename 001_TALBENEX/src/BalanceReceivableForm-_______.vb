@@ -120,7 +120,7 @@ EXIT_PROC:
 
         Select Case e.KeyValue
             Case Keys.Space
-                Call Me.process거래처원장조회()
+                Call Me.process거래처원장()
 
         End Select
     End Sub
@@ -193,7 +193,7 @@ EXIT_PROC:
     End Sub
 
     Private Sub pm거래처원장조회_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pm거래처원장조회.Click
-        Call Me.process거래처원장조회()
+        Call Me.process거래처원장()
     End Sub
 
     Private Sub pm인쇄_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pm인쇄.Click
@@ -498,7 +498,7 @@ EXIT_PROC:
 
         Select Case e.Tool.Key
             Case "거래처원장조회"
-                Call process거래처원장조회()
+                Call process거래처원장()
 
             Case "기초잔액수정"
                 Call process기초잔액수정()

@@ -244,10 +244,10 @@ Partial Public Class BalanceReceivableForm
     Public m_b오류발생 As Boolean
     Protected m_bDoEvents As Boolean
 
-    Dim m_사용권한 As cls사용권한
-    Dim m_기초잔액 As cls누계금액
-    Dim m_현재잔액 As cls누계금액
-    Dim m_cls거래처원장 As cls거래처원장
+    Dim m_사용권한 As New cls사용권한(ScreenId)
+    Dim m_기초잔액 As New cls누계금액
+    Dim m_현재잔액 As New cls누계금액
+    Dim m_cls거래처원장 As New cls거래처원장(ScreenId)
 
     Private Const FSIZE_제목 As Integer = 5
     Private Const FSIZE_거래처 As Double = 3.3
@@ -501,4 +501,21 @@ Partial Public Class BalanceReceivableForm
 #End Region
 
 
+#Region " 인쇄 "
+    Private Sub pd1_BeginPrint(ByVal Sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
+        page_no = 1
+        current_row = 0
+    End Sub
+
+    Private Sub pd1_EndPrint(ByVal Sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
+    End Sub
+
+    Private Sub pd1_QueryPageSettings(ByVal Sender As Object, ByVal e As System.Drawing.Printing.QueryPageSettingsEventArgs)
+    End Sub
+
+    Private Sub pd1_PrintPage(ByVal Sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+        e.HasMorePages = cls인쇄.printSpreadPage(e, spread거래처외상잔액, ScreenId, current_row, page_no)
+        page_no += 1
+    End Sub
+#End Region
 End Class

@@ -216,9 +216,9 @@ Partial Public Class BankAccountForm
         ToolbarsManager.Tools("기초잔액등록").SharedProps.ToolTipText = "은행계좌별 기초잔액을 등록합니다."
         ToolbarsManager.Tools("기초잔액집계").SharedProps.ToolTipText = "은행계좌별 기초잔액을 집계하여 해당 계정과목의 기초잔액으로 등록합니다."
 
-        ToolbarsManager.Tools("엑셀파일로저장").SharedProps.ToolTipText = MSG_엑셀저장
-        ToolbarsManager.Tools("미리보기").SharedProps.ToolTipText = MSG_미리보기
-        ToolbarsManager.Tools("인쇄").SharedProps.ToolTipText = MSG_인쇄
+        ToolbarsManager.Tools("엑셀파일로저장").SharedProps.ToolTipText = clsToolTip.MSG_엑셀저장
+        ToolbarsManager.Tools("미리보기").SharedProps.ToolTipText = clsToolTip.MSG_미리보기
+        ToolbarsManager.Tools("인쇄").SharedProps.ToolTipText = clsToolTip.MSG_인쇄
         ToolTip1.SetToolTip(chk기타, "기타 열을 표시합니다.")
         ToolTip1.SetToolTip(cb예금종류, "조회할 예금종류를 선택합니다.")
         ToolTip1.SetToolTip(btn검색, "화면상의 자료를 최신의 것으로 변경합니다.")

@@ -63,7 +63,7 @@ Public Class BankInfoForm
             .Tools("추가").SharedProps.ToolTipText = "신규 은행정보을 추가합니다."
             .Tools("수정").SharedProps.ToolTipText = "선택한 은행정보를 수정합니다."
             .Tools("폐기").SharedProps.ToolTipText = "선택한 은행정보를 폐기합니다."
-            .Tools("닫기").SharedProps.ToolTipText = MSG_닫기
+            .Tools("닫기").SharedProps.ToolTipText = clsToolTip.MSG_닫기
         End With
 
     End Sub
@@ -192,7 +192,7 @@ Public Class BankInfoForm
                 If g_작업환경.b로그기록여부_폐기 Then
                     a_strWorkName = "자료 폐기"
                     a_strMsg = "은행정보 폐기 [" & m_cls은행.은행명 & "," & m_cls은행.은행코드 & "]"
-                    Call write레코드(ScreenId, g_작업환경.작업자아이디, a_strMsg & " 시작", a_strWorkName, "1", "", 0)
+                    Call cls작업이벤트.write레코드(ScreenId, g_작업환경.작업자아이디, a_strMsg & " 시작", a_strWorkName, "1", "", 0)
                 End If
 
                 m_bDoEvents = False
@@ -212,7 +212,7 @@ Public Class BankInfoForm
                 ts = False
 
                 If g_작업환경.b로그기록여부_폐기 Then
-                    Call write레코드(ScreenId, g_작업환경.작업자아이디, a_strMsg & " 성공", a_strWorkName, "1", "", 0)
+                    Call cls작업이벤트.write레코드(ScreenId, g_작업환경.작업자아이디, a_strMsg & " 성공", a_strWorkName, "1", "", 0)
                 End If
             End With
 
@@ -233,7 +233,7 @@ Public Class BankInfoForm
 
         m_bDoEvents = True
         If Not success And g_작업환경.b로그기록여부_폐기 Then
-            Call write레코드(ScreenId, g_작업환경.작업자아이디, a_strMsg & " 실패", a_strWorkName, "1", "", 0)
+            Call cls작업이벤트.write레코드(ScreenId, g_작업환경.작업자아이디, a_strMsg & " 실패", a_strWorkName, "1", "", 0)
         End If
 
     End Sub
@@ -253,7 +253,7 @@ Public Class BankInfoForm
                 If g_작업환경.b로그기록여부_폐기 Then
                     a_strWorkName = "자료 복원"
                     a_strMsg = "은행정보 복원 [" & m_cls은행.은행명 & "," & m_cls은행.은행코드 & "]"
-                    Call write레코드(ScreenId, g_작업환경.작업자아이디, a_strMsg & " 시작", a_strWorkName, "1", "", 0)
+                    Call cls작업이벤트.write레코드(ScreenId, g_작업환경.작업자아이디, a_strMsg & " 시작", a_strWorkName, "1", "", 0)
                 End If
 
                 m_bDoEvents = False
@@ -273,7 +273,7 @@ Public Class BankInfoForm
                 ts = False
 
                 If g_작업환경.b로그기록여부_폐기 Then
-                    Call write레코드(ScreenId, g_작업환경.작업자아이디, a_strMsg & " 성공", a_strWorkName, "1", "", 0)
+                    Call cls작업이벤트.write레코드(ScreenId, g_작업환경.작업자아이디, a_strMsg & " 성공", a_strWorkName, "1", "", 0)
                 End If
             End With
 
@@ -294,7 +294,7 @@ Public Class BankInfoForm
 
         m_bDoEvents = True
         If Not success And g_작업환경.b로그기록여부_폐기 Then
-            Call write레코드(ScreenId, g_작업환경.작업자아이디, a_strMsg & " 실패", a_strWorkName, "1", "", 0)
+            Call cls작업이벤트.write레코드(ScreenId, g_작업환경.작업자아이디, a_strMsg & " 실패", a_strWorkName, "1", "", 0)
         End If
 
     End Sub
@@ -313,11 +313,11 @@ Public Class BankInfoForm
 
     Private Sub frm6211_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         Call check수정여부()
-        update작업상태(ScreenId, "")
+        cls작업상태.update작업상태(ScreenId, "")
     End Sub
 
     Private Sub frm6211_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
-        Call update작업상태(ScreenId, "")
+        Call cls작업상태.update작업상태(ScreenId, "")
     End Sub
 
     '마우스나 키보드가 조작되면 시작시간을 변경하여준다
@@ -328,7 +328,7 @@ Public Class BankInfoForm
     Private Sub frm6211_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
 
         g_작업환경.화면보호기_시작시간 = Now()
-        update작업상태(ScreenId, "")
+        cls작업상태.update작업상태(ScreenId, "")
 
         If m_bFirstRun = True Then
             m_bFirstRun = False
@@ -503,7 +503,7 @@ Public Class BankInfoForm
             If g_작업환경.b로그기록여부_등록 Then
                 a_strWork = "자료 갱신"
                 a_strMsg = "은행정보 갱신"
-                Call write레코드(ScreenId, g_작업환경.작업자아이디, a_strMsg & " 시작", a_strWork, "1", "", 0)
+                Call cls작업이벤트.write레코드(ScreenId, g_작업환경.작업자아이디, a_strMsg & " 시작", a_strWork, "1", "", 0)
             End If
 
             '트랜잭션
@@ -532,7 +532,7 @@ Public Class BankInfoForm
 
             If g_작업환경.b로그기록여부_등록 Then
                 a_strMsg = "은행정보 갱신 " & sql_message
-                Call write레코드(ScreenId, g_작업환경.작업자아이디, a_strMsg & " 성공", a_strWork, "1", "", 0)
+                Call cls작업이벤트.write레코드(ScreenId, g_작업환경.작업자아이디, a_strMsg & " 성공", a_strWork, "1", "", 0)
             End If
 
         Catch ex As Exception
@@ -542,7 +542,7 @@ Public Class BankInfoForm
             success = False
 
             If g_작업환경.b로그기록여부_등록 Then
-                Call write레코드(ScreenId, g_작업환경.작업자아이디, a_strMsg & " 실패", a_strWork, "1", "", 0)
+                Call cls작업이벤트.write레코드(ScreenId, g_작업환경.작업자아이디, a_strMsg & " 실패", a_strWork, "1", "", 0)
             End If
 
             disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
@@ -571,7 +571,7 @@ Public Class BankInfoForm
                     If g_작업환경.b로그기록여부_등록 Then
                         a_strWork = "자료 갱신"
                         a_strMsg = "은행정보 갱신 [" & m_cls은행.은행명 & "," & m_cls은행.은행코드 & "]"
-                        Call write레코드(ScreenId, g_작업환경.작업자아이디, a_strMsg & " 시작", a_strWork, "1", "", 0)
+                        Call cls작업이벤트.write레코드(ScreenId, g_작업환경.작업자아이디, a_strMsg & " 시작", a_strWork, "1", "", 0)
                     End If
 
                     success = m_cls은행.write레코드(ScreenId, DatabaseManager.cls기록종류.갱신, True)
@@ -581,7 +581,7 @@ Public Class BankInfoForm
                     .Cells(currRow, 3).Text = ""
                     .Rows(currRow).Locked = True
                     If g_작업환경.b로그기록여부_등록 Then
-                        Call write레코드(ScreenId, g_작업환경.작업자아이디, a_strMsg & " 성공", a_strWork, "1", "", 0)
+                        Call cls작업이벤트.write레코드(ScreenId, g_작업환경.작업자아이디, a_strMsg & " 성공", a_strWork, "1", "", 0)
                     End If
                 End If
             End With
@@ -594,7 +594,7 @@ Public Class BankInfoForm
         End Try
 
         If success = False And g_작업환경.b로그기록여부_등록 = True Then
-            Call write레코드(ScreenId, g_작업환경.작업자아이디, a_strMsg & " 실패", a_strWork, "1", "", 0)
+            Call cls작업이벤트.write레코드(ScreenId, g_작업환경.작업자아이디, a_strMsg & " 실패", a_strWork, "1", "", 0)
         End If
 
     End Sub
@@ -620,7 +620,7 @@ Public Class BankInfoForm
                     If g_작업환경.b로그기록여부_등록 Then
                         a_strWork = "자료 갱신"
                         a_strMsg = "은행정보 갱신 [" & m_cls은행.은행명 & "," & m_cls은행.은행코드 & "]"
-                        Call write레코드(ScreenId, g_작업환경.작업자아이디, a_strMsg & " 시작", a_strWork, "1", "", 0)
+                        Call cls작업이벤트.write레코드(ScreenId, g_작업환경.작업자아이디, a_strMsg & " 시작", a_strWork, "1", "", 0)
                     End If
 
                     success = m_cls은행.write레코드(ScreenId, DatabaseManager.cls기록종류.갱신, True)
@@ -632,7 +632,7 @@ Public Class BankInfoForm
                     End If
                     .Cells(e.Row, 3).Text = ""
                     If g_작업환경.b로그기록여부_등록 Then
-                        Call write레코드(ScreenId, g_작업환경.작업자아이디, a_strMsg & " 성공", a_strWork, "1", "", 0)
+                        Call cls작업이벤트.write레코드(ScreenId, g_작업환경.작업자아이디, a_strMsg & " 성공", a_strWork, "1", "", 0)
                     End If
                 End If
             End With
@@ -644,7 +644,7 @@ Public Class BankInfoForm
         End Try
 
         If success = False And g_작업환경.b로그기록여부_등록 = True Then
-            Call write레코드(ScreenId, g_작업환경.작업자아이디, a_strMsg & " 실패", a_strWork, "1", "", 0)
+            Call cls작업이벤트.write레코드(ScreenId, g_작업환경.작업자아이디, a_strMsg & " 실패", a_strWork, "1", "", 0)
         End If
 
     End Sub
@@ -695,7 +695,7 @@ Public Class BankInfoForm
                     If g_작업환경.b로그기록여부_폐기 Then
                         a_strWork = "자료 삭제"
                         a_strMsg = "은행정보 영구삭제 [" & m_cls은행.은행명 & "," & m_cls은행.은행코드 & "]"
-                        Call write레코드(ScreenId, g_작업환경.작업자아이디, a_strMsg & " 시작", a_strWork, "1", "", 0)
+                        Call cls작업이벤트.write레코드(ScreenId, g_작업환경.작업자아이디, a_strMsg & " 시작", a_strWork, "1", "", 0)
                     End If
 
                     '삭제한다
@@ -704,7 +704,7 @@ Public Class BankInfoForm
 
                     '로그기록
                     If g_작업환경.b로그기록여부_폐기 Then
-                        Call write레코드(ScreenId, g_작업환경.작업자아이디, a_strMsg & " 성공", a_strWork, "1", "", 0)
+                        Call cls작업이벤트.write레코드(ScreenId, g_작업환경.작업자아이디, a_strMsg & " 성공", a_strWork, "1", "", 0)
                     End If
 
                     '조회한다.
@@ -720,7 +720,7 @@ Public Class BankInfoForm
         End Try
 
         If success = False And g_작업환경.b로그기록여부_폐기 = True Then
-            Call write레코드(ScreenId, g_작업환경.작업자아이디, a_strMsg & " 실패", a_strWork, "1", "", 0)
+            Call cls작업이벤트.write레코드(ScreenId, g_작업환경.작업자아이디, a_strMsg & " 실패", a_strWork, "1", "", 0)
         End If
 
     End Sub

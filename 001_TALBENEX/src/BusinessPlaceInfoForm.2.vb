@@ -35,7 +35,7 @@ Partial Public Class BusinessPlaceInfoForm
 
     Private Sub schk사용여부_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If m_bDoEvents = False Then Exit Sub
-        process검색()
+        displaySpread사업장정보()
     End Sub
 
     Private Sub btn중복검사_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)

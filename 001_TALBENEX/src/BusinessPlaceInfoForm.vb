@@ -472,6 +472,104 @@ Partial Public Class BusinessPlaceInfoForm
         updateRowSpread사업장정보(사업장정보)
     End Sub
 
+    ' 선택한 행에 사업장정보를 쓴다. 열 순서와 표시 형식은 cls사업장정보.loadSpread와 같다.
+    Private Sub updateRowSpread사업장정보(ByVal 사업장정보 As cls사업장정보)
+        Dim row As Integer = spread사업장정보.ActiveSheet.ActiveRowIndex
+        Dim str사용 As String = "False"
+
+        If 사업장정보.사용여부 = cls사용여부.사용 Then str사용 = "True"
+        With spread사업장정보.ActiveSheet
+            .SetValue(row, cls사업장정보.COL_LIST.사업장코드, 사업장정보.사업장코드)
+            .SetFormula(row, cls사업장정보.COL_LIST.사용여부, str사용)
+            .SetValue(row, cls사업장정보.COL_LIST.사업장명, 사업장정보.사업장명)
+            .SetValue(row, cls사업장정보.COL_LIST.DB명, 사업장정보.DB명)
+            .SetValue(row, cls사업장정보.COL_LIST.DB소유자명, 사업장정보.DB소유자명)
+            .SetValue(row, cls사업장정보.COL_LIST.사업자번호, 사업장정보.사업자번호)
+            .SetValue(row, cls사업장정보.COL_LIST.대표자명, 사업장정보.대표자명)
+            .SetValue(row, cls사업장정보.COL_LIST.전화번호, 사업장정보.전화번호)
+            .SetValue(row, cls사업장정보.COL_LIST.휴대전화, 사업장정보.휴대전화)
+            .SetValue(row, cls사업장정보.COL_LIST.팩스번호, 사업장정보.팩스번호)
+            .SetValue(row, cls사업장정보.COL_LIST.이메일, 사업장정보.이메일)
+            .SetValue(row, cls사업장정보.COL_LIST.우편번호, 사업장정보.우편번호)
+            .SetValue(row, cls사업장정보.COL_LIST.주소, 사업장정보.주소)
+            .SetValue(row, cls사업장정보.COL_LIST.등록일시, If(사업장정보.등록일시.Year = 1, "", cls공통.getStrDateFull(사업장정보.등록일시, True)))
+            .SetValue(row, cls사업장정보.COL_LIST.등록자, 사업장정보.등록자)
+            .SetValue(row, cls사업장정보.COL_LIST.수정일시, If(사업장정보.수정일시.Year = 1, "", cls공통.getStrDateFull(사업장정보.수정일시, True)))
+            .SetValue(row, cls사업장정보.COL_LIST.수정자, 사업장정보.수정자)
+            .SetValue(row, cls사업장정보.COL_LIST.Id, CStr(사업장정보.Id))
+        End With
+    End Sub
+
 #End Region
 
+#Region " 추가 / 수정 / 조회 "
+    Private Sub process추가(ByVal sbt As Infragistics.Win.UltraWinToolbars.StateButtonTool)
+        Call process작업선택(sbt, "추가")
+    End Sub
+
+    Private Sub process수정(ByVal sbt As Infragistics.Win.UltraWinToolbars.StateButtonTool)
+        Call process작업선택(sbt, "수정")
+    End Sub
+
+    Private Sub process조회(ByVal sbt As Infragistics.Win.UltraWinToolbars.StateButtonTool)
+        Call process작업선택(sbt, "조회")
+    End Sub
+
+    ' 도구모음의 추가, 수정, 조회 중 하나만 선택된다. 선택한 작업에 맞게 입력란과 버튼을 연다.
+    Private Sub process작업선택(ByVal sbt As Infragistics.Win.UltraWinToolbars.StateButtonTool, ByVal str작업 As String)
+        Dim str다른작업 As String
+
+        Try
+            If Not toolbarsManager.Tools(str작업).SharedProps.Enabled Then Exit Sub
+
+            m_bDoEvents = False
+            Me.tc1.Visible = sbt.Checked
+            pm추가.Checked = sbt.Checked And str작업 = "추가"
+            pm수정.Checked = sbt.Checked And str작업 = "수정"
+            pm조회.Checked = sbt.Checked And str작업 = "조회"
+            btnAppend.Enabled = (str작업 = "추가")
+            btnWrite.Enabled = (str작업 = "수정")
+
+            If sbt.Checked Then
+                For Each str다른작업 In New String() {"추가", "수정", "조회"}
+                    If str다른작업 <> str작업 Then CType(toolbarsManager.Tools(str다른작업), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked = False
+                Next
+
+                Select Case str작업
+                    Case "추가"
+                        If chk항목초기화.Checked Then Call initDialogItems()
+                    Case Else
+                        ' 수정, 조회는 선택한 행의 자료를 보여준다.
+                        If spread사업장정보.ActiveSheet.RowCount > 0 Then
+                            Call getValueSpread사업장정보(spread사업장정보.ActiveSheet.ActiveRowIndex)
+                            Call setValueDialogItems(m_사업장정보)
+                        End If
+                End Select
+                ed사업장코드.ReadOnly = (str작업 <> "추가")
+                ed사업장명.ReadOnly = (str작업 = "조회")
+            End If
+        Catch ex As Exception
+            disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+        m_bDoEvents = True
+    End Sub
+#End Region
+
+#Region " 인쇄 "
+    Private Sub pd1_BeginPrint(ByVal Sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
+        page_no = 1
+        current_row = 0
+    End Sub
+
+    Private Sub pd1_EndPrint(ByVal Sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
+    End Sub
+
+    Private Sub pd1_QueryPageSettings(ByVal Sender As Object, ByVal e As System.Drawing.Printing.QueryPageSettingsEventArgs)
+    End Sub
+
+    Private Sub pd1_PrintPage(ByVal Sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+        e.HasMorePages = cls인쇄.printSpreadPage(e, spread사업장정보, SCR_ID, current_row, page_no)
+        page_no += 1
+    End Sub
+#End Region
 End Class

@@ -932,7 +932,7 @@ Public Class CardBalanceForm
 
             .DocumentName = SCR_ID
 
-            If valid프린터명(g_작업환경.일반보고서_프린터명) Then
+            If cls인쇄.valid프린터명(g_작업환경.일반보고서_프린터명) Then
                .PrinterSettings.PrinterName = g_작업환경.일반보고서_프린터명
             End If
 

@@ -346,11 +346,11 @@ abort:
 
 
     Private Sub frm2401_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        Call update작업상태(ScreenId, "")
+        Call cls작업상태.update작업상태(ScreenId, "")
     End Sub
 
     Private Sub frm2401_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Deactivate
-        Call update작업상태(ScreenId, "")
+        Call cls작업상태.update작업상태(ScreenId, "")
     End Sub
 
     Private Sub frmMain_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
@@ -360,7 +360,7 @@ abort:
     Private Sub frm2401_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         g_작업환경.화면보호기_시작시간 = Date.Now()
         Try
-            Call update작업상태(ScreenId, "")
+            Call cls작업상태.update작업상태(ScreenId, "")
             If m_bFirstRun Then
                 Call setMaximize(Me)
                 m_bFirstRun = False

@@ -24,11 +24,11 @@ Partial Public Class DearMallSalesForm
         End If
 
         saveConfig()
-        Call update작업상태(SCR_ID, "")
+        Call cls작업상태.update작업상태(SCR_ID, "")
     End Sub
 
     Private Sub frm2810_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
-        Call update작업상태(SCR_ID, "")
+        Call cls작업상태.update작업상태(SCR_ID, "")
     End Sub
 
     Private Sub frmMain_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
@@ -39,7 +39,7 @@ Partial Public Class DearMallSalesForm
         g_작업환경.화면보호기_시작시간 = Now
 
         Try
-            Call update작업상태(SCR_ID, "")
+            Call cls작업상태.update작업상태(SCR_ID, "")
 
             If m_bFirstRun Then
                 setMaximize(Me)

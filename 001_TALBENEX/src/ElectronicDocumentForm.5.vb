@@ -415,4 +415,124 @@ SubExit:
 		If Me.m_bDoEvents = False Then Exit Sub
 		process계산서가져오기()
 	End Sub
+#Region " 전자세금계산서 명령 "
+
+	''' <summary>
+	''' 선택한 계산서(m_cls계산서발행대장)의 전자세금계산서에 str명령을 보낸다: NTS_SND(국세청 전송)는 NTSSend로,
+	''' TRANS_PC(발행취소)와 TRANS_PCS(공급자 발행취소 요청)는 ProcessEbill로. 보낸 뒤 상태를 다시 받아
+	''' 세금계산서원장의 발급상태, 문서상태, 국세청승인번호와 상태 이력을 갱신한다.
+	''' 로그인이나 명령이 실패하면 알리고 False; 상태 수신의 실패는 알리기만 하고 True이다.
+	''' </summary>
+	Private Function send계산서명령(ByVal str명령 As String) As Boolean
+		Dim oEB As New EB_CONNECTORLib.EB_Connector
+		Dim nErr As Integer = 0
+		Dim strMsg As String = ""
+		Dim strID As String = g_작업환경.트러스빌_UserID
+		Dim str발행코드 As String = m_cls계산서발행대장.발행코드_PubCode
+
+		oEB.EBSetServer(g_작업환경.트러스빌_서버IP, g_작업환경.트러스빌_서버_전송_PORT)
+		oEB.V3EBInit(strID, g_작업환경.트러스빌_UserPassword, 1, 1, nErr, strMsg)
+		If nErr <> 1 Then
+			MsgBox("트러스빌 서버에 로그인 실패: 오류코드=" & nErr & ", 오류메시지=" & strMsg, MsgBoxStyle.Exclamation)
+			Return False
+		End If
+
+		Dim strXml As String = "<?xml version=""1.0"" encoding=""euc-kr""?><ebconnector_rule><info userid=""" & strID & """/>"
+		If str명령 = "NTS_SND" Then
+			strXml &= "<nts><data pubcode=""" & str발행코드 & """/></nts></ebconnector_rule>"
+			oEB.NTSSend(strXml, str명령, nErr, strMsg)
+		Else
+			strXml &= "<trans><data pubcode=""" & str발행코드 & """ reason=""기재사항의 착오.정정""/></trans></ebconnector_rule>"
+			oEB.ProcessEbill(strXml, str명령, nErr, strMsg)
+		End If
+		If nErr <> 1 Then
+			MsgBox("계산서 처리 중 오류가 발생되었습니다." & vbCrLf & "오류코드=" & nErr & vbCrLf & "오류메시지:" & strMsg, MsgBoxStyle.Critical)
+			Return False
+		End If
+
+		strXml = "<?xml version=""1.0"" encoding=""euc-kr""?><ebconnector_rule><info userid=""" & strID & """/>" & _
+			"<condition><pubcode docspec=""02""><data>" & str발행코드 & "</data></pubcode></condition></ebconnector_rule>"
+		Dim nSize As Integer = 0
+		oEB.GetEbillStatus(strXml, "SER_S", nSize, nErr, strMsg)
+		If nErr <> 1 Then
+			MsgBox("계산서 상태 수신 실패: 오류코드=" & nErr & ", 오류메시지=" & strMsg, MsgBoxStyle.Exclamation)
+			Return True
+		End If
+
+		Dim s발행코드 As String = "", s문서종류 As String = "", s발급상태 As String = "", s발행구분 As String = ""
+		Dim s문서상태 As String = "", s취소사유 As String = "", s전송여부 As String = "", s승인번호 As String = ""
+		With m_cls계산서발행대장
+			If .xml_getEbillStatus(strMsg, s발행코드, s문서종류, s발급상태, s발행구분, s문서상태, s취소사유, s전송여부, s승인번호) Then
+				If s발급상태 <> "" Then
+					Dim 원장 As New cls세금계산서원장(ScreenId)
+					원장.발행코드_PubCode = str발행코드
+					원장.update발급상태(s발급상태)
+				End If
+				.update국세청승인번호(ScreenId, s승인번호, s문서상태, s취소사유, s전송여부)
+				.국세청승인번호_NTS_ISSUEID = s승인번호
+				.update상태수신Hist(ScreenId, s문서상태, s취소사유, s전송여부, s승인번호)
+			End If
+		End With
+		oEB.EBMemFree(strMsg)
+		Return True
+	End Function
+
+	''' <summary>
+	''' 재발행 전에 선택한 계산서의 전자 발행을 취소한다: 수신자가 승인한 계산서(문서상태 50)는 공급자
+	''' 발행취소 요청(TRANS_PCS), 그 밖의 계산서는 발행취소(TRANS_PC). 이미 발행취소 요청된 계산서(66)는
+	''' 알리고 그친다. 전자세금계산서를 쓰지 않거나 발행코드가 없으면 False.
+	''' </summary>
+	Private Function process계산서발행취소() As Boolean
+		If Not g_작업환경.세금계산서_bEB사용여부 Then Return False
+		If m_cls계산서발행대장.발행코드_PubCode = "" Then
+			MsgBox("발행코드가 없으므로 계산서 처리작업을 실행할 수 없습니다.", MsgBoxStyle.Information)
+			Return False
+		End If
+		Try
+			Dim 원장 As New cls세금계산서원장(ScreenId)
+			원장.발행코드_PubCode = m_cls계산서발행대장.발행코드_PubCode
+			원장.read문서상태()
+
+			Dim str명령 As String = "TRANS_PC"
+			Select Case 원장.문서상태_Status
+				Case "50"
+					str명령 = "TRANS_PCS"
+				Case "66"
+					MsgBox("이미 공급자 발행취소 요청된 계산서입니다." & vbCrLf & "계산서 상태가 [수신자반송] 될 때까지 기다려 주시기 바랍니다.", MsgBoxStyle.Information)
+					Return False
+			End Select
+			Return send계산서명령(str명령)
+		Catch ex As Exception
+			disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+			Return False
+		End Try
+	End Function
+
+	''' <summary>
+	''' 목록에서 선택한 전자세금계산서를 국세청에 전송하고(str명령은 NTS_SND), 받은 상태로 목록을 다시 읽는다.
+	''' </summary>
+	Private Sub process국세청전송처리(ByVal str명령 As String)
+		Try
+			With spread세금계산서.ActiveSheet
+				If .RowCount <= 0 Then Exit Sub
+				getRowValueSpread(.ActiveRowIndex)
+			End With
+			If Not g_작업환경.세금계산서_bEB사용여부 Then
+				MsgBox("전자세금계산서를 사용하지 않는 환경입니다.", MsgBoxStyle.Information)
+				Exit Sub
+			End If
+			If m_cls계산서발행대장.발행코드_PubCode = "" Then
+				MsgBox("국세청에 전송할 수 없는 세금계산서입니다.", MsgBoxStyle.Exclamation)
+				Exit Sub
+			End If
+			If send계산서명령(str명령) Then
+				MsgBox("국세청 전송요청이 완료되었습니다.", MsgBoxStyle.Information)
+				process새로고치기()
+			End If
+		Catch ex As Exception
+			disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+		End Try
+	End Sub
+
+#End Region
 End Class

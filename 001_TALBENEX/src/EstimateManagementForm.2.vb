@@ -451,6 +451,14 @@ exit_function:
         End Try
     End Function
 
+    ' row의 전표를 읽어 전표 내용과 상품리스트를 화면에 표시한다.
+    Private Sub display전표(ByVal row As Integer)
+        If getValuespread전표리스트(row) = True Then
+            setValueDialogItems(m_전표)
+            displaySpread상품리스트()
+        End If
+    End Sub
+
     ''' <summary>
     ''' Column 7 holds the trade date and column 8 the slip number. Date.Parse reads the text with
     ''' the current culture. Text it cannot parse throws to the caller, because this function has no

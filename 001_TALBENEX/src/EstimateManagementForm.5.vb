@@ -277,4 +277,84 @@ Partial Public Class EstimateManagementForm
 
     End Sub
 
+#Region " 수주, 매출 등록 "
+
+    ''' <summary>
+    ''' 선택한 견적서를 수주로 표시한다 (견적서 리스트의 "수주" 열, 전표의 계산서출력여부 = "Y").
+    ''' 이미 수주로 표시된 견적서면 수주 등록을 취소할지 묻는다.
+    ''' </summary>
+    Private Sub process수주등록()
+        Try
+            With Me.spread전표리스트.ActiveSheet
+                If .RowCount <= 0 Then Exit Sub
+                Dim nRow As Integer = .ActiveRowIndex
+                If Not Me.getValuespread전표리스트(nRow) Then Exit Sub
+
+                Dim str수주 As String = "Y"
+                If Trim(m_전표.계산서출력여부).ToUpper = "Y" Then
+                    If MsgBox("이미 수주로 등록된 견적서입니다." & vbCrLf & vbCrLf & "수주 등록을 취소하시겠습니까?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) <> MsgBoxResult.Yes Then Exit Sub
+                    str수주 = "N"
+                End If
+
+                If Not m_전표.update계산서출력여부(str수주) Then Exit Sub
+                m_전표.계산서출력여부 = str수주
+                .Cells(nRow, 1).Formula = CStr(str수주 = "Y")
+            End With
+        Catch ex As Exception
+            Common.disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' 선택한 견적서를 매출로 등록한다: 견적서의 거래처와 품목을 2120-매입/매출전표(매출, 추가, 작업일자)에
+    ''' 옮겨 열고, 매출 전표가 저장되면 그 전표를 견적서의 관련전표로 기록한다 (리스트의 "매출" 열).
+    ''' 이미 매출로 등록된 견적서는 알리고 그친다; 등록을 되돌리는 것은 process매출취소이다.
+    ''' </summary>
+    Private Sub process매출등록()
+        Try
+            With Me.spread전표리스트.ActiveSheet
+                If .RowCount <= 0 Then Exit Sub
+                Dim nRow As Integer = .ActiveRowIndex
+                If Not Me.getValuespread전표리스트(nRow) Then Exit Sub
+
+                If m_전표.폐기여부 = "Y" Then
+                    MsgBox("폐기된 자료입니다.", MsgBoxStyle.Information)
+                    Exit Sub
+                End If
+                If m_전표.관련전표번호 <> 0 Then
+                    MsgBox("선택한 견적서는 이미 매출로 등록되었습니다.", MsgBoxStyle.Exclamation)
+                    Exit Sub
+                End If
+
+                Dim d매출원가 As Double = 0
+                Using dlg2120 As New PurchaseSalesVoucherForm2
+                    If Not cls매입매출장.loadSpread매입매출장2120(dlg2120.spread매입매출장, PurchaseSalesVoucherForm2.strFieldArray, 22,
+                                                             m_전표.거래일자, m_전표.전표번호, m_전표.전표종류, 0, d매출원가, m_전표.부가세율) Then Exit Sub
+                    dlg2120.Text = "2120-매입/매출전표 " & DatabaseManager.cls작업종류.추가
+                    dlg2120.m_거래일자 = g_작업환경.작업일자
+                    dlg2120.m_전표번호 = 0
+                    dlg2120.m_str전표종류 = cls전표종류.매출
+                    dlg2120.m_str작업종류 = DatabaseManager.cls작업종류.추가
+                    dlg2120.m_strCallerID = cls공통.getScrId(ScreenId)
+                    dlg2120.m_str거래처코드 = m_전표.거래처코드
+                    dlg2120.m_str거래처명 = m_전표.거래처명
+                    dlg2120.m_b스프레드초기화 = False
+                    dlg2120.m_b자동저장 = False
+                    dlg2120.ShowDialog()
+                    If dlg2120.m_bCanceled OrElse dlg2120.m_전표번호 = 0 Then Exit Sub
+
+                    m_전표.관련일자 = dlg2120.m_거래일자
+                    m_전표.관련전표번호 = dlg2120.m_전표번호
+                End Using
+                m_전표.관련전표종류 = "Y"
+                If Not m_전표.update관련전표번호(True) Then Exit Sub
+                .Cells(nRow, 2).Formula = "True"
+            End With
+        Catch ex As Exception
+            Common.disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+#End Region
+
 End Class

@@ -18,6 +18,180 @@ Partial Public Class EstimatePrintForm
         MyBase.Dispose(Disposing)
     End Sub
     'Required by the Windows Form Designer
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Me.UltraPrintDocument1 = New Infragistics.Win.Printing.UltraPrintDocument(Me.components)
+        Me.PrintDialog1 = New System.Windows.Forms.PrintDialog
+        Me.PrintPreviewDialog1 = New System.Windows.Forms.PrintPreviewDialog
+        Me.Panel1 = New System.Windows.Forms.Panel
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.Label3 = New System.Windows.Forms.Label
+        Me.Label4 = New System.Windows.Forms.Label
+        Me.Label5 = New System.Windows.Forms.Label
+        Me.ed거래처코드 = New System.Windows.Forms.TextBox
+        Me.ed거래처명 = New System.Windows.Forms.TextBox
+        Me.ed전화 = New System.Windows.Forms.TextBox
+        Me.ed긴급전화 = New System.Windows.Forms.TextBox
+        Me.ed주소 = New System.Windows.Forms.TextBox
+        Me.btn미리보기 = New System.Windows.Forms.Button
+        Me.btn인쇄 = New System.Windows.Forms.Button
+        Me.btn닫기 = New System.Windows.Forms.Button
+        Me.pic견적서 = New System.Windows.Forms.PictureBox
+        Me.spread견적서 = New FarPoint.Win.Spread.FpSpread
+        Me.spread견적서_품목리스트 = New FarPoint.Win.Spread.SheetView
+        Me.spread견적서인쇄 = New FarPoint.Win.Spread.FpSpread
+        Me.spread견적서인쇄_Sheet1 = New FarPoint.Win.Spread.SheetView
+        Me.Panel1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'Label1
+        '
+        Me.Label1.Location = New System.Drawing.Point(8, 11)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(72, 16)
+        Me.Label1.Text = "거래처코드"
+        '
+        'ed거래처코드
+        '
+        Me.ed거래처코드.Location = New System.Drawing.Point(84, 8)
+        Me.ed거래처코드.Name = "ed거래처코드"
+        Me.ed거래처코드.ReadOnly = True
+        Me.ed거래처코드.Size = New System.Drawing.Size(200, 21)
+        '
+        'Label2
+        '
+        Me.Label2.Location = New System.Drawing.Point(8, 35)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(72, 16)
+        Me.Label2.Text = "거래처명"
+        '
+        'ed거래처명
+        '
+        Me.ed거래처명.Location = New System.Drawing.Point(84, 32)
+        Me.ed거래처명.Name = "ed거래처명"
+        Me.ed거래처명.ReadOnly = True
+        Me.ed거래처명.Size = New System.Drawing.Size(200, 21)
+        '
+        'Label3
+        '
+        Me.Label3.Location = New System.Drawing.Point(8, 59)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(72, 16)
+        Me.Label3.Text = "전화"
+        '
+        'ed전화
+        '
+        Me.ed전화.Location = New System.Drawing.Point(84, 56)
+        Me.ed전화.Name = "ed전화"
+        Me.ed전화.ReadOnly = True
+        Me.ed전화.Size = New System.Drawing.Size(200, 21)
+        '
+        'Label4
+        '
+        Me.Label4.Location = New System.Drawing.Point(8, 83)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(72, 16)
+        Me.Label4.Text = "긴급전화"
+        '
+        'ed긴급전화
+        '
+        Me.ed긴급전화.Location = New System.Drawing.Point(84, 80)
+        Me.ed긴급전화.Name = "ed긴급전화"
+        Me.ed긴급전화.ReadOnly = True
+        Me.ed긴급전화.Size = New System.Drawing.Size(200, 21)
+        '
+        'Label5
+        '
+        Me.Label5.Location = New System.Drawing.Point(8, 107)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(72, 16)
+        Me.Label5.Text = "주소"
+        '
+        'ed주소
+        '
+        Me.ed주소.Location = New System.Drawing.Point(84, 104)
+        Me.ed주소.Name = "ed주소"
+        Me.ed주소.ReadOnly = True
+        Me.ed주소.Size = New System.Drawing.Size(420, 21)
+        '
+        'btn미리보기
+        '
+        Me.btn미리보기.Location = New System.Drawing.Point(520, 8)
+        Me.btn미리보기.Name = "btn미리보기"
+        Me.btn미리보기.Size = New System.Drawing.Size(80, 26)
+        Me.btn미리보기.Text = "미리보기"
+        '
+        'btn인쇄
+        '
+        Me.btn인쇄.Location = New System.Drawing.Point(604, 8)
+        Me.btn인쇄.Name = "btn인쇄"
+        Me.btn인쇄.Size = New System.Drawing.Size(80, 26)
+        Me.btn인쇄.Text = "인쇄"
+        '
+        'btn닫기
+        '
+        Me.btn닫기.Location = New System.Drawing.Point(688, 8)
+        Me.btn닫기.Name = "btn닫기"
+        Me.btn닫기.Size = New System.Drawing.Size(80, 26)
+        Me.btn닫기.Text = "닫기"
+        '
+        'Panel1
+        '
+        Me.Panel1.Controls.Add(Me.Label1)
+        Me.Panel1.Controls.Add(Me.Label2)
+        Me.Panel1.Controls.Add(Me.Label3)
+        Me.Panel1.Controls.Add(Me.Label4)
+        Me.Panel1.Controls.Add(Me.Label5)
+        Me.Panel1.Controls.Add(Me.ed거래처코드)
+        Me.Panel1.Controls.Add(Me.ed거래처명)
+        Me.Panel1.Controls.Add(Me.ed전화)
+        Me.Panel1.Controls.Add(Me.ed긴급전화)
+        Me.Panel1.Controls.Add(Me.ed주소)
+        Me.Panel1.Controls.Add(Me.btn미리보기)
+        Me.Panel1.Controls.Add(Me.btn인쇄)
+        Me.Panel1.Controls.Add(Me.btn닫기)
+        Me.Panel1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Panel1.Name = "Panel1"
+        Me.Panel1.Size = New System.Drawing.Size(792, 132)
+        '
+        'pic견적서: 견적서 인쇄의 제목 그림
+        '
+        Me.pic견적서.Name = "pic견적서"
+        Me.pic견적서.Size = New System.Drawing.Size(400, 100)
+        Me.pic견적서.Visible = False
+        Me.pic견적서.Image = New System.Drawing.Bitmap(400, 100)
+        Using g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(Me.pic견적서.Image)
+            g.Clear(System.Drawing.Color.White)
+            g.DrawString("견  적  서", New System.Drawing.Font("굴림체", 48, System.Drawing.FontStyle.Bold), System.Drawing.Brushes.Black, 20, 10)
+        End Using
+        '
+        'spread견적서
+        '
+        Me.spread견적서.Name = "spread견적서"
+        Me.spread견적서.Sheets.AddRange(New FarPoint.Win.Spread.SheetView() {Me.spread견적서_품목리스트})
+        Me.spread견적서.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.spread견적서_품목리스트.SheetName = "Sheet1"
+        '
+        'spread견적서인쇄
+        '
+        Me.spread견적서인쇄.Name = "spread견적서인쇄"
+        Me.spread견적서인쇄.Sheets.AddRange(New FarPoint.Win.Spread.SheetView() {Me.spread견적서인쇄_Sheet1})
+        Me.spread견적서인쇄.Visible = False
+        Me.spread견적서인쇄_Sheet1.SheetName = "Sheet1"
+        '
+        'EstimatePrintForm
+        '
+        Me.ClientSize = New System.Drawing.Size(792, 473)
+        Me.Controls.Add(Me.spread견적서)
+        Me.Controls.Add(Me.spread견적서인쇄)
+        Me.Controls.Add(Me.pic견적서)
+        Me.Controls.Add(Me.Panel1)
+        Me.Name = "EstimatePrintForm"
+        Me.Text = "1103-견적서 출력"
+        Me.Panel1.ResumeLayout(False)
+        Me.ResumeLayout(False)
+    End Sub
 
     Public m_strCallerID As String = ""
     Public m_b오류발생 As Boolean = False

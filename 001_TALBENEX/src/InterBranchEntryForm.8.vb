@@ -310,294 +310,44 @@ Partial Public Class InterBranchEntryForm
         End Try
     End Sub
 
+    ' 세금계산서를 발행한다 (cls전표계산서: 등록된 매출 전표만).
     Private Sub process계산서()
-        Dim frm2106 As TaxInvoiceForm
-        Dim m_거래처마스터 As cls거래처마스터
-        Dim m_세금계산서 As cls세금계산서
-        Dim l_적요 As String
-        Dim l_공급가액 As Double
-        Dim l_부가세율 As Double
-        Dim l_세율 As Double
-        Dim i, l_cnt, k, j As Integer
-
         If Not ToolbarsManager.Tools("계산서").SharedProps.Enabled Then Exit Sub
-
-        getDialogItems()
-        If m_전표.전표번호 = 0 Then
-            MsgBox("세금계산서 발행은 등록된 전표만 가능합니다.", MsgBoxStyle.Exclamation)
-            Exit Sub
-        End If
-
         Try
-            With m_전표
-                Select Case .전표종류
-                    ' Only sales and AS선출고 vouchers may have a tax invoice issued.
-                    Case cls전표종류.매출, cls전표종류.AS선출고
-                        '매출자료만 세금계산서 발행이 가능
-                    Case Else
-                        MsgBox("매출 자료만 세금계산서 발행이 가능합니다.", MsgBoxStyle.Information)
-                        Exit Sub
-                End Select
-            End With
-
-            m_거래처마스터 = New cls거래처마스터("")
-            If Not m_거래처마스터.get레코드(m_전표.거래처코드) Then
-                Exit Sub
-            End If
-
-            '2201-세금계산서 관련 추가 ########################################################################################
-            m_세금계산서 = New cls세금계산서()
-            With m_세금계산서
-                .init전표관련()
-                .주문번호 = ""
-                .거래일자 = m_전표.거래일자.ToShortDateString
-                .전표번호 = m_전표.전표번호
-                .이전거래일자 = m_전표.이전거래일자.ToShortDateString
-                .이전전표번호 = m_전표.이전전표번호
-                .b세액포함 = False : If Not m_전표.부가세 = 0 Then .b세액포함 = True
-
-                l_공급가액 = 0
-                ' The rate is held as a percentage. Example: 10 gives 0.1 here and 1.1 for l_세율.
-                l_부가세율 = Common.g_작업환경.d부가세율 / 100
-                l_세율 = (Common.g_작업환경.d부가세율 + 100) / 100
-                k = 0
-                l_cnt = spread매입매출장.ActiveSheet.RowCount
-
-                For i = 0 To l_cnt - 1
-                    ' With more than four item rows the invoice keeps four slots: rows 0 to 2 are
-                    ' copied as they are and slot 3 sums every remaining row. With four rows or
-                    ' fewer, every row gets its own slot. Example: 6 rows fill slots 0 to 2 from
-                    ' rows 0 to 2, and slot 3 sums rows 3 to 5.
-                    If l_cnt > 4 And k >= 3 Then
-                        Exit For
-                    End If
-
-                    .세액_계산서용(k) = CDbl(cls공통.checknull(spread매입매출장.ActiveSheet.GetValue(i, 14), "D"))
-                    .적요_계산서용(k) = Trim(spread매입매출장.ActiveSheet.Cells(i, 5).Text)
-                    .규격_계산서용(k) = Trim(spread매입매출장.ActiveSheet.Cells(i, 6).Text)
-                    .수량_계산서용(k) = CDbl(cls공통.checknull(spread매입매출장.ActiveSheet.GetValue(i, 10), "D"))
-                    .단가_계산서용(k) = CDbl(cls공통.checknull(spread매입매출장.ActiveSheet.GetValue(i, 11), "D"))
-                    .공급가액_계산서용(k) = CDbl(cls공통.checknull(spread매입매출장.ActiveSheet.GetValue(i, 13), "D"))
-
-                    ' When unit prices include VAT, taxed rows get the price without it. Example:
-                    ' 11000 / 1.1 = 10000. Rows with zero tax keep their price.
-                    If Common.g_작업환경.b부가세포함단가 And Not CDbl(.세액_계산서용(k)) = 0 Then
-                        .단가_계산서용(k) = cls작업환경.round_internal(.단가_계산서용(k) / l_세율)
-                    End If
-                    k += 1
-                Next
-                ' The loop leaves after three slots, so i is 3 here and equals k. Slot i holds row
-                ' i's item name plus the count of the other summed rows. Example: 6 rows give
-                ' "name 외 2개 품목" (6 - 3 - 1 = 2).
-                If l_cnt > 4 Then
-                    For j = i To l_cnt - 1
-                        '공급가액계산
-                        l_공급가액 = l_공급가액 + CDbl(cls공통.checknull(spread매입매출장.ActiveSheet.GetValue(j, 13), "D"))
-                    Next
-                    l_적요 = Trim(spread매입매출장.ActiveSheet.Cells(i, 5).Text)
-                    l_적요 = l_적요 + " 외 " + CStr(l_cnt - i - 1) + "개 품목"
-                    .적요_계산서용(i) = l_적요
-                    .규격_계산서용(i) = ""
-                    .수량_계산서용(i) = 1
-                    ' The summary slot is quantity 1 with the summed supply amount as its unit
-                    ' price. Its tax is worked out from that sum rather than added up from the
-                    ' rows.
-                    .단가_계산서용(i) = l_공급가액
-                    .공급가액_계산서용(i) = l_공급가액
-                    .세액_계산서용(i) = cls작업환경.round_internal(l_공급가액 * l_부가세율)
-                End If
-
-                .거래처코드 = m_전표.거래처코드
-                .사업자번호 = m_거래처마스터.사업자번호
-                .상호 = m_거래처마스터.상호
-                .대표자성명 = m_거래처마스터.대표자명
-                .사업장주소 = m_거래처마스터.사업장주소
-                .업태 = m_거래처마스터.업태
-                .종목 = m_거래처마스터.업종
-
-                ' Slot 0 of the plain line arrays holds one line for the whole voucher, using the
-                ' default item name and the voucher totals. The per-row detail lives in the _계산서용
-                ' arrays.
-                .월일(0) = Format(m_전표.거래일자.Month, "00") & Format(m_전표.거래일자.Day, "00")
-                .상품명(0) = Common.g_작업환경.세금계산서_기본품목명
-                .상품규격(0) = ""
-                .상품코드(0) = ""
-                .수량(0) = 1
-                .단가(0) = m_전표.공급가액
-                .공급가액(0) = .수량(0) * .단가(0)
-                .세액(0) = m_전표.부가세
-                .상품비고(0) = ""
-                ' Six-digit YYMMDD date. Characters 3 and 4 of the four-digit year are kept, so
-                ' 2024 gives 24.
-                .연월일 = Mid(Format(m_전표.거래일자.Year, "0000"), 3, 2) & _
-                        Format(m_전표.거래일자.Month, "00") & _
-                        Format(m_전표.거래일자.Day, "00")
-                .합계공급가액 = m_전표.공급가액
-                .합계세액 = m_전표.부가세
-                .비고 = ""
-                .합계금액 = m_전표.합계금액
-                .현금 = m_전표.현금금액
-                .어음 = m_전표.어음금액
-                .수표 = 0
-                .외상미수금 = m_전표.외상금액
-                .b영수 = False
-                .b청구 = False
-                ' Exactly one of 청구 or 영수 is set: 청구 when any credit amount is left, otherwise 영수.
-                If Not .외상미수금 = 0 Then
-                    .b청구 = True
-                Else
-                    .b영수 = True
-                End If
-            End With
-            '###################################################################################################################
-
-            Try
-                If Not frm2106 Is Nothing Then
-                    frm2106.Dispose()
-                End If
-            Catch ex As Exception
-            End Try
-            frm2106 = New TaxInvoiceForm
-            With frm2106
-                .set세금계산서(m_세금계산서)
-
-                .ShowDialog()
-
-                If .m_b오류발생 Then
-                End If
-            End With
+            getDialogItems()
+            cls전표계산서.show매출계산서(ScreenId, m_전표, spread매입매출장.ActiveSheet)
         Catch ex As Exception
             Common.disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
-            Exit Sub
         End Try
     End Sub
 
+    ' 저장된 매입 전표의 매입 세금계산서를 계산서발행대장에 기록한다 (cls전표계산서).
     Private Sub process매입계산서()
-        Dim m_거래처마스터 As cls거래처마스터
-        Dim m_세금계산서 As cls세금계산서
-        Dim l_적요 As String
-        Dim l_공급가액 As Double
-        Dim l_부가세율 As Double
-        Dim l_세율 As Double
-        Dim i, l_cnt, k, j As Integer
+        cls전표계산서.record매입계산서(ScreenId, m_전표, spread매입매출장.ActiveSheet)
+    End Sub
 
-        If m_전표.전표번호 = 0 Then
-            MsgBox("매입 세금계산서 등록은 저장된 전표만 가능합니다.", MsgBoxStyle.Exclamation)
-            Exit Sub
-        End If
+    ' 입력 중인 셀을 커서 색 테두리로 표시한다 (셀을 떠날 때 ResetBorder로 지운다).
+    Private Sub setBorder(ByVal row As Integer, ByVal col As Integer)
+        spread매입매출장.ActiveSheet.Cells(row, col).Border = New FarPoint.Win.LineBorder(g_작업환경.커서_배경색상, g_작업환경.커서_테두리두께)
+    End Sub
 
+    ' Alt+1: 화면의 거래처로 5610-최근 거래내역을 연다.
+    Private Sub process거래처최근거래내역조회()
         Try
-            With m_전표
-                ' Only purchase vouchers may be registered as purchase invoices.
-                Select Case .전표종류
-                    Case cls전표종류.매입
-                        '매입자료만 
-                    Case Else
-                        MsgBox("매입 자료만 매입 세금계산서 등록이 가능합니다.", MsgBoxStyle.Information)
-                        Exit Sub
-                End Select
-            End With
-
-            m_거래처마스터 = New cls거래처마스터("")
-            If Not m_거래처마스터.get레코드(m_전표.거래처코드) Then
-                Exit Sub
-            End If
-
-            '2201-세금계산서 관련 추가 ########################################################################################
-            m_세금계산서 = New cls세금계산서()
-            With m_세금계산서
-                .init전표관련()
-                '계산서에 해당하는 부분의 추가
-                .책번호_권 = 0
-                .책번호_호 = 0
-                .일련번호 = ""
-                ' A new serial number is requested before the lines are filled. It is written into
-                ' .일련번호.
-                cls계산서발행대장.get신규일련번호(ScreenId, .일련번호, "5")
-                .주문번호 = ""
-                .거래일자 = m_전표.거래일자.ToShortDateString
-                .전표번호 = m_전표.전표번호
-                .b세액포함 = False : If Not m_전표.부가세 = 0 Then .b세액포함 = True
-
-                l_공급가액 = 0
-                l_부가세율 = Common.g_작업환경.d부가세율 / 100
-                l_세율 = (Common.g_작업환경.d부가세율 + 100) / 100
-                k = 0
-                l_cnt = spread매입매출장.ActiveSheet.RowCount
-
-                ' Same four-slot rule as the sales invoice, but here the rows go straight into the
-                ' plain line arrays, so slot 0 is not replaced by a voucher-total line.
-                For i = 0 To l_cnt - 1
-                    If l_cnt > 4 And k >= 3 Then
-                        Exit For
-                    End If
-                    .월일(k) = Format(m_전표.거래일자.Month, "00") & Format(m_전표.거래일자.Day, "00")
-                    .세액(k) = CDbl(cls공통.checknull(spread매입매출장.ActiveSheet.GetValue(i, 14), "D"))
-                    .상품명(k) = Trim(spread매입매출장.ActiveSheet.Cells(i, 5).Text)
-                    .상품코드(k) = ""
-                    .상품규격(k) = Trim(spread매입매출장.ActiveSheet.Cells(i, 6).Text)
-                    .수량(k) = CDbl(cls공통.checknull(spread매입매출장.ActiveSheet.GetValue(i, 10), "D"))
-                    .단가(k) = CDbl(cls공통.checknull(spread매입매출장.ActiveSheet.GetValue(i, 11), "D"))
-                    .공급가액(k) = CDbl(cls공통.checknull(spread매입매출장.ActiveSheet.GetValue(i, 13), "D"))
-                    If Common.g_작업환경.b부가세포함단가 And Not .세액(k) = 0 Then
-                        .단가(k) = cls작업환경.round_internal(.단가(k) / l_세율)
-                    End If
-                    .상품비고(k) = ""
-                    k += 1
-                Next
-                If l_cnt > 4 Then
-                    For j = i To l_cnt - 1
-                        '공급가액계산
-                        l_공급가액 = l_공급가액 + CDbl(cls공통.checknull(spread매입매출장.ActiveSheet.GetValue(j, 13), "D"))
-                    Next
-                    .월일(i) = Format(m_전표.거래일자.Month, "00") & Format(m_전표.거래일자.Day, "00")
-                    l_적요 = Trim(spread매입매출장.ActiveSheet.Cells(i, 5).Text)
-                    l_적요 = l_적요 + " 외 " + CStr(l_cnt - i - 1) + "개 품목"
-                    .상품명(i) = l_적요
-                    .상품코드(i) = ""
-                    .상품규격(i) = ""
-                    .수량(i) = 1
-                    .단가(i) = l_공급가액
-                    .공급가액(i) = l_공급가액
-                    .세액(i) = cls작업환경.round_internal(l_공급가액 * l_부가세율)
-                    .상품비고(i) = ""
-                End If
-
-                .거래처코드 = m_전표.거래처코드
-                .사업자번호 = m_거래처마스터.사업자번호
-                .상호 = m_거래처마스터.상호
-                .대표자성명 = m_거래처마스터.대표자명
-                .사업장주소 = m_거래처마스터.사업장주소
-                .업태 = m_거래처마스터.업태
-                .종목 = m_거래처마스터.업종
-
-                .연월일 = Mid(Format(m_전표.거래일자.Year, "0000"), 3, 2) & _
-                        Format(m_전표.거래일자.Month, "00") & _
-                        Format(m_전표.거래일자.Day, "00")
-
-                .합계공급가액 = m_전표.공급가액
-                .합계세액 = m_전표.부가세
-                .비고 = ""
-                .합계금액 = m_전표.합계금액
-                .현금 = m_전표.현금금액
-                .어음 = m_전표.어음금액
-                .수표 = 0
-                .외상미수금 = m_전표.외상금액
-                .b영수 = False
-                .b청구 = False
-
-                If Not .외상미수금 = 0 Then
-                    .b청구 = True
-                Else
-                    .b영수 = True
-                End If
-            End With
-            '###################################################################################################################
-
-            process매입계산서발행대장기록(m_세금계산서)
+            getDialogItems()
+            If cls거래처조회.show최근거래내역(ScreenId, m_전표.거래처코드, m_전표.거래처명) Then spread매입매출장.Focus()
         Catch ex As Exception
             Common.disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
-            Exit Sub
+        End Try
+    End Sub
+
+    ' Alt+2: 화면의 거래처로 5310-거래처원장을 연다.
+    Private Sub process거래처거래처원장조회()
+        Try
+            getDialogItems()
+            If cls거래처조회.show거래처원장(ScreenId, m_전표.거래처코드, m_전표.거래처명) Then spread매입매출장.Focus()
+        Catch ex As Exception
+            Common.disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
         End Try
     End Sub
 End Class

@@ -42,7 +42,7 @@ Partial Public Class OpenMarketSalesForm
             With spread매출주문서.ActiveSheet
                 For i As Integer = 0 To .RowCount - 1
                     ' s_slip_date is reused below to hold the product row's 개별대상여부 text.
-                    s_slip_date = Trim(checknull(.GetValue(i, eg매출주문서.처리구분), "S"))
+                    s_slip_date = Trim(checknull(.GetValue(i, cls오픈마켓매출주문서.COL_LIST.수정여부), "S"))
 
                     ' Every row is processed when b재승인 is set; otherwise only rows whose 처리구분 cell
                     ' reads "Y" are processed.
@@ -57,16 +57,16 @@ Partial Public Class OpenMarketSalesForm
 
                         ' The 카드계좌 cell holds the bank or card name and the account or card
                         ' number, which are split into parts 0 and 1.
-                        m_cls매출주문서.은행명 = getSplitValue(checknull(.Cells(i, eg매출주문서.카드계좌).Text, "S"), 0)
-                        m_cls매출주문서.계좌번호 = getSplitValue(checknull(.Cells(i, eg매출주문서.카드계좌).Text, "S"), 1)
+                        m_cls매출주문서.은행명 = getSplitValue(checknull(.Cells(i, cls오픈마켓매출주문서.COL_LIST.결제카드계좌).Text, "S"), 0)
+                        m_cls매출주문서.계좌번호 = getSplitValue(checknull(.Cells(i, cls오픈마켓매출주문서.COL_LIST.결제카드계좌).Text, "S"), 1)
 
                         b품목정보사용 = True
                         ' Item-level data is used unless the first product row's 개별대상여부 is "false"
                         ' and its 개별금액 is zero. A nonzero amount always turns it back on.
                         If spread매출상품.ActiveSheet.RowCount > 0 Then
-                            s_slip_date = Trim(spread매출상품.ActiveSheet.Cells(0, eg상세.개별대상여부).Text)
+                            s_slip_date = Trim(spread매출상품.ActiveSheet.Cells(0, cls오픈마켓매출주문상품.COL_LIST.매칭여부).Text)
                             If s_slip_date.ToLower = "false" Then b품목정보사용 = False
-                            Dim d = CDbl(checknull(spread매출상품.ActiveSheet.Cells(0, eg상세.개별금액).Text, "D"))
+                            Dim d = CDbl(checknull(spread매출상품.ActiveSheet.Cells(0, cls오픈마켓매출주문상품.COL_LIST.합계금액).Text, "D"))
                             If d <> 0.0 Then b품목정보사용 = True
                         End If
 
@@ -429,7 +429,7 @@ Partial Public Class OpenMarketSalesForm
                         End If
                         bCheck = False
                         b일부만처리 = True
-                        .Cells(i, eg매출주문서.처리구분).Text = ""
+                        .Cells(i, cls오픈마켓매출주문서.COL_LIST.수정여부).Text = ""
 
                     End If
                 Next

@@ -35,12 +35,12 @@ Partial Public Class OrderSettlementForm
         End If
         '  화면 설정 저장 ------------------------------------------------------------------
         saveConfig()
-        update작업상태(ScreenId, "")
+        cls작업상태.update작업상태(ScreenId, "")
     End Sub
 
     Private Sub frm2710_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
         '폼이 비활성화 되면 작업상태 테이블에서 프로그램 제거.
-        update작업상태(ScreenId, "")
+        cls작업상태.update작업상태(ScreenId, "")
     End Sub
 
     Private Sub frmMain_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
@@ -62,7 +62,7 @@ Partial Public Class OrderSettlementForm
 
         Try
             '작업상태테이블 갱신.
-            update작업상태(ScreenId, "")
+            cls작업상태.update작업상태(ScreenId, "")
 
             ' 최초 실행시만 필요한 코드가 있으면 여기에 작성합니다.-
             ' 최초 실행시만 필요한 코드----------------------------------------------------------

@@ -574,4 +574,73 @@ Partial Public Class PriceGradeForm
 #End Region
 
 
+#Region " 추가 / 수정 / 조회 "
+    Private Sub process추가(ByVal sbt As Infragistics.Win.UltraWinToolbars.StateButtonTool)
+        Call process작업선택(sbt, "추가")
+    End Sub
+
+    Private Sub process수정(ByVal sbt As Infragistics.Win.UltraWinToolbars.StateButtonTool)
+        Call process작업선택(sbt, "수정")
+    End Sub
+
+    Private Sub process조회(ByVal sbt As Infragistics.Win.UltraWinToolbars.StateButtonTool)
+        Call process작업선택(sbt, "조회")
+    End Sub
+
+    ' 도구모음의 추가, 수정, 조회 중 하나만 선택된다. 선택한 작업에 맞게 입력란과 버튼을 연다.
+    Private Sub process작업선택(ByVal sbt As Infragistics.Win.UltraWinToolbars.StateButtonTool, ByVal str작업 As String)
+        Dim str다른작업 As String
+
+        Try
+            If Not ToolbarsManager.Tools(str작업).SharedProps.Enabled Then Exit Sub
+
+            m_bDoEvents = False
+            Me.tc1.Visible = sbt.Checked
+            pm추가.Checked = sbt.Checked And str작업 = "추가"
+            pm수정.Checked = sbt.Checked And str작업 = "수정"
+            pm조회.Checked = sbt.Checked And str작업 = "조회"
+            btnAppend.Enabled = (str작업 = "추가")
+            btnWrite.Enabled = (str작업 = "수정")
+
+            If sbt.Checked Then
+                For Each str다른작업 In New String() {"추가", "수정", "조회"}
+                    If str다른작업 <> str작업 Then CType(ToolbarsManager.Tools(str다른작업), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked = False
+                Next
+
+                Select Case str작업
+                    Case "추가"
+                        If chk항목초기화.Checked Then Call initDialogItems()
+                    Case Else
+                        ' 수정, 조회는 선택한 행의 자료를 보여준다.
+                        If spread가격등급.ActiveSheet.RowCount > 0 Then
+                            Call getValueSpread가격등급(spread가격등급.ActiveSheet.ActiveRowIndex)
+                            Call setValueDialogItems(m_분류별가격등급)
+                        End If
+                End Select
+                ed비율.ReadOnly = (str작업 = "조회")
+            End If
+        Catch ex As Exception
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+        End Try
+        m_bDoEvents = True
+    End Sub
+#End Region
+
+#Region " 인쇄 "
+    Private Sub pd1_BeginPrint(ByVal Sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
+        page_no = 1
+        current_row = 0
+    End Sub
+
+    Private Sub pd1_EndPrint(ByVal Sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
+    End Sub
+
+    Private Sub pd1_QueryPageSettings(ByVal Sender As Object, ByVal e As System.Drawing.Printing.QueryPageSettingsEventArgs)
+    End Sub
+
+    Private Sub pd1_PrintPage(ByVal Sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+        e.HasMorePages = cls인쇄.printSpreadPage(e, spread가격등급, ScreenId, current_row, page_no)
+        page_no += 1
+    End Sub
+#End Region
 End Class

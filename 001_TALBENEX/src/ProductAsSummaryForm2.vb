@@ -369,7 +369,7 @@ Public Class ProductAsSummaryForm2
                 Exit Sub
             End If
 
-            Dim objFrm As New frm5801
+            Dim objFrm As New ProductServiceHistoryForm
             objFrm.m_strCallerID = cls공통.getScrId(ScreenTitle)
             objFrm.m_str거래처코드 = ed거래처코드.Text
             objFrm.m_str거래처명 = ed거래처명.Text

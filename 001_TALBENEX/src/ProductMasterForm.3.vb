@@ -20,9 +20,9 @@ Partial Public Class ProductMasterForm
                 "선택한 상품을 폐기합니다. 폐기된 상품은 복원이 가능합니다." & ControlChars.CrLf &
                 "단, 만상의 상품구성을 사용한 경우에만 복원이 가능합니다."
 
-            .Tools("엑셀파일로저장").SharedProps.ToolTipText = MSG_엑셀저장
-            .Tools("미리보기").SharedProps.ToolTipText = MSG_미리보기
-            .Tools("인쇄").SharedProps.ToolTipText = MSG_인쇄
+            .Tools("엑셀파일로저장").SharedProps.ToolTipText = clsToolTip.MSG_엑셀저장
+            .Tools("미리보기").SharedProps.ToolTipText = clsToolTip.MSG_미리보기
+            .Tools("인쇄").SharedProps.ToolTipText = clsToolTip.MSG_인쇄
 
             .Tools("상품분류").SharedProps.ToolTipText = _
                 "상품분류 정보를 등록합니다."
@@ -109,7 +109,7 @@ Partial Public Class ProductMasterForm
         schk상품단종여부.Checked = False
         scb상품분류.Text = ""
 
-        load창고리스트(cb창고, "", True)
+        cls창고정보.load창고리스트(cb창고, "", True)
         ' Drops the first entry load창고리스트 placed in the list. At least one warehouse must remain,
         ' or setting SelectedIndex to 0 throws.
         cb창고.Items.RemoveAt(0)

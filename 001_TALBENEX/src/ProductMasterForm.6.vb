@@ -56,14 +56,14 @@ Partial Public Class ProductMasterForm
                 If .RowCount <= 0 Then Exit Sub
 
                 ' A barcode cleared to blank is treated as a delete request for that row.
-                If Trim(.Cells(.ActiveRowIndex, COL_BC.바코드).Text) = "" Then
+                If Trim(.Cells(.ActiveRowIndex, cls상품바코드.COL_LIST.바코드).Text) = "" Then
                     ' A blank 순서 means the row was never saved, so there is nothing to delete.
-                    If Trim(.Cells(.ActiveRowIndex, COL_BC.순서).Text) = "" Then Exit Sub
+                    If Trim(.Cells(.ActiveRowIndex, cls상품바코드.COL_LIST.자료순서).Text) = "" Then Exit Sub
                     If MsgBox("선택한 바코드를 삭제하시겠습니까?" & vbCrLf & vbCrLf & "삭제한 후에는 복구할 수 없습니다.", MsgBoxStyle.YesNo + MsgBoxStyle.Exclamation) <> MsgBoxResult.Yes Then Exit Sub
 
                     Me.m_cls바코드.사업장코드 = Common.g_작업환경.사업장코드
                     Me.m_cls바코드.품번 = Me.m_cls상품.상품코드
-                    Me.m_cls바코드.자료순서 = CType(cls공통.checknull(.Cells(.ActiveRowIndex, COL_BC.순서).Text, "N"), Integer)
+                    Me.m_cls바코드.자료순서 = CType(cls공통.checknull(.Cells(.ActiveRowIndex, cls상품바코드.COL_LIST.자료순서).Text, "N"), Integer)
 
                     If Me.m_cls바코드.delete레코드(True) = True Then
                         resetSpreadRow바코드(.ActiveRowIndex)
@@ -77,7 +77,7 @@ Partial Public Class ProductMasterForm
                 ' 품번 is cleared first so that a value left from an earlier read is not taken as a
                 ' match; a non-empty 품번 after the read means the barcode is already stored.
                 Me.m_cls바코드.품번 = ""
-                Me.m_cls바코드.read레코드(Trim(.Cells(.ActiveRowIndex, COL_BC.바코드).Text))
+                Me.m_cls바코드.read레코드(Trim(.Cells(.ActiveRowIndex, cls상품바코드.COL_LIST.바코드).Text))
                 If Me.m_cls바코드.품번 <> "" Then
                     Dim cls As cls상품마스터 = New cls상품마스터(ProductMasterForm.ScreenId)
 
@@ -90,7 +90,7 @@ Partial Public Class ProductMasterForm
                             "상품명:" & cls.상품명, MsgBoxStyle.Information)
 
                     ' The duplicate is blanked so that it is not saved on this row.
-                    .Cells(.ActiveRowIndex, COL_BC.바코드).Text = ""
+                    .Cells(.ActiveRowIndex, cls상품바코드.COL_LIST.바코드).Text = ""
 
                     Me.spread바코드.Focus()
                     Exit Sub
@@ -102,14 +102,14 @@ Partial Public Class ProductMasterForm
 
                 Me.m_cls바코드.사업장코드 = Common.g_작업환경.사업장코드
                 Me.m_cls바코드.품번 = Me.m_cls상품.상품코드
-                Me.m_cls바코드.자료순서 = CType(cls공통.checknull(.Cells(.ActiveRowIndex, COL_BC.순서).Text, "N"), Integer)
-                Me.m_cls바코드.ID = CType(cls공통.checknull(.Cells(.ActiveRowIndex, COL_BC.ID).Text, "L"), Long)
-                Me.m_cls바코드.바코드 = Trim(.Cells(.ActiveRowIndex, COL_BC.바코드).Text)
-                Me.m_cls바코드.사용여부 = Trim(.Cells(.ActiveRowIndex, COL_BC.사용여부).Text)
+                Me.m_cls바코드.자료순서 = CType(cls공통.checknull(.Cells(.ActiveRowIndex, cls상품바코드.COL_LIST.자료순서).Text, "N"), Integer)
+                Me.m_cls바코드.ID = CType(cls공통.checknull(.Cells(.ActiveRowIndex, cls상품바코드.COL_LIST.ID).Text, "L"), Long)
+                Me.m_cls바코드.바코드 = Trim(.Cells(.ActiveRowIndex, cls상품바코드.COL_LIST.바코드).Text)
+                Me.m_cls바코드.사용여부 = Trim(.Cells(.ActiveRowIndex, cls상품바코드.COL_LIST.사용여부).Text)
                 ' A barcode typed into the barcode column is switched on by default.
-                If .ActiveColumnIndex = COL_BC.바코드 Then
+                If .ActiveColumnIndex = cls상품바코드.COL_LIST.바코드 Then
                     Me.m_cls바코드.사용여부 = "True"
-                    .SetFormula(.ActiveRowIndex, COL_BC.사용여부, "True")
+                    .SetFormula(.ActiveRowIndex, cls상품바코드.COL_LIST.사용여부, "True")
                 End If
                 ' The cell text "True" is stored as "1"; any other text is stored as "0".
                 If Me.m_cls바코드.사용여부 = "True" Then
@@ -117,7 +117,7 @@ Partial Public Class ProductMasterForm
                 Else
                     Me.m_cls바코드.사용여부 = "0"
                 End If
-                Me.m_cls바코드.비고 = Trim(.Cells(.ActiveRowIndex, COL_BC.비고).Text)
+                Me.m_cls바코드.비고 = Trim(.Cells(.ActiveRowIndex, cls상품바코드.COL_LIST.비고).Text)
 
                 ' If the write fails, the 순서 and ID cells stay blank and the row is still treated
                 ' as unsaved.
@@ -125,8 +125,8 @@ Partial Public Class ProductMasterForm
 
                 ' The new row keeps the 순서 and ID held after the write, so later edits and deletes
                 ' target the same record.
-                If Trim(.Cells(.ActiveRowIndex, COL_BC.순서).Text) = "" Then .Cells(.ActiveRowIndex, COL_BC.순서).Text = CType(Me.m_cls바코드.자료순서, String)
-                If Trim(.Cells(.ActiveRowIndex, COL_BC.ID).Text) = "" Then .Cells(.ActiveRowIndex, COL_BC.ID).Text = CType(Me.m_cls바코드.ID, String)
+                If Trim(.Cells(.ActiveRowIndex, cls상품바코드.COL_LIST.자료순서).Text) = "" Then .Cells(.ActiveRowIndex, cls상품바코드.COL_LIST.자료순서).Text = CType(Me.m_cls바코드.자료순서, String)
+                If Trim(.Cells(.ActiveRowIndex, cls상품바코드.COL_LIST.ID).Text) = "" Then .Cells(.ActiveRowIndex, cls상품바코드.COL_LIST.ID).Text = CType(Me.m_cls바코드.ID, String)
 
                 .ActiveRowIndex += 1
                 Me.spread바코드.EditMode = True
@@ -147,15 +147,15 @@ Partial Public Class ProductMasterForm
                 If .RowCount <= 0 Then Exit Sub
 
                 Select Case e.Column
-                    Case COL_BC.사용여부
+                    Case cls상품바코드.COL_LIST.사용여부
                         ' 상품바코드 사용여부
-                        If Trim(.Cells(row, COL_BC.바코드).Text) = "" Then Exit Sub
+                        If Trim(.Cells(row, cls상품바코드.COL_LIST.바코드).Text) = "" Then Exit Sub
 
                         Me.m_cls바코드.사업장코드 = Common.g_작업환경.사업장코드
                         Me.m_cls바코드.품번 = Me.m_cls상품.상품코드
-                        Me.m_cls바코드.자료순서 = CType(cls공통.checknull(.Cells(row, COL_BC.순서).Text, "N"), Integer)
-                        Me.m_cls바코드.사용여부 = Trim(.Cells(row, COL_BC.사용여부).Text)
-                        .SetFormula(row, COL_BC.사용여부, Me.m_cls바코드.사용여부)
+                        Me.m_cls바코드.자료순서 = CType(cls공통.checknull(.Cells(row, cls상품바코드.COL_LIST.자료순서).Text, "N"), Integer)
+                        Me.m_cls바코드.사용여부 = Trim(.Cells(row, cls상품바코드.COL_LIST.사용여부).Text)
+                        .SetFormula(row, cls상품바코드.COL_LIST.사용여부, Me.m_cls바코드.사용여부)
                         If Me.m_cls바코드.사용여부 = "True" Then
                             Me.m_cls바코드.사용여부 = "1"
                         Else
@@ -171,6 +171,25 @@ Partial Public Class ProductMasterForm
     End Sub
 
     Private Sub spread바코드_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles spread바코드.Click
+    End Sub
+
+    ' 선택한 상품의 바코드를 spread바코드에 표시한다.
+    Private Sub process바코드검색()
+        With m_cls바코드
+            .조건_사업장코드 = g_작업환경.사업장코드
+            .조건_품번 = m_cls상품.상품코드
+            .loadSpread(spread바코드)
+        End With
+    End Sub
+
+    ' 삭제된 바코드의 행을 빈 행으로 되돌린다.
+    Private Sub resetSpreadRow바코드(ByVal row As Integer)
+        With Me.spread바코드.ActiveSheet
+            For col As Integer = 0 To cls상품바코드.COL_LIST.COUNT - 1
+                .Cells(row, col).Formula = ""
+                .SetValue(row, col, "")
+            Next
+        End With
     End Sub
 #End Region
 

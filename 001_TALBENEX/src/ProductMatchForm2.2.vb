@@ -10,11 +10,11 @@ Partial Public Class ProductMatchForm2
 #Region " 화면이벤트 처리 "
 
     Private Sub frm2821_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
-        update작업상태(SCR_ID, "")
+        cls작업상태.update작업상태(SCR_ID, "")
     End Sub
 
     Private Sub frm2821_Deactivate(sender As Object, e As System.EventArgs) Handles Me.Deactivate
-        update작업상태(SCR_ID, "")
+        cls작업상태.update작업상태(SCR_ID, "")
     End Sub
 
     Private Sub frmMain_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
@@ -25,7 +25,7 @@ Partial Public Class ProductMatchForm2
         g_작업환경.화면보호기_시작시간 = Date.Now
 
         Try
-            update작업상태(SCR_ID, "")
+            cls작업상태.update작업상태(SCR_ID, "")
 
             If (m_bFirstRun = True) Then
                 m_bFirstRun = False

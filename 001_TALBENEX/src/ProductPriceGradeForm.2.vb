@@ -513,4 +513,10 @@ ERROR_PROC:
 
 #End Region
 
+#Region " 인쇄 "
+    Private Sub pd1_PrintPage(ByVal Sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+        e.HasMorePages = cls인쇄.printSpreadPage(e, spread상품, ScreenId, current_row, page_no)
+        page_no += 1
+    End Sub
+#End Region
 End Class

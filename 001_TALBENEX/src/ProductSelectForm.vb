@@ -481,11 +481,11 @@ Public Class ProductSelectForm
 
     Private Sub frm6130_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         Call setConfig()
-        update작업상태(SCR_ID, "")
+        cls작업상태.update작업상태(SCR_ID, "")
     End Sub
 
     Private Sub frm6130_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Deactivate
-        update작업상태(SCR_ID, "")
+        cls작업상태.update작업상태(SCR_ID, "")
     End Sub
     '20060915
     Private Sub frmMain_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
@@ -499,7 +499,7 @@ Public Class ProductSelectForm
         With Me.spread상품선택
             .Focus()
         End With
-        update작업상태(SCR_ID, "")
+        cls작업상태.update작업상태(SCR_ID, "")
     End Sub
 
     Private Sub frm6130_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load

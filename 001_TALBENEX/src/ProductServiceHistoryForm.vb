@@ -32,6 +32,9 @@ Public Class ProductServiceHistoryForm
     Public m_str시작일자 As String = ""
     Public m_str종료일자 As String = ""
     Public m_n창고번호 As Integer = 1
+    ''' <summary>Set by 5800 (거래처별 상품별 A/S 집계표): the history is limited to this client.</summary>
+    Public m_str거래처코드 As String = ""
+    Public m_str거래처명 As String = ""
 
     Private m_bDoEvents As Boolean = False
 
@@ -129,6 +132,7 @@ Public Class ProductServiceHistoryForm
     Private Sub get검색조건()
         m_cls검색조건.창고번호 = CInt(cls공통.getSplitValue(cb창고.Text, 1))
         m_cls검색조건.상품코드 = m_str상품코드
+        m_cls검색조건.거래처코드 = m_str거래처코드
         m_cls검색조건.상품명 = ed상품명.Text
         m_cls검색조건.상품제조사 = lb상품제조사.Text
         m_cls검색조건.시작일자 = dt시작일자.Value
@@ -230,6 +234,7 @@ Public Class ProductServiceHistoryForm
 
     Private Sub initFirst1()
         Call cls공통.set윈도우제목(Me, SCR_ID)
+        If m_str거래처코드 <> "" Then Me.Text = Me.Text & " - " & m_str거래처명
         Me.BackColor = g_작업환경.윈도우_배경색상
         pnl검색조건.BackColor = g_작업환경.검색조건_배경색상
 

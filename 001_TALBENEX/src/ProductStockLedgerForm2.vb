@@ -13,6 +13,10 @@ Partial Public Class ProductStockLedgerForm2
     ''' </summary>
     Private m_bDoEvents As Boolean
 
+    Public m_b오류발생 As Boolean = False
+    Private Const FSIZE_DEMO As Integer = 50
+    Private Const 행자료_개수 As Integer = 20
+
     Private Class cls열명칭
         Public Const 분류코드표시 As String = "분류코드표시"
         Public Const 분류명표시 As String = "분류명표시"
@@ -54,6 +58,54 @@ Partial Public Class ProductStockLedgerForm2
         If (Not m_bDoEvents) Then Return '모든 이벤트는 다된후이므로 DoEvents이후에 이벤트를 손보도록 한다.
 
         Call Me.process검색()
+    End Sub
+
+    Private m_cls상품현재고 As New cls상품현재고(ScreenId)
+
+    ''' <summary>
+    ''' 검색조건을 m_cls상품현재고의 조건으로 옮겨 고른 사업장(전체면 모든 사업장)의 재고를 읽고,
+    ''' 자료개수, 합계수량과 재고 평가금액을 표시한다. 자료개수는 검색어 없이 수량=0을 포함할 때의 최대 행 수이다.
+    ''' </summary>
+    Private Sub process검색()
+        Dim bDoEvents As Boolean = m_bDoEvents
+        Try
+            m_bDoEvents = False
+            Me.Cursor = Cursors.WaitCursor
+            StatusBar.Panels(0).Text = ""
+
+            With m_cls상품현재고
+                .조건_b기준일자 = dt기준일자.Checked
+                .조건_기준일자 = dt기준일자.Value.Date
+                .조건_사업장코드 = Trim(cls공통.getSplitValue(cb사업장.Text, 1))
+                .조건_창고번호 = CInt(Val(cls공통.getSplitValue(cb창고.Text, 1)))
+                .조건_상품분류코드 = Trim(cls공통.getSplitValue(scb상품분류.Text, 1))
+                .조건_str검색어 = Trim(ed검색어.Text)
+                .조건_b수량0포함 = chk수량0포함.Checked
+                .조건_b세액포함 = chk세액포함.Checked
+                .조건_b단종포함 = chk단종포함.Checked
+                .조건_b폐기여부 = chk폐기여부.Checked
+                .조건_b위탁출고수량차감 = chk위탁출고수량차감.Checked
+                .조건_b재고일괄조정 = False
+                ' 이 화면은 A/S, 데모수탁, 판매수탁 재고 열을 늘 가진다.
+                .조건_기타재고포함 = True
+                .조건_n자료개수 = CInt(Val(ed자료개수.Text))
+                .조건_정렬1 = Trim(cb분류정렬.Text)
+                .조건_정렬2 = Trim(cb제조사정렬.Text)
+                .조건_정렬3 = Trim(cb상품정렬.Text)
+
+                .loadSpread상품재고장_통합(spread상품재고장)
+
+                lb자료개수.Text = Format(.결과_n자료개수, "#,##0")
+                lb합계수량.Text = cls작업환경.format_internal_qty(.결과_n합계수량)
+                lb재고금액세액미포함.Text = cls작업환경.format_internal(.결과_d재고금액세액미포함)
+                lb재고금액세액포함.Text = cls작업환경.format_internal(.결과_d재고금액세액포함)
+            End With
+        Catch ex As Exception
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+        Finally
+            Me.Cursor = Cursors.Default
+            m_bDoEvents = bDoEvents
+        End Try
     End Sub
 
 End Class

@@ -38,87 +38,27 @@ Partial Public Class PurchaseSalesVoucherForm
 #Region " EVENTS "
 
     ''' <summary>
-    ''' LinkClicked : 거래처 - 최근거래내역 조회
+    ''' LinkClicked : 거래처 - 최근거래내역 조회. 화면의 거래처로 5610을 연다.
     ''' </summary>
     Private Sub process거래처최근거래내역조회()
-
         Try
-
             getDialogItems()
-
-            ' This check reads m_전표 after getDialogItems() runs, so it must stay after that call.
-            ' An empty customer code stops here before any form is created.
-            If (m_전표.거래처코드 = "") Then
-
-                MsgBox("거래처를 지정하지 않았습니다.", vbInformation)
-                Exit Sub
-
-            End If
-
-            Dim f As New CustomerRecentTradesForm
-            With f
-                .m_str거래처코드 = m_전표.거래처코드
-                .m_str거래처명 = m_전표.거래처명
-                .m_strCallerID = cls공통.getScrId(ScreenId)
-
-                ' Date.Parse throws if either value is not a valid date. The Catch below then
-                ' reports it and no dialog opens.
-                .m_dt시작일자 = Date.Parse(DatabaseManager.cls기준일자종류.기초)
-                .m_dt종료일자 = Date.Parse(DatabaseManager.cls기준일자종류.현재)
-
-                .m_b최근거래조회 = True
-                .ShowDialog()
-
-            End With
-
-            ' After the modal dialog closes, focus goes back to the item grid.
-            spread매입매출장.Focus()
-
+            If cls거래처조회.show최근거래내역(ScreenId, m_전표.거래처코드, m_전표.거래처명) Then spread매입매출장.Focus()
         Catch ex As Exception
-
             disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
-
         End Try
-
     End Sub
 
     ''' <summary>
-    ''' LinkClicked : 거래처 - 거래처원장 조회
+    ''' LinkClicked : 거래처 - 거래처원장 조회. 화면의 거래처로 5310을 연다.
     ''' </summary>
     Private Sub process거래처거래처원장조회()
-
         Try
-
             getDialogItems()
-
-            If (m_전표.거래처코드 = "") Then
-
-                MsgBox("거래처를 지정하지 않았습니다.", vbInformation)
-                Exit Sub
-
-            End If
-
-            Dim f As New ClientLedgerForm(False)
-
-            With f
-                .m_strCallerID = cls공통.getScrId(ScreenId)
-                .m_str거래처코드 = m_전표.거래처코드
-                .m_str거래처명 = m_전표.거래처명
-                ' The trade name is filled with the customer name because m_전표 holds no separate
-                ' value for it.
-                .m_str거래처상호 = m_전표.거래처명
-
-                .ShowDialog()
-            End With
-
-            spread매입매출장.Focus()
-
+            If cls거래처조회.show거래처원장(ScreenId, m_전표.거래처코드, m_전표.거래처명) Then spread매입매출장.Focus()
         Catch ex As Exception
-
             disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
-
         End Try
-
     End Sub
 
     Private Sub llb거래처_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llb거래처.LinkClicked
@@ -341,6 +281,42 @@ Partial Public Class PurchaseSalesVoucherForm
     End Sub
 
 #End Region
+
+#End Region
+
+#Region " 세금계산서, 견적서 인쇄 "
+
+    ' 입력 중인 셀을 커서 색 테두리로 표시한다 (셀을 떠날 때 ResetBorder로 지운다).
+    Private Sub setBorder(ByVal row As Integer, ByVal col As Integer)
+        spread매입매출장.ActiveSheet.Cells(row, col).Border = New FarPoint.Win.LineBorder(g_작업환경.커서_배경색상, g_작업환경.커서_테두리두께)
+    End Sub
+
+    ' F10: 화면의 전표로 세금계산서를 발행한다 (cls전표계산서).
+    Private Sub process계산서()
+        If Not ToolbarsManager.Tools("계산서").SharedProps.Enabled Then Exit Sub
+        Try
+            getDialogItems()
+            cls전표계산서.show매출계산서(ScreenId, m_전표, spread매입매출장.ActiveSheet)
+        Catch ex As Exception
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' 저장한 견적서를 1103-견적서 인쇄로 출력하고, 바뀐 출력여부를 m_전표에 다시 읽는다
+    ''' (이어서 갱신되는 견적서 리스트가 출력여부를 표시한다).
+    ''' </summary>
+    Private Sub process견적서()
+        Try
+            If m_전표.전표번호 = 0 Then Exit Sub
+            Dim dlg1103 As New EstimatePrintForm
+            dlg1103.set전표번호(m_전표.거래일자, m_전표.전표번호)
+            dlg1103.initMe()
+            If Not dlg1103.m_b오류발생 Then m_전표.get출력여부()
+        Catch ex As Exception
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
 
 #End Region
 

@@ -590,4 +590,59 @@ Partial Public Class PurchaseSalesVoucherForm2
             disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
         End Try
     End Sub
+#Region " 거래처 조회, 세금계산서 "
+
+    ' 입력 중인 셀을 커서 색 테두리로 표시한다 (셀을 떠날 때 ResetBorder로 지운다).
+    Private Sub setBorder(ByVal row As Integer, ByVal col As Integer)
+        spread매입매출장.ActiveSheet.Cells(row, col).Border = New FarPoint.Win.LineBorder(g_작업환경.커서_배경색상, g_작업환경.커서_테두리두께)
+    End Sub
+
+    ' Alt+1: 화면의 거래처로 5610-최근 거래내역을 연다.
+    Private Sub process거래처최근거래내역조회()
+        Try
+            getDialogItems()
+            If cls거래처조회.show최근거래내역(ScreenId, m_전표.거래처코드, m_전표.거래처명) Then spread매입매출장.Focus()
+        Catch ex As Exception
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+    ' Alt+2: 화면의 거래처로 5310-거래처원장을 연다.
+    Private Sub process거래처거래처원장조회()
+        Try
+            getDialogItems()
+            If cls거래처조회.show거래처원장(ScreenId, m_전표.거래처코드, m_전표.거래처명) Then spread매입매출장.Focus()
+        Catch ex As Exception
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+    ' Ctrl+F10: 화면의 전표로 세금계산서를 발행한다 (cls전표계산서).
+    Private Sub process계산서()
+        If Not MainToolbarsManager.Tools("계산서").SharedProps.Enabled Then Exit Sub
+        Try
+            getDialogItems()
+            cls전표계산서.show매출계산서(ScreenId, m_전표, spread매입매출장.ActiveSheet)
+        Catch ex As Exception
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+    ' 매입세금계산서 수령으로 저장한 매입 전표의 계산서를 계산서발행대장에 기록한다.
+    Private Sub process매입계산서()
+        cls전표계산서.record매입계산서(ScreenId, m_전표, spread매입매출장.ActiveSheet)
+    End Sub
+
+    ''' <summary>
+    ''' 수정 전 매입 전표에 기록된 매입 세금계산서를 지운다. 전표 갱신의 트랜잭션 안에서 불리고, 오류는
+    ''' 던져서 그 트랜잭션을 되돌리게 한다. 수정한 전표가 계산서를 수령했으면 저장 후 다시 기록된다.
+    ''' </summary>
+    Private Sub process매입계산서발행대장삭제(ByVal dt거래일자 As Date, ByVal n전표번호 As Integer)
+        Dim 대장 As New cls계산서발행대장(ScreenId)
+        If Not 대장.delete레코드BY전표번호(dt거래일자, n전표번호) Then
+            Throw New Exception("수정 전 전표의 매입 세금계산서를 지우지 못했습니다.")
+        End If
+    End Sub
+
+#End Region
 End Class

@@ -87,9 +87,9 @@ Partial Public Class PurchaseSalesVoucherForm2
 
     ''' <summary>
     ''' The first seventeen entries are field names and the last five are empty strings, 22 entries
-    ''' in all.
+    ''' in all. A caller that fills the item sheet before showing this form (견적서 매출등록) loads with it.
     ''' </summary>
-    Dim strFieldArray() As String = {"ID", "상품분류명", "상품제조사", "상품모델명", "상품코드", "상품명", "상품규격", _
+    Friend Shared strFieldArray() As String = {"ID", "상품분류명", "상품제조사", "상품모델명", "상품코드", "상품명", "상품규격", _
                      "상품단위", "현재고", _
                     "이전단가", "수량", "단가", "손익금액", "공급가", "부가세", "합계금액", "비고", "", "", "", "", ""}
 

@@ -77,6 +77,16 @@ Partial Public Class PurchaseSalesVoucherForm2
         End If
     End Function
 
+    ' 품목손익 표시: 이전매입단가 열은 체크박스만, 손익금액 열과 매출손익 표시는 매출전표일 때만 보인다.
+    Private Sub setVisible손익금액()
+        With spread매입매출장.ActiveSheet
+            .Columns(PurchaseSalesVoucherForm.COL_LIST.이전매입단가).Visible = chk손익금액.Checked
+            .Columns(PurchaseSalesVoucherForm.COL_LIST.손익금액).Visible = chk손익금액.Checked And Is매출전표()
+            lb매출손익.Visible = chk손익금액.Checked And Is매출전표()
+            ed매출손익.Visible = chk손익금액.Checked And Is매출전표()
+        End With
+    End Sub
+
 
     Private Sub initspread매입매출장()
         Dim idx As Integer

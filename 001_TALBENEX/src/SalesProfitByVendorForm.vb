@@ -38,9 +38,11 @@ Partial Public Class SalesProfitByVendorForm
     ' 공통사항 -------------------------------------------------------------------------------- '
     Public m_b오류발생 As Boolean
     Protected m_bDoEvents As Boolean
+    Private Const FSIZE_DEMO As Integer = 50
 
     ' 화면 로직변수 --------------------------------------------------------------------------- '
     Private m_bFirstRun As Boolean
+    Private m_cls매입매출장 As cls매입매출장
 #End Region
 
 #Region "화면 공통함수"
@@ -708,6 +710,183 @@ Partial Public Class SalesProfitByVendorForm
         If Me.m_bDoEvents = False Then Exit Sub
 
         Call Me.process검색()
+    End Sub
+#End Region
+#Region " 조회 및 처리 "
+    ' 열 표시와 검색 조건의 체크박스: 화면별 환경설정에 이름으로 저장한다.
+    Private Function get설정항목() As CheckBox()
+        Return New CheckBox() {chk분류명, chk제조사, chk모델명, chk규격, chk수량, chk단가, chk매입, chk매출, chk분류별소계, chk품목별집계}
+    End Function
+
+    Private Function initForm() As Boolean
+        Me.Text = SCR_ID
+        cls공통.set윈도우제목(Me, SCR_ID)
+        Me.BackColor = g_작업환경.윈도우_배경색상
+        Me.pnl검색조건.BackColor = g_작업환경.검색조건_배경색상
+        Me.pnl고급.Visible = Me.chk고급.Checked
+
+        m_cls매입매출장 = New cls매입매출장(SCR_ID)
+        cb사업장.Items.Clear()
+        cb사업장.Items.Add("전체")
+        cls사업장정보.load목록(cb사업장)
+        cb사업장.SelectedIndex = 0
+        cb영업담당자.Items.Clear()
+        cb영업담당자.Items.Add("전체")
+        cls직원마스터.load직원목록(SCR_ID, cb영업담당자)
+        cb영업담당자.SelectedIndex = 0
+
+        ' 호출한 화면이 기간을 넘기지 않았으면 작업월의 1일부터 작업일자까지이다.
+        dt종료일자.Value = g_작업환경.작업일자
+        dt시작일자.Value = New Date(dt종료일자.Value.Year, dt종료일자.Value.Month, 1)
+        If m_dt시작일자.Year <> 1 Then
+            dt시작일자.Value = m_dt시작일자
+            dt종료일자.Value = m_dt종료일자
+        End If
+
+        For Each chk As CheckBox In get설정항목()
+            If cls환경설정.getConfigString폴더별(chk.Name, cls공통.getScrId(SCR_ID)) <> "" Then
+                cls공통.setTrueFalse(chk, cls환경설정.getConfigString폴더별(chk.Name, cls공통.getScrId(SCR_ID)))
+            End If
+        Next
+        Call setSpreadColumnVisible()
+        cls공통.spread키재정의(spread집계표, False)
+        Return True
+    End Function
+
+    Private Sub setConfigValue()
+        For Each chk As CheckBox In get설정항목()
+            cls환경설정.setConfigString폴더별(chk.Name, CStr(chk.Checked), cls공통.getScrId(SCR_ID))
+        Next
+    End Sub
+
+    ' 매입, 매출과 항목별 체크박스로 보이는 열을 정한다.
+    Private Sub setSpreadColumnVisible()
+        With spread집계표.ActiveSheet
+            .Columns(cls매입매출장.COL_LIST_집계표_거래처별_통합.상품분류명).Visible = chk분류명.Checked
+            .Columns(cls매입매출장.COL_LIST_집계표_거래처별_통합.상품제조사).Visible = chk제조사.Checked
+            .Columns(cls매입매출장.COL_LIST_집계표_거래처별_통합.상품모델명).Visible = chk모델명.Checked
+            .Columns(cls매입매출장.COL_LIST_집계표_거래처별_통합.상품규격).Visible = chk규격.Checked
+            .Columns(cls매입매출장.COL_LIST_집계표_거래처별_통합.상품단위).Visible = chk규격.Checked
+            .Columns(cls매입매출장.COL_LIST_집계표_거래처별_통합.매입수량).Visible = chk매입.Checked And chk수량.Checked
+            .Columns(cls매입매출장.COL_LIST_집계표_거래처별_통합.평균매입단가).Visible = chk매입.Checked And chk단가.Checked
+            .Columns(cls매입매출장.COL_LIST_집계표_거래처별_통합.매입금액).Visible = chk매입.Checked
+            .Columns(cls매입매출장.COL_LIST_집계표_거래처별_통합.매출수량).Visible = chk매출.Checked And chk수량.Checked
+            .Columns(cls매입매출장.COL_LIST_집계표_거래처별_통합.평균매출단가).Visible = chk매출.Checked And chk단가.Checked
+            For col As Integer = cls매입매출장.COL_LIST_집계표_거래처별_통합.매출금액 To cls매입매출장.COL_LIST_집계표_거래처별_통합.매출이익율2
+                .Columns(col).Visible = chk매출.Checked
+            Next
+            .Columns(cls매입매출장.COL_LIST_집계표_거래처별_통합.상품코드).Visible = False
+        End With
+    End Sub
+
+    ' row행을 m_cls매입매출장에 옮긴다. 자료가 없는 행이면 False.
+    Private Function getValueSpreadRow기간별입출고집계표(ByVal row As Integer) As Boolean
+        With spread집계표.ActiveSheet
+            If row < 0 Or row >= .RowCount Then Return False
+            m_cls매입매출장.상품코드 = Trim(.Cells(row, cls매입매출장.COL_LIST_집계표_거래처별_통합.상품코드).Text)
+            m_cls매입매출장.상품마스터.상품명 = Trim(.Cells(row, cls매입매출장.COL_LIST_집계표_거래처별_통합.거래처명).Text)
+        End With
+        Return True
+    End Function
+
+    Private Sub setDialogItems()
+        lb상품명.Text = m_cls매입매출장.상품마스터.상품명
+    End Sub
+
+    Private Sub process검색()
+        Dim 검색조건 As New cls매입매출장검색조건
+        Dim 검색항목 As New List(Of String)
+
+        Try
+            m_bDoEvents = False
+            Me.Cursor = Cursors.WaitCursor
+            g_작업환경.화면보호기_시작시간 = Date.Now()
+
+            With 검색조건
+                .시작일자 = dt시작일자.Value.Date
+                .종료일자 = dt종료일자.Value.Date
+                .검색어 = Trim(ed검색어.Text)
+                .b매입 = chk매입.Checked
+                .b매출 = chk매출.Checked
+                .b분류별집계 = chk분류별소계.Checked
+                .사업장코드 = cls공통.getSplitValue(cb사업장.Text, 1)
+                .b통합집계 = True
+                .b거래처별_영업담당 = rb거래처별.Checked
+                .b거래건별_영업담당 = rb거래건별.Checked
+            End With
+
+            Dim str고객담당자 As String = ""
+            If cb영업담당자.SelectedIndex > 0 Then str고객담당자 = Trim(cb영업담당자.Text)
+            m_cls매입매출장.loadSpread상품별매출손익집계표_거래처별_통합(SCR_ID, StatusBar2, spread집계표, 검색조건, chk품목별집계.Checked, str고객담당자, chk담당자별합계.Checked)
+            lb자료개수.Text = Format(검색조건.n자료개수, "#,##0")
+            lb매입금액합계.Text = cls작업환경.format_internal(검색조건.매입금액합계)
+            lb매출금액합계.Text = cls작업환경.format_internal(검색조건.매출금액합계)
+            lb매출원가합계.Text = cls작업환경.format_internal(검색조건.매출원가합계)
+            lb매출손익합계.Text = cls작업환경.format_internal(검색조건.매출손익합계)
+            lb매출손익율.Text = get손익율(검색조건.매출손익합계, 검색조건.매출원가합계)
+            lb매출금액합계2.Text = cls작업환경.format_internal(검색조건.매출금액합계2)
+            lb매출원가합계2.Text = cls작업환경.format_internal(검색조건.매출원가합계2)
+            lb매출손익합계2.Text = cls작업환경.format_internal(검색조건.매출손익합계2)
+            lb매출손익율2.Text = get손익율(검색조건.매출손익합계2, 검색조건.매출원가합계2)
+
+            If getValueSpreadRow기간별입출고집계표(0) Then Call setDialogItems()
+        Catch ex As Exception
+            Call Common.disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+        Me.Cursor = Cursors.Default
+        m_bDoEvents = True
+    End Sub
+
+    ' 매출원가 대비 매출손익의 비율(%)
+    Private Function get손익율(ByVal d손익 As Double, ByVal d원가 As Double) As String
+        If d원가 = 0 Then Return ""
+        Return cls작업환경.format_internal(d손익 / Math.Abs(d원가) * 100, 2) & "%"
+    End Function
+
+    ' 분류별로 모아 본다.
+    Private Sub process분류별집계표()
+        m_bDoEvents = False
+        chk분류별소계.Checked = True
+        m_bDoEvents = True
+        Call process검색()
+    End Sub
+
+    ' 기간의 매출원가를 다시 계산한 뒤 조회한다.
+    Private Sub process매출원가재계산()
+        Try
+            Me.Cursor = Cursors.WaitCursor
+            If New cls계정원장(SCR_ID).매출원가재계산(SCR_ID, dt시작일자.Value.Date, dt종료일자.Value.Date, True, True) Then
+                Call process검색()
+            End If
+        Catch ex As Exception
+            Call Common.disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    ' 선택한 거래처의 매입매출 내역을 연다.
+    Private Sub process상품별입출고내역()
+        Call process거래처별매입매출내역()
+    End Sub
+
+    Private Sub process엑셀파일로저장()
+        Try
+            cls인쇄.save엑셀파일(spread집계표, SCR_ID)
+        Catch ex As Exception
+            Call Common.disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+    Private Sub process인쇄(ByVal b미리보기 As Boolean)
+        Try
+            cls인쇄.printSpread(spread집계표, SCR_ID, UltraPrintDocument1, PrintDialog1, PrintPreviewDialog1, b미리보기)
+        Catch ex As Exception
+            Call Common.disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+    Private Sub process닫기()
+        Me.Close()
     End Sub
 #End Region
 End Class

@@ -1,6 +1,27 @@
 Partial Public Class SettlementReportForm2
     Inherits System.Windows.Forms.Form
 
+#Region "화면 공통변수"
+    Public Const SCR_ID As String = "2530-결산 보고서(통합)"
+    ' Caller로부터 받는 인수사항 -------------------------------------------------------------- '
+    Public m_strCallerID As String = ""
+    Public m_str작업종류 As String = ""
+    Public m_dt기준일 As Date
+
+    ' 공통사항 -------------------------------------------------------------------------------- '
+    Public m_b오류발생 As Boolean = False
+    Private m_bDoEvents As Boolean = False
+    Private m_사용권한 As New cls사용권한("")
+
+    ' 화면 로직변수 --------------------------------------------------------------------------- '
+    Private m_당일결산 As New 결산보고서.cls결산보고서
+    Private m_전일결산 As New 결산보고서.cls결산보고서
+
+    ' spread결산의 실적 행: 영업외 비용, 경상이익
+    Private Const ROW_실적_영업외비용 As Integer = 13
+    Private Const ROW_실적_경상이익 As Integer = 14
+#End Region
+
 #Region "Public Functions"
 
 	''' <summary>
@@ -585,4 +606,20 @@ Partial Public Class SettlementReportForm2
 
 #End Region
 
+    ' 앞선 집계의 금액을 지운다. 항목명과 기간 제목처럼 숫자가 아닌 글자는 그대로 둔다.
+    Private Function initSpread() As Boolean
+        Try
+            With spread결산.ActiveSheet
+                For row As Integer = 0 To .RowCount - 1
+                    For col As Integer = 1 To .ColumnCount - 1
+                        If Microsoft.VisualBasic.Information.IsNumeric(.Cells(row, col).Text) Then .Cells(row, col).Text = ""
+                    Next
+                Next
+            End With
+            Return True
+        Catch ex As Exception
+            disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+        Return False
+    End Function
 End Class

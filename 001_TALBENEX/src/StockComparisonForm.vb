@@ -40,6 +40,40 @@ Partial Public Class StockComparisonForm
     Dim lgBrush As SolidBrush = New SolidBrush(Color.LightGray)
     Dim demoBrush As SolidBrush = New SolidBrush(Color.LightPink)
 
+    ' 자료 줄의 위 끝, 아래 끝과 줄 높이 (출력 단위). 페이지마다 pd1_PrintPage가 다시 정한다.
+    Dim start_y As Single
+    Dim end_y As Single
+    Dim data_step As Single
+    ' 자료 글꼴: 작업환경의 일반보고서 자료글꼴로 인쇄를 시작할 때 만든다.
+    Dim font자료 As Font
+
+    Private Function mm2unit(ByVal mm As Double) As Integer
+        Return cls작업환경.mm2punit(mm)
+    End Function
+
+    ''' <summary>
+    ''' 인쇄 작업마다 첫 행, 첫 페이지부터 다시 시작한다: 여백, 자료 글꼴, 넘겨 둔 행자료와 이전 분류를 초기화한다.
+    ''' </summary>
+    Private Sub pd1_BeginPrint(ByVal Sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
+        base_x = mm2unit(g_작업환경.일반보고서_여백_왼쪽)
+        base_y = mm2unit(g_작업환경.일반보고서_여백_위쪽)
+        For i As Integer = 0 To UBound(str행자료)
+            str행자료(i) = ""
+        Next
+        m_str이전분류코드 = ""
+        m_str이전분류명 = ""
+        FSIZE_자료 = g_작업환경.일반보고서_자료글꼴_크기
+        font자료 = New Font(g_작업환경.일반보고서_자료글꼴_이름, FSIZE_자료, FontStyle.Regular, GraphicsUnit.Millimeter)
+        page_no = 1
+        current_row = 0
+    End Sub
+
+    Private Sub pd1_EndPrint(ByVal Sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
+    End Sub
+
+    Private Sub pd1_QueryPageSettings(ByVal Sender As Object, ByVal e As System.Drawing.Printing.QueryPageSettingsEventArgs)
+    End Sub
+
     Dim FSIZE_자료 As Single = 3.2
 
     Dim base_x As Single = 0

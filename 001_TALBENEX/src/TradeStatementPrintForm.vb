@@ -112,6 +112,14 @@ Partial Public Class TradeStatementPrintForm
     Private Const 양식지 As Integer = 2
     Private Const 양식지_가로 As Integer = 3
     Private Const 양식지_2012 As Integer = 4
+
+    ' m_nPaperKind의 용지 종류: 백지, 양식지, 양식지 가로형, 2012년 양식지
+    Private Enum PAPER_KIND
+        NOM1 = 백지
+        NOM2 = 양식지
+        B7W = 양식지_가로
+        B6 = 양식지_2012
+    End Enum
 #End Region
 
 #Region " 변수 "

@@ -35,7 +35,7 @@ Partial Public Class TransferVoucherForm
     Friend WithEvents pm행삭제 As System.Windows.Forms.MenuItem
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents chk폐기여부 As System.Windows.Forms.CheckBox
-    Friend WithEvents utbm1 As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager
+    Friend WithEvents toolbarsManager As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager
     Friend WithEvents _frm2100_Toolbars_Dock_Area_Top As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
     Friend WithEvents _frm2100_Toolbars_Dock_Area_Bottom As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
     Friend WithEvents _frm2100_Toolbars_Dock_Area_Left As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
@@ -48,7 +48,7 @@ Partial Public Class TransferVoucherForm
     Friend WithEvents btn취소 As Infragistics.Win.Misc.UltraButton
     Friend WithEvents ucb전표종류 As Infragistics.Win.UltraWinEditors.UltraComboEditor
     Friend WithEvents StatusBarPanel1 As System.Windows.Forms.StatusBarPanel
-    Friend WithEvents sb1 As System.Windows.Forms.StatusBar
+    Friend WithEvents StatusBar2 As System.Windows.Forms.StatusBar
     Friend WithEvents lb품명 As System.Windows.Forms.Label
     Friend WithEvents lb상태 As System.Windows.Forms.Label
 
@@ -236,7 +236,7 @@ Partial Public Class TransferVoucherForm
 
             Try
 
-                If Not Me.utbm1.Tools("조회").SharedProps.Enabled Then Exit Sub
+                If Not Me.toolbarsManager.Tools("조회").SharedProps.Enabled Then Exit Sub
 
                 ' Keep the current date, number and type so they can be copied back once the view
                 ' dialog closes.

@@ -11,6 +11,11 @@ Partial Public Class TransferVoucherForm
 
 #Region " 공개 변수 "
     '등록 / 수정 / 조회
+    Public m_거래일자 As DateTime
+
+    ' spread계정과목의 열에 대응하는 대체전표 필드 (cls대체전표.loadSpread계정과목이 읽는다)
+    Public Shared strFieldArray() As String = {"계정코드", "거래처코드", "차변금액", "대변금액", "계좌번호", "카드번호", _
+                                               "어음번호", "적요", "ID", "자료순서", "고객담당자", "수정여부"}
 
     ' 거래처 코드/명 Default
     '전표를 자동으로 저장시킬 것인가?
@@ -19,6 +24,28 @@ Partial Public Class TransferVoucherForm
 #Region " 비공개 변수 "
     Private m_전표 As cls전표
     Private m_대체전표 As cls대체전표
+    Private m_이전전표 As cls전표
+    Private m_신용카드 As cls신용카드
+
+    Private m_차변합계 As Double
+    Private m_대변합계 As Double
+
+    ' spread계정과목의 열 위치
+    Private Enum colIdx
+        cls계정명코드 = 0
+        cls거래처명 = 1
+        cls차변금액 = 2
+        cls대변금액 = 3
+        cls계좌번호 = 4
+        cls카드번호 = 5
+        cls수량단가 = 6     ' 어음
+        cls수량단가금액 = 7 ' 적요
+    End Enum
+
+    ' disErrMsg의 메시지 종류
+    Private Enum MSG_SUB
+        normal = 0
+    End Enum
 
     Private m_old배경 As Drawing.Color
     Private m_old전경 As Drawing.Color
@@ -360,6 +387,199 @@ Partial Public Class TransferVoucherForm
         End Try
         oSelectDlg.Dispose()
     End Function
+#End Region
+
+#Region " 화면자료 "
+    Private Function initFirst() As Boolean
+        Try
+            m_전표 = New cls전표(ScreenId)
+            m_대체전표 = New cls대체전표(ScreenId)
+            m_이전전표 = New cls전표(ScreenId)
+            m_신용카드 = New cls신용카드(ScreenId)
+
+            Call loadConfig()
+            Call setAuthority()
+
+            If m_거래일자.Year <> 1 Then dt거래일자.Value = m_거래일자
+            ucb전표종류.SelectedIndex = 0
+            m_전표.전표종류 = m_str전표종류
+
+            Return True
+        Catch ex As Exception
+            Call disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+        End Try
+        Return False
+    End Function
+
+    Private Function initDialogItems() As Boolean
+        Try
+            Call resetDialogItems()
+            Return True
+        Catch ex As Exception
+            Call disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+        End Try
+        Return False
+    End Function
+
+    ' 새 전표를 입력할 수 있게 화면을 비운다. 호출한 화면이 채워 넘긴 계정과목은 처음 한 번만 남긴다.
+    Private Sub resetDialogItems()
+        ed전표번호.Text = ""
+        ed적요.Text = ""
+        ed비고.Text = ""
+        lb품명.Text = ""
+        lb계좌잔액.Text = ""
+        Call setDialog외상잔액(m_str거래처코드)
+
+        If m_b스프레드초기화 Then spread계정과목.ActiveSheet.RowCount = 0
+        m_b스프레드초기화 = True
+        Call calcSpread()
+    End Sub
+
+    ' 추가하는 전표는 저장할 때 전표번호를 받으므로 0으로 둔다. 수정하는 전표는 번호를 그대로 둔다.
+    Private Sub assign신규전표번호()
+        If m_str작업종류 = cls작업종류.추가 Then m_전표.전표번호 = 0
+        ed전표번호.Text = ""
+        If m_전표.전표번호 <> 0 Then ed전표번호.Text = CStr(m_전표.전표번호)
+    End Sub
+
+    Private Sub 전표종류별_환경설정(Optional ByVal b카드목록가져오기 As Boolean = False)
+        Dim color_fore, color_back As System.Drawing.Color
+
+        Call set제목()
+        cls전표.get전표색상(m_전표.전표종류, color_fore, color_back)
+        ucb전표종류.ForeColor = color_fore
+        Me.BackColor = color_back
+    End Sub
+
+    ' m_전표의 거래일자와 전표번호로 전표를 읽어 화면에 표시한다.
+    Private Function setDialogItems() As Boolean
+        Try
+            If Not m_전표.get전표레코드(m_전표) Then Return False
+
+            dt거래일자.Value = m_전표.거래일자
+            ed전표번호.Text = CStr(m_전표.전표번호)
+            ucb전표종류.Value = m_전표.전표종류
+            ed적요.Text = m_전표.적요
+            ed비고.Text = m_전표.비고
+            chk폐기여부.Checked = (m_전표.폐기여부 = "Y")
+            Call setDialog외상잔액(m_전표.거래처코드)
+            Call set제목()
+            Return True
+        Catch ex As Exception
+            Call disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+        End Try
+        Return False
+    End Function
+
+    ' 화면의 자료를 m_전표에 옮긴다. 거래처는 선택한 행의 거래처, 없으면 거래처가 있는 첫 행의 거래처이다.
+    Private Sub getDialogItems()
+        Dim str거래처 As String = ""
+        Dim row As Integer
+
+        With spread계정과목.ActiveSheet
+            If .ActiveRowIndex >= 0 And .ActiveRowIndex < .RowCount Then str거래처 = Trim(.Cells(.ActiveRowIndex, colIdx.cls거래처명).Text)
+            For row = 0 To .RowCount - 1
+                If InStr(str거래처, "=") <> 0 Then Exit For
+                str거래처 = Trim(.Cells(row, colIdx.cls거래처명).Text)
+            Next
+        End With
+        If InStr(str거래처, "=") = 0 Then str거래처 = ""
+
+        Call calcSpread()
+        With m_전표
+            .거래일자 = dt거래일자.Value.Date
+            .전표종류 = m_str전표종류
+            .전표종류명 = cls전표.get전표종류명(m_str전표종류)
+            .거래처명 = getSplitValue(str거래처, 0)
+            .거래처코드 = getSplitValue(str거래처, 1)
+            .공급가액 = m_차변합계
+            .합계금액 = m_차변합계
+            .적요 = Trim(ed적요.Text)
+            .비고 = Trim(ed비고.Text)
+        End With
+    End Sub
+
+    ' row행의 계정과목을 m_대체전표에 옮긴다. 계정과목이 없는 행이면 False.
+    Private Function getValueRowspread계정과목(ByVal row As Integer) As Boolean
+        Dim str값 As String
+
+        With spread계정과목.ActiveSheet
+            If row < 0 Or row >= .RowCount Then Return False
+
+            m_대체전표.initData()
+            str값 = Trim(.Cells(row, colIdx.cls계정명코드).Text)
+            m_대체전표.계정명 = getSplitValue(str값, 0)
+            m_대체전표.계정코드 = getSplitValue(str값, 1)
+            If m_대체전표.계정코드 = "" Then Return False
+
+            str값 = Trim(.Cells(row, colIdx.cls거래처명).Text)
+            m_대체전표.거래처명 = getSplitValue(str값, 0)
+            m_대체전표.거래처코드 = getSplitValue(str값, 1)
+
+            ' 차변금액이 있으면 차변, 없으면 대변 계정이다.
+            m_대체전표.금액 = CDbl(checknull(.Cells(row, colIdx.cls차변금액).Text, "D"))
+            m_대체전표.차대변구분 = cls차대변구분.차변
+            If m_대체전표.금액 = 0 Then
+                m_대체전표.금액 = CDbl(checknull(.Cells(row, colIdx.cls대변금액).Text, "D"))
+                m_대체전표.차대변구분 = cls차대변구분.대변
+            End If
+
+            ' 은행: 은행명=계좌번호=계좌명
+            str값 = Trim(.Cells(row, colIdx.cls계좌번호).Text)
+            m_대체전표.은행명 = cls대체전표.get은행명(str값)
+            m_대체전표.계좌번호 = cls대체전표.get계좌번호(str값)
+            m_대체전표.계좌명 = cls대체전표.get계좌명(str값)
+            If m_대체전표.계좌번호 <> "" Then m_대체전표.get개설번호()
+
+            ' 카드: 카드구분=카드번호=카드명=은행명
+            str값 = Trim(.Cells(row, colIdx.cls카드번호).Text)
+            m_대체전표.카드구분 = getSplitValue(str값, 0)
+            m_대체전표.카드번호 = getSplitValue(str값, 1)
+            m_대체전표.카드명 = getSplitValue(str값, 2)
+            m_대체전표.카드은행명 = getSplitValue(str값, 3)
+
+            m_대체전표.어음번호 = Trim(.Cells(row, colIdx.cls수량단가).Text)
+            m_대체전표.적요 = Trim(.Cells(row, colIdx.cls수량단가금액).Text)
+            m_대체전표.RecordId = CLng(checknull(.Cells(row, 8).Text, "L"))
+            m_대체전표.자료순서 = CInt(checknull(.Cells(row, 9).Text, "N"))
+            m_대체전표.고객담당자 = Trim(.Cells(row, 10).Text)
+        End With
+        Return True
+    End Function
+
+    ' 차변합계와 대변합계가 같아야 저장할 수 있다.
+    Private Function do차대변합계검사() As Boolean
+        Call calcSpread()
+        Return m_차변합계 = m_대변합계
+    End Function
+
+    Private Function setDialog외상잔액(ByVal 거래처코드 As String) As Boolean
+        Dim d외상매입금, d외상매출금, d카드외상매출금 As Double
+
+        ed외상잔액.Text = ""
+        ed외상매입잔액.Text = ""
+        If 거래처코드 = "" Then Return True
+
+        If New cls거래처원장(ScreenId).get거래처외상잔액(거래처코드, d외상매입금, d외상매출금, d카드외상매출금) Then
+            ' 상계후잔액이면 [외상매출금잔액 - 외상매입금잔액]을 표시한다.
+            If chk상계후잔액.Checked Then
+                ed외상잔액.Text = cls작업환경.format_internal(d외상매출금 - d외상매입금)
+            Else
+                ed외상잔액.Text = cls작업환경.format_internal(d외상매출금)
+            End If
+            ed외상매입잔액.Text = cls작업환경.format_internal(d외상매입금)
+        End If
+        Return True
+    End Function
+
+    ' 선택한 계좌의 기준일자 잔액을 표시한다.
+    Private Sub set계좌잔액(ByVal dt기준일자 As DateTime, ByVal str계좌번호 As String)
+        Dim d잔액 As Double = 0.0
+        Dim o계좌내역 As New cls은행계좌내역("")
+
+        Call o계좌내역.get집계잔액(str계좌번호, dt기준일자, d잔액, True)
+        lb계좌잔액.Text = cls작업환경.format_internal(d잔액) & "원"
+    End Sub
 #End Region
 
 #Region " Control Events "

@@ -6,9 +6,9 @@ Partial Public Class TransferVoucherForm
 
     Private Sub setToolTips()
         ToolTip1.Active = chk툴팁표시.Checked
-        utbm1.ShowToolTips = chk툴팁표시.Checked
-        utbm1.Tools("수정전전표").SharedProps.ToolTipText = "수정되기 이전의 전표를 조회합니다."
-        utbm1.Tools("닫기").SharedProps.ToolTipText = "현재작업을 취소하고 이 화면을 종료합니다."
+        toolbarsManager.ShowToolTips = chk툴팁표시.Checked
+        toolbarsManager.Tools("수정전전표").SharedProps.ToolTipText = "수정되기 이전의 전표를 조회합니다."
+        toolbarsManager.Tools("닫기").SharedProps.ToolTipText = "현재작업을 취소하고 이 화면을 종료합니다."
 
         ToolTip1.SetToolTip(ed외상잔액, "선택한 거래처의 외상잔액입니다." & vbCrLf &
                                            "(+) 잔액이면 받을 금액이고 (-) 잔액이면 갚아야 할 금액입니다.")
@@ -119,7 +119,7 @@ Partial Public Class TransferVoucherForm
                 End If
         End Select
 
-        utbm1.Tools("수정전전표").SharedProps.Enabled = b수정전전표
+        toolbarsManager.Tools("수정전전표").SharedProps.Enabled = b수정전전표
 
     End Sub
     ''' <summary>
@@ -160,7 +160,7 @@ Partial Public Class TransferVoucherForm
                     btn저장후계속.Enabled = True
                     btn저장후닫기.Enabled = True
 
-                    utbm1.Tools("수정전전표").SharedProps.Enabled = False
+                    toolbarsManager.Tools("수정전전표").SharedProps.Enabled = False
 
                     'Spread에 데이타가 존재하면....
                     If spread계정과목.ActiveSheet.RowCount > 0 Then
@@ -439,7 +439,7 @@ Partial Public Class TransferVoucherForm
                           CStr(m_전표.전표번호) & ", " & _
                           m_전표.거래처명 & "(" & m_전표.거래처코드 & ")] 시작"
 
-                write레코드(ScreenId, g_작업환경.작업자아이디, str로그, str로그제목, "1", "", 0)
+                cls작업이벤트.write레코드(ScreenId, g_작업환경.작업자아이디, str로그, str로그제목, "1", "", 0)
             End If
 
 
@@ -536,7 +536,7 @@ Partial Public Class TransferVoucherForm
                 str로그 &= " 실패."
             End If
 
-            write레코드(ScreenId, g_작업환경.작업자아이디, str로그, str로그제목, "1", "", 0)
+            cls작업이벤트.write레코드(ScreenId, g_작업환경.작업자아이디, str로그, str로그제목, "1", "", 0)
         End If
 
         m_bDoEvents = True
@@ -566,7 +566,7 @@ Partial Public Class TransferVoucherForm
                           m_이전전표.거래일자.ToShortDateString & ", " & _
                           m_이전전표.전표번호 & ", " & _
                           m_이전전표.거래처명 & "(" & m_이전전표.거래처코드 & ")] 시작"
-                write레코드(ScreenId, g_작업환경.작업자아이디, str로그, str로그제목, "1", "", 0)
+                cls작업이벤트.write레코드(ScreenId, g_작업환경.작업자아이디, str로그, str로그제목, "1", "", 0)
             End If
 
             m_bDoEvents = False
@@ -670,7 +670,7 @@ Partial Public Class TransferVoucherForm
                 str로그 &= " 실패."
             End If
 
-            write레코드(ScreenId, g_작업환경.작업자아이디, str로그, str로그제목, "1", "", 0)
+            cls작업이벤트.write레코드(ScreenId, g_작업환경.작업자아이디, str로그, str로그제목, "1", "", 0)
         End If
 
         process전표갱신 = bSuccess

@@ -672,4 +672,28 @@ Partial Public Class VoucherEntryForm
 
     End Sub
 
+    ' 계좌의 기준일자 잔액을 은행명 뒤에 붙여 보인다 ("은행명=1,234원"). lb은행명에는 은행명만 있어야 한다.
+    Private Sub set계좌잔액(ByVal dt기준일자 As DateTime, ByVal str계좌번호 As String)
+        Dim d잔액 As Double = 0.0
+        m_계좌내역.get집계잔액(str계좌번호, dt기준일자, d잔액, True)
+        lb은행명.Text = lb은행명.Text & "=" & cls작업환경.format_internal(d잔액) & "원"
+    End Sub
+
+    ''' <summary>
+    ''' 고른 계좌(cb계좌번호)에 맞춰 은행명과 잔액을 보이고, 은행금액이 비어 있으면 남은 금액을 은행금액으로
+    ''' 넣는다. 계좌가 없으면 은행명과 은행금액을 지운다.
+    ''' </summary>
+    Private Sub do은행계좌선택처리()
+        Dim str계좌번호 As String = Trim(cls공통.checknull(cb계좌번호.Text, "S"))
+        If str계좌번호 = "" Then
+            lb은행명.Text = ""
+            If CDbl(cls공통.checknull(ed은행금액.Text, "D")) <> 0 Then ed은행금액.Text = ""
+            Exit Sub
+        End If
+        If CDbl(cls공통.checknull(ed은행금액.Text, "D")) = 0 Then 은행금액대입()
+        lb은행명.Text = cls은행계좌.get은행명(str계좌번호)
+        set계좌잔액(dt거래일자.Value, cls은행계좌.get계좌번호(str계좌번호))
+    End Sub
+
+
 End Class

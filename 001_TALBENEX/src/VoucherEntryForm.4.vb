@@ -55,14 +55,14 @@ Partial Public Class VoucherEntryForm
             Call disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
         Finally
         End Try
-        update작업상태(ScreenId, "")
+        cls작업상태.update작업상태(ScreenId, "")
         Call dispose0093()
         m_bClosing = True
     End Sub
 
     Private Sub frm2110_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
         Me.Opacity = 30
-        update작업상태(ScreenId, "")
+        cls작업상태.update작업상태(ScreenId, "")
     End Sub
 
     Private Sub frm2110_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
@@ -88,7 +88,7 @@ Partial Public Class VoucherEntryForm
             End If
 
             Me.Opacity = 100
-            update작업상태(ScreenId, "")
+            cls작업상태.update작업상태(ScreenId, "")
         Catch ex As Exception
             Call disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
         Finally

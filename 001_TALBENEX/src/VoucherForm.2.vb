@@ -199,7 +199,7 @@ Partial Public Class VoucherForm
         cb영업담당자.Items.Clear()
         ' Index 0 is an empty entry placed before the staff list.
         cb영업담당자.Items.Add("")
-        load직원목록(ScreenId, cb영업담당자)
+        cls직원마스터.load직원목록(ScreenId, cb영업담당자)
 
         ' The checkbox mirrors the e-invoice setting but stays hidden; only the status-receive
         ' button's visibility depends on it.
@@ -383,7 +383,7 @@ Partial Public Class VoucherForm
         Dim dlg2115 As BankTransferForm
 
         set최종작업전표종류(str전표종류)
-        update작업상태(ScreenId, "[" & str전표종류 & "]전표 " & str작업종류)
+        cls작업상태.update작업상태(ScreenId, "[" & str전표종류 & "]전표 " & str작업종류)
 
         Select Case str전표종류
             Case cls전표종류.입금, cls전표종류.출금

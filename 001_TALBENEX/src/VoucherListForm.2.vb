@@ -548,6 +548,14 @@ Exit_Function:
         m_bDoEvents = True
     End Function
 
+    ' row의 전표를 읽어 전표 내용과 상품리스트를 화면에 표시한다.
+    Private Sub display전표(ByVal row As Integer)
+        If getValuespread전표리스트(row) = True Then
+            setValueDialogItems(m_전표)
+            displaySpread상품리스트()
+        End If
+    End Sub
+
     Function getValuespread전표리스트(ByVal row As Integer) As Boolean
         ' Columns 9 and 11 of the voucher list hold the date and voucher number that identify the
         ' record. There is no Try here, so a Date.Parse failure propagates to the caller.

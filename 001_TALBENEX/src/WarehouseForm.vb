@@ -316,11 +316,11 @@ Public Class WarehouseForm
 
     Private Sub WarehouseForm_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         check수정여부()
-        update작업상태(ScreenId, "")
+        cls작업상태.update작업상태(ScreenId, "")
     End Sub
 
     Private Sub WarehouseForm_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Deactivate
-        update작업상태(ScreenId, "")
+        cls작업상태.update작업상태(ScreenId, "")
     End Sub
 
     Private Sub frmMain_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
@@ -331,7 +331,7 @@ Public Class WarehouseForm
 
     Private Sub WarehouseForm_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         g_작업환경.화면보호기_시작시간 = System.DateTime.Now
-        update작업상태(ScreenId, "")
+        cls작업상태.update작업상태(ScreenId, "")
 
         If m_bFirstRun Then
             m_bFirstRun = False

@@ -7,88 +7,15 @@ Partial Public Class AccountInfoForm
     Public m_strCallerID As String
 End Class
 
-Partial Public Class AccountSearchForm
-    Inherits System.Windows.Forms.Form
-    Public m_n거래처구분 As Integer
-    Public m_str검색어 As String
-    Public m_str검색코드 As String
-    Public m_str계정명 As String
-    Public m_str계정분류 As String
-    Public m_str계정코드 As String
-End Class
-
 Partial Public Class AssemblyTemplateForm
     Inherits System.Windows.Forms.Form
-End Class
-
-Partial Public Class BankAccountEditForm
-    Inherits System.Windows.Forms.Form
-    Public m_bModified As Boolean
-    Public m_b기초잔액변경 As Boolean
-    Public m_dlg6200 As BankAccountForm
-    Public m_strCallerID As String
-    Public m_str계좌번호 As String
-    Public m_str작업종류 As String
-End Class
-
-Partial Public Class BankTransactionForm
-    Inherits System.Windows.Forms.Form
-    Public m_bWrittenData As Boolean
-    Public m_d은행금액 As Decimal
-    Public m_d합계금액 As Decimal
-    Public m_n입출금구분 As Integer
-    Public m_str작업종류 As String
-    Public m_str첫번째계좌명 As String
-    Public m_str첫번째계좌번호 As String
-    Public m_str첫번째계좌은행명 As String
-    Public m_거래일자 As Date
-    Public m_적요 As String
-    Public m_전표번호 As Integer
-    Public m_전표보조종류 As String
-    Public m_전표종류 As String
-    Public m_전표종류명 As String
-End Class
-
-Partial Public Class BankTransferForm
-    Inherits System.Windows.Forms.Form
-    Public Sub initForms(Optional ByVal a As Object = Nothing)
+    Public Sub New(Optional ByVal a As Object = Nothing)
     End Sub
-    Public m_strCallerID As String
-    Public m_str작업종류 As String
-    Public m_str전표종류 As String
-    Public m_거래일자 As Date
-    Public m_전표번호 As Integer
 End Class
 
 Partial Public Class CardInfoForm
     Inherits System.Windows.Forms.Form
     Public m_strCallerID As String
-End Class
-
-Partial Public Class CardListForm
-    Inherits System.Windows.Forms.Form
-    Public m_b오류발생 As Boolean
-    Public m_strCallerID As String
-    Public WithEvents spread신용카드 As New FarPoint.Win.Spread.FpSpread
-End Class
-
-Partial Public Class CategoryForm
-    Inherits System.Windows.Forms.Form
-    Public m_strCallerID As String
-End Class
-
-Partial Public Class CustomerRecentTradesForm
-    Inherits System.Windows.Forms.Form
-    Public WithEvents chk세액미포함금액계산 As New System.Windows.Forms.CheckBox
-    Public Sub initForms(Optional ByVal a As Object = Nothing)
-    End Sub
-    Public m_b오류발생 As Boolean
-    Public m_b최근거래조회 As Boolean
-    Public m_dt시작일자 As Date
-    Public m_dt종료일자 As Date
-    Public m_strCallerID As String
-    Public m_str거래처명 As String
-    Public m_str거래처코드 As String
 End Class
 
 Partial Public Class DanawaAccountForm
@@ -99,71 +26,6 @@ End Class
 Partial Public Class DanawaCardForm
     Inherits System.Windows.Forms.Form
     Public m_strCallerID As String
-End Class
-
-Partial Public Class DialogForm0093
-    Inherits System.Windows.Forms.Form
-    Public m_b오류발생 As Boolean
-End Class
-
-Partial Public Class DialogForm2010
-    Inherits System.Windows.Forms.Form
-End Class
-
-Partial Public Class DialogForm2310
-    Inherits System.Windows.Forms.Form
-    Public m_b오류발생 As Boolean
-End Class
-
-Partial Public Class DialogForm2330
-    Inherits System.Windows.Forms.Form
-    Public m_b오류발생 As Boolean
-End Class
-
-Partial Public Class DialogForm3001
-    Inherits System.Windows.Forms.Form
-    Public m_b오류발생 As Boolean
-End Class
-
-Partial Public Class DialogForm3005
-    Inherits System.Windows.Forms.Form
-    Public m_b오류발생 As Boolean
-End Class
-
-Partial Public Class DialogForm3006
-    Inherits System.Windows.Forms.Form
-    Public m_b오류발생 As Boolean
-End Class
-
-Partial Public Class DialogForm3010
-    Inherits System.Windows.Forms.Form
-    Public m_b오류발생 As Boolean
-    Public m_strCallerID As String
-End Class
-
-Partial Public Class DialogForm3070
-    Inherits System.Windows.Forms.Form
-    Public m_b오류발생 As Boolean
-    Public m_dt시작일자 As Date
-    Public m_dt종료일자 As Date
-    Public m_strCallerID As String
-    Public m_str거래처 As String
-    Public m_str계정과목 As String
-End Class
-
-Partial Public Class DialogForm3160
-    Inherits System.Windows.Forms.Form
-    Public m_b오류발생 As Boolean
-End Class
-
-Partial Public Class DialogForm3310
-    Inherits System.Windows.Forms.Form
-    Public m_b오류발생 As Boolean
-End Class
-
-Partial Public Class DialogForm3320
-    Inherits System.Windows.Forms.Form
-    Public m_b오류발생 As Boolean
 End Class
 
 Partial Public Class DialogForm4200
@@ -198,85 +60,6 @@ Partial Public Class DialogForm4330
     Public m_str전표종류 As String
 End Class
 
-Partial Public Class DialogForm5330
-    Inherits System.Windows.Forms.Form
-    Public m_b오류발생 As Boolean
-    Public m_strCallerID As String
-End Class
-
-Partial Public Class DialogForm5600
-    Inherits System.Windows.Forms.Form
-    Public m_b오류발생 As Boolean
-    Public m_dt시작일자 As Date
-    Public m_dt종료일자 As Date
-    Public m_strCallerID As String
-End Class
-
-Partial Public Class DialogForm5620
-    Inherits System.Windows.Forms.Form
-    Public m_b오류발생 As Boolean
-    Public m_dt시작일자 As Date
-    Public m_dt종료일자 As Date
-    Public m_strCallerID As String
-End Class
-
-Partial Public Class DialogForm5621
-    Inherits System.Windows.Forms.Form
-    Public m_b오류발생 As Boolean
-    Public m_strCallerID As String
-End Class
-
-Partial Public Class DialogForm5622
-    Inherits System.Windows.Forms.Form
-    Public m_b오류발생 As Boolean
-    Public m_strCallerID As String
-End Class
-
-Partial Public Class DialogForm5640
-    Inherits System.Windows.Forms.Form
-    Public m_b오류발생 As Boolean
-    Public m_dt시작일자 As Date
-    Public m_dt종료일자 As Date
-    Public m_strCallerID As String
-End Class
-
-Partial Public Class DialogForm5700
-    Inherits System.Windows.Forms.Form
-    Public m_b오류발생 As Boolean
-    Public m_dt시작일자 As Date
-    Public m_dt종료일자 As Date
-    Public m_strCallerID As String
-    Public m_str거래처명 As String
-    Public m_str거래처코드 As String
-End Class
-
-Partial Public Class DialogForm5710
-    Inherits System.Windows.Forms.Form
-    Public m_b오류발생 As Boolean
-    Public m_dt시작일자 As Date
-    Public m_dt종료일자 As Date
-    Public m_strCallerID As String
-    Public m_str거래처명 As String
-    Public m_str거래처코드 As String
-    Public m_str상품코드 As String
-End Class
-
-Partial Public Class DialogForm5720
-    Inherits System.Windows.Forms.Form
-    Public m_b오류발생 As Boolean
-    Public m_dt시작일자 As Date
-    Public m_dt종료일자 As Date
-    Public m_strCallerID As String
-    Public m_str거래처명 As String
-    Public m_str거래처코드 As String
-End Class
-
-Partial Public Class DiscardForm
-    Inherits System.Windows.Forms.Form
-    Public WithEvents ed폐기사유 As New System.Windows.Forms.TextBox
-    Public m_b진행 As Boolean
-End Class
-
 Partial Public Class ExcelImportForm
     Inherits System.Windows.Forms.Form
     Public m_bSelected As Boolean
@@ -289,39 +72,11 @@ Partial Public Class ExcelImportForm
     Public m_strFilter As String
 End Class
 
-Partial Public Class frm2201
-    Inherits System.Windows.Forms.Form
-    Public m_strCallerID As String
-    Public m_str거래처코드 As String
-End Class
-
-Partial Public Class frm3031
-    Inherits System.Windows.Forms.Form
-    Public m_strCallerID As String
-    Public m_str카드구분 As String
-    Public m_str카드번호 As String
-End Class
-
-Partial Public Class frm5801
-    Inherits System.Windows.Forms.Form
-    Public WithEvents dt시작일자 As New System.Windows.Forms.DateTimePicker
-    Public WithEvents dt종료일자 As New System.Windows.Forms.DateTimePicker
-    Public m_strCallerID As String
-    Public m_str거래처명 As String
-    Public m_str거래처코드 As String
-    Public m_str상품코드 As String
-End Class
-
 Partial Public Class frm6490
     Inherits System.Windows.Forms.Form
 End Class
 
 Partial Public Class frm8080
-    Inherits System.Windows.Forms.Form
-    Public m_strCallerID As String
-End Class
-
-Partial Public Class GroupForm
     Inherits System.Windows.Forms.Form
     Public m_strCallerID As String
 End Class
@@ -380,14 +135,6 @@ Partial Public Class MallCardInfoForm2
     Public m_strCallerID As String
 End Class
 
-Partial Public Class OpeningBalanceForm
-    Inherits System.Windows.Forms.Form
-    Public m_bModified As Boolean
-    Public m_dlg6200 As BankAccountForm
-    Public m_strCallerID As String
-    Public m_str계좌번호 As String
-End Class
-
 Partial Public Class OpenMarketAccountForm
     Inherits System.Windows.Forms.Form
     Public m_strCallerID As String
@@ -410,15 +157,6 @@ Partial Public Class PurchaseOrderForm
     Public m_strCallerID As String
 End Class
 
-Partial Public Class ReceiptForm
-    Inherits System.Windows.Forms.Form
-    Public Sub initMe(Optional ByVal a As Object = Nothing)
-    End Sub
-    Public m_b오류발생 As Boolean
-    Public Sub setAS대장(Optional ByVal a As Object = Nothing)
-    End Sub
-End Class
-
 Partial Public Class SettlementImportForm
     Inherits System.Windows.Forms.Form
     Public WithEvents dt시작일자 As New System.Windows.Forms.DateTimePicker
@@ -428,12 +166,3 @@ Partial Public Class SettlementImportForm
     Public WithEvents spread아이디 As New FarPoint.Win.Spread.FpSpread
 End Class
 
-Partial Public Class SubLedgerForm
-    Inherits System.Windows.Forms.Form
-End Class
-
-Partial Public Class TransactionHistoryForm
-    Inherits System.Windows.Forms.Form
-    Public m_strCallerID As String
-    Public m_str계좌번호 As String
-End Class

@@ -793,7 +793,7 @@ Public Class cls대체전표
 
     End Function
     Public Shared Function get은행명(ByVal str은행 As String) As String
-        Return getSplitValue(str은행)
+        Return getSplitValue(str은행, 0)
     End Function
     ''' <summary>
     ''' Position 1 of the "은행명=계좌번호=계좌명" cell text.

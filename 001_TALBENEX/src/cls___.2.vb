@@ -91,4 +91,157 @@ Public Class cls인쇄
         Return True
     End Function
 
+    ''' <summary>
+    ''' 목록 화면의 인쇄: spread의 보이는 열을 current_row행부터 한 쪽에 그린다. 제목, 출력일시, 열 제목,
+    ''' 자료, 상호와 쪽 번호를 그리며, 인증키가 유효하지 않으면 다른 보고서처럼 데모 문구를 찍는다.
+    ''' 그린 행만큼 current_row가 늘고, 남은 행이 있으면 True를 돌려준다.
+    ''' </summary>
+    Public Shared Function printSpreadPage(ByVal e As System.Drawing.Printing.PrintPageEventArgs, _
+                                           ByVal spread As FarPoint.Win.Spread.FpSpread, _
+                                           ByVal str제목 As String, _
+                                           ByRef current_row As Integer, _
+                                           ByVal page_no As Integer) As Boolean
+        Dim g As Graphics = e.Graphics
+        Dim str글꼴 As String = g_작업환경.일반보고서_자료글꼴_이름
+        Dim font제목 As New Font(str글꼴, 5, FontStyle.Bold, GraphicsUnit.Millimeter)
+        Dim font자료 As New Font(str글꼴, CSng(g_작업환경.일반보고서_자료글꼴_크기), FontStyle.Regular, GraphicsUnit.Millimeter)
+        Dim fontDemo As New Font("굴림", 50, FontStyle.Regular, GraphicsUnit.Millimeter)
+        Dim demoBrush As New SolidBrush(Color.LightPink)
+        Dim base_x As Single = cls작업환경.mm2punit(CSng(g_작업환경.일반보고서_여백_왼쪽)) + e.MarginBounds.Left
+        Dim base_y As Single = cls작업환경.mm2punit(CSng(g_작업환경.일반보고서_여백_위쪽))
+        Dim d폭 As Single = e.MarginBounds.Width
+        Dim end_y As Single = e.PageBounds.Height - cls작업환경.mm2punit(15)
+        Dim data_step As Single = cls작업환경.mm2punit(CSng(g_작업환경.일반보고서_자료글꼴_크기 + 1))
+        Dim cols As New List(Of Integer)
+        Dim d합계폭 As Single = 0
+        Dim d열폭 As Single
+        Dim x, y As Single
+        Dim s As String
+
+        If e.PageSettings.Color = False Then demoBrush = New SolidBrush(Color.LightGray)
+
+        With spread.ActiveSheet
+            For c As Integer = 0 To .ColumnCount - 1
+                If .Columns(c).Visible Then
+                    cols.Add(c)
+                    d합계폭 += Math.Max(.Columns(c).Width, 1)
+                End If
+            Next
+
+            ' 제목과 출력일시
+            y = base_y
+            g.DrawString(str제목, font제목, Brushes.Black, base_x + (d폭 - g.MeasureString(str제목, font제목).Width) / 2, y)
+            y += cls작업환경.mm2punit(8)
+            g.DrawString("출력일시: " & DateTime.Now.ToString("yyyy-MM-dd HH:mm") & ", 자료개수: " & .RowCount, font자료, Brushes.Black, base_x, y)
+            y += data_step
+
+            ' 열 제목
+            g.DrawLine(Pens.Black, base_x, y, base_x + d폭, y)
+            x = base_x
+            For Each c As Integer In cols
+                d열폭 = d폭 * Math.Max(.Columns(c).Width, 1) / d합계폭
+                g.DrawString(.Columns(c).Label, font자료, Brushes.Black, New RectangleF(x, y, d열폭, data_step))
+                x += d열폭
+            Next
+            y += data_step
+            g.DrawLine(Pens.Black, base_x, y, base_x + d폭, y)
+
+            ' 자료
+            Do While current_row < .RowCount AndAlso y + data_step <= end_y
+                x = base_x
+                For Each c As Integer In cols
+                    d열폭 = d폭 * Math.Max(.Columns(c).Width, 1) / d합계폭
+                    g.DrawString(.Cells(current_row, c).Text, font자료, Brushes.Black, New RectangleF(x, y, d열폭, data_step))
+                    x += d열폭
+                Next
+                y += data_step
+                current_row += 1
+            Loop
+            g.DrawLine(Pens.Black, base_x, end_y, base_x + d폭, end_y)
+
+            ' 바닥글: 상호(인증키가 유효하지 않으면 데모 문구)와 쪽 번호
+            s = g_작업환경.회사정보.상호
+            If g_작업환경.환경설정.valid인증키(g_작업환경) = False _
+            Or Mid(g_작업환경.회사정보.사업자번호, 1, 3) = cls환경설정.getZero3 Then
+                s = cls환경설정.GetDecodedManSangTable
+                g.DrawString(s, fontDemo, demoBrush, base_x, base_y + 292.25F)
+                g.DrawString(s, fontDemo, demoBrush, base_x, base_y + 876.75F)
+            End If
+            g.DrawString(s, font자료, Brushes.Black, base_x, end_y + cls작업환경.mm2punit(1))
+            s = "Page: " & Format(page_no, "#,##0")
+            g.DrawString(s, font자료, Brushes.Black, base_x + d폭 - g.MeasureString(s, font자료).Width, end_y + cls작업환경.mm2punit(1))
+
+            Return current_row < .RowCount
+        End With
+    End Function
+    ''' <summary>
+    ''' 보고서 인쇄 설정의 프린터로 doc를 인쇄하거나 미리보기를 보여준다. 인쇄는 인쇄 대화상자에서
+    ''' 확인했을 때만 한다. 쪽은 doc에 연결된 PrintPage 처리기가 그린다.
+    ''' </summary>
+    Public Shared Sub print문서(ByVal doc As Printing.PrintDocument, ByVal dlg As PrintDialog, _
+                                ByVal preview As PrintPreviewDialog, ByVal str제목 As String, _
+                                ByVal b미리보기 As Boolean)
+        doc.DocumentName = str제목
+        If valid프린터명(g_작업환경.일반보고서_프린터명) Then doc.PrinterSettings.PrinterName = g_작업환경.일반보고서_프린터명
+        doc.DefaultPageSettings.Color = doc.PrinterSettings.SupportsColor
+
+        If b미리보기 Then
+            preview.Document = doc
+            preview.WindowState = FormWindowState.Maximized
+            preview.ShowDialog()
+        Else
+            dlg.Document = doc
+            If dlg.ShowDialog() = DialogResult.OK Then doc.Print()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' spread의 목록을 printSpreadPage로 인쇄하거나 미리보기를 보여준다.
+    ''' </summary>
+    Public Shared Sub printSpread(ByVal spread As FarPoint.Win.Spread.FpSpread, ByVal str제목 As String, _
+                                  ByVal doc As Printing.PrintDocument, ByVal dlg As PrintDialog, _
+                                  ByVal preview As PrintPreviewDialog, ByVal b미리보기 As Boolean)
+        Dim current_row As Integer = 0
+        Dim page_no As Integer = 1
+        Dim hBegin As Printing.PrintEventHandler = Sub(sender As Object, e As Printing.PrintEventArgs)
+                                                       current_row = 0
+                                                       page_no = 1
+                                                   End Sub
+        Dim hPage As Printing.PrintPageEventHandler = Sub(sender As Object, e As Printing.PrintPageEventArgs)
+                                                          e.HasMorePages = printSpreadPage(e, spread, str제목, current_row, page_no)
+                                                          page_no += 1
+                                                      End Sub
+        AddHandler doc.BeginPrint, hBegin
+        AddHandler doc.PrintPage, hPage
+        Try
+            print문서(doc, dlg, preview, str제목, b미리보기)
+        Finally
+            RemoveHandler doc.BeginPrint, hBegin
+            RemoveHandler doc.PrintPage, hPage
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' spread를 출력문서폴더에 엑셀파일로 저장한다. 다른 화면의 엑셀 저장처럼 인증키가 유효하지 않으면
+    ''' 저장하지 않고 그 까닭을 예외로 알린다.
+    ''' </summary>
+    Public Shared Function save엑셀파일(ByVal spread As FarPoint.Win.Spread.FpSpread, ByVal scrid As String) As String
+        Dim str파일명 As String
+
+        If g_작업환경.환경설정.valid인증키(g_작업환경) = False Then
+            If g_작업환경.인증키 = "" Then
+                Throw New Exception("사용자 인증을 받지 않아 이 기능을 사용할 수 없습니다." & vbCrLf & _
+                                    "사용자등록을 하고 인증키를 부여받아야 이 기능을 사용할 수 있습니다.")
+            End If
+            Throw New Exception("잘못된 인증키입니다." & vbCrLf & _
+                                "사업자번호 및 상호가 변경된 경우 인증키를 다시 부여 받으십시오.")
+        End If
+
+        str파일명 = cls작업환경.출력문서폴더 & "\" & scrid & "_" & cls공통.getStr현재시각() & ".xls"
+        For i As Integer = 0 To spread.Sheets.Count - 1
+            spread.Sheets(i).Protect = False
+        Next
+        spread.SaveExcel(str파일명, FarPoint.Win.Spread.Model.IncludeHeaders.ColumnHeadersCustomOnly)
+        Return str파일명
+    End Function
 End Class

@@ -488,3 +488,10 @@ Partial Public Class cls자동분개
     End Function
 
 End Class
+''' <summary>
+''' cls전표.get입출금구분의 반환값: 1은 입금, 2는 출금이다.
+''' </summary>
+Public Class cls입출금구분
+    Public Const 입금 As Integer = 1
+    Public Const 출금 As Integer = 2
+End Class

@@ -2,6 +2,14 @@ Option Strict Off
 Option Explicit On
 
 Partial Public Class cls상품현재고
+    ' loadSpread상품재고비교가 채우는 상품재고비교 시트의 열 위치 (strFieldsArray 순서)
+    Private Enum SPD상품재고장COL
+        상품명 = 4
+        상품현재고 = 15
+        실사수량 = 16
+        조정후수량 = 17
+        상품재고금액 = 19
+    End Enum
 	
     ''' <summary>
     ''' Fills the grid with one row per product and warehouse, showing current stock beside stock at

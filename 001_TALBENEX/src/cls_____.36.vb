@@ -4,6 +4,34 @@ Option Explicit On
 Imports System.Data.Odbc
 Imports FarPoint.Win.Spread
 Partial Public Class cls매입매출장
+    ' loadSpread상품별입출고현황의 열 위치: 0 일자, 1 전표타입(이월·월계·누계 행은 "0"), 2 전표종류
+    Public Enum E_ColumnID
+        E_일자 = 0
+        E_전표타입 = 1
+        E_전표종류 = 2
+    End Enum
+    ' 수량 열: 7 매입 ~ 25 수탁입출 (loadSpread상품별입출고현황의 Case 번호와 같다)
+    Public Enum VIEW_COL
+        V_매입 = 7
+        V_매입단가 = 8
+        V_매출 = 9
+        V_매출단가 = 10
+        V_AS선출고 = 11
+        V_AS교체 = 12
+        V_자체소모 = 13
+        V_재고조정 = 14
+        V_재고이동 = 15
+        V_정상품전환 = 16
+        V_사업장입고 = 17
+        V_사업장출고 = 18
+        V_재고수량 = 19
+        V_데모출입 = 20
+        V_위탁출입 = 21
+        V_실재고 = 22
+        V_AS입출 = 23
+        V_데모입출 = 24
+        V_수탁입출 = 25
+    End Enum
     ''' <summary>
     ''' Fills the grid with one product's stock ledger: a carried-over row, one row per slip in date
     ''' order, optional monthly subtotal rows and a final cumulative row. Returns False only when
@@ -210,33 +238,33 @@ Partial Public Class cls매입매출장
             ' as a summary row rather than a slip.
             spread상품별입출고현황.ActiveSheet.AddRows(row_index, 1)
             spread상품별입출고현황.ActiveSheet.Rows(row_index).ForeColor = myCOLOR.FCOLOR_이월
-            spread상품별입출고현황.ActiveSheet.SetValue(row_index, C매입매출장.E_ColumnID.E_일자, "")
-            spread상품별입출고현황.ActiveSheet.SetValue(row_index, C매입매출장.E_ColumnID.E_전표종류, "이월")
+            spread상품별입출고현황.ActiveSheet.SetValue(row_index, cls매입매출장.E_ColumnID.E_일자, "")
+            spread상품별입출고현황.ActiveSheet.SetValue(row_index, cls매입매출장.E_ColumnID.E_전표종류, "이월")
             With cls이월수량
-                spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_매입).Text = cls작업환경.format_internal_qty(.매입)
-                spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_매입단가).Text = cls작업환경.format_internal_qty(.매입단가)
-                spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_매출).Text = cls작업환경.format_internal_qty(.매출)
-                spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_AS선출고).Text = cls작업환경.format_internal_qty(.AS선출고)
-                spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_AS교체).Text = cls작업환경.format_internal_qty(.AS교체)
-                spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_자체소모).Text = cls작업환경.format_internal_qty(.자체소모)
-                spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_재고조정).Text = cls작업환경.format_internal_qty(.재고조정)
-                spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_재고이동).Text = cls작업환경.format_internal_qty(.재고이동)
-                spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_정상품전환).Text = cls작업환경.format_internal_qty(.정상품전환)
-                spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_사업장입고).Text = cls작업환경.format_internal_qty(.사업장입고)
-                spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_사업장출고).Text = cls작업환경.format_internal_qty(.사업장출고)
-                spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_재고수량).Text = cls작업환경.format_internal_qty(.재고수량)
-                spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_데모출입).Text = cls작업환경.format_internal_qty(.데모출입)
-                spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_위탁출입).Text = cls작업환경.format_internal_qty(.위탁출입)
+                spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_매입).Text = cls작업환경.format_internal_qty(.매입)
+                spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_매입단가).Text = cls작업환경.format_internal_qty(.매입단가)
+                spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_매출).Text = cls작업환경.format_internal_qty(.매출)
+                spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_AS선출고).Text = cls작업환경.format_internal_qty(.AS선출고)
+                spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_AS교체).Text = cls작업환경.format_internal_qty(.AS교체)
+                spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_자체소모).Text = cls작업환경.format_internal_qty(.자체소모)
+                spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_재고조정).Text = cls작업환경.format_internal_qty(.재고조정)
+                spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_재고이동).Text = cls작업환경.format_internal_qty(.재고이동)
+                spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_정상품전환).Text = cls작업환경.format_internal_qty(.정상품전환)
+                spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_사업장입고).Text = cls작업환경.format_internal_qty(.사업장입고)
+                spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_사업장출고).Text = cls작업환경.format_internal_qty(.사업장출고)
+                spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_재고수량).Text = cls작업환경.format_internal_qty(.재고수량)
+                spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_데모출입).Text = cls작업환경.format_internal_qty(.데모출입)
+                spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_위탁출입).Text = cls작업환경.format_internal_qty(.위탁출입)
                 ' Real stock excludes goods out on demo or consignment. Example: 50 on hand, 3 on
                 ' demo, 2 consigned gives 45. It is set here because this object is copied into
                 ' the running total at the first slip.
                 .실재고 = .재고수량 - .데모출입 - .위탁출입
-                spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_실재고).Text = cls작업환경.format_internal_qty(.실재고)
-                spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_AS입출).Text = cls작업환경.format_internal_qty(.AS입출)
-                spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_데모입출).Text = cls작업환경.format_internal_qty(.데모입출)
-                spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_수탁입출).Text = cls작업환경.format_internal_qty(.수탁입출)
+                spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_실재고).Text = cls작업환경.format_internal_qty(.실재고)
+                spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_AS입출).Text = cls작업환경.format_internal_qty(.AS입출)
+                spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_데모입출).Text = cls작업환경.format_internal_qty(.데모입출)
+                spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_수탁입출).Text = cls작업환경.format_internal_qty(.수탁입출)
             End With
-            spread상품별입출고현황.ActiveSheet.SetValue(row_index, C매입매출장.E_ColumnID.E_전표타입, "0")
+            spread상품별입출고현황.ActiveSheet.SetValue(row_index, cls매입매출장.E_ColumnID.E_전표타입, "0")
 
             row_index = row_index + 1
             ' With no matching slips, the grid holds only the carried-over row, with no subtotal
@@ -347,26 +375,26 @@ Partial Public Class cls매입매출장
                         ' Subtotal rows show quantities only; the price columns stay blank.
                         spread상품별입출고현황.ActiveSheet.Rows(row_index).BackColor = myCOLOR.COLOR_월계
                         With cls월계
-                            spread상품별입출고현황.ActiveSheet.SetValue(row_index, C매입매출장.E_ColumnID.E_일자, "")
-                            spread상품별입출고현황.ActiveSheet.SetValue(row_index, C매입매출장.E_ColumnID.E_전표종류, "월계")
-                            spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_매입).Text = cls작업환경.format_internal_qty(.매입)
-                            spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_매출).Text = cls작업환경.format_internal_qty(.매출)
-                            spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_AS선출고).Text = cls작업환경.format_internal_qty(.AS선출고)
-                            spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_AS교체).Text = cls작업환경.format_internal_qty(.AS교체)
-                            spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_자체소모).Text = cls작업환경.format_internal_qty(.자체소모)
-                            spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_재고조정).Text = cls작업환경.format_internal_qty(.재고조정)
-                            spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_재고이동).Text = cls작업환경.format_internal_qty(.재고이동)
-                            spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_정상품전환).Text = cls작업환경.format_internal_qty(.정상품전환)
-                            spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_사업장입고).Text = cls작업환경.format_internal_qty(.사업장입고)
-                            spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_사업장출고).Text = cls작업환경.format_internal_qty(.사업장출고)
-                            spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_재고수량).Text = cls작업환경.format_internal_qty(.재고수량)
-                            spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_데모출입).Text = cls작업환경.format_internal_qty(.데모출입)
-                            spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_위탁출입).Text = cls작업환경.format_internal_qty(.위탁출입)
-                            spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_실재고).Text = cls작업환경.format_internal_qty(.실재고)
-                            spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_AS입출).Text = cls작업환경.format_internal_qty(.AS입출)
-                            spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_데모입출).Text = cls작업환경.format_internal_qty(.데모입출)
-                            spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_수탁입출).Text = cls작업환경.format_internal_qty(.수탁입출)
-                            spread상품별입출고현황.ActiveSheet.SetValue(row_index, C매입매출장.E_ColumnID.E_전표타입, "0")
+                            spread상품별입출고현황.ActiveSheet.SetValue(row_index, cls매입매출장.E_ColumnID.E_일자, "")
+                            spread상품별입출고현황.ActiveSheet.SetValue(row_index, cls매입매출장.E_ColumnID.E_전표종류, "월계")
+                            spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_매입).Text = cls작업환경.format_internal_qty(.매입)
+                            spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_매출).Text = cls작업환경.format_internal_qty(.매출)
+                            spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_AS선출고).Text = cls작업환경.format_internal_qty(.AS선출고)
+                            spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_AS교체).Text = cls작업환경.format_internal_qty(.AS교체)
+                            spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_자체소모).Text = cls작업환경.format_internal_qty(.자체소모)
+                            spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_재고조정).Text = cls작업환경.format_internal_qty(.재고조정)
+                            spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_재고이동).Text = cls작업환경.format_internal_qty(.재고이동)
+                            spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_정상품전환).Text = cls작업환경.format_internal_qty(.정상품전환)
+                            spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_사업장입고).Text = cls작업환경.format_internal_qty(.사업장입고)
+                            spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_사업장출고).Text = cls작업환경.format_internal_qty(.사업장출고)
+                            spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_재고수량).Text = cls작업환경.format_internal_qty(.재고수량)
+                            spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_데모출입).Text = cls작업환경.format_internal_qty(.데모출입)
+                            spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_위탁출입).Text = cls작업환경.format_internal_qty(.위탁출입)
+                            spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_실재고).Text = cls작업환경.format_internal_qty(.실재고)
+                            spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_AS입출).Text = cls작업환경.format_internal_qty(.AS입출)
+                            spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_데모입출).Text = cls작업환경.format_internal_qty(.데모입출)
+                            spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_수탁입출).Text = cls작업환경.format_internal_qty(.수탁입출)
+                            spread상품별입출고현황.ActiveSheet.SetValue(row_index, cls매입매출장.E_ColumnID.E_전표타입, "0")
                         End With
 
 
@@ -574,61 +602,61 @@ Partial Public Class cls매입매출장
                 spread상품별입출고현황.ActiveSheet.AddRows(row_index, 1)
                 If 검색조건.b월계표시 = True Then
                     spread상품별입출고현황.ActiveSheet.Rows(row_index).BackColor = myCOLOR.COLOR_월계
-                    spread상품별입출고현황.ActiveSheet.SetValue(row_index, C매입매출장.E_ColumnID.E_일자, "")
-                    spread상품별입출고현황.ActiveSheet.SetValue(row_index, C매입매출장.E_ColumnID.E_전표종류, "월계")
+                    spread상품별입출고현황.ActiveSheet.SetValue(row_index, cls매입매출장.E_ColumnID.E_일자, "")
+                    spread상품별입출고현황.ActiveSheet.SetValue(row_index, cls매입매출장.E_ColumnID.E_전표종류, "월계")
                     With cls월계
-                        spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_매입).Text = cls작업환경.format_internal_qty(.매입)
-                        spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_매출).Text = cls작업환경.format_internal_qty(.매출)
-                        spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_AS선출고).Text = cls작업환경.format_internal_qty(.AS선출고)
-                        spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_AS교체).Text = cls작업환경.format_internal_qty(.AS교체)
-                        spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_자체소모).Text = cls작업환경.format_internal_qty(.자체소모)
-                        spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_재고조정).Text = cls작업환경.format_internal_qty(.재고조정)
-                        spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_재고이동).Text = cls작업환경.format_internal_qty(.재고이동)
-                        spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_정상품전환).Text = cls작업환경.format_internal_qty(.정상품전환)
+                        spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_매입).Text = cls작업환경.format_internal_qty(.매입)
+                        spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_매출).Text = cls작업환경.format_internal_qty(.매출)
+                        spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_AS선출고).Text = cls작업환경.format_internal_qty(.AS선출고)
+                        spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_AS교체).Text = cls작업환경.format_internal_qty(.AS교체)
+                        spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_자체소모).Text = cls작업환경.format_internal_qty(.자체소모)
+                        spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_재고조정).Text = cls작업환경.format_internal_qty(.재고조정)
+                        spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_재고이동).Text = cls작업환경.format_internal_qty(.재고이동)
+                        spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_정상품전환).Text = cls작업환경.format_internal_qty(.정상품전환)
 
-                        spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_사업장입고).Text = cls작업환경.format_internal_qty(.사업장입고)
-                        spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_사업장출고).Text = cls작업환경.format_internal_qty(.사업장출고)
+                        spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_사업장입고).Text = cls작업환경.format_internal_qty(.사업장입고)
+                        spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_사업장출고).Text = cls작업환경.format_internal_qty(.사업장출고)
 
-                        spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_재고수량).Text = cls작업환경.format_internal_qty(.재고수량)
+                        spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_재고수량).Text = cls작업환경.format_internal_qty(.재고수량)
 
-                        spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_데모출입).Text = cls작업환경.format_internal_qty(.데모출입)
-                        spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_위탁출입).Text = cls작업환경.format_internal_qty(.위탁출입)
-                        spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_실재고).Text = cls작업환경.format_internal_qty(.실재고)
-                        spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_AS입출).Text = cls작업환경.format_internal_qty(.AS입출)
-                        spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_데모입출).Text = cls작업환경.format_internal_qty(.데모입출)
-                        spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_수탁입출).Text = cls작업환경.format_internal_qty(.수탁입출)
+                        spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_데모출입).Text = cls작업환경.format_internal_qty(.데모출입)
+                        spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_위탁출입).Text = cls작업환경.format_internal_qty(.위탁출입)
+                        spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_실재고).Text = cls작업환경.format_internal_qty(.실재고)
+                        spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_AS입출).Text = cls작업환경.format_internal_qty(.AS입출)
+                        spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_데모입출).Text = cls작업환경.format_internal_qty(.데모입출)
+                        spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_수탁입출).Text = cls작업환경.format_internal_qty(.수탁입출)
                         row_index = row_index + 1
                         spread상품별입출고현황.ActiveSheet.AddRows(row_index, 1)
                     End With
                 End If
                 spread상품별입출고현황.ActiveSheet.Rows(row_index).BackColor = myCOLOR.COLOR_누계
                 With cls누계
-                    spread상품별입출고현황.ActiveSheet.SetValue(row_index, C매입매출장.E_ColumnID.E_일자, "")
-                    spread상품별입출고현황.ActiveSheet.SetValue(row_index, C매입매출장.E_ColumnID.E_전표종류, "누계")
+                    spread상품별입출고현황.ActiveSheet.SetValue(row_index, cls매입매출장.E_ColumnID.E_일자, "")
+                    spread상품별입출고현황.ActiveSheet.SetValue(row_index, cls매입매출장.E_ColumnID.E_전표종류, "누계")
 
-                    spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_매입).Text = cls작업환경.format_internal_qty(.매입)
-                    spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_매출).Text = cls작업환경.format_internal_qty(.매출)
-                    spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_AS선출고).Text = cls작업환경.format_internal_qty(.AS선출고)
-                    spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_AS교체).Text = cls작업환경.format_internal_qty(.AS교체)
-                    spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_자체소모).Text = cls작업환경.format_internal_qty(.자체소모)
-                    spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_재고조정).Text = cls작업환경.format_internal_qty(.재고조정)
-                    spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_재고이동).Text = cls작업환경.format_internal_qty(.재고이동)
-                    spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_정상품전환).Text = cls작업환경.format_internal_qty(.정상품전환)
-                    spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_사업장입고).Text = cls작업환경.format_internal_qty(.사업장입고)
-                    spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_사업장출고).Text = cls작업환경.format_internal_qty(.사업장출고)
+                    spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_매입).Text = cls작업환경.format_internal_qty(.매입)
+                    spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_매출).Text = cls작업환경.format_internal_qty(.매출)
+                    spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_AS선출고).Text = cls작업환경.format_internal_qty(.AS선출고)
+                    spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_AS교체).Text = cls작업환경.format_internal_qty(.AS교체)
+                    spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_자체소모).Text = cls작업환경.format_internal_qty(.자체소모)
+                    spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_재고조정).Text = cls작업환경.format_internal_qty(.재고조정)
+                    spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_재고이동).Text = cls작업환경.format_internal_qty(.재고이동)
+                    spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_정상품전환).Text = cls작업환경.format_internal_qty(.정상품전환)
+                    spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_사업장입고).Text = cls작업환경.format_internal_qty(.사업장입고)
+                    spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_사업장출고).Text = cls작업환경.format_internal_qty(.사업장출고)
 
-                    spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_재고수량).Text = cls작업환경.format_internal_qty(.재고수량)
+                    spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_재고수량).Text = cls작업환경.format_internal_qty(.재고수량)
 
-                    spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_데모출입).Text = cls작업환경.format_internal_qty(.데모출입)
-                    spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_위탁출입).Text = cls작업환경.format_internal_qty(.위탁출입)
+                    spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_데모출입).Text = cls작업환경.format_internal_qty(.데모출입)
+                    spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_위탁출입).Text = cls작업환경.format_internal_qty(.위탁출입)
                     ' Recomputing real stock from the totals gives the same value as the running
                     ' sum, because the per-slip formula is linear.
                     .실재고 = .재고수량 - .데모출입 - .위탁출입
-                    spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_실재고).Text = cls작업환경.format_internal_qty(.실재고)
-                    spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_AS입출).Text = cls작업환경.format_internal_qty(.AS입출)
-                    spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_데모입출).Text = cls작업환경.format_internal_qty(.데모입출)
-                    spread상품별입출고현황.ActiveSheet.Cells(row_index, C매입매출장.VIEW_COL.V_수탁입출).Text = cls작업환경.format_internal_qty(.수탁입출)
-                    spread상품별입출고현황.ActiveSheet.SetValue(row_index, C매입매출장.E_ColumnID.E_전표타입, "0")
+                    spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_실재고).Text = cls작업환경.format_internal_qty(.실재고)
+                    spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_AS입출).Text = cls작업환경.format_internal_qty(.AS입출)
+                    spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_데모입출).Text = cls작업환경.format_internal_qty(.데모입출)
+                    spread상품별입출고현황.ActiveSheet.Cells(row_index, cls매입매출장.VIEW_COL.V_수탁입출).Text = cls작업환경.format_internal_qty(.수탁입출)
+                    spread상품별입출고현황.ActiveSheet.SetValue(row_index, cls매입매출장.E_ColumnID.E_전표타입, "0")
 
                     row_index = row_index + 1
                 End With

@@ -456,7 +456,7 @@ Partial Public Class cls매입매출장
                 ' quantity and amount columns are filled.
                 .AddRows(idx, 1)
 
-                .Rows(idx).BackColor = COLOR_누계
+                .Rows(idx).BackColor = myCOLOR.COLOR_누계
                 .Cells(idx, 0).Text = "합  계"
                 .Cells(idx, 7).Text = cls작업환경.format_internal_qty(합계수량(0))
                 .Cells(idx, 9).Text = cls작업환경.format_internal_qty(합계수량(1))

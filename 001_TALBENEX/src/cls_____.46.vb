@@ -39,6 +39,7 @@ Partial Public Class cls매입매출장
         Dim 매입금액합계_분류 As Double
         Dim 매출금액합계D_분류 As Double
         Dim 매입수량합계_분류 As Double
+        Dim 매출수량합계_분류 As Double
         Dim 매출금액합계_분류 As Double
         Dim 매출원가합계_분류 As Double
         Dim 매출손익합계_분류 As Double
@@ -464,6 +465,7 @@ Partial Public Class cls매입매출장
             매입금액합계_분류 = 0
             매출금액합계D_분류 = 0
             매입수량합계_분류 = 0
+            매출수량합계_분류 = 0
             매출금액합계_분류 = 0
             매출원가합계_분류 = 0
             매출손익합계_분류 = 0
@@ -522,6 +524,7 @@ Partial Public Class cls매입매출장
                         매입금액합계_분류 = 0
                         매출금액합계D_분류 = 0
                         매입수량합계_분류 = 0
+                        매출수량합계_분류 = 0
                         매출금액합계_분류 = 0
                         매출원가합계_분류 = 0
                         매출손익합계_분류 = 0

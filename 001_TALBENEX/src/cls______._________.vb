@@ -89,7 +89,7 @@ Public Class cls오픈마켓거래처정보
                 Return False
             End If
 
-            Call initFirst()
+            Call cls데이터테이블.initFirst()
 
             Call setodbcCmd(odbc_cmd, odbc_reader)
 

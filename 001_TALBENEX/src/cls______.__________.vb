@@ -100,7 +100,7 @@ Public Class cls오픈마켓매출주문상품
                 Return False
             End If
 
-            Call initFirst()
+            Call cls데이터테이블.initFirst()
 
             Call setodbcCmd(odbc_cmd, odbc_reader)
 

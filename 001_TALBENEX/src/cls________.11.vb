@@ -387,7 +387,7 @@ Public Class cls디어몰매출주문서
                 Return False
             End If
 
-            Call initFirst()
+            Call cls데이터테이블.initFirst()
             Call setodbcCmd(cmd, dr)
             sqlstring = "CREATE TABLE " & TBLNAME_디어몰매출주문서
             sqlstring = sqlstring & "("
@@ -1442,7 +1442,7 @@ read_exit:
         Dim 주문번호Old As String = ""
         Dim b운반비추가됨 As Boolean
         Try
-            strURL = torrirex_매출자료URL()
+            strURL = 디어몰_매출자료URL()
             ' strID carries two comma-separated parts, sent as the id and pwd query values. The
             ' date strings are passed through unchanged.
             strURL = strURL & "?id=" & getSplitValue(strID, ",", 0)

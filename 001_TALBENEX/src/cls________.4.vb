@@ -177,7 +177,7 @@ Public Class cls허브메카상품정보
                 createDB테이블 = False
                 Exit Function
             End If
-            initFirst()
+            cls데이터테이블.initFirst()
             setodbcCmd(odbcCmd, odbcReader)
             ' MySQL uses AUTO_INCREMENT and every other database takes the IDENTITY form.
             ' g_strCHARSET is appended after the closing parenthesis.

@@ -133,7 +133,7 @@ Public Class cls허브메카주문상품
                 Return False
             End If
 
-            Call initFirst()
+            Call cls데이터테이블.initFirst()
 
             Call setodbcCmd(cmd, reader)
 

@@ -1938,3 +1938,18 @@ Public Class cls계정일계
         Return 기초잔액집계여부_기록("N")
     End Function
 End Class
+''' <summary>
+''' 계정과목.차대변구분에 저장되는 값
+''' </summary>
+Public Class cls차대변구분
+    Public Const 차변 As String = "차"
+    Public Const 대변 As String = "대"
+End Class
+''' <summary>
+''' get집계잔액의 str구분: 계정대분류, 그룹식별자 또는 계정코드로 집계할 계정을 고른다.
+''' </summary>
+Public Class cls조건구분
+    Public Const 분류 As String = "분류"
+    Public Const 그룹 As String = "그룹"
+    Public Const 계정 As String = "계정"
+End Class

@@ -133,6 +133,8 @@ Partial Public Class frmMain
                 Case "3030" : 화면 = Sub() If EnsureDialog3030() Then show화면(Dialog3030)
                 Case "3070" : 화면 = Sub() If EnsureDialog3070() Then show화면(Dialog3070)
                 Case "3160" : 화면 = Sub() If EnsureDialog3160() Then show화면(Dialog3160)
+                Case "3170" : 화면 = Sub() show화면(New SubLedgerForm("3170-대여금대장", New String() {cls계정코드.단기대여금, cls계정코드.장기대여금}))
+                Case "3180" : 화면 = Sub() show화면(New SubLedgerForm("3180-소모품비대장", New String() {cls계정코드.소모품비}))
                 Case "3210" : 화면 = Sub() If EnsureDialog3210() Then show화면(Dialog3210)
                 Case "3220" : 화면 = Sub() If EnsureDialog3220() Then show화면(Dialog3220)
                 Case "3230" : 화면 = Sub() If EnsureDialog3230() Then show화면(Dialog3230)

@@ -14,8 +14,7 @@ namespace FarPoint.Win
 
     public class ComplexBorderSide
     {
-        public ComplexBorderSide(ComplexBorderSideStyle style) : this(style, Color.Black) { }
-        public ComplexBorderSide(ComplexBorderSideStyle style, Color color) { Style = style; Color = color; }
+        public ComplexBorderSide(ComplexBorderSideStyle style) { Style = style; Color = Color.Black; }
         public ComplexBorderSide(Color color, int width)
         {
             Color = color;
@@ -52,13 +51,13 @@ namespace FarPoint.Win
 
     public class LineBorder : IBorder
     {
+        public LineBorder(Color color) : this(color, 1) { }
+        public LineBorder(Color color, int thickness) : this(color, thickness, true, true, true, true) { }
         public LineBorder(Color color, int thickness, bool left, bool top, bool right, bool bottom)
         {
             ComplexBorderSide Side(bool on) => new ComplexBorderSide(color, on ? thickness : 0);
             Sides = new[] { Side(left), Side(top), Side(right), Side(bottom) };
         }
-        public LineBorder(Color color, int thickness) : this(color, thickness, true, true, true, true) { }
-        public LineBorder(Color color) : this(color, 1) { }
         public ComplexBorderSide[] Sides { get; }
     }
 

@@ -7,7 +7,7 @@ using System.Text;
 
 namespace FarPoint.Win.Spread.CellType
 {
-    public enum DateTimeFormat { ShortDate, LongDate, ShortTime, LongTime, ShortDateWithTime, UserDefined }
+    public enum DateTimeFormat { ShortDate, LongDate, ShortTime, LongTime, ShortDateWithTime }
 
     internal enum EditorKind { Text, Combo, Check }
 
@@ -51,15 +51,7 @@ namespace FarPoint.Win.Spread.CellType
     public class TextCellType : BaseCellType
     {
         public bool WordWrap { get; set; }
-        public bool Multiline { get; set; }
-        public int MaxLength { get; set; } = 255;
         public bool CanOverflow() => !WordWrap;
-
-        public override object Parse(string text)
-        {
-            if (text != null && MaxLength > 0 && text.Length > MaxLength) text = text.Substring(0, MaxLength);
-            return text;
-        }
         internal override bool Wrap => WordWrap;
     }
 
@@ -149,7 +141,6 @@ namespace FarPoint.Win.Spread.CellType
     public class DateTimeCellType : BaseCellType
     {
         public DateTimeFormat DateTimeFormat { get; set; } = DateTimeFormat.ShortDate;
-        public string UserDefinedFormat { get; set; } = "";
 
         public override object Parse(string text)
         {
@@ -169,7 +160,6 @@ namespace FarPoint.Win.Spread.CellType
                 case DateTimeFormat.ShortTime: return d.ToShortTimeString();
                 case DateTimeFormat.LongTime: return d.ToLongTimeString();
                 case DateTimeFormat.ShortDateWithTime: return d.ToShortDateString() + " " + d.ToShortTimeString();
-                case DateTimeFormat.UserDefined: return d.ToString(UserDefinedFormat);
                 default: return d.ToShortDateString();
             }
         }

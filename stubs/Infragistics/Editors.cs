@@ -62,7 +62,7 @@ namespace Infragistics.Win.UltraWinEditors
 
         public UltraComboEditor()
         {
-            Items.Changed += (s, e) => SyncItems();
+            Items.Changed += SyncItems;
             base.DropDownStyle = ComboBoxStyle.DropDown;
         }
 
@@ -104,12 +104,10 @@ namespace Infragistics.Win.UltraWinEditors
             }
         }
 
-        private void SyncItems()
+        private void SyncItems(ValueListItem added)
         {
-            BeginUpdate();
-            base.Items.Clear();
-            foreach (ValueListItem item in Items) base.Items.Add(item);
-            EndUpdate();
+            if (added != null) base.Items.Add(added);
+            else base.Items.Clear();
             RaiseIfChanged();
         }
 
@@ -150,18 +148,12 @@ namespace Infragistics.Win.UltraWinEditors
         public void EndInit() { }
     }
 
-    /// <summary>A date editor on DateTimePicker; Value is the date as an object, as the callers use it.</summary>
+    /// <summary>A date editor on DateTimePicker; its Value and DateTime are the date.</summary>
     public class UltraDateTimeEditor : DateTimePicker, ISupportInitialize
     {
         public UIElementButtonStyle ButtonStyle { get; set; }
         public EmbeddableElementDisplayStyle DisplayStyle { get; set; }
         public ButtonDisplayStyle SpinButtonDisplayStyle { get; set; }
-
-        public new object Value
-        {
-            get => base.Value;
-            set => base.Value = value == null || value is DBNull ? DateTime.Today : Convert.ToDateTime(value);
-        }
 
         public DateTime DateTime { get => base.Value; set => base.Value = value; }
 
@@ -180,7 +172,7 @@ namespace Infragistics.Win.UltraWinEditors
     {
         private int checkedIndex = -1;
 
-        public UltraOptionSet() { Items.Changed += (s, e) => SyncItems(); }
+        public UltraOptionSet() { Items.Changed += item => SyncItems(); }
 
         public ValueListItemsCollection Items { get; } = new ValueListItemsCollection();
         public Appearance Appearance { get; set; } = new Appearance();

@@ -132,7 +132,7 @@ namespace Infragistics.Win.UltraWinExplorerBar
         }
 
         /// <summary>Raises ItemClick for the item, as a click on it does, when it is enabled.</summary>
-        public void PerformItemClick(UltraExplorerBarItem item)
+        private void PerformItemClick(UltraExplorerBarItem item)
         {
             if (item.Enabled) ItemClick?.Invoke(this, new ItemEventArgs(item));
         }

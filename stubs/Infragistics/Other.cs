@@ -64,7 +64,7 @@ namespace Infragistics.Win.UltraWinTree
         }
         public string Key => Name;
         public new TreeNodesCollection Nodes { get; }
-        public List<object> LeftImages { get; } = new List<object>();
+        public List<Image> LeftImages { get; } = new List<Image>();
         public NodeOverride Override { get; } = new NodeOverride();
         public CheckState CheckedState
         {

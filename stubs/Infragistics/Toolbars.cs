@@ -244,7 +244,7 @@ namespace Infragistics.Win.UltraWinToolbars
         public bool Visible
         {
             get => visible;
-            set { visible = value; if (Strip != null) Strip.Visible = value; }
+            set { visible = value; if (Strip != null) { Strip.Visible = value; Strip.Parent?.PerformLayout(); } }
         }
     }
 
@@ -311,9 +311,6 @@ namespace Infragistics.Win.UltraWinToolbars
             get => enabled;
             set { enabled = value; foreach (var a in DockAreas) a.Enabled = value; }
         }
-
-        /// <summary>Raises ToolClick for the tool, as a click on it does.</summary>
-        public void ClickTool(string key) => OnToolClick(Tools[key]);
 
         internal void OnToolClick(ToolBase tool)
         {
@@ -407,7 +404,7 @@ namespace Infragistics.Win.UltraWinToolbars
             int y = 0;
             foreach (Control c in Controls)
             {
-                if (!c.Visible) continue;
+                if (c.Tag is UltraToolbar t && !t.Visible) continue;
                 c.SetBounds(0, y, ClientSize.Width, c.PreferredSize.Height);
                 y += c.Height;
             }
@@ -416,11 +413,6 @@ namespace Infragistics.Win.UltraWinToolbars
             base.OnLayout(levent);
         }
 
-        protected override void OnControlAdded(ControlEventArgs e)
-        {
-            base.OnControlAdded(e);
-            e.Control.VisibleChanged += (s, a) => PerformLayout();
-        }
     }
 
     /// <summary>Turns toolbars and popup menus into ToolStrip items bound to their tools.</summary>
@@ -436,6 +428,7 @@ namespace Infragistics.Win.UltraWinToolbars
             strip.AutoSize = false;
             strip.GripStyle = ToolStripGripStyle.Hidden;
             strip.Text = toolbar.Text;
+            strip.Tag = toolbar;
             strip.ShowItemToolTips = m.ShowToolTips;
             strip.ImageList = m.UseLargeImagesOnToolbar ? m.ImageListLarge : m.ImageListSmall;
             if (m.UseLargeImagesOnToolbar && m.ImageListLarge != null) strip.ImageScalingSize = m.ImageListLarge.ImageSize;

@@ -89,15 +89,15 @@ namespace Infragistics.Win
     public class ValueListItemsCollection : IEnumerable
     {
         private readonly List<ValueListItem> items = new List<ValueListItem>();
-        internal event EventHandler Changed;
-        private void OnChanged() => Changed?.Invoke(this, EventArgs.Empty);
+        /// <summary>Raised with the item added, or with Nothing when the items were cleared.</summary>
+        internal event Action<ValueListItem> Changed;
 
         public int Count => items.Count;
         public ValueListItem this[int index] => items[index];
-        public ValueListItem Add(ValueListItem item) { items.Add(item); OnChanged(); return item; }
+        public ValueListItem Add(ValueListItem item) { items.Add(item); Changed?.Invoke(item); return item; }
         public ValueListItem Add(object dataValue) => Add(new ValueListItem(dataValue));
         public ValueListItem Add(object dataValue, string displayText) => Add(new ValueListItem(dataValue, displayText));
-        public void Clear() { items.Clear(); OnChanged(); }
+        public void Clear() { items.Clear(); Changed?.Invoke(null); }
         public int IndexOf(ValueListItem item) => items.IndexOf(item);
         public IEnumerator GetEnumerator() => items.GetEnumerator();
     }

@@ -1,7 +1,3 @@
-' The program keeps one global connection and settings (g_odbcConnection, g_작업환경), so the test
-' classes that use the database must not run side by side.
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 ''' <summary>
 ''' The tax-invoice register (issue 6): cls계산서발행대장 writes its records and reads them back on
 ''' MariaDB (127.0.0.1:3306, talbenex/talbenex, as setup.sh leaves it), through the program's own

@@ -1,0 +1,183 @@
+Partial Class DialogForm3310
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    Friend WithEvents utbm1 As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager
+    Friend WithEvents _DialogForm3310_Toolbars_Dock_Area_Top As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents pnl검색조건 As System.Windows.Forms.Panel
+    Friend WithEvents lb기준일자 As System.Windows.Forms.Label
+    Friend WithEvents dt기준일자 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents chk잔액0포함 As System.Windows.Forms.CheckBox
+    Friend WithEvents btn검색 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents spread대차대조표 As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents spread대차대조표_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents StatusBar1 As System.Windows.Forms.StatusBar
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Dim UltraToolbar1 As Infragistics.Win.UltraWinToolbars.UltraToolbar = New Infragistics.Win.UltraWinToolbars.UltraToolbar("UltraToolbar1")
+        Dim ButtonTool1 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("엑셀파일로저장")
+        Dim ButtonTool2 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("미리보기")
+        Dim ButtonTool3 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("인쇄")
+        Dim ButtonTool4 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("닫기")
+        Dim ButtonTool51 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("엑셀파일로저장")
+        Dim ButtonTool52 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("미리보기")
+        Dim ButtonTool53 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("인쇄")
+        Dim ButtonTool54 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("닫기")
+        Me.utbm1 = New Infragistics.Win.UltraWinToolbars.UltraToolbarsManager(Me.components)
+        Me._DialogForm3310_Toolbars_Dock_Area_Top = New Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+        Me.pnl검색조건 = New System.Windows.Forms.Panel
+        Me.lb기준일자 = New System.Windows.Forms.Label
+        Me.dt기준일자 = New System.Windows.Forms.DateTimePicker
+        Me.chk잔액0포함 = New System.Windows.Forms.CheckBox
+        Me.btn검색 = New Infragistics.Win.Misc.UltraButton
+        Me.spread대차대조표 = New FarPoint.Win.Spread.FpSpread
+        Me.spread대차대조표_Sheet1 = New FarPoint.Win.Spread.SheetView
+        Me.StatusBar1 = New System.Windows.Forms.StatusBar
+        CType(Me.utbm1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.spread대차대조표, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.spread대차대조표_Sheet1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.pnl검색조건.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'utbm1
+        '
+        Me.utbm1.DesignerFlags = 1
+        Me.utbm1.DockWithinContainer = Me
+        Me.utbm1.Style = Infragistics.Win.UltraWinToolbars.ToolbarStyle.Office2003
+        UltraToolbar1.DockedColumn = 0
+        UltraToolbar1.DockedRow = 0
+        UltraToolbar1.Text = "UltraToolbar1"
+        ButtonTool4.InstanceProps.IsFirstInGroup = True
+        UltraToolbar1.Tools.AddRange(New Infragistics.Win.UltraWinToolbars.ToolBase() {ButtonTool1, ButtonTool2, ButtonTool3, ButtonTool4})
+        Me.utbm1.Toolbars.AddRange(New Infragistics.Win.UltraWinToolbars.UltraToolbar() {UltraToolbar1})
+        ButtonTool51.SharedProps.Caption = "엑셀파일로 저장"
+        ButtonTool51.SharedProps.DisplayStyle = Infragistics.Win.UltraWinToolbars.ToolDisplayStyle.TextOnlyAlways
+        ButtonTool52.SharedProps.Caption = "미리보기"
+        ButtonTool52.SharedProps.DisplayStyle = Infragistics.Win.UltraWinToolbars.ToolDisplayStyle.TextOnlyAlways
+        ButtonTool53.SharedProps.Caption = "인쇄"
+        ButtonTool53.SharedProps.DisplayStyle = Infragistics.Win.UltraWinToolbars.ToolDisplayStyle.TextOnlyAlways
+        ButtonTool54.SharedProps.Caption = "닫기"
+        ButtonTool54.SharedProps.DisplayStyle = Infragistics.Win.UltraWinToolbars.ToolDisplayStyle.TextOnlyAlways
+        Me.utbm1.Tools.AddRange(New Infragistics.Win.UltraWinToolbars.ToolBase() {ButtonTool51, ButtonTool52, ButtonTool53, ButtonTool54})
+        '
+        '_DialogForm3310_Toolbars_Dock_Area_Top
+        '
+        Me._DialogForm3310_Toolbars_Dock_Area_Top.AccessibleRole = System.Windows.Forms.AccessibleRole.Grouping
+        Me._DialogForm3310_Toolbars_Dock_Area_Top.DockedPosition = Infragistics.Win.UltraWinToolbars.DockedPosition.Top
+        Me._DialogForm3310_Toolbars_Dock_Area_Top.Location = New System.Drawing.Point(0, 0)
+        Me._DialogForm3310_Toolbars_Dock_Area_Top.Name = "_DialogForm3310_Toolbars_Dock_Area_Top"
+        Me._DialogForm3310_Toolbars_Dock_Area_Top.Size = New System.Drawing.Size(900, 27)
+        Me._DialogForm3310_Toolbars_Dock_Area_Top.ToolbarsManager = Me.utbm1
+        '
+        'pnl검색조건
+        '
+        Me.pnl검색조건.Controls.Add(Me.btn검색)
+        Me.pnl검색조건.Controls.Add(Me.chk잔액0포함)
+        Me.pnl검색조건.Controls.Add(Me.dt기준일자)
+        Me.pnl검색조건.Controls.Add(Me.lb기준일자)
+        Me.pnl검색조건.Dock = System.Windows.Forms.DockStyle.Top
+        Me.pnl검색조건.Name = "pnl검색조건"
+        Me.pnl검색조건.Size = New System.Drawing.Size(900, 40)
+        Me.pnl검색조건.TabIndex = 0
+        '
+        'lb기준일자
+        '
+        Me.lb기준일자.Location = New System.Drawing.Point(10, 10)
+        Me.lb기준일자.Name = "lb기준일자"
+        Me.lb기준일자.Size = New System.Drawing.Size(60, 21)
+        Me.lb기준일자.TabIndex = 1
+        Me.lb기준일자.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.lb기준일자.Text = "기준일자"
+        '
+        'dt기준일자
+        '
+        Me.dt기준일자.Location = New System.Drawing.Point(75, 10)
+        Me.dt기준일자.Name = "dt기준일자"
+        Me.dt기준일자.Size = New System.Drawing.Size(110, 21)
+        Me.dt기준일자.TabIndex = 2
+        Me.dt기준일자.Format = System.Windows.Forms.DateTimePickerFormat.Short
+        '
+        'chk잔액0포함
+        '
+        Me.chk잔액0포함.Location = New System.Drawing.Point(190, 10)
+        Me.chk잔액0포함.Name = "chk잔액0포함"
+        Me.chk잔액0포함.Size = New System.Drawing.Size(170, 21)
+        Me.chk잔액0포함.TabIndex = 3
+        Me.chk잔액0포함.Text = "잔액이 0인 계정 포함"
+        '
+        'btn검색
+        '
+        Me.btn검색.Location = New System.Drawing.Point(365, 9)
+        Me.btn검색.Name = "btn검색"
+        Me.btn검색.Size = New System.Drawing.Size(70, 24)
+        Me.btn검색.TabIndex = 4
+        Me.btn검색.ButtonStyle = Infragistics.Win.UIElementButtonStyle.OfficeXPButton
+        Me.btn검색.Text = "조회"
+        '
+        'spread대차대조표
+        '
+        Me.spread대차대조표.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.spread대차대조표.Font = New System.Drawing.Font("굴림체", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(129, Byte))
+        Me.spread대차대조표.Name = "spread대차대조표"
+        Me.spread대차대조표.Sheets.AddRange(New FarPoint.Win.Spread.SheetView() {Me.spread대차대조표_Sheet1})
+        Me.spread대차대조표.TabIndex = 5
+        '
+        'spread대차대조표_Sheet1
+        '
+        Me.spread대차대조표_Sheet1.Reset()
+        Me.spread대차대조표_Sheet1.ColumnCount = 5
+        Me.spread대차대조표_Sheet1.RowCount = 0
+        Me.spread대차대조표_Sheet1.ColumnHeader.Cells.Get(0, 0).Text = "계정과목"
+        Me.spread대차대조표_Sheet1.Columns.Get(0).Width = 260.0!
+        Me.spread대차대조표_Sheet1.ColumnHeader.Cells.Get(0, 1).Text = "당기금액"
+        Me.spread대차대조표_Sheet1.Columns.Get(1).Width = 130.0!
+        Me.spread대차대조표_Sheet1.ColumnHeader.Cells.Get(0, 2).Text = "당기잔액"
+        Me.spread대차대조표_Sheet1.Columns.Get(2).Width = 130.0!
+        Me.spread대차대조표_Sheet1.ColumnHeader.Cells.Get(0, 3).Text = "전기금액"
+        Me.spread대차대조표_Sheet1.Columns.Get(3).Width = 130.0!
+        Me.spread대차대조표_Sheet1.ColumnHeader.Cells.Get(0, 4).Text = "전기잔액"
+        Me.spread대차대조표_Sheet1.Columns.Get(4).Width = 130.0!
+        Me.spread대차대조표_Sheet1.SheetName = "Sheet1"
+        '
+        'StatusBar1
+        '
+        Me.StatusBar1.Name = "StatusBar1"
+        Me.StatusBar1.Size = New System.Drawing.Size(900, 22)
+        Me.StatusBar1.TabIndex = 6
+        '
+        'DialogForm3310
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(6, 14)
+        Me.ClientSize = New System.Drawing.Size(900, 700)
+        Me.Controls.Add(Me.spread대차대조표)
+        Me.Controls.Add(Me.StatusBar1)
+        Me.Controls.Add(Me.pnl검색조건)
+        Me.Controls.Add(Me._DialogForm3310_Toolbars_Dock_Area_Top)
+        Me.Font = New System.Drawing.Font("굴림체", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(129, Byte))
+        Me.KeyPreview = True
+        Me.Name = "DialogForm3310"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Text = "3310-대차대조표"
+        CType(Me.utbm1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.spread대차대조표, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.spread대차대조표_Sheet1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.pnl검색조건.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+
+End Class

@@ -1,0 +1,266 @@
+Partial Class DialogForm5330
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    Friend WithEvents utbm1 As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager
+    Friend WithEvents _DialogForm5330_Toolbars_Dock_Area_Top As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents pnl검색조건 As System.Windows.Forms.Panel
+    Friend WithEvents lb고객담당자 As System.Windows.Forms.Label
+    Friend WithEvents cb고객담당자 As System.Windows.Forms.ComboBox
+    Friend WithEvents chk기준일자 As System.Windows.Forms.CheckBox
+    Friend WithEvents dt기준일자 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents chk담당자별합계 As System.Windows.Forms.CheckBox
+    Friend WithEvents lb검색어 As System.Windows.Forms.Label
+    Friend WithEvents ed검색어 As System.Windows.Forms.TextBox
+    Friend WithEvents btn검색 As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents lb자료개수 As System.Windows.Forms.Label
+    Friend WithEvents lb합계 As System.Windows.Forms.Label
+    Friend WithEvents spread거래처외상잔액 As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents spread거래처외상잔액_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents StatusBar1 As System.Windows.Forms.StatusBar
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Dim UltraToolbar1 As Infragistics.Win.UltraWinToolbars.UltraToolbar = New Infragistics.Win.UltraWinToolbars.UltraToolbar("UltraToolbar1")
+        Dim ButtonTool1 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("엑셀파일로저장")
+        Dim ButtonTool2 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("미리보기")
+        Dim ButtonTool3 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("인쇄")
+        Dim ButtonTool4 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("닫기")
+        Dim ButtonTool51 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("엑셀파일로저장")
+        Dim ButtonTool52 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("미리보기")
+        Dim ButtonTool53 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("인쇄")
+        Dim ButtonTool54 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("닫기")
+        Me.utbm1 = New Infragistics.Win.UltraWinToolbars.UltraToolbarsManager(Me.components)
+        Me._DialogForm5330_Toolbars_Dock_Area_Top = New Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+        Me.pnl검색조건 = New System.Windows.Forms.Panel
+        Me.lb고객담당자 = New System.Windows.Forms.Label
+        Me.cb고객담당자 = New System.Windows.Forms.ComboBox
+        Me.chk기준일자 = New System.Windows.Forms.CheckBox
+        Me.dt기준일자 = New System.Windows.Forms.DateTimePicker
+        Me.chk담당자별합계 = New System.Windows.Forms.CheckBox
+        Me.lb검색어 = New System.Windows.Forms.Label
+        Me.ed검색어 = New System.Windows.Forms.TextBox
+        Me.btn검색 = New Infragistics.Win.Misc.UltraButton
+        Me.lb자료개수 = New System.Windows.Forms.Label
+        Me.lb합계 = New System.Windows.Forms.Label
+        Me.spread거래처외상잔액 = New FarPoint.Win.Spread.FpSpread
+        Me.spread거래처외상잔액_Sheet1 = New FarPoint.Win.Spread.SheetView
+        Me.StatusBar1 = New System.Windows.Forms.StatusBar
+        CType(Me.utbm1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.spread거래처외상잔액, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.spread거래처외상잔액_Sheet1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.pnl검색조건.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'utbm1
+        '
+        Me.utbm1.DesignerFlags = 1
+        Me.utbm1.DockWithinContainer = Me
+        Me.utbm1.Style = Infragistics.Win.UltraWinToolbars.ToolbarStyle.Office2003
+        UltraToolbar1.DockedColumn = 0
+        UltraToolbar1.DockedRow = 0
+        UltraToolbar1.Text = "UltraToolbar1"
+        ButtonTool4.InstanceProps.IsFirstInGroup = True
+        UltraToolbar1.Tools.AddRange(New Infragistics.Win.UltraWinToolbars.ToolBase() {ButtonTool1, ButtonTool2, ButtonTool3, ButtonTool4})
+        Me.utbm1.Toolbars.AddRange(New Infragistics.Win.UltraWinToolbars.UltraToolbar() {UltraToolbar1})
+        ButtonTool51.SharedProps.Caption = "엑셀파일로 저장"
+        ButtonTool51.SharedProps.DisplayStyle = Infragistics.Win.UltraWinToolbars.ToolDisplayStyle.TextOnlyAlways
+        ButtonTool52.SharedProps.Caption = "미리보기"
+        ButtonTool52.SharedProps.DisplayStyle = Infragistics.Win.UltraWinToolbars.ToolDisplayStyle.TextOnlyAlways
+        ButtonTool53.SharedProps.Caption = "인쇄"
+        ButtonTool53.SharedProps.DisplayStyle = Infragistics.Win.UltraWinToolbars.ToolDisplayStyle.TextOnlyAlways
+        ButtonTool54.SharedProps.Caption = "닫기"
+        ButtonTool54.SharedProps.DisplayStyle = Infragistics.Win.UltraWinToolbars.ToolDisplayStyle.TextOnlyAlways
+        Me.utbm1.Tools.AddRange(New Infragistics.Win.UltraWinToolbars.ToolBase() {ButtonTool51, ButtonTool52, ButtonTool53, ButtonTool54})
+        '
+        '_DialogForm5330_Toolbars_Dock_Area_Top
+        '
+        Me._DialogForm5330_Toolbars_Dock_Area_Top.AccessibleRole = System.Windows.Forms.AccessibleRole.Grouping
+        Me._DialogForm5330_Toolbars_Dock_Area_Top.DockedPosition = Infragistics.Win.UltraWinToolbars.DockedPosition.Top
+        Me._DialogForm5330_Toolbars_Dock_Area_Top.Location = New System.Drawing.Point(0, 0)
+        Me._DialogForm5330_Toolbars_Dock_Area_Top.Name = "_DialogForm5330_Toolbars_Dock_Area_Top"
+        Me._DialogForm5330_Toolbars_Dock_Area_Top.Size = New System.Drawing.Size(1100, 27)
+        Me._DialogForm5330_Toolbars_Dock_Area_Top.ToolbarsManager = Me.utbm1
+        '
+        'pnl검색조건
+        '
+        Me.pnl검색조건.Controls.Add(Me.lb합계)
+        Me.pnl검색조건.Controls.Add(Me.lb자료개수)
+        Me.pnl검색조건.Controls.Add(Me.btn검색)
+        Me.pnl검색조건.Controls.Add(Me.ed검색어)
+        Me.pnl검색조건.Controls.Add(Me.lb검색어)
+        Me.pnl검색조건.Controls.Add(Me.chk담당자별합계)
+        Me.pnl검색조건.Controls.Add(Me.dt기준일자)
+        Me.pnl검색조건.Controls.Add(Me.chk기준일자)
+        Me.pnl검색조건.Controls.Add(Me.cb고객담당자)
+        Me.pnl검색조건.Controls.Add(Me.lb고객담당자)
+        Me.pnl검색조건.Dock = System.Windows.Forms.DockStyle.Top
+        Me.pnl검색조건.Name = "pnl검색조건"
+        Me.pnl검색조건.Size = New System.Drawing.Size(1100, 70)
+        Me.pnl검색조건.TabIndex = 0
+        '
+        'lb고객담당자
+        '
+        Me.lb고객담당자.Location = New System.Drawing.Point(10, 10)
+        Me.lb고객담당자.Name = "lb고객담당자"
+        Me.lb고객담당자.Size = New System.Drawing.Size(60, 21)
+        Me.lb고객담당자.TabIndex = 1
+        Me.lb고객담당자.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.lb고객담당자.Text = "영업사원"
+        '
+        'cb고객담당자
+        '
+        Me.cb고객담당자.Location = New System.Drawing.Point(75, 10)
+        Me.cb고객담당자.Name = "cb고객담당자"
+        Me.cb고객담당자.Size = New System.Drawing.Size(120, 21)
+        Me.cb고객담당자.TabIndex = 2
+        Me.cb고객담당자.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        '
+        'chk기준일자
+        '
+        Me.chk기준일자.Location = New System.Drawing.Point(200, 10)
+        Me.chk기준일자.Name = "chk기준일자"
+        Me.chk기준일자.Size = New System.Drawing.Size(80, 21)
+        Me.chk기준일자.TabIndex = 3
+        Me.chk기준일자.Text = "기준일자"
+        '
+        'dt기준일자
+        '
+        Me.dt기준일자.Location = New System.Drawing.Point(285, 10)
+        Me.dt기준일자.Name = "dt기준일자"
+        Me.dt기준일자.Size = New System.Drawing.Size(110, 21)
+        Me.dt기준일자.TabIndex = 4
+        Me.dt기준일자.Format = System.Windows.Forms.DateTimePickerFormat.Short
+        '
+        'chk담당자별합계
+        '
+        Me.chk담당자별합계.Location = New System.Drawing.Point(400, 10)
+        Me.chk담당자별합계.Name = "chk담당자별합계"
+        Me.chk담당자별합계.Size = New System.Drawing.Size(100, 21)
+        Me.chk담당자별합계.TabIndex = 5
+        Me.chk담당자별합계.Text = "사원별 합계"
+        '
+        'lb검색어
+        '
+        Me.lb검색어.Location = New System.Drawing.Point(505, 10)
+        Me.lb검색어.Name = "lb검색어"
+        Me.lb검색어.Size = New System.Drawing.Size(50, 21)
+        Me.lb검색어.TabIndex = 6
+        Me.lb검색어.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.lb검색어.Text = "검색어"
+        '
+        'ed검색어
+        '
+        Me.ed검색어.Location = New System.Drawing.Point(560, 10)
+        Me.ed검색어.Name = "ed검색어"
+        Me.ed검색어.Size = New System.Drawing.Size(150, 21)
+        Me.ed검색어.TabIndex = 7
+        Me.ed검색어.Text = ""
+        '
+        'btn검색
+        '
+        Me.btn검색.Location = New System.Drawing.Point(715, 9)
+        Me.btn검색.Name = "btn검색"
+        Me.btn검색.Size = New System.Drawing.Size(70, 24)
+        Me.btn검색.TabIndex = 8
+        Me.btn검색.ButtonStyle = Infragistics.Win.UIElementButtonStyle.OfficeXPButton
+        Me.btn검색.Text = "검색"
+        '
+        'lb자료개수
+        '
+        Me.lb자료개수.Location = New System.Drawing.Point(790, 10)
+        Me.lb자료개수.Name = "lb자료개수"
+        Me.lb자료개수.Size = New System.Drawing.Size(90, 21)
+        Me.lb자료개수.TabIndex = 9
+        Me.lb자료개수.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.lb자료개수.Text = ""
+        '
+        'lb합계
+        '
+        Me.lb합계.Location = New System.Drawing.Point(10, 40)
+        Me.lb합계.Name = "lb합계"
+        Me.lb합계.Size = New System.Drawing.Size(700, 21)
+        Me.lb합계.TabIndex = 10
+        Me.lb합계.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.lb합계.Text = ""
+        '
+        'spread거래처외상잔액
+        '
+        Me.spread거래처외상잔액.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.spread거래처외상잔액.Font = New System.Drawing.Font("굴림체", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(129, Byte))
+        Me.spread거래처외상잔액.Name = "spread거래처외상잔액"
+        Me.spread거래처외상잔액.Sheets.AddRange(New FarPoint.Win.Spread.SheetView() {Me.spread거래처외상잔액_Sheet1})
+        Me.spread거래처외상잔액.TabIndex = 11
+        '
+        'spread거래처외상잔액_Sheet1
+        '
+        Me.spread거래처외상잔액_Sheet1.Reset()
+        Me.spread거래처외상잔액_Sheet1.ColumnCount = 12
+        Me.spread거래처외상잔액_Sheet1.RowCount = 0
+        Me.spread거래처외상잔액_Sheet1.ColumnHeader.Cells.Get(0, 0).Text = "영업사원"
+        Me.spread거래처외상잔액_Sheet1.Columns.Get(0).Width = 90.0!
+        Me.spread거래처외상잔액_Sheet1.ColumnHeader.Cells.Get(0, 1).Text = "거래처코드"
+        Me.spread거래처외상잔액_Sheet1.Columns.Get(1).Width = 80.0!
+        Me.spread거래처외상잔액_Sheet1.ColumnHeader.Cells.Get(0, 2).Text = "거래처명"
+        Me.spread거래처외상잔액_Sheet1.Columns.Get(2).Width = 150.0!
+        Me.spread거래처외상잔액_Sheet1.ColumnHeader.Cells.Get(0, 3).Text = "상호"
+        Me.spread거래처외상잔액_Sheet1.Columns.Get(3).Width = 150.0!
+        Me.spread거래처외상잔액_Sheet1.ColumnHeader.Cells.Get(0, 4).Text = "대표자"
+        Me.spread거래처외상잔액_Sheet1.Columns.Get(4).Width = 80.0!
+        Me.spread거래처외상잔액_Sheet1.ColumnHeader.Cells.Get(0, 5).Text = "전화"
+        Me.spread거래처외상잔액_Sheet1.Columns.Get(5).Width = 100.0!
+        Me.spread거래처외상잔액_Sheet1.ColumnHeader.Cells.Get(0, 6).Text = "담당자"
+        Me.spread거래처외상잔액_Sheet1.Columns.Get(6).Width = 80.0!
+        Me.spread거래처외상잔액_Sheet1.ColumnHeader.Cells.Get(0, 7).Text = "담당자전화"
+        Me.spread거래처외상잔액_Sheet1.Columns.Get(7).Width = 100.0!
+        Me.spread거래처외상잔액_Sheet1.ColumnHeader.Cells.Get(0, 8).Text = "주소"
+        Me.spread거래처외상잔액_Sheet1.Columns.Get(8).Width = 250.0!
+        Me.spread거래처외상잔액_Sheet1.ColumnHeader.Cells.Get(0, 9).Text = "외상매출금"
+        Me.spread거래처외상잔액_Sheet1.Columns.Get(9).Width = 110.0!
+        Me.spread거래처외상잔액_Sheet1.ColumnHeader.Cells.Get(0, 10).Text = "외상매입금"
+        Me.spread거래처외상잔액_Sheet1.Columns.Get(10).Width = 110.0!
+        Me.spread거래처외상잔액_Sheet1.ColumnHeader.Cells.Get(0, 11).Text = "외상잔액"
+        Me.spread거래처외상잔액_Sheet1.Columns.Get(11).Width = 110.0!
+        Me.spread거래처외상잔액_Sheet1.SheetName = "Sheet1"
+        '
+        'StatusBar1
+        '
+        Me.StatusBar1.Name = "StatusBar1"
+        Me.StatusBar1.Size = New System.Drawing.Size(1100, 22)
+        Me.StatusBar1.TabIndex = 12
+        '
+        'DialogForm5330
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(6, 14)
+        Me.ClientSize = New System.Drawing.Size(1100, 600)
+        Me.Controls.Add(Me.spread거래처외상잔액)
+        Me.Controls.Add(Me.StatusBar1)
+        Me.Controls.Add(Me.pnl검색조건)
+        Me.Controls.Add(Me._DialogForm5330_Toolbars_Dock_Area_Top)
+        Me.Font = New System.Drawing.Font("굴림체", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(129, Byte))
+        Me.KeyPreview = True
+        Me.Name = "DialogForm5330"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Text = "5330-영업사원별 거래처 외상잔액"
+        CType(Me.utbm1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.spread거래처외상잔액, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.spread거래처외상잔액_Sheet1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.pnl검색조건.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+
+End Class

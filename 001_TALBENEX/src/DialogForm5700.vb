@@ -1,0 +1,204 @@
+Option Strict Off
+Option Explicit On
+
+Imports FarPoint.Win.Spread
+
+''' <summary>
+''' 5700: one client's purchases, sales and consignments by product (거래처별 상품별 집계표) over a period,
+''' through cls거래처별상품별집계표.loadSpread집계표. The client is picked by name (Enter) in the client box.
+''' </summary>
+Partial Public Class DialogForm5700
+    Inherits System.Windows.Forms.Form
+
+    Public Const SCR_ID As String = "5700-거래처별 상품별 집계표"
+
+    Public m_strCallerID As String = ""
+    Public m_b오류발생 As Boolean = False
+    Public m_dt시작일자 As Date
+    Public m_dt종료일자 As Date
+    Public m_str거래처코드 As String = ""
+    Public m_str거래처명 As String = ""
+
+    Private m_bDoEvents As Boolean = False
+    Private m_bFirstRun As Boolean = True
+    Private m_집계표 As New cls거래처별상품별집계표
+    Private m_사용권한 As New cls사용권한("")
+
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
+    Private Sub setAuthority()
+        utbm1.Tools("엑셀파일로저장").SharedProps.Enabled = False
+        utbm1.Tools("인쇄").SharedProps.Enabled = False
+        With m_사용권한
+            .화면번호 = cls공통.getScrId(SCR_ID)
+            .사용자아이디 = g_작업환경.작업자아이디
+            If .read사용권한레코드() = False OrElse .have거부권한() Then
+                Throw New Exception("이 기능은 사용할 수 없습니다. 프로그램 관리자에게 문의하여 주십시오.")
+            End If
+            utbm1.Tools("엑셀파일로저장").SharedProps.Enabled = .have인쇄권한() Or .have모든권한()
+            utbm1.Tools("인쇄").SharedProps.Enabled = .have인쇄권한() Or .have모든권한()
+        End With
+    End Sub
+
+    Public Function initForms() As Boolean
+        Dim ct As New CellType.TextCellType
+        setAuthority()
+        cls공통.set윈도우제목(Me, SCR_ID)
+        Me.BackColor = g_작업환경.윈도우_배경색상
+        pnl검색조건.BackColor = g_작업환경.검색조건_배경색상
+        With spread집계표.ActiveSheet
+            .ColumnHeader.DefaultStyle.BackColor = g_작업환경.스프레드_배경색상
+            .RowHeader.DefaultStyle.BackColor = g_작업환경.스프레드_배경색상
+            .GrayAreaBackColor = Color.White
+            For i As Integer = 0 To .ColumnCount - 1
+                .Columns(i).CellType = ct
+                .Columns(i).Locked = True
+                If i >= 5 Then .Columns(i).HorizontalAlignment = CellHorizontalAlignment.Right
+            Next
+            .OperationMode = OperationMode.RowMode
+        End With
+        cls공통.spread키재정의(spread집계표, False)
+        ed거래처코드.ReadOnly = True
+        ed거래처명.Text = m_str거래처명
+        ed거래처코드.Text = m_str거래처코드
+        dt시작일자.Value = CDate(cls공통.getStr월초(g_작업환경.작업일자))
+        dt종료일자.Value = g_작업환경.작업일자
+        If m_dt시작일자.Year <> 1 Then
+            dt시작일자.Value = m_dt시작일자
+            dt종료일자.Value = m_dt종료일자
+        End If
+        Return True
+    End Function
+
+    Private Sub process검색()
+        Try
+            g_작업환경.화면보호기_시작시간 = Now
+            m_bDoEvents = False
+            Me.Cursor = Cursors.WaitCursor
+            With m_집계표
+                .거래처코드 = ed거래처코드.Text
+                .거래처명 = ed거래처명.Text
+                .dt시작일자 = dt시작일자.Value.Date
+                .dt종료일자 = dt종료일자.Value.Date
+                .검색어 = Trim(ed검색어.Text)
+                .loadSpread집계표(SCR_ID, Nothing, spread집계표)
+                lb자료개수.Text = Format(.n자료개수, "#,##0") & "건"
+            End With
+        Catch ex As Exception
+            disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+        Me.Cursor = Cursors.Default
+        m_bDoEvents = True
+    End Sub
+
+    ''' <summary>Picks the client whose name starts with the text of the client box, then searches.</summary>
+    Private Sub process거래처선택()
+        Dim frm As New CustomerSearchForm(SCR_ID)
+        frm.m_strCallerID = cls공통.getScrId(SCR_ID)
+        frm.m_str거래처명 = Trim(ed거래처명.Text)
+        frm.ShowDialog()
+        If frm.m_bSelected Then
+            ed거래처명.Text = frm.m_str거래처명
+            ed거래처코드.Text = frm.m_str거래처코드
+            process검색()
+        End If
+        frm.Dispose()
+    End Sub
+
+    Private Sub ed거래처명_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ed거래처명.KeyDown
+        If Not m_bDoEvents Then Exit Sub
+        If e.KeyCode = Keys.Enter Then process거래처선택()
+    End Sub
+
+    Private Sub process엑셀파일로저장()
+        If utbm1.Tools("엑셀파일로저장").SharedProps.Enabled = False Then Exit Sub
+        If Not g_작업환경.환경설정.valid인증키(g_작업환경) Then
+            If g_작업환경.인증키 = "" Then
+                Throw New Exception("사용자 인증을 받지 않아 이 기능을 사용할 수 없습니다." + vbCrLf + _
+                    "사용자등록을 하고 인증키를 부여받아야 이 기능을 사용할 수 있습니다.")
+            End If
+            Throw New Exception("잘못된 인증키입니다." + vbCrLf + _
+                "사업자번호 및 상호가 변경된 경우 인증키를 다시 부여 받으십시오.")
+        End If
+        spread집계표.ActiveSheet.Protect = False
+        spread집계표.SaveExcel(cls작업환경.출력문서폴더 + "\" + SCR_ID + "_" + dt시작일자.Value.ToShortDateString + "_" + _
+            dt종료일자.Value.ToShortDateString + ".xls")
+    End Sub
+
+    Private Sub process인쇄(Optional ByVal b미리보기 As Boolean = False)
+        If utbm1.Tools("인쇄").SharedProps.Enabled = False Then Exit Sub
+        With spread집계표.ActiveSheet.PrintInfo
+            If cls인쇄.valid프린터명(g_작업환경.일반보고서_프린터명) Then .Printer = g_작업환경.일반보고서_프린터명
+            .Preview = b미리보기
+            .ShowPrintDialog = True
+            .JobName = SCR_ID
+        End With
+        spread집계표.PrintSheet(spread집계표.ActiveSheetIndex)
+    End Sub
+
+    Private Sub process닫기()
+        Me.Close()
+    End Sub
+
+    Private Sub DialogForm5700_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        m_bDoEvents = False
+        Try
+            initForms()
+        Catch ex As Exception
+            m_b오류발생 = True
+            disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+            Me.Close()
+            Exit Sub
+        End Try
+        m_bDoEvents = True
+    End Sub
+
+    Private Sub DialogForm5700_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+        g_작업환경.화면보호기_시작시간 = Now
+        cls작업상태.update작업상태(SCR_ID, "")
+        If m_bFirstRun Then
+            m_bFirstRun = False
+            cls공통.setMaximize(Me)
+            process검색()
+        End If
+    End Sub
+
+    Private Sub DialogForm5700_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+        cls작업상태.update작업상태(SCR_ID, "")
+    End Sub
+
+    Private Sub DialogForm5700_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+        If Not m_bDoEvents Then Exit Sub
+        Select Case e.KeyCode
+            Case Keys.F9 : process인쇄()
+            Case Keys.Escape : process닫기()
+        End Select
+    End Sub
+
+    Private Sub utbm1_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles utbm1.ToolClick
+        If Not m_bDoEvents Then Exit Sub
+        Try
+            Select Case e.Tool.Key
+                Case "엑셀파일로저장" : process엑셀파일로저장()
+                Case "미리보기" : process인쇄(True)
+                Case "인쇄" : process인쇄()
+                Case "닫기" : process닫기()
+            End Select
+        Catch ex As Exception
+            disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+    Private Sub btn검색_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn검색.Click
+        If Not m_bDoEvents Then Exit Sub
+        process검색()
+    End Sub
+
+    Private Sub ed검색어_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ed검색어.KeyDown
+        If Not m_bDoEvents Then Exit Sub
+        If e.KeyCode = Keys.Enter Then process검색()
+    End Sub
+End Class

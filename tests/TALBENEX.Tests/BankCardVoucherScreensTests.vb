@@ -1,0 +1,463 @@
+Imports System.Reflection
+Imports Infragistics.Win.UltraWinToolbars
+
+''' <summary>
+''' Issue 7: the voucher, bank-account and card screens, each opened where the program opens it (a
+''' menu key or the calling screen) against the company database of StartDatabaseFixture. A dialog
+''' that the program shows modally is driven from Application.Idle while its caller waits.
+''' </summary>
+Public Class BankCardVoucherScreensTests
+    Implements IClassFixture(Of StartDatabaseFixture)
+
+    Private Shared ReadOnly 권한화면 As New HashSet(Of String)
+
+    Public Sub New(ByVal fixture As StartDatabaseFixture)
+        Assert.True(New frmLogin().login("tester", "pw"))
+        g_작업환경.set작업일자(Today)
+        g_작업환경.b단일계좌사용 = False
+        For Each 화면번호 As String In New String() {"2010", "2100", "2310", "2330", "3020", "6200", "6300", "6310", "6400"}
+            If 권한화면.Add(화면번호) Then
+                Dim 권한 As New cls사용권한("") With {.화면번호 = 화면번호, .사용자아이디 = "tester", .사용권한모든권한 = "Y",
+                    .사용권한추가 = "Y", .사용권한수정 = "Y", .사용권한폐기 = "Y", .사용권한조회 = "Y", .사용권한인쇄 = "Y", .사용거부 = "N"}
+                Assert.True(권한.write레코드(DatabaseManager.cls작업종류.추가))
+            End If
+        Next
+    End Sub
+
+#Region "helpers"
+    ''' <summary>Runs act on the first visible form that fits, once the program waits for input.</summary>
+    Private Shared Sub 처리(ByVal fits As Func(Of Form, Boolean), ByVal act As Action(Of Form))
+        Dim h As EventHandler = Nothing
+        h = Sub(s As Object, e As EventArgs)
+                Dim found As Form = Nothing
+                For Each f As Form In Application.OpenForms
+                    If f.Visible AndAlso fits(f) Then found = f : Exit For
+                Next
+                If found Is Nothing Then Exit Sub
+                RemoveHandler Application.Idle, h
+                act(found)
+            End Sub
+        AddHandler Application.Idle, h
+    End Sub
+
+    Private Shared Sub 처리(Of T As Form)(ByVal act As Action(Of T))
+        처리(Function(f) TypeOf f Is T, Sub(f) act(CType(f, T)))
+    End Sub
+
+    ''' <summary>Answers the next message box with Yes.</summary>
+    Private Shared Sub 예()
+        처리(Function(f) f.GetType().Name = "MessageBoxForm",
+             Sub(f)
+                 For Each b As Button In 찾기(Of Button)(f)
+                     If b.Text.Replace("&", "").StartsWith("Yes") Or b.Text.StartsWith("예") Then b.PerformClick() : Exit Sub
+                 Next
+             End Sub)
+    End Sub
+
+    Private Shared Function 찾기(Of T As Control)(ByVal parent As Control) As List(Of T)
+        Dim list As New List(Of T)
+        For Each c As Control In parent.Controls
+            If TypeOf c Is T Then list.Add(CType(c, T))
+            list.AddRange(찾기(Of T)(c))
+        Next
+        Return list
+    End Function
+
+    Private Shared Function 열린화면(Of T As Form)() As T
+        For Each f As Form In Application.OpenForms
+            If TypeOf f Is T Then Return CType(f, T)
+        Next
+        Return Nothing
+    End Function
+
+    Private Shared Function ctl(Of T As Control)(ByVal f As Form, ByVal name As String) As T
+        Return CType(f.Controls.Find(name, True)(0), T)
+    End Function
+
+    Private Shared Function sheet(ByVal f As Form, ByVal name As String) As FarPoint.Win.Spread.SheetView
+        Return ctl(Of FarPoint.Win.Spread.FpSpread)(f, name).ActiveSheet
+    End Function
+
+    ''' <summary>A screen's toolbars manager (a Friend WithEvents property of the program).</summary>
+    Private Shared Function 도구(ByVal f As Form, ByVal name As String) As UltraToolbarsManager
+        Return CType(f.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(f), UltraToolbarsManager)
+    End Function
+
+    ''' <summary>Calls a screen's own (private) process step, as its menu or key does.</summary>
+    Private Shared Sub 호출(ByVal obj As Object, ByVal name As String)
+        obj.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public, Nothing, Type.EmptyTypes, Nothing).Invoke(obj, Nothing)
+    End Sub
+
+    Private Shared Sub 행선택(ByVal s As FarPoint.Win.Spread.SheetView, ByVal col As Integer, ByVal text As String)
+        For row As Integer = 0 To s.RowCount - 1
+            If s.Cells(row, col).Text = text Then s.ActiveRowIndex = row : Exit Sub
+        Next
+        Assert.True(False, text & " is not listed")
+    End Sub
+
+    Private Shared Function 행있음(ByVal s As FarPoint.Win.Spread.SheetView, ByVal col As Integer, ByVal text As String) As Boolean
+        For row As Integer = 0 To s.RowCount - 1
+            If s.Cells(row, col).Text = text Then Return True
+        Next
+        Return False
+    End Function
+
+    Private Shared Sub 콤보선택(ByVal cb As ComboBox, ByVal 앞부분 As String)
+        For i As Integer = 0 To cb.Items.Count - 1
+            If CStr(cb.Items(i)).StartsWith(앞부분) Then cb.SelectedIndex = i : Exit Sub
+        Next
+        Assert.True(False, 앞부분 & " is not offered")
+    End Sub
+
+    Private Shared Function 값(ByVal sql As String) As String
+        Dim cmd As Odbc.OdbcCommand = Nothing, rd As Odbc.OdbcDataReader = Nothing
+        DatabaseManager.setodbcCmd(cmd, rd)
+        cmd.CommandText = sql
+        Return Convert.ToString(cmd.ExecuteScalar())
+    End Function
+
+    ''' <summary>A bank account of the first bank and deposit kind, with its opening balance.</summary>
+    Private Shared Sub 계좌(ByVal str계좌번호 As String, Optional ByVal d기초잔액 As Double = 0)
+        Dim cb As New ComboBox, cb종류 As New ComboBox
+        cls은행.load은행리스트("", cb)
+        cls예금종류.load예금종류("", cb종류)
+        Dim c As New cls은행계좌("") With {.은행코드 = cls공통.getSplitValue(cb.Items(0), 1), .예금종류 = cls공통.getSplitValue(cb종류.Items(0), 1),
+                                          .계좌번호 = str계좌번호, .계좌명 = "계좌" & str계좌번호, .예금주 = "", .전화번호 = "", .비고 = "", .폐기여부 = "N"}
+        Dim n As Integer
+        c.get신규개설번호(c.은행코드, n)
+        c.개설번호 = Format(n, "00")
+        Assert.True(c.write은행계좌레코드("", c, DatabaseManager.cls기록종류.추가))
+        If d기초잔액 <> 0 Then
+            c.기초잔액.계좌번호 = str계좌번호 : c.기초잔액.입금액 = d기초잔액 : c.기초잔액.출금액 = 0
+            Assert.True(c.기초잔액.write기초잔액())
+        End If
+    End Sub
+
+    Private Shared Function 입금전표(ByVal d금액 As Double, ByVal str적요 As String) As cls전표
+        Dim 전표 As New cls전표("") With {.거래일자 = Today, .전표종류 = cls전표종류.입금, .전표종류명 = cls전표종류명.입금,
+                                         .전표보조종류 = "1", .계정코드 = cls계정코드.현금, .합계금액 = d금액, .현금금액 = d금액, .적요 = str적요, .폐기여부 = "N"}
+        Assert.True(전표.write전표레코드("", 전표, DatabaseManager.cls기록종류.추가))
+        Return 전표
+    End Function
+#End Region
+
+    <Fact>
+    Public Sub BankAccountEditForm_AddsAnAccountToTheList6200()
+        Dim frm As New frmMain
+        frm.launch화면("6200")
+        처리(Of BankAccountEditForm)(Sub(f)
+                                         ctl(Of ComboBox)(f, "cb은행명").SelectedIndex = 0
+                                         ctl(Of ComboBox)(f, "cb예금종류").SelectedIndex = 0
+                                         ctl(Of TextBox)(f, "ed계좌번호").Text = "100-200-300"
+                                         ctl(Of TextBox)(f, "ed계좌명").Text = "운영자금"
+                                         ctl(Of TextBox)(f, "ed기초잔액").Text = "500,000"
+                                         ctl(Of Button)(f, "btnWrite").PerformClick()
+                                     End Sub)
+        호출(Dialog6200, "process추가")
+
+        Dim c As New cls은행계좌("")
+        Assert.True(c.get은행계좌레코드("", "100-200-300", c))
+        Assert.Equal("운영자금", c.계좌명)
+        Assert.Equal(500000.0, c.기초잔액.입금액)
+        Assert.True(행있음(sheet(Dialog6200, "spread은행계좌"), BankAccountForm.COL_계좌번호, "100-200-300"))
+        Dialog6200.Close()
+        frm.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub OpeningBalanceForm_WritesTheBalanceOfTheAccountChosenIn3020()
+        계좌("300-1", 1000)
+        Dim frm As New frmMain
+        frm.launch화면("3020")
+        행선택(sheet(Dialog3020, "spread은행계좌"), BankBalanceForm.COL_계좌번호, "300-1")
+        처리(Of OpeningBalanceForm)(Sub(f)
+                                        Assert.Equal("1,000", ctl(Of TextBox)(f, "ed기초잔액").Text)
+                                        ctl(Of TextBox)(f, "ed기초잔액").Text = "2,500,000"
+                                        ctl(Of Button)(f, "btnWrite").PerformClick()
+                                    End Sub)
+        호출(Dialog3020, "process기초잔액수정")
+
+        Dim 내역 As New cls은행계좌내역("")
+        내역.get기초잔액("", "300-1")
+        Assert.Equal(2500000.0, 내역.입금액)
+        Dialog3020.Close()
+        frm.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub TransactionHistoryForm_ListsTheLinesOfTheAccountChosenIn3020()
+        계좌("300-2", 10000)
+        Dim 내역 As New cls은행계좌내역("") With {.거래일자 = Today, .자료종류 = "0", .전표번호 = 1, .전표종류 = cls전표종류.입금,
+                                                 .계좌번호 = "300-2", .적요 = "이자 입금", .입금액 = 700, .비고 = ""}
+        Assert.True(내역.write계좌내역레코드(내역, DatabaseManager.cls기록종류.추가))
+        Dim frm As New frmMain
+        frm.launch화면("3020")
+        행선택(sheet(Dialog3020, "spread은행계좌"), BankBalanceForm.COL_계좌번호, "300-2")
+        도구(Dialog3020, "ToolbarsManager").ClickTool("거래내역조회")
+
+        Dim hist As TransactionHistoryForm = 열린화면(Of TransactionHistoryForm)()
+        ctl(Of Button)(hist, "btn검색").PerformClick()
+        Dim lines = sheet(hist, "spread예금출납장")
+        Assert.Equal("이월", lines.Cells(0, 3).Text)
+        Assert.Equal("10,000", lines.Cells(0, 6).Text)
+        Assert.Equal("이자 입금", lines.Cells(1, 3).Text)
+        Assert.Equal("10,700", lines.Cells(1, 6).Text)
+        hist.Close()
+        Dialog3020.Close()
+        frm.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub CardListForm_AddsACardThrough6310AndDiscardsIt()
+        Dim frm As New frmMain
+        frm.launch화면("6300")
+        Application.DoEvents()
+        처리(Of CreditCardForm)(Sub(f)
+                                    ctl(Of TextBox)(f, "ed카드번호").Text = "9410-0001"
+                                    ctl(Of TextBox)(f, "ed카드명").Text = "법인카드"
+                                    ctl(Of Control)(f, "btnAppend").Select()
+                                    CType(ctl(Of Control)(f, "btnAppend"), Button).PerformClick()
+                                    CType(ctl(Of Control)(f, "btnCancel"), Button).PerformClick()
+                                End Sub)
+        도구(Dialog6300, "utbm1").ClickTool("추가")
+        Dim cards = sheet(Dialog6300, "spread신용카드")
+        Assert.True(행있음(cards, 2, "9410-0001"))
+        Assert.Equal("N", 값("select 폐기여부 from 신용카드 where 카드번호='9410-0001'"))
+
+        행선택(cards, 2, "9410-0001")
+        예()
+        도구(Dialog6300, "utbm1").ClickTool("폐기")
+        Assert.False(행있음(cards, 2, "9410-0001"))
+        Assert.Equal("Y", 값("select 폐기여부 from 신용카드 where 카드번호='9410-0001'"))
+        Dialog6300.Close()
+        frm.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub BankTransferForm_PostsATransferFromTheVoucherList2100()
+        계좌("400-1", 100000)
+        계좌("400-2")
+        Dim frm As New frmMain
+        frm.launch화면("2100")
+        도구(Dialog2100, "ToolbarsManager").ClickTool("계좌이체")
+        Dim f As BankTransferForm = 열린화면(Of BankTransferForm)()
+        콤보선택(ctl(Of ComboBox)(f, "cb출금계좌"), "400-1=")
+        콤보선택(ctl(Of ComboBox)(f, "cb입금계좌"), "400-2=")
+        ctl(Of TextBox)(f, "ed이체금액").Text = "30,000"
+        ctl(Of TextBox)(f, "ed송금수수료").Text = "500"
+        ctl(Of Button)(f, "btn저장후닫기").PerformClick()
+
+        Assert.Equal("1", 값("select count(*) from 전표 where 전표종류='22' and 계좌번호='400-1' and 어음번호='400-2' and 은행금액=30000"))
+        Assert.Equal("30500", 값("select sum(출금액) from 계좌내역 where 계좌번호='400-1' and 자료종류='0'"))
+        Assert.Equal("30000", 값("select sum(입금액) from 계좌내역 where 계좌번호='400-2' and 자료종류='0'"))
+        Dialog2100.Close()
+        frm.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub DialogForm2310_ListsTheDaysVouchers()
+        입금전표(15000, "거래일보 입금")
+        Dim frm As New frmMain
+        frm.launch화면("2310")
+        ctl(Of Button)(Dialog2310, "btn검색").PerformClick()
+        Assert.True(행있음(sheet(Dialog2310, "spread전표일보"), 5, "거래일보 입금"))
+        Dialog2310.Close()
+        frm.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub DialogForm2330_ListsTheDaysCashVouchers()
+        입금전표(16000, "현금일보 입금")
+        Dim frm As New frmMain
+        frm.launch화면("2330")
+        ctl(Of Button)(Dialog2330, "btn검색").PerformClick()
+        Assert.True(행있음(sheet(Dialog2330, "spread현금일보"), 4, "현금일보 입금"))
+        Dialog2330.Close()
+        frm.Dispose()
+    End Sub
+    Private Shared Sub 필드설정(ByVal obj As Object, ByVal name As String, ByVal value As Object)
+        obj.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).SetValue(obj, value)
+    End Sub
+
+    Private Shared Function 필드(ByVal obj As Object, ByVal name As String) As Object
+        Return obj.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(obj)
+    End Function
+
+    <Fact>
+    Public Sub DialogForm2010_TurnsAnApprovedPurchaseIntoAPurchaseVoucher()
+        Dim buy As New clsBuy("") With {.buy_date = Today.ToString("yyyyMMdd"), .buy_no = 7, .cust_code = "", .cash_amt = 11000, .tot_vat = 1000,
+                                        .remarks = "일괄매입", .approve_def = "0", .cancel_def = "0"}
+        Assert.True(buy.write레코드(DatabaseManager.cls기록종류.추가))
+        Dim frm As New frmMain
+        frm.launch화면("2010")
+        Dim list = sheet(Dialog2010, "spread매입전표리스트")
+        행선택(list, DialogForm2010.COL_LIST.매입번호, "7")
+        list.Cells(list.ActiveRowIndex, DialogForm2010.COL_LIST.승인).Formula = "True"
+        list.Cells(list.ActiveRowIndex, DialogForm2010.COL_LIST.수정여부).Text = "True"
+        도구(Dialog2010, "utbm1").ClickTool("일괄처리")
+
+        buy.get레코드()
+        Assert.Equal("1", buy.approve_def)
+        Assert.NotEqual(0, buy.slip_no)
+        Assert.Equal(cls전표종류.매입, 값("select 전표종류 from 전표 where 전표번호=" & buy.slip_no & " and 거래일자='" & Today.ToString("yyyy-MM-dd") & "'"))
+        Dialog2010.Close()
+        frm.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub GroupForm_AddsAnAccountGroupFrom6400()
+        Dim frm As New frmMain
+        frm.launch화면("6400")
+        도구(Dialog6400, "MainToolbarsManager").ClickTool("6450")
+        Dim f As GroupForm = 열린화면(Of GroupForm)()
+        Application.DoEvents()
+        도구(f, "utbm1").ClickTool("추가")
+        Dim groups = sheet(f, "spread계정그룹")
+        groups.Cells(groups.RowCount - 1, 0).Text = "G9"
+        groups.Cells(groups.RowCount - 1, 1).Text = "시험그룹"
+        도구(f, "utbm1").ClickTool("기록")
+        Assert.Equal("시험그룹", 값("select 그룹식별자 from 계정그룹식별자 where 그룹식별자코드='G9'"))
+        f.Close()
+        Dialog6400.Close()
+        frm.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub CategoryForm_AddsAnAccountClassFrom6400()
+        Dim frm As New frmMain
+        frm.launch화면("6400")
+        도구(Dialog6400, "MainToolbarsManager").ClickTool("6420")
+        Dim f As CategoryForm = 열린화면(Of CategoryForm)()
+        Application.DoEvents()
+        도구(f, "utbm1").ClickTool("추가")
+        Dim classes = sheet(f, "spread계정대분류")
+        classes.Cells(classes.RowCount - 1, 0).Text = "99"
+        classes.Cells(classes.RowCount - 1, 1).Text = "시험분류"
+        도구(f, "utbm1").ClickTool("기록")
+        Assert.Equal("시험분류", 값("select 계정대분류명 from 계정대분류 where 계정대분류='99'"))
+        f.Close()
+        Dialog6400.Close()
+        frm.Dispose()
+    End Sub
+
+    Private Shared Function AS접수(ByVal str거래처코드 As String, ByVal str접수내용 As String) As clsAS관리대장
+        Dim 대장 As New clsAS관리대장("")
+        With 대장
+            .init검색조건()
+            .접수일자 = Today : .접수시간 = Now : .접수전표번호 = 900 + str접수내용.Length : .접수번호 = "AS-" & .접수전표번호
+            .거래처코드 = str거래처코드 : .거래처명 = "고객" & str거래처코드 : .접수내용 = str접수내용
+        End With
+        Assert.True(대장.write레코드())
+        Assert.True(대장.read레코드(대장.접수일자, 대장.접수전표번호))
+        Return 대장
+    End Function
+
+    <Fact>
+    Public Sub ReceiptForm_PrintsTheReceiptOfTheCaseIn2200()
+        Dim 대장 = AS접수("C001", "화면이 켜지지 않음")
+        g_작업환경.AS접수증_b미리보기여부 = False
+        Dim ledger As New AfterSalesLedgerForm
+        필드설정(ledger, "m_대장", 대장)
+        sheet(ledger, "spread관리대장").RowCount = 1
+        호출(ledger, "process접수증")
+        Assert.Equal("Y", 값("select 접수증출력여부 from AS관리대장 where ID=" & 대장.ID))
+        ledger.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Frm2201_ListsTheClientsCasesFrom2210()
+        AS접수("C002", "소음 발생")
+        AS접수("C003", "다른 고객")
+        Dim editor As New AfterSalesVoucherForm
+        Dim cb = ctl(Of ComboBox)(editor, "cb거래처코드")
+        cb.DropDownStyle = ComboBoxStyle.DropDown
+        cb.Text = "고객C002=C002"
+        Dim 목록 As New List(Of String)
+        처리(Of frm2201)(Sub(f)
+                             Dim cases = sheet(f, "spread관리대장")
+                             For row As Integer = 0 To cases.RowCount - 1
+                                 목록.Add(cases.Cells(row, clsAS관리대장.COL_LIST.접수내용).Text)
+                             Next
+                             f.Close()
+                         End Sub)
+        호출(editor, "process거래처AS이력")
+        Assert.Equal(New String() {"소음 발생"}, 목록.ToArray())
+        editor.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub AccountSearchForm_PicksAProductFor9531()
+        StartDatabaseFixture.execute("CREATE TABLE BTOACC (FCIDNO varchar(20), FCOIDNO varchar(20), FCSORT varchar(40), FCCODE varchar(20), FCNAME varchar(60)," &
+                                     " FCACCSORT varchar(20), FCBIGO varchar(60), FCRESDATE varchar(10), FCDELDATE varchar(10), FNBEGJAN double, FNCURJAN double)")
+        StartDatabaseFixture.execute("INSERT INTO BTOACC VALUES ('P001','','','부품','육각볼트','단일상품','','','',0,0), ('C001','','','','볼트상사','거래처','','','',0,0)")
+        g_장돌환경.m_Conn = New Odbc.OdbcConnection(g_odbcConnection.ConnectionString)
+        g_장돌환경.m_Conn.Open()
+        Try
+            Dim ledger As New StockLedgerForm
+            필드설정(ledger, "m_bDoEvents", True)
+            ctl(Of Control)(ledger, "sed품명").Text = "볼트"
+            처리(Of AccountSearchForm)(Sub(f)
+                                           Assert.Equal(1, sheet(f, "spread계정").RowCount)
+                                           호출(f, "process선택")
+                                       End Sub)
+            ledger.GetType().GetMethod("sed품명_KeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ledger, New Object() {Nothing, New KeyEventArgs(Keys.Enter)})
+            Assert.Equal("P001", ledger.m_str품번)
+            Assert.Equal("육각볼트", ledger.m_str품명)
+            ledger.Dispose()
+        Finally
+            g_장돌환경.closeConn()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub BankTransactionForm_KeepsTheVouchersBankLinesFor2110()
+        계좌("500-1")
+        Dim editor As New VoucherEntryForm
+        editor.m_str작업종류 = DatabaseManager.cls작업종류.추가
+        For Each name As String In New String() {"cb거래처코드", "cb계정코드"}
+            ctl(Of ComboBox)(editor, name).DropDownStyle = ComboBoxStyle.DropDown
+        Next
+        ctl(Of ComboBox)(editor, "cb거래처코드").Text = "자사=C100"
+        ctl(Of ComboBox)(editor, "cb계정코드").Text = "현금=" & cls계정코드.현금
+        CType(ctl(Of Control)(editor, "ucb전표종류"), Object).Value = cls전표종류.입금
+        ctl(Of TextBox)(editor, "ed전표번호").Text = "55"
+        ctl(Of TextBox)(editor, "ed합계금액").Text = "12,000"
+        ctl(Of TextBox)(editor, "ed은행금액").Text = "12,000"
+        처리(Of BankTransactionForm)(Sub(f)
+                                         Dim lines = sheet(f, "spread계좌내역")
+                                         Assert.Equal("12,000", lines.Cells(0, BankTransactionForm.COL_금액).Text)
+                                         Dim 계좌들 = CType(lines.Columns(BankTransactionForm.COL_계좌번호).CellType, FarPoint.Win.Spread.CellType.ComboBoxCellType).Items
+                                         lines.Cells(0, BankTransactionForm.COL_계좌번호).Text = Array.Find(계좌들, Function(x) x IsNot Nothing AndAlso x.StartsWith("500-1="))
+                                         ctl(Of Button)(f, "btnWrite").PerformClick()
+                                     End Sub)
+        호출(editor, "process은행금액")
+        Assert.Equal("12000", 값("select 입금액 from 계좌내역_임시 where 계좌번호='500-1' and 전표번호=55"))
+        Assert.StartsWith("500-1=", ctl(Of ComboBox)(editor, "cb계좌번호").Text)
+        editor.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub DiscardForm_DiscardsTheVoucherChosenIn2100WithItsReason()
+        Dim 전표 = 입금전표(17000, "폐기할 입금")
+        Dim frm As New frmMain
+        frm.launch화면("2100")
+        Dim list = sheet(Dialog2100, "spread전표리스트")
+        Dim found As Boolean = False
+        For row As Integer = 0 To list.RowCount - 1
+            For col As Integer = 0 To list.ColumnCount - 1
+                If list.Cells(row, col).Text = "폐기할 입금" Then list.ActiveRowIndex = row : found = True
+            Next
+        Next
+        Assert.True(found)
+        예()
+        처리(Of DiscardForm)(Sub(f)
+                                 ctl(Of TextBox)(f, "ed폐기사유").Text = "중복 입력"
+                                 ctl(Of Button)(f, "btn확인").PerformClick()
+                             End Sub)
+        도구(Dialog2100, "ToolbarsManager").ClickTool("폐기")
+        Assert.Equal("0", 값("select count(*) from 전표 where 폐기여부='N' and 적요='폐기할 입금'"))
+        Assert.EndsWith("/중복 입력", 값("select 비고 from 전표 where 적요='폐기할 입금'"))
+        Dialog2100.Close()
+        frm.Dispose()
+    End Sub
+End Class

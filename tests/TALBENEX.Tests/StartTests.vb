@@ -1,0 +1,77 @@
+' The program keeps its user, settings and connection in globals, so the test classes run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' The company database of the start tests, made by the program's own code on MariaDB
+''' (127.0.0.1:3306, talbenex/talbenex), with the user "tester" (password "pw") made through the
+''' employee master.
+''' </summary>
+Public Class StartDatabaseFixture
+    Implements IDisposable
+    Public Const DB명 As String = "talbenex_start"
+
+    Public Sub New()
+        With g_작업환경
+            .DB종류 = "MYSQL" : .DB서버 = "127.0.0.1" : .DB포트 = "3306" : .DB_UID = "talbenex" : .DB_PWD = "talbenex" : .DB명 = ""
+            DatabaseManager.g_strDBServer = .DB서버 : DatabaseManager.g_strDBPort = .DB포트
+            DatabaseManager.g_strID = .DB_UID : DatabaseManager.g_strPWD = .DB_PWD
+        End With
+        Dim oTable As New cls데이터테이블("")
+        oTable.테이블명변경("MYSQL")
+        DatabaseManager.openDB도소매관리(g_odbcConnection, Now, False)
+        execute("DROP DATABASE IF EXISTS " & DB명)
+        cls데이터테이블.createDatabase("", DB명)
+        g_작업환경.DB명 = DB명
+        DatabaseManager.openDB도소매관리(g_odbcConnection, Now, False)
+        oTable.create전체("")
+        Dim 직원 As New cls직원마스터 With {.사용자아이디 = "tester", .사용자암호 = "pw", .직원번호 = "1", .직원명 = "홍길동"}
+        직원.필드값검사(직원)
+        직원.write직원마스터레코드(직원, DatabaseManager.cls작업종류.추가)
+    End Sub
+
+    Public Shared Sub execute(ByVal strSQL As String)
+        Dim cmd As Odbc.OdbcCommand = Nothing, rd As Odbc.OdbcDataReader = Nothing
+        DatabaseManager.setodbcCmd(cmd, rd)
+        cmd.CommandText = strSQL
+        cmd.ExecuteNonQuery()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        execute("DROP DATABASE IF EXISTS " & DB명)
+        DatabaseManager.closeDB도소매관리()
+    End Sub
+End Class
+
+''' <summary>
+''' The start (issue 10): the login against 직원마스터 and the menu dispatch of frmMain.
+''' </summary>
+Public Class StartTests
+    Implements IClassFixture(Of StartDatabaseFixture)
+
+    Public Sub New(ByVal fixture As StartDatabaseFixture)
+    End Sub
+
+    <Fact>
+    Public Sub LoginTakesTheRightPasswordOnly()
+        Dim frm As New frmLogin
+        Assert.False(frm.login("tester", "wrong"))
+        Assert.False(frm.login("nobody", "pw"))
+        Assert.True(frm.login("tester", "pw"))
+        Assert.Equal("tester", g_작업환경.작업자아이디)
+        Assert.Equal("홍길동", g_작업환경.작업자명)
+    End Sub
+
+    <Fact>
+    Public Sub MenuKeyOpensItsScreenWhenTheUserHasTheRights()
+        Assert.True(New frmLogin().login("tester", "pw"))
+        Dim 권한 As New cls사용권한("") With {.화면번호 = "6012", .사용자아이디 = "tester", .사용권한모든권한 = "Y", .사용권한조회 = "Y", .사용거부 = "N"}
+        Assert.True(권한.write레코드(DatabaseManager.cls작업종류.추가))
+
+        Dim frm As New frmMain
+        frm.launch화면("6012")
+        Assert.NotNull(Dialog6012)
+        Assert.True(Dialog6012.Visible)
+        Dialog6012.Close()
+        frm.Dispose()
+    End Sub
+End Class
