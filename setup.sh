@@ -4,7 +4,7 @@
 set -e
 PKGS="mono-devel libmono-system-windows-forms4.0-cil libmono-system-data4.0-cil libmono-i18n4.0-all
  libmono-sqlite4.0-cil libgdiplus xvfb xauth fonts-nanum mariadb-server unixodbc odbc-mariadb xdg-utils
- cups cups-pdf cups-bsd"
+ cups cups-pdf cups-bsd matchbox-window-manager"
 missing=""
 for p in $PKGS; do dpkg -s "$p" >/dev/null 2>&1 || missing="$missing $p"; done
 if [ -n "$missing" ]; then
@@ -41,4 +41,6 @@ if ! xdpyinfo -display :99 >/dev/null 2>&1 && ! [ -e /tmp/.X11-unix/X99 ]; then
   (Xvfb :99 -screen 0 1280x1024x24 -nolisten tcp >/dev/null 2>&1 &)
   sleep 1
 fi
+# Mono raises a form's Activated only under a window manager.
+pgrep -f 'matchbox-window-manager' >/dev/null || (DISPLAY=:99 matchbox-window-manager -use_titlebar no >/dev/null 2>&1 &)
 echo "setup done: DISPLAY=:99, MariaDB on 3306 (user talbenex / talbenex)"
