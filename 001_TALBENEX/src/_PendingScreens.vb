@@ -28,38 +28,6 @@ Partial Public Class DanawaCardForm
     Public m_strCallerID As String
 End Class
 
-Partial Public Class DialogForm4200
-    Inherits System.Windows.Forms.Form
-    Public m_b오류발생 As Boolean
-    Public m_dt시작일자 As Date
-    Public m_dt종료일자 As Date
-    Public m_strCallerID As String
-End Class
-
-Partial Public Class DialogForm4210
-    Inherits System.Windows.Forms.Form
-    Public m_b오류발생 As Boolean
-    Public m_n창고번호 As Integer
-    Public m_strCallerID As String
-    Public m_str상품코드 As String
-End Class
-
-Partial Public Class DialogForm4230
-    Inherits System.Windows.Forms.Form
-    Public m_b오류발생 As Boolean
-    Public m_dt시작일자 As Date
-    Public m_dt종료일자 As Date
-    Public m_strCallerID As String
-End Class
-
-Partial Public Class DialogForm4330
-    Inherits System.Windows.Forms.Form
-    Public m_b오류발생 As Boolean
-    Public m_n창고번호 As Integer
-    Public m_strCallerID As String
-    Public m_str전표종류 As String
-End Class
-
 Partial Public Class ExcelImportForm
     Inherits System.Windows.Forms.Form
     Public m_bSelected As Boolean

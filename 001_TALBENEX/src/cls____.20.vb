@@ -1217,6 +1217,7 @@ Public Class cls작업환경
             ' A Nothing or empty separator falls back to a single quote, so date literals are
             ' quoted like strings unless a separator is set.
             If (str날짜구분문자 = "") Then
+                str날짜구분문자 = "'"
                 DatabaseManager.DATE_QT = "'"
             End If
             DatabaseManager.QT = "'"

@@ -264,9 +264,9 @@ Public Class cls작업상태
                     If reader.HasRows Then
                         reader.Read()
 
-                        ' A server version string starting with "4.0" skips SET NAMES euckr. Any
-                        ' other MySQL version gets it before the statements below.
-                        If Mid(cls공통.checknull(reader.Item("Value"), "S"), 1, 3) = "4.0" Then
+                        ' A server version string starting with "4.0" skips SET NAMES euckr, and so
+                        ' does MariaDB, whose ODBC driver refuses it and sets the charset itself.
+                        If Mid(cls공통.checknull(reader.Item("Value"), "S"), 1, 3) = "4.0" Or InStr(cls공통.checknull(reader.Item("Value"), "S"), "MariaDB") > 0 Then
                             bCharSet = False
                         End If
                     End If

@@ -86,6 +86,8 @@ Partial Public Class frmMain
         Dim strFileVersion_new As String
         Dim strFileVersion_exe As String
 
+        ' With no downloaded .new file there is nothing to install (its version can't be read).
+        If Not IO.File.Exists(strTargetFileNew) Then Exit Sub
 
         infoTargetFileNew = System.Diagnostics.FileVersionInfo.GetVersionInfo(strTargetFileNew)
         strFileVersion_new = infoTargetFileNew.ProductVersion

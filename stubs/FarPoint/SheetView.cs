@@ -15,7 +15,8 @@ namespace FarPoint.Win.Spread
     public class SheetView : ISupportInitialize
     {
         internal const float DefaultRowHeight = 20, DefaultColumnWidth = 60;
-        const int DefaultRows = 500, DefaultColumns = 26;
+        // A new sheet's size: the designer sets no count on sheets whose 500 columns it styles one by one.
+        const int DefaultRows = 500, DefaultColumns = 500;
 
         List<Row> rows = new List<Row>();
         List<Column> columns = new List<Column>();

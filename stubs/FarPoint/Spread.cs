@@ -125,6 +125,8 @@ namespace FarPoint.Win.Spread
             grid = new SpreadGrid(this) { Dock = DockStyle.Fill };
             Controls.Add(grid);
             Size = new Size(200, 100);
+            // The designer gives some grids a transparent back colour.
+            SetStyle(ControlStyles.SupportsTransparentBackColor, true);
         }
 
         void ISupportInitialize.BeginInit() { }
@@ -300,7 +302,7 @@ namespace FarPoint.Win.Spread
                     grid.Columns.Clear();
                     var cols = new DataGridViewColumn[s.ColumnCount];
                     for (int c = 0; c < cols.Length; c++)
-                        cols[c] = new DataGridViewTextBoxColumn { FillWeight = 1, SortMode = DataGridViewColumnSortMode.NotSortable };
+                        cols[c] = new DataGridViewTextBoxColumn { FillWeight = 1, MinimumWidth = 2, SortMode = DataGridViewColumnSortMode.NotSortable };
                     grid.Columns.AddRange(cols);
                 }
                 for (int c = 0; c < s.ColumnCount; c++)
@@ -308,23 +310,23 @@ namespace FarPoint.Win.Spread
                     var sc = s.Columns[c];
                     var gc = grid.Columns[c];
                     gc.HeaderText = HeaderText(s, c);
-                    gc.Width = Math.Max(2, (int)sc.Width);
+                    gc.Width = Clamp(sc.Width, 2, 65536);
                     gc.Visible = sc.Visible && sc.Width >= 1;
                     gc.Resizable = sc.Resizable ? DataGridViewTriState.True : DataGridViewTriState.False;
                 }
                 grid.ColumnHeadersVisible = s.ColumnHeader.Visible && s.ColumnHeader.RowCount > 0;
                 if (grid.ColumnHeadersVisible)
-                    grid.ColumnHeadersHeight = Math.Max(4, (int)Enumerable.Range(0, s.ColumnHeader.RowCount).Sum(i => s.ColumnHeader.Rows[i].Height));
+                    grid.ColumnHeadersHeight = Clamp(Enumerable.Range(0, s.ColumnHeader.RowCount).Sum(i => s.ColumnHeader.Rows[i].Height), 4, 32768);
                 grid.RowHeadersVisible = s.RowHeader.Visible;
                 if (grid.RowHeadersVisible)
-                    grid.RowHeadersWidth = Math.Max(4, (int)Enumerable.Range(0, s.RowHeader.ColumnCount).Sum(i => s.RowHeader.Columns[i].Width));
+                    grid.RowHeadersWidth = Clamp(Enumerable.Range(0, s.RowHeader.ColumnCount).Sum(i => s.RowHeader.Columns[i].Width), 4, 32768);
                 grid.BackgroundColor = s.GrayAreaBackColor;
                 grid.RowTemplate.Height = (int)SheetView.DefaultRowHeight;
                 grid.RowCount = s.RowCount;
                 for (int r = 0; r < s.RowCount; r++)
                 {
                     var row = s.Rows[r];
-                    if (row.HeightSet) grid.Rows[r].Height = Math.Max(2, (int)row.Height);
+                    if (row.HeightSet) grid.Rows[r].Height = Clamp(row.Height, 2, 65536);
                     if (!row.Visible) grid.Rows[r].Visible = false;
                 }
                 bool rowMode = (s.OperationMode != OperationMode.Normal && s.OperationMode != OperationMode.ReadOnly) || s.SelectionUnit == SelectionUnit.Row;
@@ -338,6 +340,9 @@ namespace FarPoint.Win.Spread
             ShowSelections(s);
             grid.Invalidate();
         }
+
+        /// <summary>A size as the grid takes it: the sheet keeps any value, the grid only its own range.</summary>
+        static int Clamp(float v, int min, int max) => (int)Math.Max(min, Math.Min(max, v));
 
         static string HeaderText(SheetView s, int c)
         {
@@ -671,6 +676,7 @@ namespace FarPoint.Win.Spread
             AllowUserToOrderColumns = false;
             AllowUserToResizeRows = false;
             EditMode = DataGridViewEditMode.EditProgrammatically;
+            RowTemplate.MinimumHeight = 2;
             BorderStyle = BorderStyle.FixedSingle;
             ColumnHeadersHeightSizeMode = DataGridViewColumnHeadersHeightSizeMode.DisableResizing;
             RowHeadersWidthSizeMode = DataGridViewRowHeadersWidthSizeMode.DisableResizing;

@@ -1,17 +1,60 @@
 Imports System.Reflection
-Imports Infragistics.Win.UltraWinToolbars
+
+''' <summary>
+''' The company database of the screen tests, made as StartDatabaseFixture makes its own, under a
+''' name of its own, with the user "tester" (password "pw").
+''' </summary>
+Public Class ScreenDatabaseFixture
+    Implements IDisposable
+    Public Const DB명 As String = "talbenex_screens"
+    Private ReadOnly m_strIcon As String = IO.Path.Combine(Application.StartupPath, "TALBENEX.ICO")
+
+    Public Sub New()
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "TALBENEX.ICO"), m_strIcon, True)
+        DataPathTests.placeProgramFiles()
+        With g_작업환경
+            .DB종류 = "MYSQL" : .DB서버 = "127.0.0.1" : .DB포트 = "3306" : .DB_UID = "talbenex" : .DB_PWD = "talbenex" : .DB명 = ""
+            DatabaseManager.g_strDBServer = .DB서버 : DatabaseManager.g_strDBPort = .DB포트
+            DatabaseManager.g_strID = .DB_UID : DatabaseManager.g_strPWD = .DB_PWD
+        End With
+        Dim oTable As New cls데이터테이블("")
+        oTable.테이블명변경("MYSQL")
+        DatabaseManager.openDB도소매관리(g_odbcConnection, Now, False)
+        execute("DROP DATABASE IF EXISTS " & DB명)
+        cls데이터테이블.createDatabase("", DB명)
+        g_작업환경.DB명 = DB명
+        DatabaseManager.openDB도소매관리(g_odbcConnection, Now, False)
+        oTable.create전체("")
+        Dim 직원 As New cls직원마스터 With {.사용자아이디 = "tester", .사용자암호 = "pw", .직원번호 = "1", .직원명 = "홍길동"}
+        직원.필드값검사(직원)
+        직원.write직원마스터레코드(직원, DatabaseManager.cls작업종류.추가)
+    End Sub
+
+    Public Shared Sub execute(ByVal strSQL As String)
+        Dim cmd As Odbc.OdbcCommand = Nothing, rd As Odbc.OdbcDataReader = Nothing
+        DatabaseManager.setodbcCmd(cmd, rd)
+        cmd.CommandText = strSQL
+        cmd.ExecuteNonQuery()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        execute("DROP DATABASE IF EXISTS " & DB명)
+        DatabaseManager.closeDB도소매관리()
+        IO.File.Delete(m_strIcon)
+    End Sub
+End Class
 
 ''' <summary>
 ''' Issue 7: the voucher, bank-account and card screens, each opened where the program opens it (a
-''' menu key or the calling screen) against the company database of StartDatabaseFixture. A dialog
+''' menu key or the calling screen) against a company database of their own. A dialog
 ''' that the program shows modally is driven from Application.Idle while its caller waits.
 ''' </summary>
 Public Class BankCardVoucherScreensTests
-    Implements IClassFixture(Of StartDatabaseFixture)
+    Implements IClassFixture(Of ScreenDatabaseFixture)
 
     Private Shared ReadOnly 권한화면 As New HashSet(Of String)
 
-    Public Sub New(ByVal fixture As StartDatabaseFixture)
+    Public Sub New(ByVal fixture As ScreenDatabaseFixture)
         Assert.True(New frmLogin().login("tester", "pw"))
         g_작업환경.set작업일자(Today)
         g_작업환경.b단일계좌사용 = False
@@ -78,9 +121,24 @@ Public Class BankCardVoucherScreensTests
         Return ctl(Of FarPoint.Win.Spread.FpSpread)(f, name).ActiveSheet
     End Function
 
-    ''' <summary>A screen's toolbars manager (a Friend WithEvents property of the program).</summary>
-    Private Shared Function 도구(ByVal f As Form, ByVal name As String) As UltraToolbarsManager
-        Return CType(f.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(f), UltraToolbarsManager)
+    ''' <summary>Clicks the tool of the given key on the screen's toolbar, as the user does.</summary>
+    Private Shared Sub 툴클릭(ByVal f As Form, ByVal key As String)
+        For Each strip As ToolStrip In 찾기(Of ToolStrip)(f)
+            Dim item As ToolStripItem = 툴찾기(strip.Items, key)
+            If item IsNot Nothing Then item.PerformClick() : Exit Sub
+        Next
+        Assert.True(False, key & " is not on the toolbar")
+    End Sub
+
+    Private Shared Function 툴찾기(ByVal items As ToolStripItemCollection, ByVal key As String) As ToolStripItem
+        For Each item As ToolStripItem In items
+            If item.Name = key Then Return item
+            If TypeOf item Is ToolStripDropDownItem Then
+                Dim found As ToolStripItem = 툴찾기(CType(item, ToolStripDropDownItem).DropDownItems, key)
+                If found IsNot Nothing Then Return found
+            End If
+        Next
+        Return Nothing
     End Function
 
     ''' <summary>Calls a screen's own (private) process step, as its menu or key does.</summary>
@@ -193,7 +251,7 @@ Public Class BankCardVoucherScreensTests
         Dim frm As New frmMain
         frm.launch화면("3020")
         행선택(sheet(Dialog3020, "spread은행계좌"), BankBalanceForm.COL_계좌번호, "300-2")
-        도구(Dialog3020, "ToolbarsManager").ClickTool("거래내역조회")
+        툴클릭(Dialog3020, "거래내역조회")
 
         Dim hist As TransactionHistoryForm = 열린화면(Of TransactionHistoryForm)()
         ctl(Of Button)(hist, "btn검색").PerformClick()
@@ -219,14 +277,14 @@ Public Class BankCardVoucherScreensTests
                                     CType(ctl(Of Control)(f, "btnAppend"), Button).PerformClick()
                                     CType(ctl(Of Control)(f, "btnCancel"), Button).PerformClick()
                                 End Sub)
-        도구(Dialog6300, "utbm1").ClickTool("추가")
+        툴클릭(Dialog6300, "추가")
         Dim cards = sheet(Dialog6300, "spread신용카드")
         Assert.True(행있음(cards, 2, "9410-0001"))
         Assert.Equal("N", 값("select 폐기여부 from 신용카드 where 카드번호='9410-0001'"))
 
         행선택(cards, 2, "9410-0001")
         예()
-        도구(Dialog6300, "utbm1").ClickTool("폐기")
+        툴클릭(Dialog6300, "폐기")
         Assert.False(행있음(cards, 2, "9410-0001"))
         Assert.Equal("Y", 값("select 폐기여부 from 신용카드 where 카드번호='9410-0001'"))
         Dialog6300.Close()
@@ -239,7 +297,7 @@ Public Class BankCardVoucherScreensTests
         계좌("400-2")
         Dim frm As New frmMain
         frm.launch화면("2100")
-        도구(Dialog2100, "ToolbarsManager").ClickTool("계좌이체")
+        툴클릭(Dialog2100, "계좌이체")
         Dim f As BankTransferForm = 열린화면(Of BankTransferForm)()
         콤보선택(ctl(Of ComboBox)(f, "cb출금계좌"), "400-1=")
         콤보선택(ctl(Of ComboBox)(f, "cb입금계좌"), "400-2=")
@@ -294,7 +352,7 @@ Public Class BankCardVoucherScreensTests
         행선택(list, DialogForm2010.COL_LIST.매입번호, "7")
         list.Cells(list.ActiveRowIndex, DialogForm2010.COL_LIST.승인).Formula = "True"
         list.Cells(list.ActiveRowIndex, DialogForm2010.COL_LIST.수정여부).Text = "True"
-        도구(Dialog2010, "utbm1").ClickTool("일괄처리")
+        툴클릭(Dialog2010, "일괄처리")
 
         buy.get레코드()
         Assert.Equal("1", buy.approve_def)
@@ -308,14 +366,14 @@ Public Class BankCardVoucherScreensTests
     Public Sub GroupForm_AddsAnAccountGroupFrom6400()
         Dim frm As New frmMain
         frm.launch화면("6400")
-        도구(Dialog6400, "MainToolbarsManager").ClickTool("6450")
+        툴클릭(Dialog6400, "6450")
         Dim f As GroupForm = 열린화면(Of GroupForm)()
         Application.DoEvents()
-        도구(f, "utbm1").ClickTool("추가")
+        툴클릭(f, "추가")
         Dim groups = sheet(f, "spread계정그룹")
         groups.Cells(groups.RowCount - 1, 0).Text = "G9"
         groups.Cells(groups.RowCount - 1, 1).Text = "시험그룹"
-        도구(f, "utbm1").ClickTool("기록")
+        툴클릭(f, "기록")
         Assert.Equal("시험그룹", 값("select 그룹식별자 from 계정그룹식별자 where 그룹식별자코드='G9'"))
         f.Close()
         Dialog6400.Close()
@@ -326,14 +384,14 @@ Public Class BankCardVoucherScreensTests
     Public Sub CategoryForm_AddsAnAccountClassFrom6400()
         Dim frm As New frmMain
         frm.launch화면("6400")
-        도구(Dialog6400, "MainToolbarsManager").ClickTool("6420")
+        툴클릭(Dialog6400, "6420")
         Dim f As CategoryForm = 열린화면(Of CategoryForm)()
         Application.DoEvents()
-        도구(f, "utbm1").ClickTool("추가")
+        툴클릭(f, "추가")
         Dim classes = sheet(f, "spread계정대분류")
         classes.Cells(classes.RowCount - 1, 0).Text = "99"
         classes.Cells(classes.RowCount - 1, 1).Text = "시험분류"
-        도구(f, "utbm1").ClickTool("기록")
+        툴클릭(f, "기록")
         Assert.Equal("시험분류", 값("select 계정대분류명 from 계정대분류 where 계정대분류='99'"))
         f.Close()
         Dialog6400.Close()
@@ -387,9 +445,9 @@ Public Class BankCardVoucherScreensTests
 
     <Fact>
     Public Sub AccountSearchForm_PicksAProductFor9531()
-        StartDatabaseFixture.execute("CREATE TABLE BTOACC (FCIDNO varchar(20), FCOIDNO varchar(20), FCSORT varchar(40), FCCODE varchar(20), FCNAME varchar(60)," &
+        ScreenDatabaseFixture.execute("CREATE TABLE BTOACC (FCIDNO varchar(20), FCOIDNO varchar(20), FCSORT varchar(40), FCCODE varchar(20), FCNAME varchar(60)," &
                                      " FCACCSORT varchar(20), FCBIGO varchar(60), FCRESDATE varchar(10), FCDELDATE varchar(10), FNBEGJAN double, FNCURJAN double)")
-        StartDatabaseFixture.execute("INSERT INTO BTOACC VALUES ('P001','','','부품','육각볼트','단일상품','','','',0,0), ('C001','','','','볼트상사','거래처','','','',0,0)")
+        ScreenDatabaseFixture.execute("INSERT INTO BTOACC VALUES ('P001','','','부품','육각볼트','단일상품','','','',0,0), ('C001','','','','볼트상사','거래처','','','',0,0)")
         g_장돌환경.m_Conn = New Odbc.OdbcConnection(g_odbcConnection.ConnectionString)
         g_장돌환경.m_Conn.Open()
         Try
@@ -454,7 +512,7 @@ Public Class BankCardVoucherScreensTests
                                  ctl(Of TextBox)(f, "ed폐기사유").Text = "중복 입력"
                                  ctl(Of Button)(f, "btn확인").PerformClick()
                              End Sub)
-        도구(Dialog2100, "ToolbarsManager").ClickTool("폐기")
+        툴클릭(Dialog2100, "폐기")
         Assert.Equal("0", 값("select count(*) from 전표 where 폐기여부='N' and 적요='폐기할 입금'"))
         Assert.EndsWith("/중복 입력", 값("select 비고 from 전표 where 적요='폐기할 입금'"))
         Dialog2100.Close()

@@ -1,4 +1,3 @@
-Imports System.Data.OleDb
 Imports System.IO
 Imports NPOI.HSSF.UserModel
 
@@ -10,26 +9,39 @@ Imports NPOI.HSSF.UserModel
 Public Class DataPathTests
     Implements IDisposable
 
-    ' The program opens its base data beside the exe; under the test host that is the host's folder.
-    Private ReadOnly m_strMdb As String = Path.Combine(Application.StartupPath, "기본자료R2.mdb")
-
     Public Sub New()
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "기본자료R2.mdb"), m_strMdb, True)
+        ' The program writes dates in the Korean culture it was made for (LANG=ko_KR.UTF-8 at run time).
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ko-KR")
+        placeProgramFiles()
+    End Sub
+
+    ''' <summary>
+    ''' The program opens its base data and its icon beside the exe; under the test host that is the
+    ''' host's folder, which other test runs share, so a fresh copy of the base data is renamed into place.
+    ''' </summary>
+    Public Shared Sub placeProgramFiles()
+        Dim strMdb As String = Path.Combine(Application.StartupPath, "기본자료R2.mdb")
+        Dim strTemp As String = strMdb & "." & Process.GetCurrentProcess().Id
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "기본자료R2.mdb"), strTemp, True)
+        File.Delete(strMdb)
+        File.Move(strTemp, strMdb)
+        Dim strIcon As String = Path.Combine(Application.StartupPath, "TALBENEX.ICO")
+        If Not File.Exists(strIcon) Then File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "TALBENEX.ICO"), strIcon, True)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         DatabaseManager.closeDB도소매관리()
-        File.Delete(m_strMdb)
     End Sub
 
-    Private Shared Function query(ByVal cn As OleDbConnection, ByVal strSQL As String) As DataTable
-        Dim cmd As OleDbCommand = Nothing, rd As OleDbDataReader = Nothing
-        Dim dt As New DataTable
+    ' The OleDb types stand in this assembly's view twice (the stand-in and System.Data's), so the
+    ' tests reach them only through DatabaseManager's calls and late binding.
+    Private Shared Function firstRow(ByVal cn As Object, ByVal strSQL As String) As Object
+        Dim cmd As Object = Nothing, rd As Object = Nothing
         DatabaseManager.setOleCmd(cn, Nothing, cmd, rd)
         cmd.CommandText = strSQL
-        Dim da As New OleDbDataAdapter With {.SelectCommand = cmd}
-        da.Fill(dt)
-        Return dt
+        rd = cmd.ExecuteReader()
+        Assert.True(rd.Read())
+        Return rd
     End Function
 
     <Fact>
@@ -63,12 +75,13 @@ Public Class DataPathTests
             wb.Write(fs)
         End Using
 
-        Dim cn As OleDbConnection = Nothing
+        Dim cn As Object = Nothing
         Assert.True(DatabaseManager.openExcel(cn, strFile))
-        Dim dt As DataTable = query(cn, "SELECT * FROM [G마켓주문] ORDER BY 주문번호")
-        Assert.Equal(2, dt.Rows.Count)
-        Assert.Equal("홍길동2", dt.Rows(0)("주문자명"))
-        Assert.Equal(1.0, dt.Rows(0)("주문번호"))
+        Dim rd As Object = firstRow(cn, "SELECT * FROM [G마켓주문] ORDER BY 주문번호")
+        Assert.Equal("홍길동2", rd("주문자명"))
+        Assert.Equal(1.0, rd("주문번호"))
+        Assert.True(rd.Read())
+        Assert.False(rd.Read())
         cn.Close()
     End Sub
 
@@ -90,18 +103,19 @@ Public Class DataPathTests
         bytes.AddRange(enc.GetBytes("*A1      1" & " 사과   12"))
         File.WriteAllBytes(Path.Combine(strDir, "BGERA.DBF"), bytes.ToArray())
 
-        Dim cn As OleDbConnection = Nothing
+        ' openDBF also takes an ODBC connection: a stand-in connection object picks the OleDb one.
+        Dim cn As Object = Activator.CreateInstance(GetType(cls환경설정).Assembly.GetType("System.Data.OleDb.OleDbConnection"), "")
         Assert.True(DatabaseManager.openDBF(cn, strDir))
-        Dim dt As DataTable = query(cn, "SELECT * FROM BGERA")
-        Assert.Equal(1, dt.Rows.Count)
-        Assert.Equal("사과", dt.Rows(0)("CODE"))
-        Assert.Equal(12.0, dt.Rows(0)("QTY"))
+        Dim rd As Object = firstRow(cn, "SELECT * FROM BGERA")
+        Assert.Equal("사과", rd("CODE"))
+        Assert.Equal(12.0, rd("QTY"))
+        Assert.False(rd.Read())
         DatabaseManager.closeDBF(cn)
     End Sub
 
     <Fact>
     Public Sub FirstRunCreatesTheCompanyDatabaseOnMariaDB()
-        Const DB명 As String = "talbenex_test"
+        Dim DB명 As String = "talbenex_test" & Process.GetCurrentProcess().Id
         With g_작업환경
             .DB종류 = "MYSQL" : .DB서버 = "127.0.0.1" : .DB포트 = "3306" : .DB_UID = "talbenex" : .DB_PWD = "talbenex" : .DB명 = ""
             DatabaseManager.g_strDBServer = .DB서버 : DatabaseManager.g_strDBPort = .DB포트
@@ -126,19 +140,18 @@ Public Class DataPathTests
             Assert.Equal(DB명, str)
             Assert.True(g_작업환경.환경설정.get공용변수값("", "패치_전표", str))
             Assert.Equal("1", str)
+            Dim 계정 As New cls계정과목("")
+            Assert.True(계정.read계정과목레코드("외출", 계정))
+            Assert.Equal("외상매출금", 계정.계정명)
 
-            ' A user made through the employee master and the rights table logs in; Korean text reads back.
-            Dim 직원 As New cls직원마스터 With {.사용자아이디 = "tester", .사용자암호 = "pw", .직원번호 = "1", .직원명 = "홍길동"}
-            직원.필드값검사(직원)
-            Assert.True(직원.write직원마스터레코드(직원, DatabaseManager.cls작업종류.추가))
-            Assert.True(New frmLogin().login("tester", "pw"))
-            Assert.Equal("홍길동", g_작업환경.작업자명)
-            Dim 권한 As New cls사용권한("") With {.화면번호 = "2100", .사용자아이디 = "tester", .사용권한조회 = "Y", .사용거부 = "N"}
-            Assert.True(권한.write레코드(DatabaseManager.cls작업종류.추가))
-            Dim 권한읽기 As New cls사용권한("") With {.화면번호 = "2100", .사용자아이디 = "tester"}
-            Assert.True(권한읽기.read사용권한레코드())
-            Assert.True(권한읽기.have조회권한())
-            Assert.False(권한읽기.have추가권한())
+            ' A second start reads the settings and the field information from the server.
+            Assert.True(g_작업환경.환경설정.get공용환경값(g_작업환경))
+            Assert.Equal("products", g_작업환경.테이블명_상품마스터)
+
+            ' Korean text saved as the settings screen saves it reads back the same.
+            Assert.True(cls환경설정.write공용변수값("", "상호", "가나다상사"))
+            Assert.True(g_작업환경.환경설정.get공용변수값("", "상호", str))
+            Assert.Equal("가나다상사", str)
         Finally
             DatabaseManager.setodbcCmd(cmd, rd)
             cmd.CommandText = "DROP DATABASE IF EXISTS " & DB명

@@ -34,6 +34,11 @@ Friend Module 화면접근
         Return 컨트롤(Of FpSpread)(frm, name).ActiveSheet
     End Function
 
+    ''' <summary>The program formats dates in the Korean short form (yyyy-MM-dd), as the database takes them.</summary>
+    Public Sub 한국어()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ko-KR")
+    End Sub
+
     Public Function 값(ByVal sql As String) As String
         Dim cmd As Odbc.OdbcCommand = Nothing, rd As Odbc.OdbcDataReader = Nothing
         DatabaseManager.setodbcCmd(cmd, rd)
@@ -49,10 +54,13 @@ Public Class VoucherTaxInvoiceTests
     Implements IClassFixture(Of StartDatabaseFixture)
 
     Public Sub New(ByVal fixture As StartDatabaseFixture)
+        한국어()
         g_작업환경.d부가세율 = 10
         g_작업환경.n소수점자릿수_내부계산 = 0
         g_작업환경.b부가세포함단가 = False
         g_작업환경.세금계산서_기본품목명 = "상품대금"
+        cls계산서발행대장.create계산서발행대장("")
+        cls계산서품목리스트.create계산서품목리스트("")
     End Sub
 
     ''' <summary>Item rows: 품명, 규격, 수량, 단가, 공급가액, 세액 in the sheet's own columns.</summary>
@@ -148,7 +156,7 @@ Public Class VoucherTaxInvoiceTests
         Assert.True(cls전표계산서.write매입계산서발행대장("", 계산서))
         Assert.True(cls전표계산서.write매입계산서발행대장("", 계산서))
 
-        Assert.Equal("1", 값("SELECT COUNT(*) FROM 계산서발행대장 WHERE 전표번호=21"))
+        Assert.Equal("1", 값("SELECT COUNT(*) FROM " & cls계산서발행대장.TBLNAME_계산서발행대장 & " WHERE 전표번호=21"))
         Dim 대장 As New cls계산서발행대장("")
         Assert.True(대장.read레코드("", #3/14/2024#, 21))
         Assert.Equal(cls계산서종류.매입세금계산서, 대장.계산서종류)
@@ -157,8 +165,8 @@ Public Class VoucherTaxInvoiceTests
         Assert.Equal(#3/14/2024#, 대장.등록일자)
         Assert.Equal("매입처", 대장.상호)
         Assert.Equal("Y", 대장.영수여부)
-        Assert.Equal("4", 값("SELECT COUNT(*) FROM 계산서품목리스트 WHERE 등록번호=" & 대장.등록번호 & " AND 등록일자='2024-03-14'"))
-        Assert.Equal("부품", 값("SELECT 품목명 FROM 계산서품목리스트 WHERE 등록번호=" & 대장.등록번호 & " AND 등록일자='2024-03-14' AND 월일='0314'"))
+        Assert.Equal("4", 값("SELECT COUNT(*) FROM " & cls계산서품목리스트.TBLNAME_계산서품목리스트 & " WHERE 등록번호=" & 대장.등록번호 & " AND 등록일자='2024-03-14'"))
+        Assert.Equal("부품", 값("SELECT 품목명 FROM " & cls계산서품목리스트.TBLNAME_계산서품목리스트 & " WHERE 등록번호=" & 대장.등록번호 & " AND 등록일자='2024-03-14' AND 월일='0314'"))
     End Sub
 End Class
 
@@ -169,6 +177,7 @@ Public Class StockLedgerScreenTests
     Implements IClassFixture(Of StartDatabaseFixture)
 
     Public Sub New(ByVal fixture As StartDatabaseFixture)
+        한국어()
     End Sub
 
     Private Shared Sub 행채우기(ByVal s As SheetView, ByVal col현재고 As Integer)
@@ -258,6 +267,7 @@ Public Class SpreadPrintTests
     Implements IClassFixture(Of StartDatabaseFixture)
 
     Public Sub New(ByVal fixture As StartDatabaseFixture)
+        한국어()
         g_작업환경.일반보고서_자료글꼴_이름 = "굴림"
         g_작업환경.일반보고서_자료글꼴_크기 = 3
     End Sub
@@ -301,14 +311,18 @@ Public Class ElectronicDocumentCommandTests
     Implements IClassFixture(Of StartDatabaseFixture)
 
     Public Sub New(ByVal fixture As StartDatabaseFixture)
+        한국어()
         Assert.True(New frmLogin().login("tester", "pw"))
         g_작업환경.트러스빌_UserID = "tbuser"
         g_작업환경.트러스빌_UserPassword = "pw"
         g_작업환경.세금계산서_bEB사용여부 = True
     End Sub
 
+    Private Shared n등록번호 As Integer = 0
+
     Private Shared Function 발행(ByVal str발행코드 As String) As cls계산서발행대장
-        Dim 대장 As New cls계산서발행대장("") With {.등록일자 = Today, .등록번호 = 1, .계산서종류 = cls계산서종류.세금계산서,
+        n등록번호 += 1
+        Dim 대장 As New cls계산서발행대장("") With {.등록일자 = Today, .등록번호 = n등록번호, .계산서종류 = cls계산서종류.세금계산서,
                                                   .사업자번호 = "123-45-67890", .상호 = "가나상사", .발행코드_PubCode = str발행코드}
         Assert.True(대장.write전자세금계산서("", DatabaseManager.cls기록종류.추가))
         Dim eb As New EB_CONNECTORLib.EB_Connector
@@ -365,6 +379,7 @@ Public Class EstimateAndVoucherStepTests
     Implements IClassFixture(Of StartDatabaseFixture)
 
     Public Sub New(ByVal fixture As StartDatabaseFixture)
+        한국어()
         Assert.True(New frmLogin().login("tester", "pw"))
     End Sub
 
@@ -383,7 +398,7 @@ Public Class EstimateAndVoucherStepTests
 
             호출(frm, "process수주등록")
 
-            Assert.Equal("Y", 값("SELECT 계산서출력여부 FROM 전표 WHERE 전표번호=" & 견적.전표번호 & " AND 전표종류='Q1'"))
+            Assert.Equal("Y", 값("SELECT 계산서출력여부 FROM " & cls전표.TBLNAME_전표 & " WHERE 전표번호=" & 견적.전표번호 & " AND 전표종류='Q1'"))
             Assert.Equal("True", s.Cells(0, 1).Formula)
         End Using
     End Sub

@@ -9,8 +9,12 @@
 Public Class StartDatabaseFixture
     Implements IDisposable
     Public Const DB명 As String = "talbenex_start"
+    ' Screens take their window icon from beside the exe; under the test host that is the host's folder.
+    Private ReadOnly m_strIcon As String = IO.Path.Combine(Application.StartupPath, "TALBENEX.ICO")
 
     Public Sub New()
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "TALBENEX.ICO"), m_strIcon, True)
+        DataPathTests.placeProgramFiles()
         With g_작업환경
             .DB종류 = "MYSQL" : .DB서버 = "127.0.0.1" : .DB포트 = "3306" : .DB_UID = "talbenex" : .DB_PWD = "talbenex" : .DB명 = ""
             DatabaseManager.g_strDBServer = .DB서버 : DatabaseManager.g_strDBPort = .DB포트
@@ -39,6 +43,7 @@ Public Class StartDatabaseFixture
     Public Sub Dispose() Implements IDisposable.Dispose
         execute("DROP DATABASE IF EXISTS " & DB명)
         DatabaseManager.closeDB도소매관리()
+        IO.File.Delete(m_strIcon)
     End Sub
 End Class
 
