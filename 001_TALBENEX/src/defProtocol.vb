@@ -1,11 +1,6 @@
 Option Strict Off
 Option Explicit On
 
-' The updater (002_R2) uses this program's Friend modules (Common, DatabaseManager, defProtocol) by reference.
-<Assembly: System.Runtime.CompilerServices.InternalsVisibleTo("만상R2업데이트")>
-' So do the tests (tests/TALBENEX.Tests).
-<Assembly: System.Runtime.CompilerServices.InternalsVisibleTo("TALBENEX.Tests")>
-
 Module defProtocol
 
     Public Const CMD_LEN As Integer = 1
