@@ -41,7 +41,7 @@ Partial Public Class DialogForm0093
         Next
     End Sub
 
-    Private Sub DialogForm0093_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
+    Private Sub DialogForm0093_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load, MyBase.VisibleChanged
         Try
             If Visible AndAlso Owner IsNot Nothing Then display도움말()
         Catch ex As Exception

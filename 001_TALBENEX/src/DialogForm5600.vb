@@ -48,6 +48,10 @@ Partial Public Class DialogForm5600
 
     Public Function initForms() As Boolean
         Dim ct As New CellType.TextCellType
+        Dim num금액 As New CellType.NumberCellType
+        Dim num비율 As New CellType.NumberCellType
+        cls공통.setNumCellValue(num금액, 0)
+        cls공통.setNumCellValue(num비율, 2)
         setAuthority()
         cls공통.set윈도우제목(Me, SCR_ID)
         Me.BackColor = g_작업환경.윈도우_배경색상
@@ -61,6 +65,11 @@ Partial Public Class DialogForm5600
                 .Columns(i).Locked = True
                 If i >= 3 Then .Columns(i).HorizontalAlignment = CellHorizontalAlignment.Right
             Next
+            For Each i As Integer In New Integer() {3, 6, 7, 10, 11, 12, 13, 14, 15}
+                .Columns(i).CellType = num금액
+            Next
+            .Columns(4).CellType = num비율
+            .Columns(8).CellType = num비율
             .Columns(5).Visible = False
             .Columns(9).Visible = False
             .OperationMode = OperationMode.RowMode

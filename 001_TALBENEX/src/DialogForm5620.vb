@@ -47,6 +47,10 @@ Partial Public Class DialogForm5620
 
     Public Function initForms() As Boolean
         Dim ct As New CellType.TextCellType
+        Dim num금액 As New CellType.NumberCellType
+        Dim num비율 As New CellType.NumberCellType
+        cls공통.setNumCellValue(num금액, 0)
+        cls공통.setNumCellValue(num비율, 2)
         setAuthority()
         cls공통.set윈도우제목(Me, SCR_ID)
         Me.BackColor = g_작업환경.윈도우_배경색상
@@ -60,6 +64,11 @@ Partial Public Class DialogForm5620
                 .Columns(i).Locked = True
                 If i >= 4 Then .Columns(i).HorizontalAlignment = CellHorizontalAlignment.Right
             Next
+            For Each i As Integer In New Integer() {4, 7, 10, 11, 12}
+                .Columns(i).CellType = num금액
+            Next
+            .Columns(5).CellType = num비율
+            .Columns(8).CellType = num비율
             .Columns(6).Visible = False
             .Columns(9).Visible = False
             .OperationMode = OperationMode.RowMode

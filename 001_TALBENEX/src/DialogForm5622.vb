@@ -43,6 +43,10 @@ Partial Public Class DialogForm5622
 
     Public Function initForms() As Boolean
         Dim ct As New CellType.TextCellType
+        Dim num금액 As New CellType.NumberCellType
+        Dim num비율 As New CellType.NumberCellType
+        cls공통.setNumCellValue(num금액, 0)
+        cls공통.setNumCellValue(num비율, 2)
         setAuthority()
         cls공통.set윈도우제목(Me, SCR_ID)
         Me.BackColor = g_작업환경.윈도우_배경색상
@@ -56,6 +60,11 @@ Partial Public Class DialogForm5622
                 .Columns(i).Locked = True
                 If i >= 5 Then .Columns(i).HorizontalAlignment = CellHorizontalAlignment.Right
             Next
+            For Each i As Integer In New Integer() {5, 8, 11, 12, 13}
+                .Columns(i).CellType = num금액
+            Next
+            .Columns(6).CellType = num비율
+            .Columns(9).CellType = num비율
             .Columns(7).Visible = False
             .Columns(10).Visible = False
             .OperationMode = OperationMode.RowMode

@@ -11,6 +11,14 @@ Partial Public Class frmMain
         InitializeComponent()
     End Sub
 
+    ''' <summary>
+    ''' The timers and image lists sit in components, so they stop with the window.
+    ''' </summary>
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then components.Dispose()
+        MyBase.Dispose(disposing)
+    End Sub
+
 #Region "시작 및 종료"
     ''' <summary>
     ''' The start: window items, settings (first-run settings screen when there are none), login,

@@ -727,9 +727,9 @@ namespace FarPoint.Win.Spread
             base.OnCellPainting(e);
             var s = Sheet;
             if (s == null || e.Handled) return;
-            if (e.ColumnIndex < 0 && e.RowIndex >= 0)
+            if (e.ColumnIndex < 0 && e.RowIndex >= 0 && e.RowIndex < s.RowCount)
             {
-                // Row header: its label, as the sheet has it.
+                // Row header: its label, as the sheet has it (rows the grid has yet to drop keep its own).
                 e.PaintBackground(e.CellBounds, false);
                 TextRenderer.DrawText(e.Graphics, s.Rows[e.RowIndex].Label, Font, e.CellBounds, ForeColor,
                     TextFormatFlags.HorizontalCenter | TextFormatFlags.VerticalCenter);

@@ -28,6 +28,8 @@ Public Class ScreenDatabaseFixture
         Dim 직원 As New cls직원마스터 With {.사용자아이디 = "tester", .사용자암호 = "pw", .직원번호 = "1", .직원명 = "홍길동"}
         직원.필드값검사(직원)
         직원.write직원마스터레코드(직원, DatabaseManager.cls작업종류.추가)
+        Dim 은행 As New cls은행 With {.은행코드 = "04", .은행명 = "국민은행", .폐기여부 = "N"}
+        은행.write레코드("", DatabaseManager.cls기록종류.추가)
     End Sub
 
     Public Shared Sub execute(ByVal strSQL As String)
@@ -280,13 +282,13 @@ Public Class BankCardVoucherScreensTests
         툴클릭(Dialog6300, "추가")
         Dim cards = sheet(Dialog6300, "spread신용카드")
         Assert.True(행있음(cards, 2, "9410-0001"))
-        Assert.Equal("N", 값("select 폐기여부 from 신용카드 where 카드번호='9410-0001'"))
+        Assert.Equal("N", 값("select 폐기여부 from " & cls신용카드.TBLNAME_신용카드 & " where 카드번호='9410-0001'"))
 
         행선택(cards, 2, "9410-0001")
         예()
         툴클릭(Dialog6300, "폐기")
         Assert.False(행있음(cards, 2, "9410-0001"))
-        Assert.Equal("Y", 값("select 폐기여부 from 신용카드 where 카드번호='9410-0001'"))
+        Assert.Equal("Y", 값("select 폐기여부 from " & cls신용카드.TBLNAME_신용카드 & " where 카드번호='9410-0001'"))
         Dialog6300.Close()
         frm.Dispose()
     End Sub
@@ -305,9 +307,9 @@ Public Class BankCardVoucherScreensTests
         ctl(Of TextBox)(f, "ed송금수수료").Text = "500"
         ctl(Of Button)(f, "btn저장후닫기").PerformClick()
 
-        Assert.Equal("1", 값("select count(*) from 전표 where 전표종류='22' and 계좌번호='400-1' and 어음번호='400-2' and 은행금액=30000"))
-        Assert.Equal("30500", 값("select sum(출금액) from 계좌내역 where 계좌번호='400-1' and 자료종류='0'"))
-        Assert.Equal("30000", 값("select sum(입금액) from 계좌내역 where 계좌번호='400-2' and 자료종류='0'"))
+        Assert.Equal("1", 값("select count(*) from " & cls전표.TBLNAME_전표 & " where 전표종류='22' and 계좌번호='400-1' and 어음번호='400-2' and 은행금액=30000"))
+        Assert.Equal("30500", 값("select sum(출금액) from " & cls은행계좌내역.TBLNAME_계좌내역 & " where 계좌번호='400-1' and 자료종류='0'"))
+        Assert.Equal("30000", 값("select sum(입금액) from " & cls은행계좌내역.TBLNAME_계좌내역 & " where 계좌번호='400-2' and 자료종류='0'"))
         Dialog2100.Close()
         frm.Dispose()
     End Sub
@@ -357,7 +359,7 @@ Public Class BankCardVoucherScreensTests
         buy.get레코드()
         Assert.Equal("1", buy.approve_def)
         Assert.NotEqual(0, buy.slip_no)
-        Assert.Equal(cls전표종류.매입, 값("select 전표종류 from 전표 where 전표번호=" & buy.slip_no & " and 거래일자='" & Today.ToString("yyyy-MM-dd") & "'"))
+        Assert.Equal(cls전표종류.매입, 값("select 전표종류 from " & cls전표.TBLNAME_전표 & " where 전표번호=" & buy.slip_no & " and 거래일자='" & Today.ToString("yyyy-MM-dd") & "'"))
         Dialog2010.Close()
         frm.Dispose()
     End Sub
@@ -374,7 +376,7 @@ Public Class BankCardVoucherScreensTests
         groups.Cells(groups.RowCount - 1, 0).Text = "G9"
         groups.Cells(groups.RowCount - 1, 1).Text = "시험그룹"
         툴클릭(f, "기록")
-        Assert.Equal("시험그룹", 값("select 그룹식별자 from 계정그룹식별자 where 그룹식별자코드='G9'"))
+        Assert.Equal("시험그룹", 값("select 그룹식별자 from " & cls계정그룹식별자.TBLNAME_계정그룹식별자 & " where 그룹식별자코드='G9'"))
         f.Close()
         Dialog6400.Close()
         frm.Dispose()
@@ -392,7 +394,7 @@ Public Class BankCardVoucherScreensTests
         classes.Cells(classes.RowCount - 1, 0).Text = "99"
         classes.Cells(classes.RowCount - 1, 1).Text = "시험분류"
         툴클릭(f, "기록")
-        Assert.Equal("시험분류", 값("select 계정대분류명 from 계정대분류 where 계정대분류='99'"))
+        Assert.Equal("시험분류", 값("select 계정대분류명 from " & cls계정대분류.TBLNAME_계정대분류 & " where 계정대분류='99'"))
         f.Close()
         Dialog6400.Close()
         frm.Dispose()
@@ -418,7 +420,7 @@ Public Class BankCardVoucherScreensTests
         필드설정(ledger, "m_대장", 대장)
         sheet(ledger, "spread관리대장").RowCount = 1
         호출(ledger, "process접수증")
-        Assert.Equal("Y", 값("select 접수증출력여부 from AS관리대장 where ID=" & 대장.ID))
+        Assert.Equal("Y", 값("select 접수증출력여부 from " & clsAS관리대장.TBLNAME_AS관리대장 & " where ID=" & 대장.ID))
         ledger.Dispose()
     End Sub
 
@@ -489,7 +491,7 @@ Public Class BankCardVoucherScreensTests
                                          ctl(Of Button)(f, "btnWrite").PerformClick()
                                      End Sub)
         호출(editor, "process은행금액")
-        Assert.Equal("12000", 값("select 입금액 from 계좌내역_임시 where 계좌번호='500-1' and 전표번호=55"))
+        Assert.Equal("12000", 값("select 입금액 from " & cls은행계좌내역.TBLNAME_계좌내역임시 & " where 계좌번호='500-1' and 전표번호=55"))
         Assert.StartsWith("500-1=", ctl(Of ComboBox)(editor, "cb계좌번호").Text)
         editor.Dispose()
     End Sub
@@ -513,8 +515,8 @@ Public Class BankCardVoucherScreensTests
                                  ctl(Of Button)(f, "btn확인").PerformClick()
                              End Sub)
         툴클릭(Dialog2100, "폐기")
-        Assert.Equal("0", 값("select count(*) from 전표 where 폐기여부='N' and 적요='폐기할 입금'"))
-        Assert.EndsWith("/중복 입력", 값("select 비고 from 전표 where 적요='폐기할 입금'"))
+        Assert.Equal("0", 값("select count(*) from " & cls전표.TBLNAME_전표 & " where 폐기여부='N' and 적요='폐기할 입금'"))
+        Assert.EndsWith("/중복 입력", 값("select 비고 from " & cls전표.TBLNAME_전표 & " where 적요='폐기할 입금'"))
         Dialog2100.Close()
         frm.Dispose()
     End Sub

@@ -23,7 +23,7 @@ Public Class BookClientReportScreensTests
         g_작업환경.DB명_사업장정보 = g_작업환경.DB명
         Assert.True(g_작업환경.getDBConfig(""))
         For Each 화면번호 As String In New String() {"3001", "3005", "3006", "3010", "3030", "3070", "3160", "3310", "3320", "5330", "5600", _
-                                                   "5610", "5620", "5621", "5622", "5640", "5700", "5710", "5720"}
+                                                   "5610", "5620", "5621", "5622", "5640", "5700", "5710", "5720", "4301"}
             Dim 권한 As New cls사용권한("") With {.화면번호 = 화면번호, .사용자아이디 = "tester", .사용권한모든권한 = "Y",
                 .사용권한추가 = "Y", .사용권한수정 = "Y", .사용권한폐기 = "Y", .사용권한조회 = "Y", .사용권한인쇄 = "Y", .사용거부 = "N"}
             Assert.True(권한.write레코드(DatabaseManager.cls작업종류.추가))
@@ -132,7 +132,7 @@ Public Class BookClientReportScreensTests
         h = Sub(s As Object, e As EventArgs)
                 For Each f As Form In Application.OpenForms
                     For Each b As Button In f.Controls.OfType(Of Button)()
-                        If f.Modal AndAlso b.DialogResult = DialogResult.OK Then
+                        If b.DialogResult = DialogResult.OK OrElse b.Text = "OK" Then
                             RemoveHandler Application.Idle, h
                             b.PerformClick()
                             Exit Sub
@@ -172,7 +172,7 @@ Public Class BookClientReportScreensTests
     <Fact>
     Public Sub Borrowings3160_ListsTheBorrowingAccounts()
         Dim f = 메뉴(Of DialogForm3160)("3160")
-        Assert.Equal("3160-차입금대장", f.Text.Substring(0, 12))
+        Assert.StartsWith("3160-차입금대장", f.Text)
         Assert.NotNull(행(f, "spread계정별원장", "운영자금 차입", "500,000"))
         f.Close()
     End Sub
@@ -199,7 +199,7 @@ Public Class BookClientReportScreensTests
             If sheet.Cells(r, 1).Text = cls계정코드.현금 Then sheet.Cells(r, 4).Text = "1,000"
         Next
         호출(f, "process기록")
-        Assert.Equal("1000", 조회("SELECT CAST(차변금액 AS SIGNED) FROM 계정일계 WHERE 계정코드='현금' AND 자료종류='1'"))
+        Assert.Equal("1000", 조회("SELECT CAST(차변금액 AS SIGNED) FROM " & cls계정일계.TBLNAME_계정일계 & " WHERE 계정코드='현금' AND 자료종류='1'"))
         Assert.NotNull(행(f, "spread계정과목", cls계정코드.현금, "1,000"))
         f.Close()
     End Sub
@@ -218,7 +218,7 @@ Public Class BookClientReportScreensTests
         Dim f = 메뉴(Of DialogForm3006)("3006")
         확인()
         호출(f, "process월마감")
-        Assert.NotEqual("0", 조회("SELECT COUNT(*) FROM 계정일계 WHERE 자료종류='2' AND 계정코드='현금'"))
+        Assert.NotEqual("0", 조회("SELECT COUNT(*) FROM " & cls계정일계.TBLNAME_계정일계 & " WHERE 자료종류='2' AND 계정코드='현금'"))
         Assert.NotNull(행(f, "spread월계표", "현금"))
         f.Close()
     End Sub

@@ -385,6 +385,10 @@ Public Class EstimateAndVoucherStepTests
 
     <Fact>
     Public Sub OrderRegistrationMarksTheQuoteInTheListAndTheDatabase()
+        ' The voucher read joins the customer master on its configured key column.
+        With g_작업환경.m_cls거래처마스터_필드정보
+            If .거래처코드 = "" Then .거래처코드 = "거래처코드"
+        End With
         Dim 견적 As New cls전표("") With {.거래일자 = Today, .전표종류 = cls전표종류.견적서, .거래처코드 = "", .합계금액 = 1000,
                                          .적요 = "견적", .폐기여부 = "N", .계산서출력여부 = "N"}
         Assert.True(견적.write전표레코드("", 견적, DatabaseManager.cls기록종류.추가))
@@ -424,5 +428,59 @@ Public Class EstimateAndVoucherStepTests
             호출(frm, "set계좌잔액", Today, "없는계좌")
             Assert.Matches("^국민은행=0(\.0+)?원$", 컨트롤(Of Label)(frm, "lb은행명").Text)
         End Using
+    End Sub
+End Class
+
+''' <summary>
+''' 2130-대체전표 and the sales summaries: the row read, the debit/credit balance and the margin rate.
+''' </summary>
+Public Class TransferAndSummaryStepTests
+    Implements IClassFixture(Of StartDatabaseFixture)
+
+    Public Sub New(ByVal fixture As StartDatabaseFixture)
+        한국어()
+        g_작업환경.n소수점자릿수 = 0
+    End Sub
+
+    <Fact>
+    Public Sub TransferRowIsDebitWhenItHasADebitAmountAndCreditOtherwise()
+        Using frm As New TransferVoucherForm
+            필드설정(frm, "m_대체전표", New cls대체전표(""))
+            Dim s As SheetView = 시트(frm, "spread계정과목")
+            s.RowCount = 0
+            s.RowCount = 3
+            s.Cells(0, 0).Text = "현금=101" : s.Cells(0, 1).Text = "가나상사=C01" : s.Cells(0, 2).Text = "1,500"
+            s.Cells(1, 0).Text = "보통예금=103" : s.Cells(1, 3).Text = "1,500"
+
+            Assert.True(CBool(호출(frm, "getValueRowspread계정과목", 0)))
+            Dim 행 As cls대체전표 = CType(필드(frm, "m_대체전표"), cls대체전표)
+            Assert.Equal("101", 행.계정코드)
+            Assert.Equal("C01", 행.거래처코드)
+            Assert.Equal(cls차대변구분.차변, 행.차대변구분)
+            Assert.Equal(1500.0, 행.금액)
+
+            Assert.True(CBool(호출(frm, "getValueRowspread계정과목", 1)))
+            Assert.Equal(cls차대변구분.대변, 행.차대변구분)
+            Assert.Equal(1500.0, 행.금액)
+
+            ' A row without an account is no entry.
+            Assert.False(CBool(호출(frm, "getValueRowspread계정과목", 2)))
+            Assert.False(CBool(호출(frm, "getValueRowspread계정과목", 3)))
+
+            Assert.True(CBool(호출(frm, "do차대변합계검사")))
+            Assert.Equal(1500.0, CDbl(필드(frm, "m_차변합계")))
+            s.Cells(1, 3).Text = "1,400"
+            Assert.False(CBool(호출(frm, "do차대변합계검사")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MarginRateIsAgainstTheCostAndBlankWithoutCost()
+        For Each frm As Object In New Object() {New SalesMarginSummaryForm, New SalesProfitByVendorForm, New ItemSearchForm}
+            Assert.Equal("25.00%", CStr(호출(frm, "get손익율", 1000.0, 4000.0)))
+            Assert.Equal("-50.00%", CStr(호출(frm, "get손익율", -500.0, -1000.0)))
+            Assert.Equal("", CStr(호출(frm, "get손익율", 1000.0, 0.0)))
+            CType(frm, IDisposable).Dispose()
+        Next
     End Sub
 End Class

@@ -50,6 +50,33 @@ Public Class ProductPurchaseImportScreensTests
         Return -1
     End Function
 
+    ''' <summary>Clicks the tool of the given key on the screen's toolbar, as the user does.</summary>
+    Private Shared Sub 툴클릭(ByVal f As Form, ByVal key As String)
+        For Each strip As ToolStrip In 찾기(Of ToolStrip)(f)
+            For Each item As ToolStripItem In strip.Items
+                If item.Name = key Then item.PerformClick() : Exit Sub
+            Next
+        Next
+        Assert.True(False, key & " is not on the toolbar")
+    End Sub
+
+    Private Shared Function 찾기(Of T As Control)(ByVal parent As Control) As List(Of T)
+        Dim list As New List(Of T)
+        For Each c As Control In parent.Controls
+            If TypeOf c Is T Then list.Add(CType(c, T))
+            list.AddRange(찾기(Of T)(c))
+        Next
+        Return list
+    End Function
+
+    Private Shared Function 열린화면(Of T As Form)() As T
+        Application.DoEvents()
+        For Each f As Form In Application.OpenForms
+            If TypeOf f Is T Then Return CType(f, T)
+        Next
+        Return Nothing
+    End Function
+
     ''' <summary>Opens the screen of a menu key the way the main menu does.</summary>
     Private Shared Function 메뉴(Of T As Form)(ByVal strKey As String, ByVal field As String) As T
         Dim main As New frmMain
@@ -72,6 +99,41 @@ Public Class ProductPurchaseImportScreensTests
         Assert.Equal("5", s.Cells(r, 10).Text)
         Assert.Equal("15", s.Cells(r, 18).Text)
         Assert.Equal("12", s.Cells(r, 22).Text)
+
+        ' Its tool opens 4210 on the row's product: carried-over line, the three slips, month and total lines.
+        s.ActiveRowIndex = r
+        툴클릭(f, "상품별입출고내역")
+        Dim d As DialogForm4210 = 열린화면(Of DialogForm4210)()
+        ctl(Of Infragistics.Win.Misc.UltraButton)(d, "btn검색").PerformClick()
+        Dim lines = sheet(d, "spread입출고현황")
+        Assert.Equal("연필", ctl(Of TextBox)(d, "ed상품명").Text)
+        Assert.Equal("누계", lines.Cells(lines.RowCount - 1, 2).Text)
+        Assert.Equal("15", lines.Cells(lines.RowCount - 1, 19).Text)
+        d.Close()
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub DialogForm4230_SpreadsTheSalesOverTheMonths()
+        Dim f = 메뉴(Of DialogForm4230)("4230", "Dialog4230")
+        ctl(Of Infragistics.Win.Misc.UltraButton)(f, "btn검색").PerformClick()
+        Dim s = sheet(f, "spread집계표")
+        Dim r As Integer = 행(s, 33, "P100")
+        Assert.Equal("5", s.Cells(r, 6).Text)
+        Assert.Equal("5", s.Cells(r, 6 + 2 * Today.Month).Text)
+        Assert.Equal("2,500", s.Cells(r, 7 + 2 * Today.Month).Text)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub DialogForm4330_ListsTheDemoGoodsSentOutFromMenu4310()
+        Dim f = 메뉴(Of DialogForm4330)("4310", "Dialog4330")
+        Assert.StartsWith("4310-", f.SCR_ID)
+        Dim s = sheet(f, "spread재고장")
+        Dim r As Integer = 행(s, 11, "P100")
+        Assert.Equal("3", s.Cells(r, 8).Text)
+        Dim ledger = sheet(f, "spread상품별재고장")
+        Assert.Equal("3", ledger.Cells(ledger.RowCount - 1, 7).Text)
         f.Close()
     End Sub
 End Class

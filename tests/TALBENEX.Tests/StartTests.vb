@@ -1,6 +1,3 @@
-' The program keeps its user, settings and connection in globals, so the test classes run one at a time.
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 ''' <summary>
 ''' The company database of the start tests, made by the program's own code on MariaDB
 ''' (127.0.0.1:3306, talbenex/talbenex), with the user "tester" (password "pw") made through the
@@ -9,11 +6,8 @@
 Public Class StartDatabaseFixture
     Implements IDisposable
     Public Const DB명 As String = "talbenex_start"
-    ' Screens take their window icon from beside the exe; under the test host that is the host's folder.
-    Private ReadOnly m_strIcon As String = IO.Path.Combine(Application.StartupPath, "TALBENEX.ICO")
 
     Public Sub New()
-        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "TALBENEX.ICO"), m_strIcon, True)
         DataPathTests.placeProgramFiles()
         With g_작업환경
             .DB종류 = "MYSQL" : .DB서버 = "127.0.0.1" : .DB포트 = "3306" : .DB_UID = "talbenex" : .DB_PWD = "talbenex" : .DB명 = ""
@@ -43,7 +37,6 @@ Public Class StartDatabaseFixture
     Public Sub Dispose() Implements IDisposable.Dispose
         execute("DROP DATABASE IF EXISTS " & DB명)
         DatabaseManager.closeDB도소매관리()
-        IO.File.Delete(m_strIcon)
     End Sub
 End Class
 
