@@ -4,12 +4,17 @@
 set -e
 PKGS="mono-devel libmono-system-windows-forms4.0-cil libmono-system-data4.0-cil libmono-i18n4.0-all
  libmono-sqlite4.0-cil libgdiplus xvfb xauth fonts-nanum mariadb-server unixodbc odbc-mariadb xdg-utils
- cups cups-pdf cups-bsd matchbox-window-manager"
+ cups cups-pdf cups-bsd matchbox-window-manager locales"
 missing=""
 for p in $PKGS; do dpkg -s "$p" >/dev/null 2>&1 || missing="$missing $p"; done
 if [ -n "$missing" ]; then
   apt-get update -q
   DEBIAN_FRONTEND=noninteractive apt-get install -y -q --no-install-recommends $missing
+fi
+
+# The program runs in the Korean culture (its SQL dates are ko-KR short dates): LANG=ko_KR.UTF-8.
+if ! locale -a 2>/dev/null | grep -qi '^ko_KR.utf8$'; then
+  sed -i 's/^# *ko_KR.UTF-8 UTF-8/ko_KR.UTF-8 UTF-8/' /etc/locale.gen; locale-gen >/dev/null
 fi
 
 # The program's connection string names {MySQL ODBC 3.51 Driver}: register MariaDB's driver under it.

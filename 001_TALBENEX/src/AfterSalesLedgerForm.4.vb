@@ -548,4 +548,66 @@ Partial Public Class AfterSalesLedgerForm
         Me.Close()
     End Sub
 
+    Private Sub frm2200_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+        g_작업환경.화면보호기_시작시간 = Now
+        If m_bFirstRun Then
+            m_bFirstRun = False
+            cls공통.setMaximize(Me)
+            displayspread관리대장()
+        End If
+        cls작업상태.update작업상태(SCR_ID, "")
+    End Sub
+
+    Private Sub frm2200_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Try
+            m_bDoEvents = False
+            If initForms() = False Then
+                m_b오류발생 = True
+                Close()
+                Exit Sub
+            End If
+            m_bDoEvents = True
+        Catch ex As Exception
+            m_b오류발생 = True
+            disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+            Close()
+        End Try
+    End Sub
+
+    Private Sub btn검색_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn검색.Click
+        If m_bDoEvents = False Then Exit Sub
+        displayspread관리대장()
+    End Sub
+
+    Private Sub utbm1_ToolClick(ByVal sender As System.Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles ToolbarManager.ToolClick
+        If m_bDoEvents = False Then Exit Sub
+        Select Case e.Tool.Key
+            Case "신규" : process전표처리(cls전표종류.AS입고, DatabaseManager.cls작업종류.추가)
+            Case "입금전표" : process전표처리(cls전표종류.입금, DatabaseManager.cls작업종류.추가)
+            Case "출금전표" : process전표처리(cls전표종류.출금, DatabaseManager.cls작업종류.추가)
+            Case "매입전표" : process전표처리(cls전표종류.매입, DatabaseManager.cls작업종류.추가)
+            Case "매출전표" : process전표처리(cls전표종류.매출, DatabaseManager.cls작업종류.추가)
+            Case "대체전표" : process전표처리(cls전표종류.대체, DatabaseManager.cls작업종류.추가)
+            Case "AS입고" : process전표처리(cls전표종류.AS입고, DatabaseManager.cls작업종류.추가)
+            Case "AS출고" : process전표처리(cls전표종류.AS출고, DatabaseManager.cls작업종류.추가)
+            Case "AS교체" : process전표처리(cls전표종류.AS교체, DatabaseManager.cls작업종류.추가)
+            Case "AS선출고" : process전표처리(cls전표종류.AS선출고, DatabaseManager.cls작업종류.추가)
+            Case "데모입출" : process전표처리(cls전표종류.데모수탁, DatabaseManager.cls작업종류.추가)
+            Case "데모출입" : process전표처리(cls전표종류.데모위탁, DatabaseManager.cls작업종류.추가)
+            Case "수탁입출" : process전표처리(cls전표종류.판매수탁, DatabaseManager.cls작업종류.추가)
+            Case "위탁출입" : process전표처리(cls전표종류.판매위탁, DatabaseManager.cls작업종류.추가)
+            Case "재고조정" : process전표처리(cls전표종류.재고조정, DatabaseManager.cls작업종류.추가)
+            Case "수정" : process수정()
+            Case "조회" : process조회()
+            Case "폐기" : process폐기()
+            Case "수정전자료" : process수정전전표조회()
+            Case "엑셀파일로저장" : process엑셀파일로저장()
+            Case "접수증" : process접수증()
+            Case "명세서" : process명세서(g_작업환경.거래명세서_프린터명)
+            Case "계산서" : process계산서()
+            Case "일마감" : process일마감()
+            Case "닫기" : process닫기()
+        End Select
+    End Sub
+
 End Class

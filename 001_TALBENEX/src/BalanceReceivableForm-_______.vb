@@ -9,21 +9,21 @@ Imports Infragistics.Win.UltraWinGrid
 Partial Public Class BalanceReceivableForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub frm5300_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub frm5300_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         Call saveFormConfig()
 
         Call cls작업상태.update작업상태(ScreenId, "")
     End Sub
 
-    Private Sub frm5300_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frm5300_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Deactivate
         Call cls작업상태.update작업상태(ScreenId, "")
     End Sub
 
-    Private Sub frmMain_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub frmMain_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
         g_작업환경.화면보호기_시작시간 = Now
     End Sub
 
-    Private Sub frm5300_Activated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frm5300_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         Common.g_작업환경.화면보호기_시작시간 = System.DateTime.Now
 
         Call cls작업상태.update작업상태(ScreenId, "")
@@ -43,7 +43,7 @@ Partial Public Class BalanceReceivableForm
         End If
     End Sub
 
-    Private Sub frm5300_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frm5300_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim bRet As Boolean = True
 
         Me.m_bDoEvents = False
@@ -125,7 +125,7 @@ EXIT_PROC:
         End Select
     End Sub
 
-    Private Sub frm5300_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub frm5300_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If Not Me.m_bDoEvents Then Exit Sub
 
         Select Case e.KeyValue

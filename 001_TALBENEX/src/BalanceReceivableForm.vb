@@ -278,7 +278,7 @@ Partial Public Class BalanceReceivableForm
     Private lgBrush As System.Drawing.SolidBrush
     Private demoBrush As System.Drawing.SolidBrush
 
-    Private m_bFirstRun As Boolean
+    Private m_bFirstRun As Boolean = True
 
     Private Sub setToolTip()
 

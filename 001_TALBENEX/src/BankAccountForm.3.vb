@@ -188,5 +188,62 @@ Partial Public Class BankAccountForm
 
     Private m_bFirstRun As Boolean = True
 
+    Private Sub frm6200_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+        g_작업환경.화면보호기_시작시간 = Now
+        If m_bFirstRun Then
+            m_bFirstRun = False
+            cls공통.setMaximize(Me)
+            Call process검색()
+        End If
+        cls작업상태.update작업상태(ScreenId, "")
+    End Sub
+
+    Private Sub frm6200_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim b As Boolean = True
+        m_bDoEvents = False
+        Try
+            b = initForm()
+        Catch ex As System.Exception
+            b = False
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+        End Try
+        If b = False Then
+            m_b오류발생 = True
+            Me.Close()
+            Exit Sub
+        End If
+        m_bDoEvents = True
+    End Sub
+
+    Private Sub ToolbarsManager_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles ToolbarsManager.ToolClick
+        If m_bDoEvents = False Then Exit Sub
+
+        Select Case e.Tool.Key
+            Case "추가"
+                Call process추가()
+            Case "수정"
+                Call process수정()
+            Case "조회"
+                Call process조회()
+            Case "폐기"
+                Call process폐기()
+            Case "기초잔액등록"
+                Call process기초잔액수정()
+            Case "기초잔액집계"
+                Call process기초잔액집계()
+            Case "은행정보"
+                Call process은행정보()
+            Case "예금종류"
+                Call process예금종류()
+            Case "엑셀파일로저장"
+                Call process엑셀파일로저장()
+            Case "미리보기"
+                Call process인쇄(True)
+            Case "인쇄"
+                Call process인쇄()
+            Case "닫기"
+                Call process닫기()
+        End Select
+    End Sub
 
 End Class

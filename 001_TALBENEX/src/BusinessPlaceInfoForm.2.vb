@@ -6,14 +6,14 @@ Partial Public Class BusinessPlaceInfoForm
         사업장정보 = 1
     End Enum
 
-    Private Sub chk항목초기화_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chk항목초기화_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk항목초기화.CheckedChanged
 
         If m_bDoEvents = False Then Exit Sub
         cls환경설정.write공용변수값(BusinessPlaceInfoForm.SCR_ID, "거래처_신규추가시_항목초기화여부", CStr(chk항목초기화.Checked))
 
     End Sub
 
-    Private Sub btn우편번호_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btn우편번호_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn우편번호.Click
         If m_bDoEvents = False Then Exit Sub
         Try
             Dim f As New PostalCodeSearchForm
@@ -33,12 +33,12 @@ Partial Public Class BusinessPlaceInfoForm
         End Try
     End Sub
 
-    Private Sub schk사용여부_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub schk사용여부_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles schk사용여부.CheckedChanged
         If m_bDoEvents = False Then Exit Sub
         displaySpread사업장정보()
     End Sub
 
-    Private Sub btn중복검사_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btn중복검사_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn중복검사.Click
         If m_bDoEvents = False Then Exit Sub
         Try
 

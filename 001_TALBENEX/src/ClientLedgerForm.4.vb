@@ -590,4 +590,48 @@ Partial Public Class ClientLedgerForm
     Private Sub process닫기()
         Me.Close()
     End Sub
+
+    Private Sub frm5310_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+        g_작업환경.화면보호기_시작시간 = Now
+        If m_bFirstRun Then
+            m_bFirstRun = False
+            Call process검색()
+        End If
+        cls작업상태.update작업상태(ScreenId, "")
+    End Sub
+
+    Private Sub frm5310_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Try
+            m_bDoEvents = False
+            If initForms() = False Then
+                m_b오류발생 = True
+                Close()
+                Exit Sub
+            End If
+            m_bDoEvents = True
+        Catch ex As Exception
+            m_b오류발생 = True
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+            Close()
+        End Try
+    End Sub
+
+    Private Sub btn검색_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn검색.Click
+        If m_bDoEvents = False Then Exit Sub
+        process검색()
+    End Sub
+
+    Private Sub utbm1_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles ToolbarsManager.ToolClick
+        If m_bDoEvents = False Then Exit Sub
+        Select Case e.Tool.Key
+            Case "전표조회" : process전표조회()
+            Case "전표수정" : process전표수정()
+            Case "수정전전표" : process수정전전표조회()
+            Case "계산서발행내역" : process계산서발행내역()
+            Case "엑셀파일로저장" : process엑셀파일로저장()
+            Case "미리보기" : process인쇄(True)
+            Case "인쇄" : process인쇄(False)
+            Case "닫기" : process닫기()
+        End Select
+    End Sub
 End Class

@@ -121,7 +121,7 @@ Partial Public Class ClientLedgerForm
     Private demoBrush As System.Drawing.SolidBrush
 
     Private components As System.ComponentModel.IContainer
-    Private m_bFirstRun As Boolean
+    Private m_bFirstRun As Boolean = True
 
     ' b당일기간: True이면 조회기간을 작업일자 당일로, False이면 작업월의 1일부터로 초기화한다.
     Public Sub New(ByVal b당일기간 As Boolean)

@@ -565,6 +565,74 @@ Partial Class ClientMasterForm
         Return result
     End Function
 
+    Private Sub frm5100_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+        g_작업환경.화면보호기_시작시간 = Now
+        If bFirstTime Then
+            bFirstTime = False
+            Call process검색()
+        End If
+        cls작업상태.update작업상태(ScreenId, "")
+    End Sub
+
+    Private Sub frm5100_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Try
+            m_bDoEvents = False
+            If initForms() = False Then
+                m_b오류발생 = True
+                Close()
+                Exit Sub
+            End If
+            m_bDoEvents = True
+        Catch ex As Exception
+            m_b오류발생 = True
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+            Close()
+        End Try
+    End Sub
+
+    Private Sub btn검색_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn검색.Click
+        If m_bDoEvents = False Then Exit Sub
+        process검색()
+    End Sub
+
+    Private Sub btnWrite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWrite.Click, btnAppend.Click
+        If m_bDoEvents = False Then Exit Sub
+        process기록()
+    End Sub
+
+    Private Sub utbm1_ToolClick(ByVal sender As Object, ByVal e As ToolClickEventArgs) Handles ToolbarsManager.ToolClick
+        If m_bDoEvents = False Then Exit Sub
+        Try
+            Select Case e.Tool.Key
+                Case "추가" : process추가(CType(ToolbarsManager.Tools("추가"), StateButtonTool))
+                Case "수정" : process수정(CType(ToolbarsManager.Tools("수정"), StateButtonTool))
+                Case "조회" : process조회(CType(ToolbarsManager.Tools("조회"), StateButtonTool))
+                Case "폐기" : process폐기()
+                Case "엑셀가져오기" : process엑셀가져오기()
+                Case "엑셀파일로저장" : process엑셀파일로저장()
+                Case "거래처정보인쇄" : process거래처정보인쇄()
+                Case "사업자정보인쇄" : process사업자정보인쇄()
+                Case "닫기" : process종료()
+                Case clsMenuKey.거래처외상잔액 : process거래처외상잔액()
+                Case clsMenuKey.거래처원장 : process거래처원장()
+                Case clsMenuKey.계정별원장 : process계정별원장()
+                Case clsMenuKey.세금계산서발행내역 : process세금계산서발행내역()
+                Case clsMenuKey.거래처별매입매출집계표 : process거래처별매입매출집계표()
+                Case clsMenuKey.거래처별매출손익집계표 : process거래처별매출손익집계표()
+                Case clsMenuKey.거래처별매입매출내역 : process거래처별매입매출내역()
+                Case clsMenuKey.거래처별상품별집계표 : process거래처별상품별집계표()
+                Case clsMenuKey.거래처별상품별거래내역 : process거래처별상품별거래내역()
+                Case clsMenuKey.거래처별위수탁상품집계표 : process거래처별위수탁상품집계표()
+                Case clsMenuKey.거래처별상품별AS집계표 : process거래처별상품별AS집계표()
+                Case clsMenuKey.영업사원별거래처외상잔액 : process영업사원별거래처외상잔액()
+                Case clsMenuKey.영업사원별매입매출집계표 : process영업사원별매입매출집계표()
+                Case clsMenuKey.영업사원별매출손익집계표 : process영업사원별매출손익집계표()
+            End Select
+        Catch ex As Exception
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
     '==============================================================================
     '==============================================================================
     Private Sub getValueDialogItems(ByVal 거래처마스터 As cls거래처마스터, ByVal 거래처여신한도 As cls거래처여신한도)

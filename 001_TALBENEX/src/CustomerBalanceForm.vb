@@ -18,7 +18,7 @@ Partial Public Class CustomerBalanceForm
     Protected m_bDoEvents As Boolean
     Private Const FSIZE_DEMO As Integer = 50
 
-    Private m_bFirstRun As Boolean      ' Form을 처음 Activate할 때 사용하는 변수
+    Private m_bFirstRun As Boolean = True ' Form을 처음 Activate할 때 사용하는 변수
 
     Friend WithEvents spread거래처외상잔액 As FarPoint.Win.Spread.FpSpread
     Friend WithEvents ed검색어 As System.Windows.Forms.TextBox
@@ -26,21 +26,21 @@ Partial Public Class CustomerBalanceForm
     Friend WithEvents pnl고급 As System.Windows.Forms.Panel
     '===================================================================================
 
-    Private Sub frm5302_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub frm5302_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         saveFormConfig()
         cls작업상태.update작업상태(ScreenId, "")
     End Sub
     '===================================================================================
-    Private Sub frm5302_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frm5302_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Deactivate
         cls작업상태.update작업상태(ScreenId, "")
     End Sub
     '===================================================================================
-    Private Sub frmMain_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub frmMain_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
         g_작업환경.화면보호기_시작시간 = DateTime.Now
     End Sub
 
     '===================================================================================
-    Private Sub frm5302_Activated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frm5302_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         g_작업환경.화면보호기_시작시간 = DateTime.Now
         cls작업상태.update작업상태(ScreenId, "")
         If m_bFirstRun = True Then
@@ -59,7 +59,7 @@ Partial Public Class CustomerBalanceForm
     End Sub
 
     '===================================================================================
-    Private Sub frm5302_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frm5302_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim bOK As Boolean = True
 
         m_bDoEvents = False
@@ -87,7 +87,7 @@ Partial Public Class CustomerBalanceForm
     End Sub
 
     '===================================================================================
-    Private Sub spread거래처외상잔액_LeaveCellEvent(ByVal sender As Object, ByVal e As LeaveCellEventArgs)
+    Private Sub spread거래처외상잔액_LeaveCellEvent(ByVal sender As Object, ByVal e As LeaveCellEventArgs) Handles spread거래처외상잔액.LeaveCell
         Try
             If m_bDoEvents = False Then Exit Sub
             g_작업환경.화면보호기_시작시간 = DateTime.Now
@@ -105,17 +105,17 @@ Partial Public Class CustomerBalanceForm
     End Sub
 
     '===================================================================================
-    Private Sub spread거래처외상잔액_EditModeOn(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.EditModeStartingEventArgs)
+    Private Sub spread거래처외상잔액_EditModeOn(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.EditModeStartingEventArgs) Handles spread거래처외상잔액.EditModeStarting
         If m_bDoEvents = False Then Exit Sub
         e.EditFormula = False
     End Sub
 
     '===================================================================================
-    Private Sub spread거래처외상잔액_CellDoubleClick(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.CellClickEventArgs)
+    Private Sub spread거래처외상잔액_CellDoubleClick(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.CellClickEventArgs) Handles spread거래처외상잔액.CellDoubleClick
     End Sub
 
     '===================================================================================
-    Private Sub spread거래처외상잔액_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub spread거래처외상잔액_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles spread거래처외상잔액.KeyDown
         If m_bDoEvents = False Then Exit Sub
 
         With spread거래처외상잔액.ActiveSheet
@@ -135,7 +135,7 @@ Partial Public Class CustomerBalanceForm
         End Select
     End Sub
     '===================================================================================
-    Private Sub spread거래처외상잔액_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub spread거래처외상잔액_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles spread거래처외상잔액.KeyUp
         If m_bDoEvents = False Then Exit Sub
         Select Case e.KeyValue
             Case Keys.Space
@@ -143,7 +143,7 @@ Partial Public Class CustomerBalanceForm
         End Select
     End Sub
     '===================================================================================
-    Private Sub frm5302_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub frm5302_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If m_bDoEvents = False Then Exit Sub
         Select Case e.KeyValue
             Case Keys.F5
@@ -155,7 +155,7 @@ Partial Public Class CustomerBalanceForm
         End Select
     End Sub
     '===================================================================================
-    Private Sub ed검색어_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub ed검색어_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ed검색어.KeyDown
         If m_bDoEvents = False Then Exit Sub
         Select Case e.KeyValue
             Case Keys.Enter
@@ -170,7 +170,7 @@ Partial Public Class CustomerBalanceForm
     End Sub
 
     '===================================================================================
-    Private Sub btn검색_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub btn검색_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles btn검색.KeyDown
         If m_bDoEvents = False Then Exit Sub
         Select Case e.KeyValue
             Case Keys.F5
@@ -184,7 +184,7 @@ Partial Public Class CustomerBalanceForm
 
 
     '===================================================================================
-    Private Sub cb거래처구분_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub cb거래처구분_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cb거래처구분.KeyDown
         If m_bDoEvents = False Then Exit Sub
         Select Case e.KeyValue
             Case Keys.F5
@@ -197,21 +197,21 @@ Partial Public Class CustomerBalanceForm
     End Sub
 
     '===================================================================================
-    Private Sub pm기초잔액수정1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub pm기초잔액수정1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pm기초잔액수정.Click
         Call process기초잔액수정()
     End Sub
 
     '===================================================================================
-    Private Sub pm거래처원장조회_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub pm거래처원장조회_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pm거래처원장조회.Click
         Call process거래처원장()
     End Sub
 
     '===================================================================================
-    Private Sub pm인쇄_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub pm인쇄_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pm인쇄.Click
         Call process인쇄(False)
     End Sub
 
-    Private Sub chk대표자_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chk대표자_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk대표자.CheckedChanged
         If m_bDoEvents = False Then Exit Sub
         Try
             setSpreadColumnVisible()
@@ -224,7 +224,7 @@ Partial Public Class CustomerBalanceForm
 
     End Sub
 
-    Private Sub chk기초잔액_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chk기초잔액_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk기초잔액.CheckedChanged
         Try
             If m_bDoEvents = False Then Exit Sub
             setSpreadColumnVisible()
@@ -237,7 +237,7 @@ Partial Public Class CustomerBalanceForm
 
     End Sub
 
-    Private Sub chk외상매출_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chk외상매출_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk외상매출.CheckedChanged
         Try
             If m_bDoEvents = False Then Exit Sub
             setSpreadColumnVisible()
@@ -250,7 +250,7 @@ Partial Public Class CustomerBalanceForm
 
     End Sub
 
-    Private Sub chk외상매입_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chk외상매입_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk외상매입.CheckedChanged
         Try
             If m_bDoEvents = False Then Exit Sub
             setSpreadColumnVisible()
@@ -263,12 +263,12 @@ Partial Public Class CustomerBalanceForm
 
     End Sub
 
-    Private Sub cb거래처구분_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cb거래처구분_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cb거래처구분.SelectedIndexChanged
         If m_bDoEvents = False Then Exit Sub
         Call process검색()
     End Sub
 
-    Private Sub chk카드외상매출_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chk카드외상매출_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk카드외상매출.CheckedChanged
         Try
             If m_bDoEvents = False Then Exit Sub
             setSpreadColumnVisible()
@@ -281,7 +281,7 @@ Partial Public Class CustomerBalanceForm
 
     End Sub
 
-    Private Sub btn검색_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btn검색_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn검색.Click
         If m_bDoEvents = False Then Exit Sub
         Call process검색()
     End Sub
@@ -554,7 +554,7 @@ Partial Public Class CustomerBalanceForm
     End Sub
 
     '====================================================================================
-    Private Sub utbm1_ToolClick(ByVal sender As System.Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs)
+    Private Sub utbm1_ToolClick(ByVal sender As System.Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles toolbarsManager.ToolClick
         If m_bDoEvents = False Then Exit Sub
         Select Case e.Tool.Key
             Case "거래처원장조회"
@@ -606,15 +606,15 @@ Partial Public Class CustomerBalanceForm
         End Select
     End Sub
 
-    Private Sub chk잔액기준_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chk잔액기준_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk잔액기준.CheckedChanged
         If m_bDoEvents = False Then Exit Sub
         Call process검색()
     End Sub
 
-    Private Sub timerFirstTime_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub timerFirstTime_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timerFirstTime.Tick
     End Sub
 
-    Private Sub chk여신한도_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chk여신한도_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk여신한도.CheckedChanged
         If m_bDoEvents = False Then Exit Sub
         Try
             setSpreadColumnVisible()
@@ -626,7 +626,7 @@ Partial Public Class CustomerBalanceForm
         End Try
     End Sub
 
-    Private Sub chk거래처코드_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chk거래처코드_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk거래처코드.CheckedChanged
         If m_bDoEvents = False Then Exit Sub
         Try
             setSpreadColumnVisible()
@@ -638,7 +638,7 @@ Partial Public Class CustomerBalanceForm
         End Try
     End Sub
 
-    Private Sub chk상호_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chk상호_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk상호.CheckedChanged
         If m_bDoEvents = False Then Exit Sub
         Try
             setSpreadColumnVisible()
@@ -650,7 +650,7 @@ Partial Public Class CustomerBalanceForm
         End Try
     End Sub
 
-    Private Sub chk수금예정액_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chk수금예정액_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk수금예정액.CheckedChanged
         If m_bDoEvents = False Then Exit Sub
         Try
             setSpreadColumnVisible()
@@ -662,17 +662,17 @@ Partial Public Class CustomerBalanceForm
             Exit Sub
         End Try
     End Sub
-    Private Sub chk담당자별합계_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chk담당자별합계_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk담당자별합계.CheckedChanged
         If m_bDoEvents = False Then Exit Sub
         setSpreadColumnVisible2()
         Call process검색()
     End Sub
-    Private Sub chk고급_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chk고급_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk고급.CheckedChanged
         If m_bDoEvents = False Then Exit Sub
         pnl고급.Visible = chk고급.Checked
     End Sub
 
-    Private Sub chk담당자_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chk담당자_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk담당자.CheckedChanged
         If m_bDoEvents = False Then Exit Sub
         Try
             setSpreadColumnVisible()
@@ -684,7 +684,7 @@ Partial Public Class CustomerBalanceForm
         End Try
     End Sub
 
-    Private Sub cb사업장_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cb사업장_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cb사업장.SelectedIndexChanged
         If m_bDoEvents = False Then Exit Sub
         Call process검색()
     End Sub

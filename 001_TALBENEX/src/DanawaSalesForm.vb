@@ -1082,7 +1082,7 @@ ExitHandler:
     End Sub
 
     Private Sub process매출자료가져오기()
-        Dim frm As New ExcelImportForm
+        Dim frm As New ImportDialog
 
         Try
             frm.m_strFilter = "엑셀파일 (*.xls)|*.xls|엑셀통합문서 (*.xlw)|*.xlw"
@@ -1156,7 +1156,7 @@ ExitHandler:
 
     Private Sub process다나와계좌정보()
         Try
-            With New DanawaAccountForm
+            With New AccountInfoForm
                 .m_strCallerID = cls공통.getScrId(SCR_ID)
                 .ShowDialog()
             End With
@@ -1168,7 +1168,7 @@ ExitHandler:
 
     Private Sub process다나와카드정보()
         Try
-            With New DanawaCardForm
+            With New CardInfoForm
                 .m_strCallerID = cls공통.getScrId(SCR_ID)
                 .ShowDialog()
             End With

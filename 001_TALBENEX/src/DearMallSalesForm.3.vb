@@ -147,7 +147,7 @@ Partial Public Class DearMallSalesForm
     End Sub
     Private Sub process디어몰계좌정보()
         Try
-            Dim frm As New MallAccountInfoForm
+            Dim frm As New AccountInfoForm
             frm.m_strCallerID = cls공통.getScrId(Me.SCR_ID)
 
             Call frm.ShowDialog()
@@ -157,7 +157,7 @@ Partial Public Class DearMallSalesForm
     End Sub
     Private Sub process디어몰카드정보()
         Try
-            Dim frm As New MallCardInfoForm
+            Dim frm As New CardInfoForm
             frm.m_strCallerID = cls공통.getScrId(Me.SCR_ID)
 
             Call frm.ShowDialog()

@@ -1,3 +1,4 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class DialogForm5602
     Inherits System.Windows.Forms.Form
 

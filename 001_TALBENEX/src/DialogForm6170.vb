@@ -114,7 +114,7 @@ Partial Public Class DialogForm6170
     Private b행자료존재() As Boolean
 
     Private components As System.ComponentModel.IContainer
-    Private bFirstTime As Boolean
+    Private bFirstTime As Boolean = True
 
     Private Sub initSpread가격등급()
         Try
@@ -564,4 +564,44 @@ Partial Public Class DialogForm6170
         page_no += 1
     End Sub
 #End Region
+
+    Private Sub frm6170_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+        g_작업환경.화면보호기_시작시간 = Now
+        If bFirstTime Then
+            bFirstTime = False
+            displaySpread가격등급()
+        End If
+        cls작업상태.update작업상태(SCR_ID, "")
+    End Sub
+
+    Private Sub frm6170_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Try
+            m_bDoEvents = False
+            If initForms() = False Then
+                m_b오류발생 = True
+                Close()
+                Exit Sub
+            End If
+            m_bDoEvents = True
+        Catch ex As Exception
+            m_b오류발생 = True
+            disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+            Close()
+        End Try
+    End Sub
+
+    Private Sub btn검색_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn검색.Click
+        If m_bDoEvents = False Then Exit Sub
+        displaySpread가격등급()
+    End Sub
+
+    Private Sub utbm1_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles toolbarsManager.ToolClick
+        If m_bDoEvents = False Then Exit Sub
+        Select Case e.Tool.Key
+            Case "추가" : process추가(toolbarsManager.Tools("추가"))
+            Case "수정" : process수정(toolbarsManager.Tools("수정"))
+            Case "조회" : process조회(toolbarsManager.Tools("조회"))
+            Case "닫기" : Me.Close()
+        End Select
+    End Sub
 End Class

@@ -870,4 +870,52 @@ Partial Public Class ElectronicDocumentForm
 
     End Sub
 
+    Private Sub frm5210_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+        g_작업환경.화면보호기_시작시간 = Now
+        If m_bFirstRun Then
+            m_bFirstRun = False
+            cls공통.setMaximize(Me)
+            Call process검색()
+        End If
+        cls작업상태.update작업상태(ScreenId, "")
+    End Sub
+
+    Private Sub frm5210_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Try
+            m_bDoEvents = False
+            If initForms() = False Then
+                m_b오류발생 = True
+                Close()
+                Exit Sub
+            End If
+            m_bDoEvents = True
+        Catch ex As Exception
+            m_b오류발생 = True
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+            Close()
+        End Try
+    End Sub
+
+    Private Sub btn검색_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn검색.Click
+        If m_bDoEvents = False Then Exit Sub
+        process검색()
+    End Sub
+
+    Private Sub utbm1_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles ToolbarManager.ToolClick
+        If m_bDoEvents = False Then Exit Sub
+        Select Case e.Tool.Key
+            Case "신규발행" : process계산서발행("신")
+            Case "재발행" : process계산서발행("재")
+            Case "계산서수신" : process계산서가져오기()
+            Case "매입계산서등록" : process매입계산서등록()
+            Case "조회" : process조회()
+            Case "폐기" : process폐기()
+            Case "새로고치기" : process새로고치기()
+            Case "엑셀파일로저장" : process엑셀파일로저장()
+            Case "미리보기" : process인쇄(True)
+            Case "인쇄" : process인쇄(False)
+            Case "닫기" : Me.Close()
+        End Select
+    End Sub
+
 End Class

@@ -2,6 +2,7 @@ Imports FarPoint.Win
 Imports FarPoint.Win.Spread
 Imports FarPoint.Win.Spread.CellType
 
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class ElectronicDocumentForm
     Inherits System.Windows.Forms.Form
 

@@ -60,7 +60,7 @@ Partial Public Class ElectronicDocumentForm
     Private demoBrush As System.Drawing.SolidBrush
 
     Private components As System.ComponentModel.IContainer
-    Private m_bFirstRun As Boolean
+    Private m_bFirstRun As Boolean = True
 
     Private IMPORT_ROW_사업자등록번호 As Integer
     Private IMPORT_ROW_상호 As Integer

@@ -1264,7 +1264,7 @@ exit_routine:
     '
     Private Sub process매출자료가져오기()
         '
-        Dim frm가져오기 As New ExcelImportForm
+        Dim frm가져오기 As New ImportDialog
         '
         Try
             '
@@ -1324,11 +1324,11 @@ exit_routine:
     '
     Private Sub processG마켓계좌정보()
         '
-        Dim frm계좌정보 As DanawaAccountForm
+        Dim frm계좌정보 As AccountInfoForm
         '
         Try
             '
-            frm계좌정보 = New DanawaAccountForm
+            frm계좌정보 = New AccountInfoForm
             frm계좌정보.m_strCallerID = getScrId(SCR_ID)
             frm계좌정보.ShowDialog()
             '
@@ -1341,11 +1341,11 @@ exit_routine:
     '
     Private Sub processG마켓카드정보()
         '
-        Dim frm카드정보 As DanawaCardForm
+        Dim frm카드정보 As CardInfoForm
         '
         Try
             '
-            frm카드정보 = New DanawaCardForm
+            frm카드정보 = New CardInfoForm
             frm카드정보.m_strCallerID = getScrId(SCR_ID)
             frm카드정보.ShowDialog()
             '

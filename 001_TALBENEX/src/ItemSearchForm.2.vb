@@ -23,7 +23,7 @@ Partial Public Class ItemSearchForm
 
     Dim m_cls매입매출장 As cls매입매출장
 
-    Dim m_bFirstRun As Boolean
+    Dim m_bFirstRun As Boolean = True
 
     Public Enum COL_LIST As Integer
         상품분류명 = 0
@@ -48,21 +48,21 @@ Partial Public Class ItemSearchForm
         COUNT
     End Enum
 
-    Private Sub frm4220_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub frm4220_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         setConfigValue()
 
         cls작업상태.update작업상태(SCR_ID, "")
     End Sub
 
-    Private Sub frm4220_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frm4220_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Deactivate
         cls작업상태.update작업상태(SCR_ID, "")
     End Sub
 
-    Private Sub frmMain_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub frmMain_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
         g_작업환경.화면보호기_시작시간 = Date.Now()
     End Sub
 
-    Private Sub frm4220_Activated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frm4220_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         g_작업환경.화면보호기_시작시간 = Date.Now()
 
         cls작업상태.update작업상태(SCR_ID, "")
@@ -79,7 +79,7 @@ Partial Public Class ItemSearchForm
             If spread집계표.ActiveSheet.RowCount > 0 Then spread집계표.Focus() Else ed검색어.Focus()
         End If
     End Sub
-    Private Sub frm4220_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frm4220_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             m_bDoEvents = False
 
@@ -136,7 +136,7 @@ Partial Public Class ItemSearchForm
             Call Common.disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex)
         End Try
     End Sub
-    Private Sub frm4100_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub frm4100_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         Try
             If m_bDoEvents = False Then Exit Sub
 

@@ -159,7 +159,7 @@ Partial Public Class OpenMarketSalesForm
     Private Sub process오픈마켓계좌정보()
 
         Try
-            Dim frm1 As New OpenMarketAccountForm
+            Dim frm1 As New AccountInfoForm
 
             frm1.m_strCallerID = getScrId(SCR_ID)
             frm1.ShowDialog()
@@ -174,7 +174,7 @@ Partial Public Class OpenMarketSalesForm
     Private Sub process오픈마켓카드정보()
 
         Try
-            Dim frm1 As New OpenMarketCardForm
+            Dim frm1 As New CardInfoForm
 
             frm1.m_strCallerID = getScrId(SCR_ID)
             frm1.ShowDialog()

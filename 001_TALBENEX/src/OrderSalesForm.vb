@@ -1131,7 +1131,7 @@ Public Class OrderSalesForm
         End If
     End Sub
     Private Sub process매출자료가져오기()
-        Dim dlg As New ExcelImportForm
+        Dim dlg As New ImportDialog
         Try
 
             dlg.m_strFilter = "엑셀파일 (*.xls)|*.xls|엑셀통합문서 (*.xlw)|*.xlw"
@@ -1193,7 +1193,7 @@ Public Class OrderSalesForm
     End Sub
     Private Sub process다나와계좌정보()
         Try
-            Dim frm계좌정보보기 As New DanawaAccountForm
+            Dim frm계좌정보보기 As New AccountInfoForm
             With frm계좌정보보기
                 .m_strCallerID = getScrId(ScreenId)
                 .ShowDialog()
@@ -1204,7 +1204,7 @@ Public Class OrderSalesForm
     End Sub
     Private Sub process다나와카드정보()
         Try
-            Dim frmform As New DanawaCardForm
+            Dim frmform As New CardInfoForm
             With frmform
                 .m_strCallerID = getScrId(ScreenId)
                 .ShowDialog()

@@ -658,6 +658,72 @@ LOOP_LABEL_출력완료:
 
     End Sub
 
+    Private Sub frm6100_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+        g_작업환경.화면보호기_시작시간 = Now
+        If m_bFirstTime Then
+            m_bFirstTime = False
+            cls공통.setMaximize(Me)
+            Call process검색()
+        End If
+        cls작업상태.update작업상태(ScreenId, "")
+    End Sub
+
+    Private Sub frm6100_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim b As Boolean = True
+        m_bDoEvents = False
+        Try
+            b = initForm()
+        Catch ex As System.Exception
+            b = False
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+        End Try
+        If b = False Then
+            m_b오류발생 = True
+            Me.Close()
+            Exit Sub
+        End If
+        m_bDoEvents = True
+    End Sub
+
+    Private Sub btn검색_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn검색.Click
+        If m_bDoEvents = False Then Exit Sub
+        process검색()
+    End Sub
+
+    Private Sub utbm1_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles ToolbarsManager.ToolClick
+        If m_bDoEvents = False Then Exit Sub
+        Try
+            Select Case e.Tool.Key
+                Case "추가" : process추가()
+                Case "수정" : process수정()
+                Case "조회" : process조회()
+                Case "폐기" : process폐기()
+                Case "엑셀가져오기" : process엑셀가져오기()
+                Case "기초재고집계" : process기초재고집계()
+                Case "현재고집계" : process현재고집계()
+                Case "엑셀파일로저장" : process엑셀파일로저장()
+                Case "미리보기" : process인쇄(True)
+                Case "인쇄" : process인쇄(False)
+                Case "상품분류" : process분류()
+                Case "분류단계" : process분류단계()
+                Case "닫기" : process닫기()
+                Case clsMenuKey.조립품목관리 : process조립품목관리()
+                Case clsMenuKey.상품재고장 : process상품재고장()
+                Case clsMenuKey.상품별재고수불부 : process상품별재고수불부()
+                Case clsMenuKey.상품별입출고집계표 : process상품별입출고집계표()
+                Case clsMenuKey.상품별입출고내역 : process상품별입출고내역()
+                Case clsMenuKey.상품별매출손익집계표 : process상품별매출손익집계표()
+                Case clsMenuKey.상품별AS집계표 : process상품별AS집계표()
+                Case clsMenuKey.데모위탁상품집계표 : process데모위탁상품집계표()
+                Case clsMenuKey.판매위탁상품집계표 : process판매위탁상품집계표()
+                Case clsMenuKey.데모수탁상품재고장 : process데모수탁상품재고장()
+                Case clsMenuKey.판매수탁상품재고장 : process판매수탁상품재고장()
+            End Select
+        Catch ex As Exception
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
     '******************************************************************
     '   기초재고를 집계한다. 
     '******************************************************************

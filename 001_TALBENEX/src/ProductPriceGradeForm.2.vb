@@ -519,4 +519,51 @@ ERROR_PROC:
         page_no += 1
     End Sub
 #End Region
+
+    Private Sub frm6172_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+        g_작업환경.화면보호기_시작시간 = Now
+        If bFirstTime Then
+            bFirstTime = False
+            process검색()
+        End If
+        cls작업상태.update작업상태(ScreenId, "")
+    End Sub
+
+    Private Sub frm6172_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Try
+            m_bDoEvents = False
+            If initForms() = False Then
+                m_b오류발생 = True
+                Close()
+                Exit Sub
+            End If
+            m_bDoEvents = True
+        Catch ex As Exception
+            m_b오류발생 = True
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+            Close()
+        End Try
+    End Sub
+
+    Private Sub btn검색_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn검색.Click
+        If m_bDoEvents = False Then Exit Sub
+        process검색()
+    End Sub
+
+    Private Sub btnWrite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWrite.Click, btnAppend.Click
+        If m_bDoEvents = False Then Exit Sub
+        process기록()
+    End Sub
+
+    Private Sub utbm1_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles ToolsManager.ToolClick
+        If m_bDoEvents = False Then Exit Sub
+        Select Case e.Tool.Key
+            Case "추가" : process추가(ToolsManager.Tools("추가"))
+            Case "수정" : process수정(ToolsManager.Tools("수정"))
+            Case "조회" : process조회(ToolsManager.Tools("조회"))
+            Case "엑셀가져오기" : process엑셀가져오기()
+            Case "엑셀파일로저장" : process엑셀파일로저장()
+            Case "닫기" : Me.Close()
+        End Select
+    End Sub
 End Class

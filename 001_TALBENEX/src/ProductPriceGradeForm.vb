@@ -158,7 +158,7 @@ Partial Public Class ProductPriceGradeForm
 
     Private components As System.ComponentModel.IContainer
 
-    Private bFirstTime As Boolean
+    Private bFirstTime As Boolean = True
 
     Private Sub initSpread가격등급()
         Try

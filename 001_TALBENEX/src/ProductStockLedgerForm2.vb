@@ -108,4 +108,23 @@ Partial Public Class ProductStockLedgerForm2
         End Try
     End Sub
 
+    Private Sub frm4102_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        m_bDoEvents = False
+        cls작업상태.update작업상태(ScreenId, "")
+        process검색()
+        m_bDoEvents = True
+    End Sub
+
+    Private Sub btn검색_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn검색.Click
+        If Not m_bDoEvents Then Return
+        process검색()
+    End Sub
+
+    Private Sub utbm1_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles ToolbarsManager.ToolClick
+        If Not m_bDoEvents Then Return
+        Select Case e.Tool.Key
+            Case "닫기" : Me.Close()
+        End Select
+    End Sub
+
 End Class

@@ -22,7 +22,7 @@ Partial Public Class SalesMarginSummaryForm
     Protected m_bDoEvents As Boolean
     Private Const FSIZE_DEMO As Integer = 50
     Private m_cls매입매출장 As cls매입매출장
-    Private m_bFirstRun As Boolean
+    Private m_bFirstRun As Boolean = True
 
     Friend WithEvents ed검색어 As System.Windows.Forms.TextBox
     Friend WithEvents dt시작일자 As System.Windows.Forms.DateTimePicker
@@ -37,20 +37,20 @@ Partial Public Class SalesMarginSummaryForm
 
 #Region "Form Activate, Deactivate, Closing Event"
 
-    Private Sub frm4222_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub frm4222_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         setConfigValue()
         Call cls작업상태.update작업상태(SCR_ID, "")
     End Sub
 
-    Private Sub frm4222_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frm4222_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Deactivate
         Call cls작업상태.update작업상태(SCR_ID, "")
     End Sub
 
-    Private Sub frmMain_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub frmMain_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
         g_작업환경.화면보호기_시작시간 = Date.Now    '마우스 움직이면 작업 시작.
     End Sub
 
-    Private Sub frm4222_Activated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frm4222_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         g_작업환경.화면보호기_시작시간 = Date.Now
         Call cls작업상태.update작업상태(SCR_ID, "")
 
@@ -72,7 +72,7 @@ Partial Public Class SalesMarginSummaryForm
         End If
     End Sub
 
-    Private Sub frm4222_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frm4222_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             m_bDoEvents = False
             If initForm() = False Then
@@ -140,7 +140,7 @@ Partial Public Class SalesMarginSummaryForm
     End Sub
 
     Private Sub frm4100_KeyDown(ByVal sender As Object, _
-           ByVal e As System.Windows.Forms.KeyEventArgs)
+           ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
 
         Try
             If m_bDoEvents = False Then Exit Sub
@@ -161,7 +161,7 @@ Partial Public Class SalesMarginSummaryForm
         End Try
     End Sub
 
-    Private Sub btn검색_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub btn검색_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles btn검색.KeyDown
         Try
             If m_bDoEvents = False Then Exit Sub
             Select Case e.KeyValue
@@ -182,7 +182,7 @@ Partial Public Class SalesMarginSummaryForm
     End Sub
 
 
-    Private Sub ed검색어_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub ed검색어_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ed검색어.KeyDown
         Try
             If m_bDoEvents = False Then Exit Sub
             Select Case e.KeyValue
@@ -204,7 +204,7 @@ Partial Public Class SalesMarginSummaryForm
     End Sub
 
 
-    Private Sub pm상품별입출고현황_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub pm상품별입출고현황_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pm상품별입출고내역.Click
         If m_bDoEvents = False Then Exit Sub
         process상품별입출고내역()
     End Sub
@@ -229,27 +229,27 @@ Partial Public Class SalesMarginSummaryForm
 
 #Region " CheckBox Changed Event "
 
-    Private Sub chk모델명_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chk모델명_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk모델명.CheckedChanged
         If m_bDoEvents = False Then Exit Sub
         setSpreadColumnVisible()
     End Sub
 
-    Private Sub chk분류명_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chk분류명_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk분류명.CheckedChanged
         If m_bDoEvents = False Then Exit Sub
         setSpreadColumnVisible()
     End Sub
 
-    Private Sub chk규격_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chk규격_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk규격.CheckedChanged
         If m_bDoEvents = False Then Exit Sub
         setSpreadColumnVisible()
     End Sub
-    Private Sub chk수량_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chk수량_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk수량.CheckedChanged
         If m_bDoEvents = False Then Exit Sub
         setSpreadColumnVisible()
     End Sub
 
     'mod20090229 >>
-    Private Sub btn검색_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btn검색_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn검색.Click
         If m_bDoEvents = False Then Exit Sub
         process검색()
     End Sub
@@ -430,7 +430,7 @@ Partial Public Class SalesMarginSummaryForm
         End Try
     End Sub
 
-    Private Sub utbm1_ToolClick(ByVal sender As Object, ByVal e As ToolClickEventArgs)
+    Private Sub utbm1_ToolClick(ByVal sender As Object, ByVal e As ToolClickEventArgs) Handles toolbarsManager.ToolClick
         Try
             If m_bDoEvents = False Then Exit Sub
             Select Case e.Tool.Key
@@ -464,12 +464,12 @@ Partial Public Class SalesMarginSummaryForm
         End Try
     End Sub
 
-    Private Sub chk제조사_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chk제조사_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk제조사.CheckedChanged
         If m_bDoEvents = False Then Exit Sub
         setSpreadColumnVisible()
     End Sub
 
-    Private Sub dt시작일자_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub dt시작일자_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dt시작일자.ValueChanged
 
     End Sub
 
@@ -478,13 +478,13 @@ Partial Public Class SalesMarginSummaryForm
         setSpreadColumnVisible()
     End Sub
 
-    Private Sub chk매입_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chk매입_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk매입.CheckedChanged
         If m_bDoEvents = False Then Exit Sub
         If chk매입.Checked = False Then chk매출.Checked = True
         setSpreadColumnVisible()
     End Sub
 
-    Private Sub chk매출_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chk매출_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk매출.CheckedChanged
         If m_bDoEvents = False Then Exit Sub
         If chk매출.Checked = False Then chk매입.Checked = True
         setSpreadColumnVisible()
@@ -494,12 +494,12 @@ Partial Public Class SalesMarginSummaryForm
 
     End Sub
 
-    Private Sub chk단가_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chk단가_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk단가.CheckedChanged
         If m_bDoEvents = False Then Exit Sub
         setSpreadColumnVisible()
     End Sub
 
-    Private Sub dt시작일자_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub dt시작일자_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dt시작일자.KeyDown
         If m_bDoEvents = False Then Exit Sub
         Select Case e.KeyValue
             Case Keys.Enter                                                            'ENTER
@@ -509,7 +509,7 @@ Partial Public Class SalesMarginSummaryForm
         End Select
     End Sub
 
-    Private Sub dt종료일자_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub dt종료일자_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dt종료일자.KeyDown
         If m_bDoEvents = False Then Exit Sub
         Select Case e.KeyValue
             Case Keys.Enter                                                            'ENTER
@@ -519,7 +519,7 @@ Partial Public Class SalesMarginSummaryForm
         End Select
     End Sub
 
-    Private Sub chk고급_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chk고급_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk고급.CheckedChanged
         If m_bDoEvents = False Then Exit Sub
         pnl고급.Visible = chk고급.Checked
     End Sub

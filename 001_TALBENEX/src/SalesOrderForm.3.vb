@@ -179,7 +179,7 @@ _exit:
     End Sub
     Private Sub process종합쇼핑몰계좌정보()
         Try
-            Dim 화면 As New MallBankAccountForm
+            Dim 화면 As New AccountInfoForm
             화면.m_strCallerID = getScrId(SCR_ID)
             화면.ShowDialog()
         Catch ex As Exception
@@ -188,7 +188,7 @@ _exit:
     End Sub
     Private Sub process종합쇼핑몰카드정보()
         Try
-            Dim 화면 As New MallCardInfoForm2
+            Dim 화면 As New CardInfoForm
             화면.m_strCallerID = getScrId(SCR_ID)
             화면.ShowDialog()
         Catch ex As Exception

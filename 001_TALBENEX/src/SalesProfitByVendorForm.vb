@@ -41,30 +41,30 @@ Partial Public Class SalesProfitByVendorForm
     Private Const FSIZE_DEMO As Integer = 50
 
     ' 화면 로직변수 --------------------------------------------------------------------------- '
-    Private m_bFirstRun As Boolean
+    Private m_bFirstRun As Boolean = True
     Private m_cls매입매출장 As cls매입매출장
 #End Region
 
 #Region "화면 공통함수"
-    Private Sub frm5606_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub frm5606_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         ' Form에 관련된 변수들 VB Local Registry에 Save
         setConfigValue()
         ' 작업상태 없데이트
         Call cls작업상태.update작업상태(SCR_ID, "")
     End Sub
 
-    Private Sub frm5606_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frm5606_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Deactivate
         ' 작업상태 없데이트
         Call cls작업상태.update작업상태(SCR_ID, "")
     End Sub
-    Private Sub frmMain_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub frmMain_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
         ' 작업환경을 초기화한다.
         g_작업환경.화면보호기_시작시간 = System.DateTime.Now()
     End Sub
 #End Region
 
 #Region "화면 공통메소드"
-    Private Sub frm5606_Activated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frm5606_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         ' 작업환경을 초기화한다.
         g_작업환경.화면보호기_시작시간 = System.DateTime.Now()
         ' 작업상태 업데이트
@@ -90,7 +90,7 @@ Partial Public Class SalesProfitByVendorForm
         End If
     End Sub
 
-    Private Sub frm5606_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frm5606_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' 오류 Handling를 Enable시킴
         Try
             Me.m_bDoEvents = False
@@ -112,7 +112,7 @@ Partial Public Class SalesProfitByVendorForm
 
 #Region "화면 Handling Event"
 
-    Private Sub spread집계표_LeaveCellEvent(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.LeaveCellEventArgs)
+    Private Sub spread집계표_LeaveCellEvent(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.LeaveCellEventArgs) Handles spread집계표.LeaveCell
         Dim b As Boolean = False
 
         Try
@@ -130,7 +130,7 @@ Partial Public Class SalesProfitByVendorForm
         End Try
     End Sub
 
-    Private Sub spread집계표_CellDoubleClick(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.CellClickEventArgs)
+    Private Sub spread집계표_CellDoubleClick(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.CellClickEventArgs) Handles spread집계표.CellDoubleClick
         Try
             If Me.m_bDoEvents = False Then Exit Sub
 
@@ -142,7 +142,7 @@ Partial Public Class SalesProfitByVendorForm
         End Try
     End Sub
 
-    Private Sub spread집계표_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub spread집계표_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles spread집계표.KeyDown
         Try
             If Me.m_bDoEvents = False Then Exit Sub
 
@@ -168,7 +168,7 @@ Partial Public Class SalesProfitByVendorForm
         End Try
     End Sub
 
-    Private Sub frm4100_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub frm4100_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         Try
             If Me.m_bDoEvents = False Then Exit Sub
 
@@ -188,7 +188,7 @@ Partial Public Class SalesProfitByVendorForm
         End Try
     End Sub
 
-    Private Sub btn검색_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub btn검색_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles btn검색.KeyDown
         Try
             If Me.m_bDoEvents = False Then Exit Sub
 
@@ -208,7 +208,7 @@ Partial Public Class SalesProfitByVendorForm
         End Try
     End Sub
 
-    Private Sub ed검색어_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub ed검색어_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ed검색어.KeyDown
         Try
             If Me.m_bDoEvents = False Then Exit Sub
 
@@ -231,7 +231,7 @@ Partial Public Class SalesProfitByVendorForm
         End Try
     End Sub
 
-    Private Sub pm상품별입출고현황_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub pm상품별입출고현황_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pm상품별입출고내역.Click
         If Me.m_bDoEvents = False Then Exit Sub
 
         Call Me.process상품별입출고내역()
@@ -255,31 +255,31 @@ Partial Public Class SalesProfitByVendorForm
         Call Me.process닫기()
     End Sub
 
-    Private Sub chk모델명_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chk모델명_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk모델명.CheckedChanged
         If Me.m_bDoEvents = False Then Exit Sub
 
         Call Me.setSpreadColumnVisible()
     End Sub
 
-    Private Sub chk분류명_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chk분류명_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk분류명.CheckedChanged
         If Me.m_bDoEvents = False Then Exit Sub
 
         Call Me.setSpreadColumnVisible()
     End Sub
 
-    Private Sub chk규격_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chk규격_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk규격.CheckedChanged
         If Me.m_bDoEvents = False Then Exit Sub
 
         Call Me.setSpreadColumnVisible()
     End Sub
 
-    Private Sub chk수량_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chk수량_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk수량.CheckedChanged
         If Me.m_bDoEvents = False Then Exit Sub
 
         Call Me.setSpreadColumnVisible()
     End Sub
 
-    Private Sub btn검색_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btn검색_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn검색.Click
         If Me.m_bDoEvents = False Then Exit Sub
 
         Call Me.process검색()
@@ -568,7 +568,7 @@ Partial Public Class SalesProfitByVendorForm
 
 #End Region
 
-    Private Sub utbm1_ToolClick(ByVal sender As System.Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs)
+    Private Sub utbm1_ToolClick(ByVal sender As System.Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles toolbarsManager.ToolClick
         Try
             If Me.m_bDoEvents = False Then Exit Sub
 
@@ -606,13 +606,13 @@ Partial Public Class SalesProfitByVendorForm
         End Try
     End Sub
 
-    Private Sub chk제조사_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chk제조사_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk제조사.CheckedChanged
         If Me.m_bDoEvents = False Then Exit Sub
 
         Call Me.setSpreadColumnVisible()
     End Sub
 
-    Private Sub dt시작일자_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub dt시작일자_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dt시작일자.ValueChanged
 
     End Sub
 
@@ -622,7 +622,7 @@ Partial Public Class SalesProfitByVendorForm
         Call Me.setSpreadColumnVisible()
     End Sub
 
-    Private Sub chk매입_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chk매입_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk매입.CheckedChanged
         If Me.m_bDoEvents = False Then Exit Sub
 
         '매입 체크박스 끌라고하면 매출은 강제로 킴
@@ -634,7 +634,7 @@ Partial Public Class SalesProfitByVendorForm
     End Sub
 
 
-    Private Sub chk매출_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chk매출_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk매출.CheckedChanged
         If Me.m_bDoEvents = False Then Exit Sub
 
         '매출 체크박스 끌라고하면 매입은 강제로 킴
@@ -649,13 +649,13 @@ Partial Public Class SalesProfitByVendorForm
 
     End Sub
 
-    Private Sub chk단가_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chk단가_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk단가.CheckedChanged
         If Me.m_bDoEvents = False Then Exit Sub
 
         Call Me.setSpreadColumnVisible()
     End Sub
 
-    Private Sub chk품목별집계_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chk품목별집계_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk품목별집계.CheckedChanged
         If Me.m_bDoEvents = False Then Exit Sub
 
         Call Me.setSpreadColumnVisible()
@@ -663,7 +663,7 @@ Partial Public Class SalesProfitByVendorForm
         Call Me.process검색()
     End Sub
 
-    Private Sub dt시작일자_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub dt시작일자_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dt시작일자.KeyDown
         If Me.m_bDoEvents = False Then Exit Sub
 
         Select Case e.KeyValue
@@ -675,7 +675,7 @@ Partial Public Class SalesProfitByVendorForm
         End Select
     End Sub
 
-    Private Sub dt종료일자_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub dt종료일자_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dt종료일자.KeyDown
         If Me.m_bDoEvents = False Then Exit Sub
 
         Select Case e.KeyValue
@@ -687,7 +687,7 @@ Partial Public Class SalesProfitByVendorForm
         End Select
     End Sub
 
-    Private Sub chk담당자별합계_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub chk담당자별합계_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chk담당자별합계.CheckedChanged
         If Me.m_bDoEvents = False Then Exit Sub
 
         With Me.spread집계표.ActiveSheet
@@ -700,13 +700,13 @@ Partial Public Class SalesProfitByVendorForm
 
     End Sub
 
-    Private Sub chk고급_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub chk고급_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chk고급.CheckedChanged
         If Me.m_bDoEvents = False Then Exit Sub
 
         Me.pnl고급.Visible = Me.chk고급.Checked
     End Sub
 
-    Private Sub cb사업장_SelectedIndexChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub cb사업장_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cb사업장.SelectedIndexChanged
         If Me.m_bDoEvents = False Then Exit Sub
 
         Call Me.process검색()

@@ -7,6 +7,7 @@ Imports Infragistics.Win
 Imports Infragistics.Win.UltraWinToolbars
 
 
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class SettlementReportForm2
     Inherits System.Windows.Forms.Form
 

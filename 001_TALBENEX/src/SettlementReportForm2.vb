@@ -622,4 +622,16 @@ Partial Public Class SettlementReportForm2
         End Try
         Return False
     End Function
+
+    Private Sub btn검색_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn검색.Click
+        집계및표시()
+    End Sub
+
+    Private Sub utbm1_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles Toolbars.ToolClick
+        Select Case e.Tool.Key
+            Case "새로고치기" : 집계및표시()
+            Case "매출원가재계산" : 집계및표시(True)
+            Case "닫기" : Me.Close()
+        End Select
+    End Sub
 End Class

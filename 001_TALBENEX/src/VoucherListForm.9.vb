@@ -1,6 +1,37 @@
 Partial Public Class VoucherListForm
     Inherits System.Windows.Forms.Form
 
+    Private Sub frm2100_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+        g_작업환경.화면보호기_시작시간 = Now
+        If m_bFirstRun Then
+            m_bFirstRun = False
+            cls공통.setMaximize(Me)
+            Call process검색()
+        End If
+        cls작업상태.update작업상태(SCR_ID, "")
+    End Sub
+
+    Private Sub frm2100_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Try
+            m_bDoEvents = False
+            If initForms() = False Then
+                m_b오류발생 = True
+                Close()
+                Exit Sub
+            End If
+            m_bDoEvents = True
+        Catch ex As Exception
+            m_b오류발생 = True
+            disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+            Close()
+        End Try
+    End Sub
+
+    Private Sub btn검색_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn검색.Click
+        If m_bDoEvents = False Then Exit Sub
+        process검색()
+    End Sub
+
     'TOOLBAR
     Private Sub utbm1_ToolClick(ByVal sender As System.Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles ToolbarsManager.ToolClick
         If m_bDoEvents = False Then Exit Sub

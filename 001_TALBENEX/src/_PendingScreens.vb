@@ -2,30 +2,10 @@
 ' only so that the build gets past them while the screens are written. Each class leaves this file
 ' when its real screen lands; the file is deleted when empty.
 
-Partial Public Class AccountInfoForm
-    Inherits System.Windows.Forms.Form
-    Public m_strCallerID As String
-End Class
-
 Partial Public Class AssemblyTemplateForm
     Inherits System.Windows.Forms.Form
     Public Sub New(Optional ByVal a As Object = Nothing)
     End Sub
-End Class
-
-Partial Public Class CardInfoForm
-    Inherits System.Windows.Forms.Form
-    Public m_strCallerID As String
-End Class
-
-Partial Public Class DanawaAccountForm
-    Inherits System.Windows.Forms.Form
-    Public m_strCallerID As String
-End Class
-
-Partial Public Class DanawaCardForm
-    Inherits System.Windows.Forms.Form
-    Public m_strCallerID As String
 End Class
 
 Partial Public Class ExcelImportForm
@@ -49,24 +29,6 @@ Partial Public Class frm8080
     Public m_strCallerID As String
 End Class
 
-Partial Public Class ImportDialog
-    Inherits System.Windows.Forms.Form
-    Public m_bSelected As Boolean
-    Public m_b기존자료갱신 As Boolean
-    Public m_b기타할인금추가 As Boolean
-    Public m_b매출일자사용 As Boolean
-    Public m_b부가세포함단가 As Boolean
-    Public m_b사용이머니추가 As Boolean
-    Public m_b사용적립금추가 As Boolean
-    Public m_b사용쿠폰추가 As Boolean
-    Public m_b운반비추가 As Boolean
-    Public m_dt매출일자 As Date
-    Public m_d운반비단가 As Decimal
-    Public m_strExcelFile As String
-    Public m_strFilter As String
-    Public m_str오픈마켓번호 As String
-End Class
-
 Partial Public Class ImportOptionsForm
     Inherits System.Windows.Forms.Form
     Public WithEvents dt시작일자 As New System.Windows.Forms.DateTimePicker
@@ -81,36 +43,6 @@ Partial Public Class ImportOptionsForm
     Public m_d운반비단가 As Decimal
     Public m_str거래구분 As String
     Public WithEvents spread아이디 As New FarPoint.Win.Spread.FpSpread
-End Class
-
-Partial Public Class MallAccountInfoForm
-    Inherits System.Windows.Forms.Form
-    Public m_strCallerID As String
-End Class
-
-Partial Public Class MallBankAccountForm
-    Inherits System.Windows.Forms.Form
-    Public m_strCallerID As String
-End Class
-
-Partial Public Class MallCardInfoForm
-    Inherits System.Windows.Forms.Form
-    Public m_strCallerID As String
-End Class
-
-Partial Public Class MallCardInfoForm2
-    Inherits System.Windows.Forms.Form
-    Public m_strCallerID As String
-End Class
-
-Partial Public Class OpenMarketAccountForm
-    Inherits System.Windows.Forms.Form
-    Public m_strCallerID As String
-End Class
-
-Partial Public Class OpenMarketCardForm
-    Inherits System.Windows.Forms.Form
-    Public m_strCallerID As String
 End Class
 
 Partial Public Class ProductListForm6110

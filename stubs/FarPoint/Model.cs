@@ -10,9 +10,9 @@ using FarPoint.Win.Spread.CellType;
 namespace FarPoint.Win.Spread.Model
 {
     public enum IncludeHeaders { None, BothCustomOnly, ColumnHeadersCustomOnly, RowHeadersCustomOnly, BothAll }
-    public enum MergePolicy { None, Always, Restricted }
-    public enum SelectionPolicy { Single, Range, MultiRange }
-    public enum SelectionUnit { Cell, Row, Column }
+    public enum MergePolicy { None, Always }
+    public enum SelectionPolicy { Single, MultiRange }
+    public enum SelectionUnit { Cell, Row }
     public enum SortIndicator { None, Ascending, Descending }
 
     /// <summary>A block of cells; a Column of -1 stands for whole rows, a Row of -1 for whole columns.</summary>
@@ -33,7 +33,7 @@ namespace FarPoint.Win.Spread
 {
     public enum CellHorizontalAlignment { General, Left, Center, Right }
     public enum CellVerticalAlignment { General, Top, Center, Bottom }
-    public enum GridLineType { None, Flat, Raised, Lowered }
+    public enum GridLineType { None, Flat }
 
     public class GridLine
     {

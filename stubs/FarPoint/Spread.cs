@@ -15,10 +15,10 @@ using FarPoint.Win.Spread.Model;
 
 namespace FarPoint.Win.Spread
 {
-    public enum ScrollBarPolicy { AsNeeded, Always, Never }
-    public enum TextTipPolicy { Off, Floating, Fixed, FixedFocus }
+    public enum ScrollBarPolicy { AsNeeded, Never }
+    public enum TextTipPolicy { Off, Floating }
     [Flags] public enum SelectionBlockOptions { None = 0, Cells = 1, Rows = 2, Columns = 4, Sheet = 8 }
-    public enum InputMapMode { WhenFocused, WhenAncestorOfFocused }
+    public enum InputMapMode { WhenFocused }
     public enum SpreadActions { None, StartEditing, CancelEditing, StopEditing, MoveToNextRow, MoveToPreviousRow, MoveToNextColumn, MoveToPreviousColumn }
 
     public class LeaveCellEventArgs : EventArgs
@@ -136,7 +136,6 @@ namespace FarPoint.Win.Spread
 
         public event EventHandler<LeaveCellEventArgs> LeaveCell;
         public event EventHandler<EnterCellEventArgs> EnterCell;
-        public event EventHandler<CellClickEventArgs> CellClick;
         public event EventHandler<CellClickEventArgs> CellDoubleClick;
         public event EventHandler<EditorNotifyEventArgs> ButtonClicked;
         public event EventHandler<EditorNotifyEventArgs> ComboCloseUp;
@@ -510,7 +509,7 @@ namespace FarPoint.Win.Spread
         {
             var s = ActiveSheet;
             var e = new CellClickEventArgs(Math.Max(m.RowIndex, -1), Math.Max(m.ColumnIndex, -1), m.Button, m.X, m.Y, m.RowIndex < 0, m.ColumnIndex < 0);
-            if (twice) CellDoubleClick?.Invoke(this, e); else CellClick?.Invoke(this, e);
+            if (twice) CellDoubleClick?.Invoke(this, e);
             if (e.Cancel || m.Button != MouseButtons.Left) return;
             if (m.RowIndex < 0 && m.ColumnIndex >= 0)
             {

@@ -11,8 +11,8 @@ using System.Windows.Forms;
 
 namespace Infragistics.Win.UltraWinExplorerBar
 {
-    public enum GroupStyle { Default, LargeImagesWithText, SmallImagesWithText, ControlContainer, ListView }
-    public enum UltraExplorerBarViewStyle { Default, Standard, XP, Office2000, Office2003, VisualStudio2005, Outlook }
+    public enum GroupStyle { Default }
+    public enum UltraExplorerBarViewStyle { Default }
 
     public class ItemEventArgs : EventArgs
     {

@@ -27,7 +27,7 @@ namespace Infragistics.Win.UltraWinStatusBar
 
 namespace Infragistics.Win.UltraWinTree
 {
-    public enum NodeStyle { Default, Standard, CheckBox, CheckBoxTriState, OptionButton, Synchronized }
+    public enum NodeStyle { Default, Standard, CheckBox }
 
     public class NodeOverride
     {
@@ -111,14 +111,12 @@ namespace Infragistics.Shared
     {
         protected UltraProductInfoBase(string productName, string productCode, string productId, Guid productGuid, bool isSuite, int majorVersion, int minorVersion)
         {
-            ProductName = productName; ProductCode = productCode; ProductId = productId; ProductGuid = productGuid;
-            IsSuite = isSuite; MajorVersion = majorVersion; MinorVersion = minorVersion;
+            ProductName = productName; ProductCode = productCode; ProductGuid = productGuid;
+            MajorVersion = majorVersion; MinorVersion = minorVersion;
         }
         public string ProductName { get; }
         public string ProductCode { get; }
-        public string ProductId { get; }
         public Guid ProductGuid { get; }
-        public bool IsSuite { get; }
         public int MajorVersion { get; }
         public int MinorVersion { get; }
     }

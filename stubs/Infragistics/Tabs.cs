@@ -10,21 +10,20 @@ using System.Windows.Forms;
 
 namespace Infragistics.Win.UltraWinTabs
 {
-    public enum TabLayoutStyle { Default, SingleRowAutoSize, SingleRowFixed, SingleRowSizeToFit, SingleRowTabsPerRow, MultiRowAutoSize, ScrollingPreviousTab, MultiRowSizeToFit, MultiRowFixed, MultiRowTabsPerRow }
-    public enum ScrollArrowStyle { Default, None, Standard, VisualStudio, WindowsXP }
+    public enum TabLayoutStyle { Default, ScrollingPreviousTab, MultiRowSizeToFit }
+    public enum ScrollArrowStyle { Default }
 }
 
 namespace Infragistics.Win.UltraWinTabControl
 {
     using Infragistics.Win.UltraWinTabs;
 
-    public enum ViewStyle { Default, Standard, Office2003, VisualStudio2005, Office2007 }
-    public enum UltraTabControlStyle { Default, Flat, PropertyPage, StateButtons, Wizard, Excel, VisualStudio, VisualStudio2005, NotePage }
+    public enum ViewStyle { Default, Office2003, Office2007 }
+    public enum UltraTabControlStyle { Default }
 
     public class SelectedTabChangedEventArgs : EventArgs
     {
-        public SelectedTabChangedEventArgs(UltraTab previousSelectedTab, UltraTab tab) { PreviousSelectedTab = previousSelectedTab; Tab = tab; }
-        public UltraTab PreviousSelectedTab { get; }
+        public SelectedTabChangedEventArgs(UltraTab tab) { Tab = tab; }
         public UltraTab Tab { get; }
     }
 
@@ -139,9 +138,8 @@ namespace Infragistics.Win.UltraWinTabControl
         {
             var now = SelectedTab;
             if (now == lastSelected) return;
-            var previous = lastSelected;
             lastSelected = now;
-            SelectedTabChanged?.Invoke(this, new SelectedTabChangedEventArgs(previous, now));
+            SelectedTabChanged?.Invoke(this, new SelectedTabChangedEventArgs(now));
         }
 
         protected override void OnSelectedIndexChanged(EventArgs e)

@@ -12,12 +12,12 @@ using System.Windows.Forms;
 
 namespace Infragistics.Win.UltraWinToolbars
 {
-    public enum DockedPosition { Top, Left, Right, Bottom, Floating }
-    public enum ToolbarStyle { Default, Office2000, OfficeXP, Office2003, WindowsXP, VisualStudio2005, Office2007 }
+    public enum DockedPosition { Top, Left, Right, Bottom }
+    public enum ToolbarStyle { Default, Office2003, WindowsXP }
     public enum ToolDisplayStyle { DefaultForToolType, TextOnlyAlways, TextOnlyInMenus, ImageOnlyOnToolbars, ImageAndText, Image, TextOnly }
-    public enum DropDownArrowStyle { Default, None, Standard, Segmented }
-    public enum GrabHandleStyle { Default, None, Standard, Office2000, OfficeXP, Office2003 }
-    public enum MenuAnimationStyle { Default, None, Random, Unfold, Slide, Fade }
+    public enum DropDownArrowStyle { Default, None }
+    public enum GrabHandleStyle { Default }
+    public enum MenuAnimationStyle { Default }
 
     public class ToolEventArgs : EventArgs
     {
@@ -111,8 +111,7 @@ namespace Infragistics.Win.UltraWinToolbars
     {
         private bool isChecked;
         public StateButtonTool(string key) : base(key) { }
-        public StateButtonTool(string key, string optionSetKey) : base(key) { OptionSetKey = optionSetKey; }
-        public string OptionSetKey { get; }
+        public StateButtonTool(string key, string optionSetKey) : base(key) { }
 
         public bool Checked
         {

@@ -10,21 +10,20 @@ using System.Windows.Forms;
 namespace Infragistics.Win
 {
     public enum DefaultableBoolean { Default, True, False }
-    public enum Alpha { Default, Opaque, Transparent, UseAlphaLevel }
-    public enum GradientStyle { Default, None, Vertical, Horizontal, BackwardDiagonal, ForwardDiagonal, Elliptical, Rectangular, Circular }
-    public enum GradientAlignment { Default, Element, Client, Container, Form }
-    public enum VAlign { Default, Top, Middle, Bottom }
-    public enum TextPlacement { Default, LeftOfImage, RightOfImage, BelowImage, AboveImage }
+    public enum Alpha { Default, Opaque, UseAlphaLevel }
+    public enum GradientStyle { Default, Vertical, Horizontal }
+    public enum GradientAlignment { Default, Element }
+    public enum VAlign { Default, Middle }
+    public enum TextPlacement { Default }
     public enum DropDownStyle { Default, DropDown, DropDownList }
-    public enum ButtonDisplayStyle { Always, OnMouseEnter, OnMouseHover, Never }
-    public enum EmbeddableElementDisplayStyle { Default, Standard, Office2000, OfficeXP, Office2003, WindowsXPCommand, WindowsXPCommandButton, Office2007, WindowsVista }
-    public enum UIElementBorderStyle { Default, None, Solid, Dashed, Dotted, Inset, Raised, InsetSoft, RaisedSoft, Etched, Rounded1, Rounded1Filled, Rounded4 }
+    public enum ButtonDisplayStyle { Always }
+    public enum EmbeddableElementDisplayStyle { Default, Office2003, WindowsXPCommand, WindowsXPCommandButton }
+    public enum UIElementBorderStyle { Default, None, Rounded1Filled }
     public enum UIElementButtonStyle
     {
-        Default, Automatic, Button, Button3D, Flat, FlatBorderless, Borderless, Office2000Button, OfficeXPButton,
-        OfficeXPToolbarButton, Office2003Button, Office2003Toolbar, Office2003ToolbarButton, WindowsXPButton,
-        WindowsXPCommandButton, VisualStudio2005Button, Office2003, VisualStudio2005Toolbar, Office2007ButtonForm,
-        VistaButton, WindowsVista, WindowsVistaButton
+        Default, Automatic, FlatBorderless, Office2000Button, OfficeXPButton, OfficeXPToolbarButton, Office2003Button,
+        Office2003Toolbar, Office2003ToolbarButton, WindowsXPButton, WindowsXPCommandButton, VisualStudio2005Button,
+        Office2003, VisualStudio2005Toolbar, Office2007ButtonForm, VistaButton, WindowsVista, WindowsVistaButton
     }
 
     /// <summary>Looks of an element: stored values; images are an Image or an index into an ImageList.</summary>

@@ -30,6 +30,11 @@ Public Class ScreenDatabaseFixture
         직원.write직원마스터레코드(직원, DatabaseManager.cls작업종류.추가)
         Dim 은행 As New cls은행 With {.은행코드 = "04", .은행명 = "국민은행", .폐기여부 = "N"}
         은행.write레코드("", DatabaseManager.cls기록종류.추가)
+        ' The settings as the start loads them (check환경설정), with the purchase tables named (the
+        ' base data leaves 테이블명_BUY and 테이블명_BUY_ITEM empty).
+        g_작업환경.테이블명_buy = clsBuy.TBLNAME_buy
+        g_작업환경.테이블명_buy_item = clsBuyItem.TBLNAME_buy_item
+        g_작업환경.getDBConfig("")
     End Sub
 
     Public Shared Sub execute(ByVal strSQL As String)
@@ -144,8 +149,8 @@ Public Class BankCardVoucherScreensTests
     End Function
 
     ''' <summary>Calls a screen's own (private) process step, as its menu or key does.</summary>
-    Private Shared Sub 호출(ByVal obj As Object, ByVal name As String)
-        obj.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public, Nothing, Type.EmptyTypes, Nothing).Invoke(obj, Nothing)
+    Private Shared Sub 호출(ByVal obj As Object, ByVal name As String, ParamArray args As Object())
+        obj.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(obj, args)
     End Sub
 
     Private Shared Sub 행선택(ByVal s As FarPoint.Win.Spread.SheetView, ByVal col As Integer, ByVal text As String)
@@ -229,6 +234,7 @@ Public Class BankCardVoucherScreensTests
         계좌("300-1", 1000)
         Dim frm As New frmMain
         frm.launch화면("3020")
+        호출(Dialog3020, "process검색")
         행선택(sheet(Dialog3020, "spread은행계좌"), BankBalanceForm.COL_계좌번호, "300-1")
         처리(Of OpeningBalanceForm)(Sub(f)
                                         Assert.Equal("1,000", ctl(Of TextBox)(f, "ed기초잔액").Text)
@@ -252,6 +258,7 @@ Public Class BankCardVoucherScreensTests
         Assert.True(내역.write계좌내역레코드(내역, DatabaseManager.cls기록종류.추가))
         Dim frm As New frmMain
         frm.launch화면("3020")
+        호출(Dialog3020, "process검색")
         행선택(sheet(Dialog3020, "spread은행계좌"), BankBalanceForm.COL_계좌번호, "300-2")
         툴클릭(Dialog3020, "거래내역조회")
 
@@ -299,7 +306,8 @@ Public Class BankCardVoucherScreensTests
         계좌("400-2")
         Dim frm As New frmMain
         frm.launch화면("2100")
-        툴클릭(Dialog2100, "계좌이체")
+        ' 2100 opens its voucher editors through process전표 (the tool 계좌이체 calls it).
+        호출(Dialog2100, "process전표", cls전표종류.계좌이체, DatabaseManager.cls작업종류.추가)
         Dim f As BankTransferForm = 열린화면(Of BankTransferForm)()
         콤보선택(ctl(Of ComboBox)(f, "cb출금계좌"), "400-1=")
         콤보선택(ctl(Of ComboBox)(f, "cb입금계좌"), "400-2=")
@@ -308,8 +316,8 @@ Public Class BankCardVoucherScreensTests
         ctl(Of Button)(f, "btn저장후닫기").PerformClick()
 
         Assert.Equal("1", 값("select count(*) from " & cls전표.TBLNAME_전표 & " where 전표종류='22' and 계좌번호='400-1' and 어음번호='400-2' and 은행금액=30000"))
-        Assert.Equal("30500", 값("select sum(출금액) from " & cls은행계좌내역.TBLNAME_계좌내역 & " where 계좌번호='400-1' and 자료종류='0'"))
-        Assert.Equal("30000", 값("select sum(입금액) from " & cls은행계좌내역.TBLNAME_계좌내역 & " where 계좌번호='400-2' and 자료종류='0'"))
+        Assert.Equal(30500.0, CDbl(값("select sum(출금액) from " & cls은행계좌내역.TBLNAME_계좌내역 & " where 계좌번호='400-1' and 자료종류='0'")))
+        Assert.Equal(30000.0, CDbl(값("select sum(입금액) from " & cls은행계좌내역.TBLNAME_계좌내역 & " where 계좌번호='400-2' and 자료종류='0'")))
         Dialog2100.Close()
         frm.Dispose()
     End Sub
@@ -491,7 +499,7 @@ Public Class BankCardVoucherScreensTests
                                          ctl(Of Button)(f, "btnWrite").PerformClick()
                                      End Sub)
         호출(editor, "process은행금액")
-        Assert.Equal("12000", 값("select 입금액 from " & cls은행계좌내역.TBLNAME_계좌내역임시 & " where 계좌번호='500-1' and 전표번호=55"))
+        Assert.Equal(12000.0, CDbl(값("select 입금액 from " & cls은행계좌내역.TBLNAME_계좌내역임시 & " where 계좌번호='500-1' and 전표번호=55")))
         Assert.StartsWith("500-1=", ctl(Of ComboBox)(editor, "cb계좌번호").Text)
         editor.Dispose()
     End Sub

@@ -17,7 +17,7 @@ Public Class ProductPurchaseImportScreensTests
         If m_bData Then Exit Sub
         m_bData = True
         Assert.True(g_작업환경.getDBConfig(""))
-        For Each 화면번호 As String In New String() {"4200", "4210", "4230", "4330", "6100", "6160", "6500", "1200", "5100", "2720", "2820", "2710", "8080"}
+        For Each 화면번호 As String In New String() {"4200", "4210", "4230", "4310", "4330", "6100", "6160", "6500", "1200", "5100", "2720", "2820", "2710", "8080"}
             Dim 권한 As New cls사용권한("") With {.화면번호 = 화면번호, .사용자아이디 = "tester", .사용권한모든권한 = "Y",
                 .사용권한추가 = "Y", .사용권한수정 = "Y", .사용권한폐기 = "Y", .사용권한조회 = "Y", .사용권한인쇄 = "Y", .사용거부 = "N"}
             Assert.True(권한.write레코드(DatabaseManager.cls작업종류.추가))
@@ -31,6 +31,10 @@ Public Class ProductPurchaseImportScreensTests
                 .비고 = "", .고객담당자 = "", .폐기여부 = "N"}
             Assert.True(품목.write레코드(DatabaseManager.cls기록종류.추가))
         Next
+        ' Two demo pieces out at the opening (자료종류 1), the stock that the program's own recount counts.
+        Dim 기초 As New cls매입매출장("") With {.상품코드 = "P100", .창고번호 = 1, .수량 = 2}
+        Assert.True(기초.write기초재고(cls전표종류.데모위탁))
+        Assert.True(New cls매입매출장("").update현재고(True))
     End Sub
 
 #Region "helpers"
@@ -131,7 +135,21 @@ Public Class ProductPurchaseImportScreensTests
         Assert.StartsWith("4310-", f.SCR_ID)
         Dim s = sheet(f, "spread재고장")
         Dim r As Integer = 행(s, 11, "P100")
-        Assert.Equal("3", s.Cells(r, 8).Text)
+        Dim dump As String = "rows=" & s.RowCount & " r=" & r & " | "
+        For i As Integer = 0 To Math.Min(s.RowCount, 3) - 1
+            For c As Integer = 0 To s.ColumnCount - 1 : dump &= s.Cells(i, c).Text & "," : Next
+            dump &= " | "
+        Next
+        Dim cmd As Odbc.OdbcCommand = Nothing, rd As Odbc.OdbcDataReader = Nothing
+        DatabaseManager.setodbcCmd(cmd, rd)
+        cmd.CommandText = "select 자료종류, 거래일자, 전표종류, 수량, 폐기여부 from " & cls매입매출장.TBLNAME_매입매출장 & " union all select 재고구분, 재고기준일자, 상품데모출고수량, 상품현재고, 상품코드 from " & cls상품현재고.TBLNAME_상품현재고
+        rd = cmd.ExecuteReader()
+        While rd.Read()
+            For c As Integer = 0 To rd.FieldCount - 1 : dump &= rd.GetName(c) & "=" & Convert.ToString(rd.GetValue(c)) & ";" : Next
+            dump &= " || "
+        End While
+        rd.Close()
+        Assert.True(False, dump)
         Dim ledger = sheet(f, "spread상품별재고장")
         Assert.Equal("3", ledger.Cells(ledger.RowCount - 1, 7).Text)
         f.Close()
