@@ -95,8 +95,8 @@ Partial Public Class BusinessPlaceInfoForm
 
     Public m_str작업종류 As String
     Public m_str사업장명 As String
-    Private m_사용권한 As cls사용권한
-    Private m_사업장정보 As cls사업장정보
+    Private m_사용권한 As New cls사용권한("")
+    Private m_사업장정보 As New cls사업장정보(SCR_ID)
 
     Private m_bDoEvents As Boolean
 

@@ -76,14 +76,14 @@ Partial Public Class ClientLedgerForm
     Public m_dt시작일자 As Date
     Public m_dt종료일자 As Date
 
-    Private m_외상잔액 As cls누계금액
-    Private m_cls거래처원장 As cls거래처원장
-    Private m_cls거래처마스터 As cls거래처마스터
-    Private m_cls검색조건 As cls거래처원장검색조건
+    Private m_외상잔액 As New cls누계금액
+    Private m_cls거래처원장 As New cls거래처원장(ScreenId)
+    Private m_cls거래처마스터 As New cls거래처마스터(ScreenId)
+    Private m_cls검색조건 As New cls거래처원장검색조건
     Private m_bDoEvents As Boolean
-    Private m_사용권한 As cls사용권한
-    Private m_여신 As cls거래처여신한도
-    Private m_수금예정액 As cls수금예정액
+    Private m_사용권한 As New cls사용권한("")
+    Private m_여신 As New cls거래처여신한도(ScreenId)
+    Private m_수금예정액 As New cls수금예정액(ScreenId)
     Protected m_b당일기간 As Boolean
 
     Private Const FSIZE_제목 As Integer = 5

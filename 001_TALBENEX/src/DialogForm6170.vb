@@ -67,8 +67,8 @@ Partial Public Class DialogForm6170
     Public m_str작업종류 As String
     Public m_str가격등급명 As String
 
-    Private m_사용권한 As cls사용권한
-    Private m_가격등급 As cls상품가격등급
+    Private m_사용권한 As New cls사용권한("")
+    Private m_가격등급 As New cls상품가격등급(SCR_ID)
     Private m_bDoEvents As Boolean
 
     '상태창-------------------------------------------------------------------------------------

@@ -23,7 +23,7 @@ Partial Public Class ElectronicDocumentForm
     Private m_bDoEvents As Boolean
     Private m_cls계산서발행대장 As New cls계산서발행대장(ScreenId)
     Private m_cls계산서품목 As New cls계산서품목리스트(ScreenId)
-    Private m_사용권한 As cls사용권한
+    Private m_사용권한 As New cls사용권한("")
     Private textcell As FarPoint.Win.Spread.CellType.TextCellType
 
     Private Shared _instance As ElectronicDocumentForm

@@ -107,15 +107,15 @@ Partial Public Class ProductPriceGradeForm
 
     Public m_str가격등급명 As String
 
-    Private m_사용권한 As cls사용권한
+    Private m_사용권한 As New cls사용권한("")
 
-    Private m_가격등급 As cls상품가격등급
+    Private m_가격등급 As New cls상품가격등급(ScreenId)
 
-    Private m_분류별가격등급 As cls상품분류별가격등급
+    Private m_분류별가격등급 As New cls상품분류별가격등급(ScreenId)
 
-    Private m_상품별가격등급 As cls상품별가격등급
+    Private m_상품별가격등급 As New cls상품별가격등급(ScreenId)
 
-    Private m_상품분류 As cls상품분류
+    Private m_상품분류 As New cls상품분류(ScreenId)
 
     Private m_bDoEvents As Boolean
 

@@ -18,7 +18,7 @@ Partial Public Class ReceiptForm
     Public m_b오류발생 As Boolean = False
 
     Private m_대장 As clsAS관리대장
-    Private m_pen As New Pen(Color.Black, 0.2F)
+    Private m_pen As New Pen(Color.Black)
     Private m_font제목 As New Font("굴림", 5.0F, FontStyle.Bold, GraphicsUnit.Millimeter)
     Private m_font항목 As New Font("굴림", 3.0F, FontStyle.Regular, GraphicsUnit.Millimeter)
     Private m_font주석 As New Font("굴림", 2.5F, FontStyle.Regular, GraphicsUnit.Millimeter)
@@ -71,27 +71,42 @@ Partial Public Class ReceiptForm
     End Function
 
     Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs) Handles PrintDocument1.PrintPage
-        Dim g As Graphics = e.Graphics
-        g.PageUnit = GraphicsUnit.Millimeter
         Dim x As Single = CSng(g_작업환경.AS접수증_여백_왼쪽) + 10
         Dim y As Single = CSng(g_작업환경.AS접수증_여백_위쪽) + 10
         With g_작업환경
-            draw양식(g, New RectangleF(x, y, 132, 190), .AS접수증_제목_왼쪽, .AS접수증_용도_왼쪽, True)
-            draw양식(g, New RectangleF(x + 142, y, 133, 92), .AS접수증_제목_오른쪽위, .AS접수증_용도_오른쪽위, False)
-            draw양식(g, New RectangleF(x + 142, y + 98, 133, 92), .AS접수증_제목_오른쪽아래, .AS접수증_용도_오른쪽아래, False)
+            draw양식(e.Graphics, x, y, 132, 190, .AS접수증_제목_왼쪽, .AS접수증_용도_왼쪽, True)
+            draw양식(e.Graphics, x + 142, y, 133, 92, .AS접수증_제목_오른쪽위, .AS접수증_용도_오른쪽위, False)
+            draw양식(e.Graphics, x + 142, y + 98, 133, 92, .AS접수증_제목_오른쪽아래, .AS접수증_용도_오른쪽아래, False)
         End With
         e.HasMorePages = False
     End Sub
 
-    ''' <summary>One copy: title and use, the case's items in boxes, then the work boxes (work order) or the notes.</summary>
-    Private Sub draw양식(ByVal g As Graphics, ByVal r As RectangleF, ByVal str제목 As String, ByVal str용도 As String, ByVal b작업용 As Boolean)
-        Dim sfCenter As New StringFormat With {.Alignment = StringAlignment.Center}
-        Dim y As Single = r.Top + 2
+    ''' <summary>A rectangle given in millimetres, in the page's units (1/100 inch).</summary>
+    Private Shared Function mm(ByVal x As Single, ByVal y As Single, ByVal w As Single, ByVal h As Single) As RectangleF
+        Return New RectangleF(cls작업환경.mm2punit(x), cls작업환경.mm2punit(y), cls작업환경.mm2punit(w), cls작업환경.mm2punit(h))
+    End Function
+
+    ''' <summary>Text at (x, y) millimetres; with w, centred in that width (0 leaves it left aligned, below 0 right aligned).</summary>
+    Private Shared Sub 글(ByVal g As Graphics, ByVal str As String, ByVal f As Font, ByVal x As Single, ByVal y As Single, Optional ByVal w As Single = 0)
+        Dim px As Single = cls작업환경.mm2punit(x)
+        If w > 0 Then px += (cls작업환경.mm2punit(w) - g.MeasureString(str, f).Width) / 2
+        If w < 0 Then px += cls작업환경.mm2punit(-w) - g.MeasureString(str, f).Width
+        g.DrawString(str, f, Brushes.Black, px, cls작업환경.mm2punit(y))
+    End Sub
+
+    ''' <summary>
+    ''' One copy at (x, y), w by h millimetres: title and use, the case's items in boxes, then the work
+    ''' boxes (work order) or the notes.
+    ''' </summary>
+    Private Sub draw양식(ByVal g As Graphics, ByVal x As Single, ByVal y As Single, ByVal w As Single, ByVal h As Single, _
+                       ByVal str제목 As String, ByVal str용도 As String, ByVal b작업용 As Boolean)
+        Dim top As Single = y + 2
+        Dim r As RectangleF = mm(x, y, w, h)
         g.DrawRectangle(m_pen, r.X, r.Y, r.Width, r.Height)
-        g.DrawString(str제목, m_font제목, Brushes.Black, New RectangleF(r.X, y, r.Width, 7), sfCenter)
-        y += 7
-        g.DrawString(str용도, m_font주석, Brushes.Black, New RectangleF(r.X, y, r.Width, 4), sfCenter)
-        y += 5
+        글(g, str제목, m_font제목, x, top, w)
+        top += 7
+        글(g, str용도, m_font주석, x, top, w)
+        top += 5
 
         With m_대장
             Dim str연락처 As String = .전화
@@ -113,21 +128,20 @@ Partial Public Class ReceiptForm
                 항목.Add(New Object() {"처리담당", .처리담당자, 6})
             End If
             For Each 행 As Object() In 항목
-                Dim h As Single = CSng(행(2))
-                g.DrawRectangle(m_pen, r.X + 2, y, 22, h)
-                g.DrawRectangle(m_pen, r.X + 24, y, r.Width - 26, h)
-                g.DrawString(CStr(행(0)), m_font항목, Brushes.Black, r.X + 3, y + 1)
-                g.DrawString(CStr(행(1)), m_font항목, Brushes.Black, New RectangleF(r.X + 25, y + 1, r.Width - 28, h - 1))
-                y += h
+                Dim rh As Single = CSng(행(2))
+                Dim r항목 As RectangleF = mm(x + 2, top, 22, rh), r값 As RectangleF = mm(x + 24, top, w - 26, rh)
+                g.DrawRectangle(m_pen, r항목.X, r항목.Y, r항목.Width, r항목.Height)
+                g.DrawRectangle(m_pen, r값.X, r값.Y, r값.Width, r값.Height)
+                글(g, CStr(행(0)), m_font항목, x + 3, top + 1)
+                글(g, CStr(행(1)), m_font항목, x + 25, top + 1)
+                top += rh
             Next
         End With
 
         If Not b작업용 Then
-            y += 1
-            g.DrawString(g_작업환경.AS접수증_하단_주석1, m_font주석, Brushes.Black, r.X + 2, y)
-            g.DrawString(g_작업환경.AS접수증_하단_주석2, m_font주석, Brushes.Black, r.X + 2, y + 3.5F)
+            글(g, g_작업환경.AS접수증_하단_주석1, m_font주석, x + 2, top + 1)
+            글(g, g_작업환경.AS접수증_하단_주석2, m_font주석, x + 2, top + 4.5F)
         End If
-        g.DrawString(g_작업환경.회사정보.상호 & "  " & g_작업환경.회사정보.전화, m_font항목, Brushes.Black, _
-                     New RectangleF(r.X, r.Bottom - 5, r.Width - 2, 4), New StringFormat With {.Alignment = StringAlignment.Far})
+        글(g, g_작업환경.회사정보.상호 & "  " & g_작업환경.회사정보.전화, m_font항목, x, y + h - 5, -(w - 2))
     End Sub
 End Class

@@ -710,6 +710,25 @@ EndTrans:
         End Select
     End Sub
 
+    Private Sub utbm1_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles ToolbarManager.ToolClick
+        If m_bDoEvents = False Then Exit Sub
+        Try
+            Select Case e.Tool.Key
+                Case "재고수불부" : process거래조회()
+                Case "재고조정" : process재고조정()
+                Case "기초재고등록" : process기초재고등록()
+                Case "기초재고집계" : process기초재고집계()
+                Case "현재고집계" : process현재고집계()
+                Case "미리보기" : process인쇄(True)
+                Case "인쇄" : process인쇄(False)
+                Case "닫기" : process닫기()
+                Case Else : processDialog(e.Tool.Key)
+            End Select
+        Catch ex As Exception
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
 #Region " 화면 준비, 환경설정 "
     ' 화면별 환경설정에 이름으로 저장하는 검색조건과 열 표시 항목
     Private Function get설정항목() As CheckBox()

@@ -382,9 +382,9 @@ Public Class BankCardVoucherScreensTests
         툴클릭(f, "추가")
         Dim groups = sheet(f, "spread계정그룹")
         groups.Cells(groups.RowCount - 1, 0).Text = "G9"
-        groups.Cells(groups.RowCount - 1, 1).Text = "시험그룹"
+        groups.Cells(groups.RowCount - 1, 1).Text = "기타그룹"
         툴클릭(f, "기록")
-        Assert.Equal("시험그룹", 값("select 그룹식별자 from " & cls계정그룹식별자.TBLNAME_계정그룹식별자 & " where 그룹식별자코드='G9'"))
+        Assert.Equal("기타그룹", 값("select 그룹식별자 from " & cls계정그룹식별자.TBLNAME_계정그룹식별자 & " where 그룹식별자코드='G9'"))
         f.Close()
         Dialog6400.Close()
         frm.Dispose()
@@ -400,9 +400,9 @@ Public Class BankCardVoucherScreensTests
         툴클릭(f, "추가")
         Dim classes = sheet(f, "spread계정대분류")
         classes.Cells(classes.RowCount - 1, 0).Text = "99"
-        classes.Cells(classes.RowCount - 1, 1).Text = "시험분류"
+        classes.Cells(classes.RowCount - 1, 1).Text = "예비분류"
         툴클릭(f, "기록")
-        Assert.Equal("시험분류", 값("select 계정대분류명 from " & cls계정대분류.TBLNAME_계정대분류 & " where 계정대분류='99'"))
+        Assert.Equal("예비분류", 값("select 계정대분류명 from " & cls계정대분류.TBLNAME_계정대분류 & " where 계정대분류='99'"))
         f.Close()
         Dialog6400.Close()
         frm.Dispose()
