@@ -4,7 +4,7 @@
 set -e
 PKGS="mono-devel libmono-system-windows-forms4.0-cil libmono-system-data4.0-cil libmono-i18n4.0-all
  libmono-sqlite4.0-cil libgdiplus xvfb xauth fonts-nanum mariadb-server unixodbc odbc-mariadb xdg-utils
- cups cups-pdf cups-bsd matchbox-window-manager locales"
+ cups cups-pdf cups-bsd matchbox-window-manager locales sqlite3"
 missing=""
 for p in $PKGS; do dpkg -s "$p" >/dev/null 2>&1 || missing="$missing $p"; done
 if [ -n "$missing" ]; then

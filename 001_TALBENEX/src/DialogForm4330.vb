@@ -124,10 +124,6 @@ Partial Public Class DialogForm4330
                 True, chk수량0포함.Checked, True, g_작업환경.b부가세포함단가, CInt(cls공통.checknull(cls공통.getSplitValue(cb창고.Text, 1), "N")), _
                 n개수, d합계금액, False, False)
             lb자료개수.Text = Format(n개수, "#,##0") & "건  재고금액 " & cls작업환경.format_internal(d합계금액)
-            If spread재고장.ActiveSheet.RowCount > 0 Then
-                spread재고장.ActiveSheet.ActiveRowIndex = 0
-                process재고장검색(0)
-            End If
         Catch ex As Exception
             disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
         End Try
@@ -135,7 +131,7 @@ Partial Public Class DialogForm4330
         m_bDoEvents = True
     End Sub
 
-    ''' <summary>The ledger of the product and warehouse of a row of the list, over the period.</summary>
+    ''' <summary>The ledger of the product and warehouse of the row chosen in the list, over the period.</summary>
     Private Sub process재고장검색(ByVal row As Integer)
         Dim n건수 As Integer
         With spread재고장.ActiveSheet

@@ -305,7 +305,7 @@ Partial Public Class ProductMasterForm
     Private Sub process엑셀가져오기()
         Try
 
-            Dim frm As New TALBENEX.frm8080
+            Dim frm As New TALBENEX.ExcelImportForm
             frm.m_strCallerID = cls공통.getScrId(ScreenId)
             frm.ShowDialog()
         Catch ex As System.Exception

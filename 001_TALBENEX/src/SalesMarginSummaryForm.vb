@@ -544,6 +544,7 @@ Partial Public Class SalesMarginSummaryForm
         Me.BackColor = g_작업환경.윈도우_배경색상
         Me.pnl검색조건.BackColor = g_작업환경.검색조건_배경색상
         Me.pnl고급.Visible = Me.chk고급.Checked
+        ed검색어.Text = ""
 
         m_cls매입매출장 = New cls매입매출장(SCR_ID)
         cb사업장.Items.Clear()

@@ -36,6 +36,22 @@ Partial Public Class TaxInvoiceForm
         Me.Close()
     End Sub
 
+    Private Sub frm2106_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        m_bDoEvents = False
+        initMe()
+        If m_b오류발생 = False Then m_bDoEvents = True
+    End Sub
+
+    Private Sub btn인쇄_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn인쇄.Click
+        If m_bDoEvents = False Then Exit Sub
+        process계산서발행()
+    End Sub
+
+    Private Sub btn닫기_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn닫기.Click
+        If m_bDoEvents = False Then Exit Sub
+        process닫기()
+    End Sub
+
 #Region " Variables "
     Public m_strCallerID As String = ""
     Public m_b오류발생 As Boolean = False

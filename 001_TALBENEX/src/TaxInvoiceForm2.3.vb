@@ -513,6 +513,22 @@ Partial Public Class TaxInvoiceForm2
         Me.Close()
 
     End Sub
+
+    Private Sub frm2107_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        m_bDoEvents = False
+        initMe()
+        If m_b오류발생 = False Then m_bDoEvents = True
+    End Sub
+
+    Private Sub btn저장_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn저장.Click
+        If m_bDoEvents = False Then Exit Sub
+        process계산서발행대장기록()
+    End Sub
+
+    Private Sub btn닫기_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn닫기.Click
+        If m_bDoEvents = False Then Exit Sub
+        process닫기()
+    End Sub
 #Region " 윈도우 생성자 "
 
     Public Sub New()

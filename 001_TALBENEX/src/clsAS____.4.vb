@@ -614,8 +614,8 @@ Public Class clsAS관리대장
                     ' spaces into zeros. Example: 13 becomes "  13", then "0013".
                     strSQL = strSQL + "    ELSE '" + getPrefix접수번호(Me.접수일자) + "'+REPLACE(STR(CONVERT(INT, SUBSTRING(MAX(접수번호), 5, 4)) + 1, 4, 0),' ','0') END"
                 Else
-                    ' The same four-digit zero padding, done with LPAD for the non-MSSQL branch.
-                    strSQL = strSQL + "    ELSE '" + getPrefix접수번호(Me.접수일자) + "'+LPAD(CAST(CAST(SUBSTRING(MAX(접수번호), 5, 4) AS UNSIGNED) + 1 AS CHAR(4)), 4,'0') END"
+                    ' The same four-digit zero padding, done with LPAD and joined with CONCAT (MySQL's + adds numbers).
+                    strSQL = strSQL + "    ELSE CONCAT('" + getPrefix접수번호(Me.접수일자) + "', LPAD(CAST(CAST(SUBSTRING(MAX(접수번호), 5, 4) AS UNSIGNED) + 1 AS CHAR(4)), 4,'0')) END"
                 End If
 
                 strSQL = strSQL + "," + DATE_QT + Me.접수일자.ToShortDateString + DATE_QT
@@ -2136,6 +2136,7 @@ Public Class clsAS관리대장
                 rowcount = rowcount + 1
             Next
             dt.Clear()
+            ret = True
         Catch ex As Exception
             ret = False
             Call resetodbcCmd(cmd, rd)

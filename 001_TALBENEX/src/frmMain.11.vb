@@ -176,6 +176,7 @@ Partial Public Class frmMain
                 Case "8003" : 화면 = Sub() If EnsureDialog8003() Then show화면(Dialog8003)
                 Case "8004" : 화면 = Sub() If EnsureDialog8004() Then show화면(Dialog8004)
                 Case "8110" : 화면 = Sub() If EnsureDialog7010() Then Dialog7010.launch8110()
+                Case "8080", "8081" : 화면 = Sub() Call New ExcelImportForm With {.m_strCallerID = strKey}.ShowDialog()
                 Case "2010" : 화면 = Sub() show화면(new화면(Dialog2010))
                 Case "2020" : 화면 = Sub() show화면(new화면(Dialog2020))
                 Case "2030" : 화면 = Sub() show화면(new화면(Dialog2030))

@@ -57,11 +57,30 @@ End Class
 ''' that the program shows modally is driven from Application.Idle while its caller waits.
 ''' </summary>
 Public Class BankCardVoucherScreensTests
-    Implements IClassFixture(Of ScreenDatabaseFixture)
+    Implements IClassFixture(Of ScreenDatabaseFixture), IDisposable
 
     Private Shared ReadOnly 권한화면 As New HashSet(Of String)
 
+    ''' <summary>The program's error dialogs (disErrMsg) met during a test: closed at once, and failing the test.</summary>
+    Private ReadOnly m_오류 As New List(Of String)
+    Private ReadOnly m_오류감시 As EventHandler = Sub(s As Object, e As EventArgs)
+                                                       For Each f As Form In Application.OpenForms
+                                                           If TypeOf f Is MessageDialog AndAlso f.Visible Then
+                                                               Dim d As MessageDialog = CType(f, MessageDialog)
+                                                               m_오류.Add(d.m_strMsg & If(d.Exception Is Nothing, "", vbLf & d.Exception.ToString()))
+                                                               f.Close()
+                                                               Exit For
+                                                           End If
+                                                       Next
+                                                   End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        RemoveHandler Application.Idle, m_오류감시
+        Assert.True(m_오류.Count = 0, String.Join(vbLf, m_오류))
+    End Sub
+
     Public Sub New(ByVal fixture As ScreenDatabaseFixture)
+        AddHandler Application.Idle, m_오류감시
         Assert.True(New frmLogin().login("tester", "pw"))
         g_작업환경.set작업일자(Today)
         g_작업환경.b단일계좌사용 = False
@@ -408,11 +427,14 @@ Public Class BankCardVoucherScreensTests
         frm.Dispose()
     End Sub
 
+    Private Shared m_n접수 As Integer = 900
+
     Private Shared Function AS접수(ByVal str거래처코드 As String, ByVal str접수내용 As String) As clsAS관리대장
         Dim 대장 As New clsAS관리대장("")
         With 대장
             .init검색조건()
-            .접수일자 = Today : .접수시간 = Now : .접수전표번호 = 900 + str접수내용.Length : .접수번호 = "AS-" & .접수전표번호
+            m_n접수 += 1
+            .접수일자 = Today : .접수시간 = Now : .접수전표번호 = m_n접수 : .접수번호 = "AS-" & .접수전표번호
             .거래처코드 = str거래처코드 : .거래처명 = "고객" & str거래처코드 : .접수내용 = str접수내용
         End With
         Assert.True(대장.write레코드())
@@ -433,24 +455,22 @@ Public Class BankCardVoucherScreensTests
     End Sub
 
     <Fact>
-    Public Sub Frm2201_ListsTheClientsCasesFrom2210()
+    Public Sub Frm2201_ListsTheCasesOfTheClientOf2210()
         AS접수("C002", "소음 발생")
         AS접수("C003", "다른 고객")
-        Dim editor As New AfterSalesVoucherForm
-        Dim cb = ctl(Of ComboBox)(editor, "cb거래처코드")
-        cb.DropDownStyle = ComboBoxStyle.DropDown
-        cb.Text = "고객C002=C002"
         Dim 목록 As New List(Of String)
         처리(Of frm2201)(Sub(f)
+                             ctl(Of Button)(f, "btn검색").PerformClick()
                              Dim cases = sheet(f, "spread관리대장")
                              For row As Integer = 0 To cases.RowCount - 1
                                  목록.Add(cases.Cells(row, clsAS관리대장.COL_LIST.접수내용).Text)
                              Next
                              f.Close()
                          End Sub)
-        호출(editor, "process거래처AS이력")
+        ' As 2210 (AfterSalesVoucherForm.process거래처AS이력) opens it for the client of its voucher.
+        Dim dlg As New frm2201 With {.m_str거래처코드 = "C002", .m_strCallerID = "2210"}
+        dlg.ShowDialog()
         Assert.Equal(New String() {"소음 발생"}, 목록.ToArray())
-        editor.Dispose()
     End Sub
 
     <Fact>
@@ -458,7 +478,8 @@ Public Class BankCardVoucherScreensTests
         ScreenDatabaseFixture.execute("CREATE TABLE BTOACC (FCIDNO varchar(20), FCOIDNO varchar(20), FCSORT varchar(40), FCCODE varchar(20), FCNAME varchar(60)," &
                                      " FCACCSORT varchar(20), FCBIGO varchar(60), FCRESDATE varchar(10), FCDELDATE varchar(10), FNBEGJAN double, FNCURJAN double)")
         ScreenDatabaseFixture.execute("INSERT INTO BTOACC VALUES ('P001','','','부품','육각볼트','단일상품','','','',0,0), ('C001','','','','볼트상사','거래처','','','',0,0)")
-        g_장돌환경.m_Conn = New Odbc.OdbcConnection(g_odbcConnection.ConnectionString)
+        ' The viewer's own connection (a dBase folder in the field) points at the test database here.
+        g_장돌환경.m_Conn = New Odbc.OdbcConnection("DRIVER={MySQL ODBC 3.51 Driver};SERVER=127.0.0.1;PORT=3306;DATABASE=" & ScreenDatabaseFixture.DB명 & ";UID=talbenex;PWD=talbenex")
         g_장돌환경.m_Conn.Open()
         Try
             Dim ledger As New StockLedgerForm

@@ -149,9 +149,9 @@ Public Class DataPathTests
             Assert.Equal("products", g_작업환경.테이블명_상품마스터)
 
             ' Korean text saved as the settings screen saves it reads back the same.
-            Assert.True(cls환경설정.write공용변수값("", "상호", "가나다상사"))
+            Assert.True(cls환경설정.write공용변수값("", "상호", "동해상사"))
             Assert.True(g_작업환경.환경설정.get공용변수값("", "상호", str))
-            Assert.Equal("가나다상사", str)
+            Assert.Equal("동해상사", str)
         Finally
             DatabaseManager.setodbcCmd(cmd, rd)
             cmd.CommandText = "DROP DATABASE IF EXISTS " & DB명

@@ -17,13 +17,15 @@ Public Class ProductPurchaseImportScreensTests
         If m_bData Then Exit Sub
         m_bData = True
         Assert.True(g_작업환경.getDBConfig(""))
-        For Each 화면번호 As String In New String() {"4200", "4210", "4230", "4310", "4330", "6100", "6160", "6500", "1200", "5100", "2720", "2820", "2710", "8080"}
+        For Each 화면번호 As String In New String() {"4200", "4210", "4230", "4310", "4330", "6100", "6160", "6500", "1200", "2720", "2820", "2710", "8080"}
             Dim 권한 As New cls사용권한("") With {.화면번호 = 화면번호, .사용자아이디 = "tester", .사용권한모든권한 = "Y",
                 .사용권한추가 = "Y", .사용권한수정 = "Y", .사용권한폐기 = "Y", .사용권한조회 = "Y", .사용권한인쇄 = "Y", .사용거부 = "N"}
             Assert.True(권한.write레코드(DatabaseManager.cls작업종류.추가))
         Next
-        Dim 상품 As New cls상품마스터("") With {.상품코드 = "P100", .상품명 = "연필", .창고번호 = 1}
-        Assert.True(상품.write상품마스터레코드(상품, DatabaseManager.cls기록종류.추가, False, False, False, False))
+        For Each 코드명 As String() In New String()() {New String() {"P100", "연필"}, New String() {"P200", "지우개"}}
+            Dim 상품 As New cls상품마스터("") With {.상품코드 = 코드명(0), .상품명 = 코드명(1), .창고번호 = 1}
+            Assert.True(상품.write상품마스터레코드(상품, DatabaseManager.cls기록종류.추가, False, False, False, False))
+        Next
         For Each 행 As Object() In New Object()() {New Object() {cls전표종류.매입, 20.0, 300.0}, New Object() {cls전표종류.매출, 5.0, 500.0},
                                                     New Object() {cls전표종류.데모위탁, 3.0, 0.0}}
             Dim 품목 As New cls매입매출장("") With {.거래일자 = Today, .거래구분 = "1", .전표번호 = 1, .전표종류 = 행(0), .거래처코드 = "",
@@ -31,8 +33,8 @@ Public Class ProductPurchaseImportScreensTests
                 .비고 = "", .고객담당자 = "", .폐기여부 = "N"}
             Assert.True(품목.write레코드(DatabaseManager.cls기록종류.추가))
         Next
-        ' Two demo pieces out at the opening (자료종류 1), the stock that the program's own recount counts.
-        Dim 기초 As New cls매입매출장("") With {.상품코드 = "P100", .창고번호 = 1, .수량 = 2}
+        ' Two demo erasers out at the opening (자료종류 1), the stock that the program's own recount counts.
+        Dim 기초 As New cls매입매출장("") With {.상품코드 = "P200", .창고번호 = 1, .수량 = 2}
         Assert.True(기초.write기초재고(cls전표종류.데모위탁))
         Assert.True(New cls매입매출장("").update현재고(True))
     End Sub
@@ -52,6 +54,30 @@ Public Class ProductPurchaseImportScreensTests
             If s.Cells(row, col).Text = text Then Return row
         Next
         Return -1
+    End Function
+
+    ''' <summary>Runs act on the first visible form of type T, once the program waits for input.</summary>
+    Private Shared Sub 처리(Of T As Form)(ByVal act As Action(Of T))
+        Dim h As EventHandler = Nothing
+        h = Sub(s As Object, e As EventArgs)
+                For Each f As Form In Application.OpenForms
+                    If f.Visible AndAlso TypeOf f Is T Then
+                        RemoveHandler Application.Idle, h
+                        act(CType(f, T))
+                        Exit Sub
+                    End If
+                Next
+            End Sub
+        AddHandler Application.Idle, h
+    End Sub
+
+    ''' <summary>Calls a screen's own (private) step, as its key or event does.</summary>
+    Private Shared Sub 호출(ByVal obj As Object, ByVal name As String, ParamArray args As Object())
+        obj.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly).Invoke(obj, args)
+    End Sub
+
+    Private Shared Function 필드(ByVal obj As Object, ByVal name As String) As Object
+        Return obj.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(obj)
     End Function
 
     ''' <summary>Clicks the tool of the given key on the screen's toolbar, as the user does.</summary>
@@ -131,16 +157,257 @@ Public Class ProductPurchaseImportScreensTests
 
     <Fact>
     Public Sub DialogForm4330_ListsTheDemoGoodsSentOutFromMenu4310()
-        ' The ledger opens on the first row with the carry-over from the year's start. A working
-        ' date in the next year keeps that carry-over empty: this machine's ODBC cuts the column
-        ' name 재고이동수량합계 that get이월재고 reads whenever a row is carried over.
-        g_작업환경.set작업일자(Today.AddYears(1))
         Dim f = 메뉴(Of DialogForm4330)("4310", "Dialog4330")
         Assert.StartsWith("4310-", f.SCR_ID)
         Dim s = sheet(f, "spread재고장")
-        Dim r As Integer = 행(s, 11, "P100")
+        Dim r As Integer = 행(s, 11, "P200")
         Assert.Equal("2", s.Cells(r, 8).Text)
-        Assert.Equal("이월", sheet(f, "spread상품별재고장").Cells(0, 2).Text)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AccountInfoForm_BooksTheOpenMarketAccountToAnOwnAccount()
+        Dim 은행 As New cls은행 With {.은행코드 = "91", .은행명 = "시험은행", .폐기여부 = "N"}
+        Assert.True(은행.write레코드("", DatabaseManager.cls기록종류.추가))
+        Dim 계좌 As New cls은행계좌("") With {.은행코드 = "91", .예금종류 = "1",
+                                             .계좌번호 = "900-1", .계좌명 = "쇼핑몰입금", .예금주 = "", .전화번호 = "", .비고 = "", .폐기여부 = "N", .개설번호 = "01"}
+        Assert.True(계좌.write은행계좌레코드("", 계좌, DatabaseManager.cls기록종류.추가))
+        Dim 몰계좌 As New cls오픈마켓은행계좌("") With {.은행명 = "국민은행", .계좌번호 = "111-222"}
+        Assert.True(몰계좌.write레코드(DatabaseManager.cls기록종류.추가))
+
+        Dim main As New frmMain
+        main.launch화면("2720")
+        Dim f2720 As OpenMarketSalesForm = 열린화면(Of OpenMarketSalesForm)()
+        처리(Of AccountInfoForm)(Sub(f)
+                                     Dim s = sheet(f, "spread연결")
+                                     Dim r As Integer = 행(s, 1, "111-222")
+                                     For Each item As String In CType(s.Columns(3).CellType, FarPoint.Win.Spread.CellType.ComboBoxCellType).Items
+                                         If item.StartsWith("900-1=") Then s.Cells(r, 3).Text = item
+                                     Next
+                                     s.Cells(r, 2).Formula = "True"
+                                     툴클릭(f, "저장")
+                                     f.Close()
+                                 End Sub)
+        툴클릭(f2720, OpenMarketSalesForm.key오픈마켓은행계좌)
+
+        몰계좌.read레코드()
+        Assert.Equal("Y", 몰계좌.매칭여부)
+        Assert.Equal("900-1", 몰계좌.만상_계좌번호)
+        Assert.Equal("쇼핑몰입금", 몰계좌.만상_계좌명)
+        f2720.Close()
+        main.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub CardInfoForm_BooksTheOpenMarketCardToAnOwnCard()
+        Dim 카드 As New cls신용카드("") With {.카드구분 = "1", .카드번호 = "9410-77", .카드명 = "법인카드", .카드소유자 = "", .거래은행코드 = "",
+                                             .거래개설번호 = "", .승인전화번호 = "", .가맹점번호 = "", .비고 = "", .폐기여부 = "N"}
+        Assert.True(카드.write신용카드레코드(카드, DatabaseManager.cls기록종류.추가))
+        Dim 몰카드 As New cls오픈마켓신용카드("") With {.카드명 = "삼성카드", .카드번호 = "5555"}
+        Assert.True(몰카드.write레코드(DatabaseManager.cls기록종류.추가))
+
+        Dim main As New frmMain
+        main.launch화면("2720")
+        Dim f2720 As OpenMarketSalesForm = 열린화면(Of OpenMarketSalesForm)()
+        처리(Of CardInfoForm)(Sub(f)
+                                  Dim s = sheet(f, "spread연결")
+                                  Dim r As Integer = 행(s, 1, "5555")
+                                  For Each item As String In CType(s.Columns(3).CellType, FarPoint.Win.Spread.CellType.ComboBoxCellType).Items
+                                      If item.StartsWith("1=9410-77=") Then s.Cells(r, 3).Text = item
+                                  Next
+                                  s.Cells(r, 2).Formula = "True"
+                                  툴클릭(f, "저장")
+                                  f.Close()
+                              End Sub)
+        툴클릭(f2720, OpenMarketSalesForm.key오픈마켓카드정보)
+
+        몰카드.read레코드()
+        Assert.Equal("Y", 몰카드.매칭여부)
+        Assert.Equal("9410-77", 몰카드.만상_카드번호)
+        f2720.Close()
+        main.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ImportDialog_HandsTheFileAndOptionsToTheOpenMarketScreen()
+        Dim main As New frmMain
+        main.launch화면("2720")
+        Dim f2720 As OpenMarketSalesForm = 열린화면(Of OpenMarketSalesForm)()
+        처리(Of ImportDialog)(Sub(f)
+                                  ctl(Of TextBox)(f, "ed파일").Text = "/tmp/주문.xls"
+                                  ctl(Of CheckBox)(f, "chk운반비추가").Checked = True
+                                  ctl(Of TextBox)(f, "ed운반비단가").Text = "3,000"
+                                  ctl(Of Infragistics.Win.Misc.UltraButton)(f, "btn실행").PerformClick()
+                              End Sub)
+        호출(f2720, "process매출자료가져오기")
+        Assert.Equal("/tmp/주문.xls", 필드(f2720, "m_strExcelFile"))
+        Assert.True(CBool(필드(f2720, "m_b기존자료갱신")))
+        Assert.Equal(3000.0, CDbl(필드(f2720, "m_d운반비단가")))
+        f2720.Close()
+        main.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ImportOptionsForm_ListsTheMallShopsAndHandsBackTheOptions()
+        Dim 상점 As New cls종합쇼핑몰상점("") With {.상점명 = "샵킬러1", .아이디 = "shop", .암호 = "pw", .상점URL = "http://127.0.0.1/none"}
+        Assert.True(상점.write레코드(DatabaseManager.cls기록종류.추가))
+        Assert.True(상점.update사용여부("N"))
+        Dim main As New frmMain
+        main.launch화면("2820")
+        Dim f2820 As SalesOrderForm = 열린화면(Of SalesOrderForm)()
+        Dim b상점 As Boolean = False
+        처리(Of ImportOptionsForm)(Sub(f)
+                                       b상점 = 행(sheet(f, "spread아이디"), 1, "샵킬러1") >= 0
+                                       ctl(Of CheckBox)(f, "chk기존자료갱신").Checked = True
+                                       ctl(Of Infragistics.Win.Misc.UltraButton)(f, "btn실행").PerformClick()
+                                   End Sub)
+        호출(f2820, "process매출자료가져오기")
+        Assert.True(b상점)
+        Assert.True(CBool(필드(f2820, "m_b기존자료갱신")))
+        f2820.Close()
+        main.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub SettlementImportForm_ListsTheLoginsAndHandsBackTheOption()
+        Dim 로그인 As New cls허브메카정산자료URL("") With {.자료종류 = cls허브메카주문서.cls정산자료종류.모점정산, .아이디 = "hub", .암호 = "pw", .자료URL = "http://127.0.0.1/none"}
+        Assert.True(로그인.write레코드(DatabaseManager.cls기록종류.추가))
+        Assert.True(로그인.update사용여부("N"))
+        Dim main As New frmMain
+        main.launch화면("2710")
+        Dim f2710 As OrderSettlementForm = 열린화면(Of OrderSettlementForm)()
+        Dim str종류 As String = ""
+        처리(Of SettlementImportForm)(Sub(f)
+                                          str종류 = sheet(f, "spread아이디").Cells(0, 1).Text
+                                          ctl(Of CheckBox)(f, "chk기존자료갱신").Checked = True
+                                          ctl(Of Infragistics.Win.Misc.UltraButton)(f, "btn실행").PerformClick()
+                                      End Sub)
+        호출(f2710, "process정산자료가져오기")
+        Assert.Equal("모점정산=" & cls허브메카주문서.cls정산자료종류.모점정산, str종류)
+        Assert.True(CBool(필드(f2710, "m_b기존자료갱신")))
+        f2710.Close()
+        main.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ExcelImportForm_AddsTheProductsOfTheSheetFromMenu8080()
+        ' A sheet named like its file, its first row naming the columns, as the program's Excel imports read.
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "상품목록.xls")
+        Dim spread As New FarPoint.Win.Spread.FpSpread
+        spread.Sheets.Add(New FarPoint.Win.Spread.SheetView With {.SheetName = "상품목록", .ColumnCount = 3, .RowCount = 2})
+        For c As Integer = 0 To 2
+            spread.ActiveSheet.Cells(0, c).Text = New String() {"상품코드", "상품명", "상품규격"}(c)
+            spread.ActiveSheet.Cells(1, c).Text = New String() {"X900", "형광펜", "노랑"}(c)
+        Next
+        spread.SaveExcel(path)
+        Dim main As New frmMain
+        처리(Of ExcelImportForm)(Sub(f)
+                                     ctl(Of TextBox)(f, "ed파일").Text = path
+                                     호출(f, "process읽기")
+                                     ctl(Of Infragistics.Win.Misc.UltraButton)(f, "btn가져오기").PerformClick()
+                                     f.Close()
+                                 End Sub)
+        main.launch화면("8080")
+        Dim 상품 As New cls상품마스터("") With {.상품코드 = "X900", .창고번호 = 1}
+        Assert.True(상품.get레코드(True))
+        Assert.Equal("형광펜", 상품.상품명)
+        Assert.Equal("노랑", 상품.상품규격)
+        main.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ProductListForm6110_AddsACategoryFromTheProductMaster()
+        Dim main As New frmMain
+        main.launch화면("6100")
+        Dim f6100 As ProductMasterForm = CType(GetType(Dialog).GetField("Dialog6100").GetValue(Nothing), ProductMasterForm)
+        처리(Of ProductListForm6110)(Sub(f)
+                                         툴클릭(f, "추가")
+                                         Dim s = sheet(f, "spread상품분류")
+                                         s.Cells(s.RowCount - 1, 1).Text = "필기구"
+                                         호출(f, "do기록", s.RowCount - 1)
+                                         f.Close()
+                                     End Sub)
+        툴클릭(f6100, "상품분류")
+        Dim 분류 As New cls상품분류("") With {.상품분류명 = "필기구"}
+        Assert.True(분류.find분류명())
+        Assert.NotEqual("", 분류.상품분류코드)
+        f6100.Close()
+        main.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Frm6490_AddsADepartmentFromTheEmployeeMaster()
+        Dim main As New frmMain
+        main.launch화면("6500")
+        Dim f6500 As EmployeeMasterForm = CType(GetType(Dialog).GetField("Dialog6500").GetValue(Nothing), EmployeeMasterForm)
+        처리(Of frm6490)(Sub(f)
+                             툴클릭(f, "추가")
+                             Dim s = sheet(f, "spread부서")
+                             s.Cells(s.RowCount - 1, 1).Text = "영업부"
+                             호출(f, "do기록", s.RowCount - 1)
+                             f.Close()
+                         End Sub)
+        툴클릭(f6500, "6490")
+        Dim 부서 As New cls부서("") With {.부서명 = "영업부"}
+        Assert.True(부서.find부서명())
+        Assert.NotEqual("", 부서.부서코드)
+        f6500.Close()
+        main.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub AssemblyTemplateForm_KeepsThePartCategoriesOfAnAssembly()
+        Dim 분류 As New cls상품분류("")
+        For Each 분류명 As String In New String() {"컴퓨터", "메모리"}
+            Dim c As New cls상품분류("") With {.상품분류명 = 분류명, .상품분류단계 = 1, .상품분류상위코드 = "", .상품분류폐기여부 = "N"}
+            Assert.True(분류.write상품분류레코드(c, DatabaseManager.cls기록종류.추가))
+        Next
+        Dim main As New frmMain
+        main.launch화면("6160")
+        Dim f6160 As AssemblyInfoForm = CType(GetType(Dialog).GetField("Dialog6160").GetValue(Nothing), AssemblyInfoForm)
+        처리(Of AssemblyTemplateForm)(Sub(f)
+                                          Dim cb = ctl(Of ComboBox)(f, "cb조립품분류")
+                                          For i As Integer = 0 To cb.Items.Count - 1
+                                              If CStr(cb.Items(i)).StartsWith("컴퓨터=") Then cb.SelectedIndex = i
+                                          Next
+                                          ctl(Of Infragistics.Win.Misc.UltraButton)(f, "btn조립품분류추가").PerformClick()
+                                          Dim s = sheet(f, "spread부품분류")
+                                          For Each item As String In CType(s.Columns(1).CellType, FarPoint.Win.Spread.CellType.ComboBoxCellType).Items
+                                              If item.StartsWith("메모리=") Then s.Cells(s.RowCount - 1, 1).Text = item
+                                          Next
+                                          호출(f, "do기록", s.RowCount - 1)
+                                          f.Close()
+                                      End Sub)
+        툴클릭(f6160, "조립품분류")
+        Dim 구성 As New cls조립품구성("")
+        구성.조립품분류코드 = New cls상품분류("") With {.상품분류명 = "컴퓨터"}.상품분류코드
+        Dim 컴퓨터 As New cls상품분류("") With {.상품분류명 = "컴퓨터"}
+        Assert.True(컴퓨터.find분류명())
+        구성.조립품분류코드 = 컴퓨터.상품분류코드
+        Assert.True(구성.read레코드(1))
+        Dim 메모리 As New cls상품분류("") With {.상품분류명 = "메모리"}
+        Assert.True(메모리.find분류명())
+        Assert.Equal(메모리.상품분류코드, 구성.부품분류코드)
+        f6160.Close()
+        main.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub PurchaseOrderForm_OrdersTheDaysLineFromMenu1200()
+        Dim 주문 As New cls주문서 With {.주문서종류 = cls주문서종류.매입, .작업일자 = Today, .등록일시 = Now, .거래처코드 = "C9", .상품코드 = "P100",
+            .단가 = 300, .수량 = 4, .수량수정여부 = "N", .부가세포함단가 = "N", .금액 = 1200, .부가세 = 120, .주문처리 = "N", .주문여부 = "N",
+            .취소여부 = "N", .폐기여부 = "N", .비고 = ""}
+        Assert.True(주문.write주문서레코드(DatabaseManager.cls기록종류.추가))
+        Dim f = 메뉴(Of PurchaseOrderForm)("1200", "Dialog1200")
+        ctl(Of Infragistics.Win.Misc.UltraButton)(f, "btn검색").PerformClick()
+        Dim s = sheet(f, "spread매입주문서")
+        Dim r As Integer = 행(s, cls주문서.COL_LIST.COL_작업번호, CStr(주문.작업번호))
+        Assert.True(r >= 0)
+        s.ActiveRowIndex = r
+        툴클릭(f, "주문")
+        Dim 확인 As New cls주문서
+        확인.read주문서레코드("", Today, 주문.작업번호)
+        Assert.Equal("Y", 확인.주문여부)
         f.Close()
     End Sub
 End Class

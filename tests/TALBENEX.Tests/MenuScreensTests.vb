@@ -1,0 +1,151 @@
+Imports System.Reflection
+
+''' <summary>
+''' The company database of the menu screen tests, made as StartDatabaseFixture makes its own, under
+''' a name of its own.
+''' </summary>
+Public Class MenuScreensDatabaseFixture
+    Implements IDisposable
+    Public Const DB명 As String = "talbenex_menu"
+
+    Public Sub New()
+        DataPathTests.placeProgramFiles()
+        With g_작업환경
+            .DB종류 = "MYSQL" : .DB서버 = "127.0.0.1" : .DB포트 = "3306" : .DB_UID = "talbenex" : .DB_PWD = "talbenex" : .DB명 = ""
+            DatabaseManager.g_strDBServer = .DB서버 : DatabaseManager.g_strDBPort = .DB포트
+            DatabaseManager.g_strID = .DB_UID : DatabaseManager.g_strPWD = .DB_PWD
+        End With
+        Dim oTable As New cls데이터테이블("")
+        oTable.테이블명변경("MYSQL")
+        DatabaseManager.openDB도소매관리(g_odbcConnection, Now, False)
+        StartDatabaseFixture.execute("DROP DATABASE IF EXISTS " & DB명)
+        cls데이터테이블.createDatabase("", DB명)
+        g_작업환경.DB명 = DB명
+        DatabaseManager.openDB도소매관리(g_odbcConnection, Now, False)
+        oTable.create전체("")
+        Dim 직원 As New cls직원마스터 With {.사용자아이디 = "tester", .사용자암호 = "pw", .직원번호 = "1", .직원명 = "홍길동"}
+        직원.필드값검사(직원)
+        직원.write직원마스터레코드(직원, DatabaseManager.cls작업종류.추가)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        StartDatabaseFixture.execute("DROP DATABASE IF EXISTS " & DB명)
+        DatabaseManager.closeDB도소매관리()
+    End Sub
+End Class
+
+''' <summary>
+''' The existing screens of the menus, opened as the main menu opens them: each builds its designer
+''' controls, its Load runs its initForms, and its toolbar reaches its handlers. Message boxes and
+''' error dialogs are closed by a timer and counted as failures.
+''' </summary>
+Public Class MenuScreensTests
+    Implements IClassFixture(Of MenuScreensDatabaseFixture), IDisposable
+
+    Private ReadOnly m_대화상자 As New List(Of String)
+    Private WithEvents m_timer As New Timer With {.Interval = 200}
+
+    Public Sub New(ByVal fixture As MenuScreensDatabaseFixture)
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ko-KR")
+        g_작업환경.DB명 = MenuScreensDatabaseFixture.DB명
+        DatabaseManager.openDB도소매관리(g_odbcConnection, Now, False)
+        Assert.True(New frmLogin().login("tester", "pw"))
+        g_작업환경.set작업일자(Today)
+        ' The sites and the masters' field settings as the program reads them at its start.
+        g_작업환경.DB명_사업장정보 = g_작업환경.DB명
+        Assert.True(g_작업환경.getDBConfig(""))
+        m_timer.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_timer.Dispose()
+    End Sub
+
+    Private Sub m_timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles m_timer.Tick
+        Dim forms As New List(Of Form)
+        For Each f As Form In Application.OpenForms
+            forms.Add(f)
+        Next
+        For Each f As Form In forms
+            If f.Visible AndAlso (TypeOf f Is MessageDialog OrElse f.GetType().Name = "MessageBoxForm") Then
+                m_대화상자.Add(If(TypeOf f Is MessageDialog, CType(f, MessageDialog).m_strMsg,
+                                 CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f))))
+                f.Close()
+            End If
+        Next
+    End Sub
+
+    Private Shared Sub 권한(ByVal 화면번호 As String, ByVal 사용거부 As String)
+        Dim 권한 As New cls사용권한("") With {.화면번호 = 화면번호, .사용자아이디 = "tester", .사용권한모든권한 = "Y",
+            .사용권한추가 = "Y", .사용권한수정 = "Y", .사용권한폐기 = "Y", .사용권한조회 = "Y", .사용권한인쇄 = "Y", .사용거부 = 사용거부}
+        Assert.True(권한.write레코드(DatabaseManager.cls작업종류.수정))
+    End Sub
+
+    Private Shared Sub 대기()
+        Dim sw As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
+        While sw.ElapsedMilliseconds < 500
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+    End Sub
+
+    Private Shared Function 툴(ByVal parent As Control, ByVal key As String) As ToolStripItem
+        For Each c As Control In parent.Controls
+            Dim found As ToolStripItem = If(TypeOf c Is ToolStrip, 툴(CType(c, ToolStrip).Items, key), 툴(c, key))
+            If found IsNot Nothing Then Return found
+        Next
+        Return Nothing
+    End Function
+
+    Private Shared Function 툴(ByVal items As ToolStripItemCollection, ByVal key As String) As ToolStripItem
+        For Each item As ToolStripItem In items
+            If item.Name = key Then Return item
+            If TypeOf item Is ToolStripDropDownItem Then
+                Dim found As ToolStripItem = 툴(CType(item, ToolStripDropDownItem).DropDownItems, key)
+                If found IsNot Nothing Then Return found
+            End If
+        Next
+        Return Nothing
+    End Function
+
+    <Fact>
+    Public Sub MenuScreensLoadAndCloseFromTheirToolbar()
+        For Each key As String In New String() {"6010", "5100", "6200", "2200", "4100", "4120", "4220", "4222", "5210", "5300", "5302",
+                                                "5606", "2510", "2530"}
+            권한(key, "N")
+            Dim main As New frmMain
+            main.launch화면(key)
+            대기()
+            Dim f As Form = CType(GetType(Dialog).GetField("Dialog" & key).GetValue(Nothing), Form)
+            Assert.True(m_대화상자.Count = 0, key & ": " & String.Join(" | ", m_대화상자.ToArray()))
+            Assert.True(f.Visible, key)
+            Assert.True(f.Controls.Count > 0, key)
+            Assert.False(CBool(f.GetType().GetField("m_b오류발생").GetValue(f)), key)
+
+            툴(f, "닫기").PerformClick()
+            대기()
+            Assert.True(f.IsDisposed, key)
+            main.Dispose()
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub ScreenRefusedByItsOwnRightsClosesAndIsMadeAnew()
+        권한("6200", "Y")
+        Assert.True(EnsureDialog6200())
+        Dim refused As BankAccountForm = Dialog6200
+        refused.Show()
+        대기()
+        Assert.True(refused.m_b오류발생)
+        Assert.True(refused.IsDisposed)
+        Assert.Single(m_대화상자)
+
+        권한("6200", "N")
+        Assert.True(EnsureDialog6200())
+        Assert.NotSame(refused, Dialog6200)
+        Dialog6200.Show()
+        대기()
+        Assert.True(Dialog6200.Visible)
+        Dialog6200.Close()
+    End Sub
+End Class
