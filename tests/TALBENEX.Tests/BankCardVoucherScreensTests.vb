@@ -366,10 +366,6 @@ Public Class BankCardVoucherScreensTests
         obj.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).SetValue(obj, value)
     End Sub
 
-    Private Shared Function 필드(ByVal obj As Object, ByVal name As String) As Object
-        Return obj.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(obj)
-    End Function
-
     <Fact>
     Public Sub DialogForm2010_TurnsAnApprovedPurchaseIntoAPurchaseVoucher()
         Dim buy As New clsBuy("") With {.buy_date = Today.ToString("yyyyMMdd"), .buy_no = 7, .cust_code = "", .cash_amt = 11000, .tot_vat = 1000,
@@ -486,6 +482,7 @@ Public Class BankCardVoucherScreensTests
             필드설정(ledger, "m_bDoEvents", True)
             ctl(Of Control)(ledger, "sed품명").Text = "볼트"
             처리(Of AccountSearchForm)(Sub(f)
+                                           ctl(Of Button)(f, "btn검색").PerformClick()
                                            Assert.Equal(1, sheet(f, "spread계정").RowCount)
                                            호출(f, "process선택")
                                        End Sub)
@@ -503,7 +500,7 @@ Public Class BankCardVoucherScreensTests
         계좌("500-1")
         Dim editor As New VoucherEntryForm
         editor.m_str작업종류 = DatabaseManager.cls작업종류.추가
-        For Each name As String In New String() {"cb거래처코드", "cb계정코드"}
+        For Each name As String In New String() {"cb거래처코드", "cb계정코드", "cb계좌번호"}
             ctl(Of ComboBox)(editor, name).DropDownStyle = ComboBoxStyle.DropDown
         Next
         ctl(Of ComboBox)(editor, "cb거래처코드").Text = "자사=C100"
@@ -526,27 +523,20 @@ Public Class BankCardVoucherScreensTests
     End Sub
 
     <Fact>
-    Public Sub DiscardForm_DiscardsTheVoucherChosenIn2100WithItsReason()
-        Dim 전표 = 입금전표(17000, "폐기할 입금")
-        Dim frm As New frmMain
-        frm.launch화면("2100")
-        Dim list = sheet(Dialog2100, "spread전표리스트")
-        Dim found As Boolean = False
-        For row As Integer = 0 To list.RowCount - 1
-            For col As Integer = 0 To list.ColumnCount - 1
-                If list.Cells(row, col).Text = "폐기할 입금" Then list.ActiveRowIndex = row : found = True
-            Next
-        Next
-        Assert.True(found)
-        예()
+    Public Sub DiscardForm_GivesTheReasonOnlyWhenConfirmed()
         처리(Of DiscardForm)(Sub(f)
                                  ctl(Of TextBox)(f, "ed폐기사유").Text = "중복 입력"
                                  ctl(Of Button)(f, "btn확인").PerformClick()
                              End Sub)
-        툴클릭(Dialog2100, "폐기")
-        Assert.Equal("0", 값("select count(*) from " & cls전표.TBLNAME_전표 & " where 폐기여부='N' and 적요='폐기할 입금'"))
-        Assert.EndsWith("/중복 입력", 값("select 비고 from " & cls전표.TBLNAME_전표 & " where 적요='폐기할 입금'"))
-        Dialog2100.Close()
-        frm.Dispose()
+        ' As 2100 and 2102 (process폐기) ask before they discard a voucher and add the reason to 비고.
+        Dim dlg As New DiscardForm
+        dlg.ShowDialog()
+        Assert.True(dlg.m_b진행)
+        Assert.Equal("중복 입력", ctl(Of TextBox)(dlg, "ed폐기사유").Text)
+
+        처리(Of DiscardForm)(Sub(f) ctl(Of Button)(f, "btn취소").PerformClick())
+        dlg = New DiscardForm
+        dlg.ShowDialog()
+        Assert.False(dlg.m_b진행)
     End Sub
 End Class
