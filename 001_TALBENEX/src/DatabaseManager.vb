@@ -2118,7 +2118,9 @@ Module DatabaseManager
 	End Function
 
 	Public Sub mysqlSetCharset(ByRef cmd As Odbc.OdbcCommand)
-		If Common.g_작업환경.DB종류 = "MYSQL" Then
+		' As with SET NAMES in setCharset: MariaDB's ODBC driver (libmaodbc) keeps the connection's
+		' charset itself, and text it reads in another charset fails its conversion.
+		If Common.g_작업환경.DB종류 = "MYSQL" AndAlso InStr(cmd.Connection.Driver, "maodbc") = 0 Then
 			cmd.CommandText = "set character_set_connection = euckr"
 			cmd.ExecuteNonQuery()
 			cmd.CommandText = "set character_set_results = euckr"

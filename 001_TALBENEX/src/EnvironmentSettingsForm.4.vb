@@ -335,9 +335,10 @@ Partial Public Class EnvironmentSettingsForm
     ' match.
     Select Case strName.ToUpper
       Case "DB명"
-        ' The DB name is copied to the five company-level DB names only during a first run with
-        ' freshly initialised local settings.
+        ' The DB name is copied to the five company-level DB names and to the site-info DB name
+        ' only during a first run with freshly initialised local settings.
         If m_bFirstRun And m_bInitLocalConfig Then
+          edDB명_사업장정보.Text = strVal
           updateSpreadValue(spread회사환경, "DB명_BUY", strVal)
           updateSpreadValue(spread회사환경, "DB명_SALE", strVal)
           updateSpreadValue(spread회사환경, "DB명_상품마스터", strVal)

@@ -527,14 +527,14 @@ LABEL_EXIT:
                             DatabaseManager.DATE_QT & DateTime.Now.ToString("u").Replace("Z", "") & DatabaseManager.DATE_QT & _
                             ",'" & sqlText(거래처코드) & "'" & _
                             ",'" & sqlText(상품코드) & "'," & _
-                            cls작업환경.format_internal_price(단가) & _
+                            cls작업환경.round_internal_단가(단가) & _
                             "," & _
-                            cls작업환경.format_internal_qty(수량) & _
+                            cls작업환경.round_internal_수량(수량) & _
                             ",'" & sqlText(수량수정여부) & "','" & sqlText(부가세포함단가) & "'" & _
-                            "," & cls작업환경.format_internal(금액) & _
-                            "," & cls작업환경.format_internal(부가세) & _
-                            "," & cls작업환경.format_internal(외상금액) & _
-                            "," & cls작업환경.format_internal(현금금액) & _
+                            "," & cls작업환경.round_internal(금액) & _
+                            "," & cls작업환경.round_internal(부가세) & _
+                            "," & cls작업환경.round_internal(외상금액) & _
+                            "," & cls작업환경.round_internal(현금금액) & _
                             ",'" & sqlText(비고) & "','" & sqlText(주문처리) & "'" & _
                             str주문여부내용 & str취소여부내용 & _
                             ", '" & "N" & "' )"
@@ -547,14 +547,14 @@ LABEL_EXIT:
                         ", 주문서종류='" & sqlText(주문서종류) & "'" & _
                         ", 거래처코드='" & sqlText(거래처코드) & "'" & _
                         ", 상품코드='" & sqlText(상품코드) & "'" & _
-                        ", 단가=" & cls작업환경.format_internal_price(단가) & _
-                        ", 수량=" & cls작업환경.format_internal_qty(수량) & _
+                        ", 단가=" & cls작업환경.round_internal_단가(단가) & _
+                        ", 수량=" & cls작업환경.round_internal_수량(수량) & _
                         ", 수량수정여부='" & sqlText(수량수정여부) & "'" & _
                         ", 부가세포함단가='" & sqlText(부가세포함단가) & "'" & _
-                        ", 금액=" & cls작업환경.format_internal(금액) & _
-                        ", 부가세=" & cls작업환경.format_internal(부가세) & _
-                        ", 외상금액=" & cls작업환경.format_internal(외상금액) & _
-                        ", 현금금액=" & cls작업환경.format_internal(현금금액) & _
+                        ", 금액=" & cls작업환경.round_internal(금액) & _
+                        ", 부가세=" & cls작업환경.round_internal(부가세) & _
+                        ", 외상금액=" & cls작업환경.round_internal(외상금액) & _
+                        ", 현금금액=" & cls작업환경.round_internal(현금금액) & _
                         ", 비고='" & sqlText(비고) & "'"
                         strQuery = strQuery & ", 주문처리='" & sqlText(주문처리) & "'"
                         strQuery = strQuery & ", 주문여부='" & sqlText(주문여부) & "'"
@@ -801,9 +801,7 @@ LABEL_EXIT:
                         "       and 재고.재고구분='" & "4" & "'" & _
                         "" & _
                         " left join " & clsBuy.TBLNAME_buy & " as buy on " & _
-                        " (substring(convert(char(19), 주문.작업일자, 120), 1, 4)+" & _
-                        "  substring(convert(char(19), 주문.작업일자, 120), 6, 2)+" & _
-                        "  substring(convert(char(19), 주문.작업일자, 120), 9, 2))=buy.buy_date" & _
+                        " " & buy일자식() & "=buy.buy_date" & _
                         " and 주문.작업번호=buy.buy_no"
 
                         Query = Query & " LEFT JOIN"
@@ -993,9 +991,7 @@ LABEL_EXIT:
                         Query = Query & _
                         " from " & DatabaseManager.TBLNAME_주문서_집계 & " as 주문" & _
                         " left join " & clsBuy.TBLNAME_buy & " as buy on " & _
-                        " (substring(convert(char(19), 주문.작업일자, 120), 1, 4)+" & _
-                        "  substring(convert(char(19), 주문.작업일자, 120), 6, 2)+" & _
-                        "  substring(convert(char(19), 주문.작업일자, 120), 9, 2))=buy.buy_date" & _
+                        " " & buy일자식() & "=buy.buy_date" & _
                         " and 주문.작업번호=buy.buy_no"
 
                         If str조건 <> "" Then
@@ -1181,11 +1177,17 @@ LABEL_EXIT:
                 If b모든자료 Then
                     str검색자료개수 = "TOP 100"
                 End If
+                ' MySQL takes the row limit as LIMIT at the end, as the other queries here do.
+                Dim str제한 As String = ""
+                If Common.g_작업환경.DB종류 = "MYSQL" Then
+                    str제한 = " LIMIT " & Mid(str검색자료개수, 5)
+                    str검색자료개수 = ""
+                End If
 
                 'ODBC에서는 SELECT에 "[]"를 사용하면 안됨.
                 query = "SELECT " & str검색자료개수 & " * FROM " & DatabaseManager.TBLNAME_주문서_개별 & _
                 " WHERE 작업일자=" & str검사시작시간 & _
-                " AND 주문여부='N' AND 취소여부='N' AND 집계여부='N' AND 폐기여부='N'"
+                " AND 주문여부='N' AND 취소여부='N' AND 집계여부='N' AND 폐기여부='N'" & str제한
                 cmd.CommandText = query
                 myDataSet.Clear()
                 myOdbcDataAdapter.SelectCommand = cmd
@@ -2381,9 +2383,7 @@ LABEL_EXIT:
                         DatabaseManager.DATE_QT & DatabaseManager.cls기준일자종류.현재고 & DatabaseManager.DATE_QT & _
                         "       and 재고.재고구분='" & "4" & "'" & "" & _
                         " left join " & clsBuy.TBLNAME_buy & " as buy on " & _
-                        " (substring(convert(char(19), 주문.작업일자, 120), 1, 4)+" & _
-                        "  substring(convert(char(19), 주문.작업일자, 120), 6, 2)+" & _
-                        "  substring(convert(char(19), 주문.작업일자, 120), 9, 2))=buy.buy_date" & _
+                        " " & buy일자식() & "=buy.buy_date" & _
                         " and 주문.작업번호=buy.buy_no"
 
                         Query = Query & " LEFT JOIN"
@@ -2976,9 +2976,7 @@ LABEL_EXIT:
                         "   and 재고.재고기준일자=" & DatabaseManager.DATE_QT & DatabaseManager.cls기준일자종류.현재고 & DatabaseManager.DATE_QT & _
                         "   and 재고.재고구분='" & "4" & "'" & "" & _
                         " left join " & clsBuy.TBLNAME_buy & " as buy on " & _
-                        " (substring(convert(char(19), 주문.작업일자, 120), 1, 4)+" & _
-                        "  substring(convert(char(19), 주문.작업일자, 120), 6, 2)+" & _
-                        "  substring(convert(char(19), 주문.작업일자, 120), 9, 2))=buy.buy_date" & _
+                        " " & buy일자식() & "=buy.buy_date" & _
                         " and 주문.작업번호=buy.buy_no"
 
                         Query = Query & " LEFT JOIN"
@@ -3488,6 +3486,14 @@ LABEL_EXIT:
     ''' values shown in the grid row, so it carries nothing between calls.
     ''' </summary>
     Private old주문서 As New cls주문서
+
+    ''' <summary>
+    ''' The yyyymmdd text of 주문.작업일자, the form of buy.buy_date, in the SQL of the database kind.
+    ''' </summary>
+    Private Function buy일자식() As String
+        If Common.g_작업환경.DB종류 = "MYSQL" Then Return "DATE_FORMAT(주문.작업일자, '%Y%m%d')"
+        Return "(substring(convert(char(19), 주문.작업일자, 120), 1, 4)+substring(convert(char(19), 주문.작업일자, 120), 6, 2)+substring(convert(char(19), 주문.작업일자, 120), 9, 2))"
+    End Function
 
     ''' <summary>
     ''' Escapes a value for a single-quoted SQL literal: each quote is doubled, so it's becomes

@@ -105,6 +105,7 @@ Public Class cls일련번호발행대장
     n일련번호 = CLng(checknull(dr.Item("일련번호"), "L"))
    End If
    dr.Close()
+   bSuccess = True
   Catch ex As Exception
    resetodbcCmd(Cmd, dr)
    Throw New Exception(ex.ToString)

@@ -7,7 +7,9 @@
 -- in cls작업환경 (cls____.20.vb); 환경설정여부 and 환경재설정여부 are the first-run flags (cls____-persist.vb).
 -- isitlocal 'True' marks this computer's settings: the connection, and those the setup screen lists
 -- apart (CLS_____.vb). var_value_mysql/mssql/oracle are what 변수값복사 copies when the DB kind is chosen
--- (EnvironmentSettingsForm.4.vb). The e-tax server's address points at this machine.
+-- (EnvironmentSettingsForm.4.vb). The e-tax server's address points at this machine. 테이블명_BUY/SALE(_ITEM)
+-- are the tables clsBuy, clsBuyItem, clsSale and clsSaleItem create; 매입단가처리방법 '2' is what an empty
+-- cell saves as (cls____.5.vb); 부가세율 is in percent (10: AfterSalesVoucherForm.10.vb takes 0.1).
 CREATE TABLE 환경설정(ID INTEGER PRIMARY KEY AUTOINCREMENT, isitlocal varchar(6), can_modify varchar(8), var_name varchar(50) NOT NULL UNIQUE, var_value varchar(255), var_value_default varchar(255), var_value_mysql varchar(255), var_value_mssql varchar(255), var_value_oracle varchar(255), var_desc varchar(255));
 INSERT INTO 환경설정(isitlocal,can_modify,var_name,var_value,var_value_default,var_value_mysql,var_value_mssql,var_value_oracle,var_desc) VALUES
 ('True','False','환경설정여부','False','False','False','False','False',''),
@@ -31,10 +33,10 @@ INSERT INTO 환경설정(isitlocal,can_modify,var_name,var_value,var_value_defau
 ('False','True','필드_날짜구분문자','','','','','',''),
 ('False','True','부가세계산여부_매입','False','False','False','False','False',''),
 ('False','True','부가세계산여부_매출','False','False','False','False','False',''),
-('False','True','부가세율','','','','','',''),
+('False','True','부가세율','10','10','10','10','10',''),
 ('False','True','부가세포함여부_매입단가','False','False','False','False','False',''),
 ('False','True','부가세포함여부_매출단가','False','False','False','False','False',''),
-('False','True','매입단가처리방법','','','','','',''),
+('False','True','매입단가처리방법','2','2','2','2','2',''),
 ('False','True','매입단가요율','','','','','',''),
 ('False','True','매입단가_변경가능여부','True','True','True','True','True',''),
 ('False','True','재고자산_평가방법','1','1','1','1','1',''),
@@ -69,12 +71,12 @@ INSERT INTO 환경설정(isitlocal,can_modify,var_name,var_value,var_value_defau
 ('False','True','담당자이메일','','','','','',''),
 ('False','True','DB명_BUY','mansangr2','mansangr2','mansangr2','mansangr2','mansangr2',''),
 ('False','True','DB소유자_BUY','','','','','',''),
-('False','True','테이블명_BUY','','','','','',''),
-('False','True','테이블명_BUY_ITEM','','','','','',''),
+('False','True','테이블명_BUY','buy','buy','buy','buy','buy',''),
+('False','True','테이블명_BUY_ITEM','buy_item','buy_item','buy_item','buy_item','buy_item',''),
 ('False','True','DB명_SALE','mansangr2','mansangr2','mansangr2','mansangr2','mansangr2',''),
 ('False','True','DB소유자_SALE','','','','','',''),
-('False','True','테이블명_SALE','','','','','',''),
-('False','True','테이블명_SALE_ITEM','','','','','',''),
+('False','True','테이블명_SALE','sale','sale','sale','sale','sale',''),
+('False','True','테이블명_SALE_ITEM','sale_item','sale_item','sale_item','sale_item','sale_item',''),
 ('False','True','고객담당자_전자우편','support@company.com','support@company.com','support@company.com','support@company.com','support@company.com',''),
 ('True','True','견적서_프린터명','','','','','',''),
 ('False','True','견적서_양식지여백_왼쪽','0','0','0','0','0',''),

@@ -16,7 +16,7 @@ Public Class ProductPurchaseImportScreensTests
         g_작업환경.set작업일자(Today)
         If m_bData Then Exit Sub
         m_bData = True
-        Assert.True(g_작업환경.getDBConfig(""))
+        Assert.True(g_작업환경.환경설정.get공용환경값(g_작업환경))
         For Each 화면번호 As String In New String() {"4200", "4210", "4230", "4310", "4330", "6100", "6160", "6500", "1200", "2720", "2820", "2710", "8080"}
             Dim 권한 As New cls사용권한("") With {.화면번호 = 화면번호, .사용자아이디 = "tester", .사용권한모든권한 = "Y",
                 .사용권한추가 = "Y", .사용권한수정 = "Y", .사용권한폐기 = "Y", .사용권한조회 = "Y", .사용권한인쇄 = "Y", .사용거부 = "N"}
@@ -233,6 +233,8 @@ Public Class ProductPurchaseImportScreensTests
         Dim main As New frmMain
         main.launch화면("2720")
         Dim f2720 As OpenMarketSalesForm = 열린화면(Of OpenMarketSalesForm)()
+        ' No open market chosen: the screen keeps the options and imports nothing.
+        ctl(Of Infragistics.Win.UltraWinEditors.UltraComboEditor)(f2720, "cb오픈마켓").Value = Nothing
         처리(Of ImportDialog)(Sub(f)
                                   ctl(Of TextBox)(f, "ed파일").Text = "/tmp/주문.xls"
                                   ctl(Of CheckBox)(f, "chk운반비추가").Checked = True
