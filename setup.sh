@@ -4,7 +4,7 @@
 set -e
 PKGS="mono-devel libmono-system-windows-forms4.0-cil libmono-system-data4.0-cil libmono-i18n4.0-all
  libmono-sqlite4.0-cil libgdiplus xvfb xauth fonts-nanum mariadb-server unixodbc odbc-mariadb xdg-utils
- cups cups-pdf cups-bsd matchbox-window-manager locales sqlite3"
+ cups cups-pdf cups-bsd matchbox-window-manager locales sqlite3 gcc libc6-dev"
 missing=""
 for p in $PKGS; do dpkg -s "$p" >/dev/null 2>&1 || missing="$missing $p"; done
 if [ -n "$missing" ]; then
@@ -17,11 +17,9 @@ if ! locale -a 2>/dev/null | grep -qi '^ko_KR.utf8$'; then
   sed -i 's/^# *ko_KR.UTF-8 UTF-8/ko_KR.UTF-8 UTF-8/' /etc/locale.gen; locale-gen >/dev/null
 fi
 
-# The program's connection string names {MySQL ODBC 3.51 Driver}: register MariaDB's driver under it.
-DRIVER=$(dpkg -L odbc-mariadb | grep 'libmaodbc\.so$' | head -1)
-if ! grep -q '^\[MySQL ODBC 3.51 Driver\]' /etc/odbcinst.ini 2>/dev/null; then
-  printf '\n[MySQL ODBC 3.51 Driver]\nDescription=MariaDB Connector/ODBC\nDriver=%s\nThreading=0\n' "$DRIVER" >> /etc/odbcinst.ini
-fi
+# The program's connection string names {MySQL ODBC 3.51 Driver}: MariaDB's driver, wrapped so that
+# Korean text round-trips (stubs/odbc-fix says why).
+sh "$(dirname "$0")/stubs/odbc-fix/install.sh"
 
 # MariaDB on 127.0.0.1:3306, with the user that the settings screen, runs and tests log in with.
 if ! mysqladmin ping >/dev/null 2>&1; then

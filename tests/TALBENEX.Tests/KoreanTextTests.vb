@@ -7,13 +7,6 @@ Public Class KoreanTextFixture
     Implements IDisposable
     Public Const DB명 As String = "talbenex_kr"
 
-    ' A failing read shows the program's error dialog; it is closed so that the test fails, not waits.
-    Private ReadOnly m_close오류 As EventHandler = Sub(s, e)
-                                                        For Each f As Form In Application.OpenForms
-                                                            If TypeOf f Is MessageDialog AndAlso f.Visible Then f.Close() : Exit For
-                                                        Next
-                                                    End Sub
-
     Public Sub New()
         DataPathTests.placeProgramFiles()
         With g_작업환경
@@ -29,11 +22,9 @@ Public Class KoreanTextFixture
         g_작업환경.DB명 = DB명
         DatabaseManager.openDB도소매관리(g_odbcConnection, Now, False)
         oTable.create전체("")
-        AddHandler Application.Idle, m_close오류
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        RemoveHandler Application.Idle, m_close오류
         StartDatabaseFixture.execute("DROP DATABASE IF EXISTS " & DB명)
         DatabaseManager.closeDB도소매관리()
     End Sub
