@@ -293,7 +293,7 @@ Public Class CreditCardForm
                         Case 3 : valu = .거래은행명 & "=" & .거래은행코드
                         Case 4 : valu = .거래계좌번호 & "=" & .거래계좌명
                         Case 11 : valu = .승인전화번호
-                        Case 12 : valu = .승인전화번호
+                        Case 12 : valu = .가맹점번호
 
                         Case 6 : valu = CStr(.카드수수료율)
                         Case 7 : valu = cls작업환경.format_internal(.정액수수료)

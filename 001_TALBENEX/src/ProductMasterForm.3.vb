@@ -415,7 +415,9 @@ Partial Public Class ProductMasterForm
                 Exit Sub
             End If
 
-            검색_thread = New Threading.Thread(AddressOf 검색_thread_method)
+            ' The search fills the form's controls, which Mono's Windows Forms lets only the UI thread
+            ' touch: the thread hands the search method to it.
+            검색_thread = New Threading.Thread(Sub() m_frm6100.Invoke(New MethodInvoker(AddressOf 검색_thread_method)))
             If 검색_thread IsNot Nothing Then
                 ' The thread method and 검색_준비/검색_완료 reach the form only through this shared field,
                 ' so it must be set before Start.

@@ -71,6 +71,23 @@ Public Class ProductPurchaseImportScreensTests
         AddHandler Application.Idle, h
     End Sub
 
+    ''' <summary>Answers the next message box (a plug-in screen's notice of its missing key) with OK.</summary>
+    Private Shared Sub 확인()
+        Dim h As EventHandler = Nothing
+        h = Sub(sender As Object, e As EventArgs)
+                For Each f As Form In Application.OpenForms
+                    If f.Visible AndAlso f.GetType().Name = "MessageBoxForm" Then
+                        RemoveHandler Application.Idle, h
+                        For Each b As Button In 찾기(Of Button)(f)
+                            b.PerformClick()
+                            Exit Sub
+                        Next
+                    End If
+                Next
+            End Sub
+        AddHandler Application.Idle, h
+    End Sub
+
     ''' <summary>Calls a screen's own (private) step, as its key or event does.</summary>
     Private Shared Sub 호출(ByVal obj As Object, ByVal name As String, ParamArray args As Object())
         obj.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly).Invoke(obj, args)
@@ -255,6 +272,7 @@ Public Class ProductPurchaseImportScreensTests
         Assert.True(상점.write레코드(DatabaseManager.cls기록종류.추가))
         Assert.True(상점.update사용여부("N"))
         Dim main As New frmMain
+        확인()
         main.launch화면("2820")
         Dim f2820 As SalesOrderForm = 열린화면(Of SalesOrderForm)()
         Dim b상점 As Boolean = False
@@ -276,6 +294,7 @@ Public Class ProductPurchaseImportScreensTests
         Assert.True(로그인.write레코드(DatabaseManager.cls기록종류.추가))
         Assert.True(로그인.update사용여부("N"))
         Dim main As New frmMain
+        확인()
         main.launch화면("2710")
         Dim f2710 As OrderSettlementForm = 열린화면(Of OrderSettlementForm)()
         Dim str종류 As String = ""

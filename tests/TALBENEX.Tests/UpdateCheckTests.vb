@@ -1,0 +1,66 @@
+Imports System.IO
+Imports System.Reflection
+
+''' <summary>
+''' The background update check (issue 12): frmMain's own check thread against the update server
+''' stand-in (stubs/UpdateServer, a process on a free loopback port) serving a newer TALBENEX.exe.
+''' </summary>
+Public Class UpdateCheckTests
+    Private Const cFlags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Static Or BindingFlags.Instance
+
+    <Fact>
+    Public Sub BackgroundCheckShowsANewerVersionOnlyBehindTheAccountCheck()
+        ' The program's folder (the test host's, which other runs share: replaced in one step) holds
+        ' this build's TALBENEX.exe; the served folder one of a newer version.
+        Dim strLocal As String = Path.Combine(Application.StartupPath, "TALBENEX.exe")
+        Dim strTemp As String = strLocal & "." & Process.GetCurrentProcess().Id
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "TALBENEX.exe"), strTemp, True)
+        If File.Exists(strLocal) Then File.Replace(strTemp, strLocal, Nothing) Else File.Move(strTemp, strLocal)
+        Dim strServed As String = Path.Combine(Path.GetTempPath(), "talbenex-served-" & Process.GetCurrentProcess().Id)
+        Directory.CreateDirectory(strServed)
+        Dim cp As New CodeDom.Compiler.CompilerParameters With {.GenerateExecutable = True, .OutputAssembly = Path.Combine(strServed, "TALBENEX.exe")}
+        Dim strNewer As String = FileVersionInfo.GetVersionInfo(strLocal).ProductVersion & ".1"
+        Assert.Empty(New Microsoft.CSharp.CSharpCodeProvider().CompileAssemblyFromSource(cp,
+            "[assembly: System.Reflection.AssemblyInformationalVersion(""" & strNewer & """)] class P { static void Main() { } }").Errors)
+
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0) : listener.Start()
+        Dim nPort As Integer = CType(listener.LocalEndpoint, Net.IPEndPoint).Port : listener.Stop()
+        Dim psi As New ProcessStartInfo("mono", String.Format("""{0}"" ""{1}"" {2}", Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "UpdateServer.exe"), strServed, nPort))
+        psi.UseShellExecute = False : psi.RedirectStandardOutput = True
+        Dim server As Process = Process.Start(psi)
+        Try
+            server.StandardOutput.ReadLine() ' "serving ...": it listens and has written the UpdateServer setting.
+            ' The same setting in this process too: Mono's registry keeps a key read once.
+            cls환경설정.setUpdateServer("127.0.0.1:" & nPort)
+            ' The company that the start reads from the settings; the account check sends it.
+            g_작업환경.회사정보.사업자번호 = "1234567890" : g_작업환경.회사정보.상호 = "가나다상사"
+            Dim frm As New frmMain
+            dlgMain = frm
+            Assert.Equal("사용가능한 업데이트가 있습니다.", runCheck(frm, 1))
+            Assert.Equal(strNewer, clsUpdate.m_strSourceManSangVersion)
+            ' Not behind the gate: the stand-in refuses the account check, so no update shows.
+            Assert.Equal("", runCheck(frm, 0))
+        Finally
+            server.Kill()
+            Directory.Delete(strServed, True)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Starts the check thread as frmMain's Load does, with nCheckANoCount account checks done
+    ''' (1: the thread skips validANO); returns the update label once the check is over.
+    ''' </summary>
+    Private Shared Function runCheck(ByVal frm As frmMain, ByVal nCheckANoCount As Integer) As String
+        GetType(frmMain).GetField("m_nCheckANoCount", cFlags).SetValue(Nothing, nCheckANoCount)
+        frm.lbUpdateInfo.Text = "" : frm.lbNotice2.Text = ""
+        GetType(frmMain).GetMethod("createUpdateCheckThread", cFlags).Invoke(frm, Nothing)
+        Dim t0 As Date = Now
+        Do Until frm.lbNotice2.Text = "업데이트 검사 완료." OrElse (Now - t0).TotalSeconds > 30
+            Threading.Thread.Sleep(20)
+        Loop
+        Assert.Equal("업데이트 검사 완료.", frm.lbNotice2.Text)
+        Threading.Thread.Sleep(1000) ' it logs out and closes, then sleeps
+        CType(GetType(frmMain).GetField("m_threadCheckUpdate", cFlags).GetValue(Nothing), Threading.Thread).Abort()
+        Return frm.lbUpdateInfo.Text
+    End Function
+End Class
