@@ -4,7 +4,7 @@
 set -e
 PKGS="mono-devel libmono-system-windows-forms4.0-cil libmono-system-data4.0-cil libmono-i18n4.0-all
  libmono-sqlite4.0-cil libgdiplus xvfb xauth fonts-nanum mariadb-server unixodbc odbc-mariadb xdg-utils
- cups cups-pdf cups-bsd matchbox-window-manager locales sqlite3 gcc libc6-dev"
+ cups printer-driver-cups-pdf cups-bsd matchbox-window-manager x11-utils locales sqlite3 gcc libc6-dev"
 missing=""
 for p in $PKGS; do dpkg -s "$p" >/dev/null 2>&1 || missing="$missing $p"; done
 if [ -n "$missing" ]; then
@@ -39,11 +39,12 @@ pgrep -x cupsd >/dev/null || cupsd
 lpstat -p PDF >/dev/null 2>&1 || lpadmin -p PDF -v cups-pdf:/ -E -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd
 lpoptions -d PDF >/dev/null
 
-# A virtual display :99 for Windows Forms.
-if ! xdpyinfo -display :99 >/dev/null 2>&1 && ! [ -e /tmp/.X11-unix/X99 ]; then
-  (Xvfb :99 -screen 0 1280x1024x24 -nolisten tcp >/dev/null 2>&1 &)
-  sleep 1
+# A virtual display :99 for Windows Forms (a socket or lock left by an ended server is removed first).
+if ! xdpyinfo -display :99 >/dev/null 2>&1; then
+  rm -f /tmp/.X99-lock /tmp/.X11-unix/X99
+  setsid -f Xvfb :99 -screen 0 1280x1024x24 -nolisten tcp >/dev/null 2>&1 < /dev/null
+  for i in $(seq 1 30); do xdpyinfo -display :99 >/dev/null 2>&1 && break; sleep 1; done
 fi
 # Mono raises a form's Activated only under a window manager.
-pgrep -f 'matchbox-window-manager' >/dev/null || (DISPLAY=:99 matchbox-window-manager -use_titlebar no >/dev/null 2>&1 &)
+pgrep -f 'matchbox-window-manager' >/dev/null || DISPLAY=:99 setsid -f matchbox-window-manager -use_titlebar no >/dev/null 2>&1 < /dev/null
 echo "setup done: DISPLAY=:99, MariaDB on 3306 (user talbenex / talbenex)"

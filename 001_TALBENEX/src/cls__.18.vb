@@ -1,9 +1,11 @@
 Public Class cls공통
 
     ' 한글로 변환. U컬럼=>K컬럼
-    Public Declare Ansi Function ms_convert2hangul Lib "BriteTec" (ByVal nID As Integer, ByVal strSource As String, ByVal szResult As String, ByVal nMaxLen As Integer) As Boolean
+    ' strSource goes in only: as a plain LPStr Mono hands it over without copying it back (a VB
+    ' Declare's ByVal String is copied back, and Mono reads back as many bytes as it had characters).
+    Public Declare Ansi Function ms_convert2hangul Lib "BriteTec" (ByVal nID As Integer, <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPStr)> ByVal strSource As String, ByVal szResult As String, ByVal nMaxLen As Integer) As Boolean
     ' 한글이 포함된문자열인 지 확인.
-    Public Declare Ansi Function ms_contain_hangul Lib "BriteTec" (ByVal nID As Integer, ByVal strSource As String) As Boolean
+    Public Declare Ansi Function ms_contain_hangul Lib "BriteTec" (ByVal nID As Integer, <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPStr)> ByVal strSource As String) As Boolean
 	' 일련번호 생성
     Public Declare Ansi Function ms_get_sno Lib "britetecEncode" (ByVal nID As Integer, ByVal strPrefix As String, ByVal nSeq As Integer, ByVal szResult As String) As Boolean
 

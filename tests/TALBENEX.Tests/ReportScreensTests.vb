@@ -1,0 +1,191 @@
+Imports System.Reflection
+
+''' <summary>
+''' The company database of the report screen tests: a purchase of 10 pens from 다라상사 and a sale of 5
+''' of them to 가나상사 (salesperson 홍길동), paid by card at a 2% fee, written through the program's own
+''' classes.
+''' </summary>
+Public Class ReportScreensDatabaseFixture
+    Implements IDisposable
+    Public Const DB명 As String = "talbenex_report"
+
+    Public Sub New()
+        DataPathTests.placeProgramFiles()
+        With g_작업환경
+            .DB종류 = "MYSQL" : .DB서버 = "127.0.0.1" : .DB포트 = "3306" : .DB_UID = "talbenex" : .DB_PWD = "talbenex" : .DB명 = ""
+            DatabaseManager.g_strDBServer = .DB서버 : DatabaseManager.g_strDBPort = .DB포트
+            DatabaseManager.g_strID = .DB_UID : DatabaseManager.g_strPWD = .DB_PWD
+        End With
+        Dim oTable As New cls데이터테이블("")
+        oTable.테이블명변경("MYSQL")
+        DatabaseManager.openDB도소매관리(g_odbcConnection, Now, False)
+        StartDatabaseFixture.execute("DROP DATABASE IF EXISTS " & DB명)
+        cls데이터테이블.createDatabase("", DB명)
+        g_작업환경.DB명 = DB명
+        DatabaseManager.openDB도소매관리(g_odbcConnection, Now, False)
+        oTable.create전체("")
+        Dim 직원 As New cls직원마스터 With {.사용자아이디 = "tester", .사용자암호 = "pw", .직원번호 = "1", .직원명 = "홍길동"}
+        직원.필드값검사(직원)
+        직원.write직원마스터레코드(직원, DatabaseManager.cls작업종류.추가)
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ko-KR")
+        Assert.True(New frmLogin().login("tester", "pw"))
+        g_작업환경.set작업일자(Today)
+        g_작업환경.DB명_사업장정보 = g_작업환경.DB명
+        Assert.True(g_작업환경.getDBConfig(""))
+
+        For Each 코드 As String() In New String()() {New String() {"C001", "가나상사"}, New String() {"C002", "다라상사"}}
+            Dim 거래처 As New cls거래처마스터("") With {.거래처코드 = 코드(0), .거래처명 = 코드(1), .상호 = 코드(1), .거래처구분 = "3", .고객담당자 = "홍길동"}
+            Assert.True(거래처.write거래처마스터레코드(거래처, DatabaseManager.cls기록종류.추가))
+        Next
+        Dim 상품 As New cls상품마스터("") With {.상품코드 = "P001", .상품명 = "볼펜", .창고번호 = 1}
+        Assert.True(상품.write상품마스터레코드(상품, DatabaseManager.cls기록종류.추가, False, False, False, False))
+
+        Dim 분개 As New cls자동분개
+        For Each 거래 As Object() In New Object()() {New Object() {cls전표종류.매입, cls전표종류명.매입, "C002", cls계정코드.상품, 10, 800.0},
+                                                    New Object() {cls전표종류.매출, cls전표종류명.매출, "C001", cls계정코드.상품매출, 5, 1000.0}}
+            Dim 공급가 As Double = CInt(거래(4)) * CDbl(거래(5))
+            Dim 전표 As New cls전표("") With {.거래일자 = Today, .전표종류 = CStr(거래(0)), .전표종류명 = CStr(거래(1)), .전표보조종류 = "1",
+                .거래처코드 = CStr(거래(2)), .계정코드 = CStr(거래(3)), .공급가액 = 공급가, .부가세 = 공급가 / 10, .합계금액 = 공급가 * 1.1,
+                .외상금액 = 공급가 * 1.1, .고객담당자 = "홍길동", .폐기여부 = "N"}
+            If 전표.전표종류 = cls전표종류.매출 Then 전표.외상금액 = 0 : 전표.카드금액 = 전표.합계금액 : 전표.카드수수료율 = 2
+            Assert.True(전표.write전표레코드("", 전표, DatabaseManager.cls기록종류.추가))
+            Dim 입출 As New cls매입매출장("") With {.거래일자 = Today, .거래구분 = "1", .전표번호 = 전표.전표번호, .전표종류 = 전표.전표종류,
+                .거래처코드 = 전표.거래처코드, .상품코드 = "P001", .창고번호 = 1, .수량 = CInt(거래(4)), .단가 = CDbl(거래(5)), .이전단가 = 800,
+                .공급가 = 공급가, .부가세 = 공급가 / 10, .합계금액 = 공급가 * 1.1, .고객담당자 = "홍길동", .폐기여부 = "N"}
+            Assert.True(입출.write레코드(DatabaseManager.cls기록종류.추가))
+            Assert.True(분개.전표관련자료기록("", 전표))
+            Assert.True(분개.거래처관련자료기록("", 전표))
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        StartDatabaseFixture.execute("DROP DATABASE IF EXISTS " & DB명)
+        DatabaseManager.closeDB도소매관리()
+    End Sub
+End Class
+
+''' <summary>
+''' The report screens whose logic was missing, each opened as the main menu opens it, searched over the
+''' fixture's vouchers, and its Excel save refused by the licence gate (no key here). Message boxes are
+''' closed by a timer and kept.
+''' </summary>
+Public Class ReportScreensTests
+    Implements IClassFixture(Of ReportScreensDatabaseFixture), IDisposable
+
+    Private ReadOnly m_대화상자 As New List(Of String)
+    Private WithEvents m_timer As New Timer With {.Interval = 200}
+
+    Public Sub New(ByVal fixture As ReportScreensDatabaseFixture)
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ko-KR")
+        g_작업환경.DB명 = ReportScreensDatabaseFixture.DB명
+        DatabaseManager.openDB도소매관리(g_odbcConnection, Now, False)
+        Assert.True(New frmLogin().login("tester", "pw"))
+        g_작업환경.set작업일자(Today)
+        m_timer.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_timer.Dispose()
+    End Sub
+
+    Private Sub m_timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles m_timer.Tick
+        For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
+            If f.Visible AndAlso (TypeOf f Is MessageDialog OrElse f.GetType().Name = "MessageBoxForm") Then
+                m_대화상자.Add(If(TypeOf f Is MessageDialog, CType(f, MessageDialog).m_strMsg,
+                                 CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f))))
+                f.Close()
+            End If
+        Next
+    End Sub
+
+    Private Shared Sub 대기()
+        Dim sw As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
+        While sw.ElapsedMilliseconds < 500
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+    End Sub
+
+    ''' <summary>Opens the screen of a menu key as the main menu does, with all rights on it.</summary>
+    Private Function 메뉴(ByVal key As String) As Form
+        Dim 권한 As New cls사용권한("") With {.화면번호 = key, .사용자아이디 = "tester", .사용권한모든권한 = "Y",
+            .사용권한추가 = "Y", .사용권한수정 = "Y", .사용권한폐기 = "Y", .사용권한조회 = "Y", .사용권한인쇄 = "Y", .사용거부 = "N"}
+        권한.write레코드(DatabaseManager.cls작업종류.추가)
+        Dim main As New frmMain
+        main.launch화면(key)
+        대기()
+        Dim f As Form = CType(GetType(Dialog).GetField("Dialog" & key).GetValue(Nothing), Form)
+        Assert.True(f.Visible, key & ": " & String.Join(" | ", m_대화상자.ToArray()))
+        Assert.Empty(m_대화상자)
+        사진(key)
+        Return f
+    End Function
+
+    Private Shared Sub 사진(ByVal name As String)
+        If Environment.GetEnvironmentVariable("REPORT_SHOTS") = "" Then Exit Sub
+        대기()
+        Diagnostics.Process.Start("import", "-window root -display :99 /tmp/report_" & name & ".png").WaitForExit()
+    End Sub
+
+    Private Shared Function sheet(ByVal f As Form, ByVal name As String) As FarPoint.Win.Spread.SheetView
+        Return CType(f.Controls.Find(name, True)(0), FarPoint.Win.Spread.FpSpread).ActiveSheet
+    End Function
+
+    Private Shared Function 행(ByVal s As FarPoint.Win.Spread.SheetView, ByVal r As Integer) As String
+        Dim cells As New List(Of String)
+        For c As Integer = 0 To s.ColumnCount - 1
+            cells.Add(s.Cells(r, c).Text)
+        Next
+        Return String.Join("|", cells.ToArray())
+    End Function
+
+    Private Shared Sub 호출(ByVal obj As Object, ByVal name As String, ParamArray args As Object())
+        obj.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(obj, args)
+    End Sub
+
+    ''' <summary>Clicks a tool of the screen's toolbars.</summary>
+    Private Shared Sub 툴(ByVal f As Form, ByVal key As String)
+        Dim item As ToolStripItem = 툴찾기(f, key)
+        Assert.NotNull(item)
+        item.PerformClick()
+        대기()
+    End Sub
+
+    Private Shared Function 툴찾기(ByVal parent As Control, ByVal key As String) As ToolStripItem
+        For Each c As Control In parent.Controls
+            Dim found As ToolStripItem = If(TypeOf c Is ToolStrip, 툴찾기(CType(c, ToolStrip).Items, key), 툴찾기(c, key))
+            If found IsNot Nothing Then Return found
+        Next
+        Return Nothing
+    End Function
+
+    Private Shared Function 툴찾기(ByVal items As ToolStripItemCollection, ByVal key As String) As ToolStripItem
+        For Each item As ToolStripItem In items
+            If item.Name = key Then Return item
+            If TypeOf item Is ToolStripDropDownItem Then
+                Dim found As ToolStripItem = 툴찾기(CType(item, ToolStripDropDownItem).DropDownItems, key)
+                If found IsNot Nothing Then Return found
+            End If
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>The Excel save of a screen without a licence key ends in the gate's message.</summary>
+    Private Sub 엑셀저장거부(ByVal f As Form)
+        m_대화상자.Clear()
+        툴(f, "엑셀파일로저장")
+        Assert.Contains(m_대화상자, Function(s) s.Contains("사용자 인증을 받지 않아 이 기능을 사용할 수 없습니다."))
+    End Sub
+
+    <Fact>
+    Public Sub Form5602_SumsTheSalesProfitByClient()
+        Dim f As Form = 메뉴("5602")
+        Dim s = sheet(f, "spread집계표")
+        Assert.Equal(1, s.RowCount)
+        Assert.Equal("홍길동|가나상사", String.Join("|", s.Cells(0, 0).Text, s.Cells(0, 1).Text))
+        Assert.Equal("5,500", s.Cells(0, 13).Text)
+        Assert.Equal("110", f.Controls.Find("lb카드수수료합계", True)(0).Text)
+        엑셀저장거부(f)
+        f.Close()
+    End Sub
+End Class
