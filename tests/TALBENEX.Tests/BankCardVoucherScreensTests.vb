@@ -6,7 +6,7 @@ Imports System.Reflection
 ''' </summary>
 Public Class ScreenDatabaseFixture
     Implements IDisposable
-    Public Const DB명 As String = "talbenex_screens"
+    Public Shared ReadOnly DB명 As String = "talbenex_screens" & Process.GetCurrentProcess().Id
     Private ReadOnly m_strIcon As String = IO.Path.Combine(Application.StartupPath, "TALBENEX.ICO")
 
     Public Sub New()

@@ -5,7 +5,7 @@
 ''' </summary>
 Public Class KoreanTextFixture
     Implements IDisposable
-    Public Const DB명 As String = "talbenex_kr"
+    Public Shared ReadOnly DB명 As String = "talbenex_kr" & Process.GetCurrentProcess().Id
 
     Public Sub New()
         DataPathTests.placeProgramFiles()

@@ -6,7 +6,7 @@ Imports System.Reflection
 ''' </summary>
 Public Class MenuScreensDatabaseFixture
     Implements IDisposable
-    Public Const DB명 As String = "talbenex_menu"
+    Public Shared ReadOnly DB명 As String = "talbenex_menu" & Process.GetCurrentProcess().Id
 
     Public Sub New()
         DataPathTests.placeProgramFiles()

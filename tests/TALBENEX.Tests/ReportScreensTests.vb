@@ -7,7 +7,7 @@ Imports System.Reflection
 ''' </summary>
 Public Class ReportScreensDatabaseFixture
     Implements IDisposable
-    Public Const DB명 As String = "talbenex_report"
+    Public Shared ReadOnly DB명 As String = "talbenex_report" & Process.GetCurrentProcess().Id
 
     Public Sub New()
         DataPathTests.placeProgramFiles()

@@ -5,7 +5,7 @@
 ''' </summary>
 Public Class StartDatabaseFixture
     Implements IDisposable
-    Public Const DB명 As String = "talbenex_start"
+    Public Shared ReadOnly DB명 As String = "talbenex_start" & Process.GetCurrentProcess().Id
 
     Public Sub New()
         DataPathTests.placeProgramFiles()

@@ -7,7 +7,7 @@ Public Class TaxInvoiceRegisterTests
 
     <Fact>
     Public Sub RegisterRecordWritesAndReadsBackByKeyAndByVoucher()
-        Const DB명 As String = "talbenex_register_test"
+        Dim DB명 As String = "talbenex_register_test" & Process.GetCurrentProcess().Id
         With g_작업환경
             .DB종류 = "MYSQL" : .DB서버 = "127.0.0.1" : .DB포트 = "3306" : .DB_UID = "talbenex" : .DB_PWD = "talbenex" : .DB명 = ""
             DatabaseManager.g_strDBServer = .DB서버 : DatabaseManager.g_strDBPort = .DB포트
