@@ -188,4 +188,14 @@ Public Class ReportScreensTests
         엑셀저장거부(f)
         f.Close()
     End Sub
+    <Fact>
+    Public Sub Form5630_SumsTheSalesProfitBySalesperson()
+        Dim f As Form = 메뉴("5630")
+        Dim s = sheet(f, "spread집계표")
+        Assert.True(s.RowCount >= 1, 행(s, 0))
+        Assert.Equal("홍길동|볼펜", String.Join("|", s.Cells(0, 0).Text, s.Cells(0, 4).Text))
+        Assert.Equal("5,000", s.Cells(0, 12).Text)
+        Assert.Equal("110", f.Controls.Find("lb카드수수료합계", True)(0).Text)
+        f.Close()
+    End Sub
 End Class

@@ -23,7 +23,7 @@ Public Class SpreadSheetTests
         Try
             Assert.True(New cls직원마스터().loadSpread직원마스터(spread))
             Dim sheet As SheetView = spread.ActiveSheet
-            Assert.Equal(1, sheet.RowCount)
+            Assert.Equal(2, sheet.RowCount) ' tester and the admin that every new company database holds
             Assert.Equal("tester", sheet.Cells(0, cls직원마스터.COL_LIST.사용자아이디).Text)
 
             ' The user types into 직원비고 and clicks the next cell.
