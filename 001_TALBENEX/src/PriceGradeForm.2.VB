@@ -7,6 +7,7 @@ Imports System.Drawing.Printing
 Imports System.Windows.Forms.FolderBrowserDialog
 
 
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class PriceGradeForm
 	Inherits System.Windows.Forms.Form
 	

@@ -643,4 +643,28 @@ Partial Public Class PriceGradeForm
         page_no += 1
     End Sub
 #End Region
+#Region " 화면 Handling Event "
+    Private Sub frm6171_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Try
+            m_bDoEvents = False
+            bFirstTime = True
+            initForms()
+            m_bDoEvents = True
+        Catch ex As Exception
+            m_b오류발생 = True
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+            Me.Close()
+        End Try
+    End Sub
+
+    Private Sub frm6171_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+        g_작업환경.화면보호기_시작시간 = Now
+        If bFirstTime Then
+            bFirstTime = False
+            display상품분류()
+            displaySpread가격등급()
+        End If
+        cls작업상태.update작업상태(ScreenId, "")
+    End Sub
+#End Region
 End Class

@@ -108,11 +108,45 @@ Partial Public Class ProductStockLedgerForm2
         End Try
     End Sub
 
+    ' 화면을 준비한다: 제목과 색, 사업장, 창고와 상품분류 목록, 기준일자.
+    Private Function initForm() As Boolean
+        cls공통.set윈도우제목(Me, ScreenId)
+        Me.BackColor = g_작업환경.윈도우_배경색상
+        pnl검색조건.BackColor = g_작업환경.검색조건_배경색상
+        pnl고급.BackColor = g_작업환경.검색조건_배경색상
+        pnl고급.Visible = chk고급.Checked
+
+        cb사업장.Items.Clear()
+        cb사업장.Items.Add("전체")
+        cls사업장정보.load목록(cb사업장)
+        cb사업장.SelectedIndex = 0
+        cb창고.Items.Clear()
+        cls창고정보.load창고리스트(cb창고)
+        cb창고.SelectedIndex = 0
+        scb상품분류.Items.Clear()
+        scb상품분류.Items.Add("전체")
+        cls상품분류.makeComboItems상품분류(scb상품분류, False)
+        scb상품분류.SelectedIndex = 0
+
+        ed검색어.Text = ""
+        dt기준일자.Value = g_작업환경.작업일자
+        dt기준일자.Checked = False
+        cls공통.spread키재정의(spread상품재고장, False)
+        Return True
+    End Function
+
     Private Sub frm4102_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        m_bDoEvents = False
-        cls작업상태.update작업상태(ScreenId, "")
-        process검색()
-        m_bDoEvents = True
+        Try
+            m_bDoEvents = False
+            cls작업상태.update작업상태(ScreenId, "")
+            initForm()
+            process검색()
+            m_bDoEvents = True
+        Catch ex As Exception
+            m_b오류발생 = True
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+            Me.Close()
+        End Try
     End Sub
 
     Private Sub btn검색_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn검색.Click
@@ -122,9 +156,16 @@ Partial Public Class ProductStockLedgerForm2
 
     Private Sub utbm1_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles ToolbarsManager.ToolClick
         If Not m_bDoEvents Then Return
-        Select Case e.Tool.Key
-            Case "닫기" : Me.Close()
-        End Select
+        Try
+            Select Case e.Tool.Key
+                Case "엑셀파일로저장" : cls인쇄.save엑셀파일(spread상품재고장, ScreenId)
+                Case "미리보기" : cls인쇄.printSpread(spread상품재고장, ScreenId, UltraPrintDocument1, PrintDialog1, PrintPreviewDialog1, True)
+                Case "인쇄" : cls인쇄.printSpread(spread상품재고장, ScreenId, UltraPrintDocument1, PrintDialog1, PrintPreviewDialog1, False)
+                Case "닫기" : Me.Close()
+            End Select
+        Catch ex As Exception
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+        End Try
     End Sub
 
 End Class

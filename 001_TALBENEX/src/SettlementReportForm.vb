@@ -11,6 +11,7 @@ Partial Public Class SettlementReportForm
     ' 공통사항 -------------------------------------------------------------------------------- '
     Public m_b오류발생 As Boolean = False
     Private m_bDoEvents As Boolean = False
+    Private m_bFirstRun As Boolean = True
     Private m_사용권한 As New cls사용권한("")
 
     ' 화면 로직변수 --------------------------------------------------------------------------- '
@@ -707,15 +708,142 @@ Partial Public Class SettlementReportForm
         Return False
     End Function
 
+#Region "화면 준비"
+    Private Sub setAuthority()
+        With m_사용권한
+            .화면번호 = cls공통.getScrId(SCR_ID)
+            .사용자아이디 = g_작업환경.작업자아이디
+            If .read사용권한레코드() = False OrElse .have거부권한() Then
+                Throw New Exception("이 기능은 사용할 수 없습니다. 프로그램 관리자에게 문의하여 주십시오.")
+            End If
+            ToolbarsManager.Tools("매출원가재계산").SharedProps.Enabled = .have수정권한() Or .have모든권한()
+            For Each strTool As String In New String() {"엑셀파일로저장", "미리보기", "인쇄"}
+                ToolbarsManager.Tools(strTool).SharedProps.Enabled = .have인쇄권한() Or .have모든권한()
+            Next
+            pm시재인쇄.Enabled = .have인쇄권한() Or .have모든권한()
+            pm엑셀파일로저장.Enabled = pm시재인쇄.Enabled
+        End With
+    End Sub
+
+    ' 호출한 화면이 넘긴 작업종류("일", "5" 등)와 기준일로 보고서종류와 검색기간을 정한다.
+    Public Function initForms() As Boolean
+        setAuthority()
+        cls공통.set윈도우제목(Me, SCR_ID)
+        Me.BackColor = g_작업환경.윈도우_배경색상
+        pnl검색조건.BackColor = g_작업환경.검색조건_배경색상
+        spread결산.ContextMenu = ContextMenu1
+        ed명칭.Text = "기간"
+        lb전표개수.Text = ""
+        If m_dt기준일.Year = 1 Then m_dt기준일 = g_작업환경.작업일자
+        dt시작일자.Value = m_dt기준일
+        dt종료일자.Value = m_dt기준일
+        Select Case m_str작업종류
+            Case "월", cls결산보고서종류.월 : rb월.Checked = True
+            Case "기간", cls결산보고서종류.기간
+                dt시작일자.Value = New Date(m_dt기준일.Year, m_dt기준일.Month, 1)
+                rb기간.Checked = True
+            Case Else : rb일.Checked = True
+        End Select
+        set검색기간()
+        Return True
+    End Function
+
+    ' 일간은 시작일 하루, 월간은 시작일이 든 달 전체, 기간은 고른 기간이다.
+    Private Sub set검색기간()
+        If rb일.Checked Then
+            m_당일결산.보고서종류 = cls결산보고서종류.일
+            dt종료일자.Value = dt시작일자.Value
+        ElseIf rb월.Checked Then
+            m_당일결산.보고서종류 = cls결산보고서종류.월
+            dt시작일자.Value = New Date(dt시작일자.Value.Year, dt시작일자.Value.Month, 1)
+            dt종료일자.Value = dt시작일자.Value.AddMonths(1).AddDays(-1)
+        Else
+            m_당일결산.보고서종류 = cls결산보고서종류.기간
+        End If
+        dt종료일자.Enabled = rb기간.Checked
+        ed명칭.Enabled = rb기간.Checked
+    End Sub
+#End Region
+
+#Region "조회 및 처리"
+    Private Sub process검색(Optional ByVal b매출원가재계산 As Boolean = False)
+        set검색기간()
+        집계및표시(b매출원가재계산)
+    End Sub
+
+    Private Sub process매출원가재계산()
+        If ToolbarsManager.Tools("매출원가재계산").SharedProps.Enabled = False Then Exit Sub
+        process검색(True)
+    End Sub
+
+    Private Sub process엑셀파일로저장()
+        If ToolbarsManager.Tools("엑셀파일로저장").SharedProps.Enabled = False Then Exit Sub
+        cls인쇄.save엑셀파일(spread결산, SCR_ID)
+    End Sub
+
+    Private Sub process인쇄(ByVal b미리보기 As Boolean)
+        If ToolbarsManager.Tools("인쇄").SharedProps.Enabled = False Then Exit Sub
+        cls인쇄.printSpread(spread결산, SCR_ID, UltraPrintDocument1, PrintDialog1, PrintPreviewDialog1, b미리보기)
+    End Sub
+#End Region
+
+#Region "화면 Handling Event"
+    Private Sub frm2510_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Try
+            m_bDoEvents = False
+            initForms()
+            m_bDoEvents = True
+        Catch ex As Exception
+            m_b오류발생 = True
+            disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+            Me.Close()
+        End Try
+    End Sub
+
+    Private Sub frm2510_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+        g_작업환경.화면보호기_시작시간 = Now
+        cls작업상태.update작업상태(SCR_ID, "")
+        If m_bFirstRun Then
+            m_bFirstRun = False
+            cls공통.setMaximize(Me)
+            process검색()
+        End If
+    End Sub
+
+    Private Sub frm2510_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+        cls작업상태.update작업상태(SCR_ID, "")
+    End Sub
+
+    Private Sub rb보고서종류_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rb일.CheckedChanged, rb월.CheckedChanged, rb기간.CheckedChanged
+        If m_bDoEvents And CType(sender, RadioButton).Checked Then set검색기간()
+    End Sub
+
     Private Sub btn검색_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn검색.Click
-        집계및표시()
+        If m_bDoEvents Then process검색()
+    End Sub
+
+    Private Sub pm시재인쇄_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pm시재인쇄.Click
+        If m_bDoEvents Then process인쇄(False)
+    End Sub
+
+    Private Sub pm엑셀파일로저장_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pm엑셀파일로저장.Click
+        If m_bDoEvents Then process엑셀파일로저장()
     End Sub
 
     Private Sub utbm1_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles ToolbarsManager.ToolClick
-        Select Case e.Tool.Key
-            Case "새로고치기" : 집계및표시()
-            Case "매출원가재계산" : 집계및표시(True)
-            Case "닫기" : Me.Close()
-        End Select
+        If m_bDoEvents = False Then Exit Sub
+        Try
+            Select Case e.Tool.Key
+                Case "새로고치기" : process검색()
+                Case "매출원가재계산" : process매출원가재계산()
+                Case "엑셀파일로저장" : process엑셀파일로저장()
+                Case "미리보기" : process인쇄(True)
+                Case "인쇄" : process인쇄(False)
+                Case "닫기" : Me.Close()
+            End Select
+        Catch ex As Exception
+            disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
     End Sub
+#End Region
 End Class

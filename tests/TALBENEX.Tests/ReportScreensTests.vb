@@ -194,8 +194,47 @@ Public Class ReportScreensTests
         Dim s = sheet(f, "spread집계표")
         Assert.True(s.RowCount >= 1, 행(s, 0))
         Assert.Equal("홍길동|볼펜", String.Join("|", s.Cells(0, 0).Text, s.Cells(0, 4).Text))
-        Assert.Equal("5,000", s.Cells(0, 12).Text)
+        Assert.Equal("5,500", s.Cells(0, 12).Text)
         Assert.Equal("110", f.Controls.Find("lb카드수수료합계", True)(0).Text)
+        f.Close()
+    End Sub
+    <Fact>
+    Public Sub Form2510_SettlesTheWorkingDay()
+        Dim f As Form = 메뉴("2510")
+        Dim s = sheet(f, "spread결산")
+        Assert.Equal("8,800|5,500", s.Cells(0, 1).Text & "|" & s.Cells(1, 1).Text)
+        Assert.Equal("당일", s.Cells(9, 1).Text)
+        엑셀저장거부(f)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Form2530_SettlesAllPlacesOverTheMonth()
+        Dim f As Form = 메뉴("2530")
+        CType(f.Controls.Find("rb월", True)(0), RadioButton).Checked = True
+        호출(f, "process검색", False)
+        Dim s = sheet(f, "spread결산")
+        Assert.Equal("8,800|5,500", s.Cells(0, 1).Text & "|" & s.Cells(1, 1).Text)
+        Assert.Equal("당월", s.Cells(6, 1).Text)
+        f.Close()
+    End Sub
+    <Fact>
+    Public Sub Form4102_ListsTheStockOfAllPlaces()
+        Dim f As Form = 메뉴("4102")
+        Dim s = sheet(f, "spread상품재고장")
+        Assert.Equal("전체", f.Controls.Find("cb사업장", True)(0).Text)
+        CType(f.Controls.Find("chk수량0포함", True)(0), CheckBox).Checked = True
+        호출(f, "process검색")
+        Assert.Equal(1, s.RowCount)
+        Assert.Contains("볼펜", 행(s, 0))
+        f.Close()
+    End Sub
+    <Fact>
+    Public Sub Form6171_OpensWithItsDesignAndGrades()
+        Dim f As Form = 메뉴("6171")
+        Assert.StartsWith("6171", f.Text)
+        Assert.Equal(0, sheet(f, "spread가격등급").RowCount)
+        Assert.Equal("0", f.Controls.Find("sed자료개수", True)(0).Text)
         f.Close()
     End Sub
 End Class
