@@ -162,9 +162,9 @@ Partial Public Class ProductMasterForm
     Public Sub setDialogItems(ByVal str상품코드 As String)
         Dim d매입가격 As Double
         Dim d부가세계수 As Double
-        ' getSplitValue(text, 1) takes the part after "=", as in the "분류명=분류코드" text built below.
-        ' CInt throws when no warehouse number is there.
-        Dim n창고번호 As Integer = CInt(getSplitValue(cb창고.Text, 1))
+        ' getSplitValue(text, 1) takes the part after "=", as in the "분류명=분류코드" text built below;
+        ' a warehouse box left blank gives 0, the number of "전체".
+        Dim n창고번호 As Integer = CInt(checkNull(getSplitValue(cb창고.Text, 1), "N"))
         Dim strText As String
 
         m_cls상품.상품코드 = str상품코드
@@ -368,7 +368,7 @@ Partial Public Class ProductMasterForm
                 .조건_정렬2 = m_frm6100.cb제조사정렬.Text
                 .조건_정렬3 = m_frm6100.cb상품정렬.Text
                 .조건_n최대개수 = CType(checkNull(m_frm6100.ed최대개수.Text, "N"), Integer)
-                .조건_n창고번호 = CInt(getSplitValue(m_frm6100.cb창고.Text, 1))
+                .조건_n창고번호 = CInt(checkNull(getSplitValue(m_frm6100.cb창고.Text, 1), "N"))
             End With
 
             f.m_str검색어 = Trim(f.ed검색어.Text)

@@ -276,9 +276,9 @@ Partial Public Class cls환경설정
 
                         Case "매입단가처리방법"
                             .Cells(row_no, 1).CellType = celltype_PriceType
-                            ' The stored value is a 1-based code. An empty or non-numeric value
-                            ' makes CInt throw, which ends the whole load in the Catch below. A
-                            ' number outside the list is shown as blank.
+                            ' The stored value is a 1-based code: '2' in the base data, as an empty
+                            ' cell saves (writeSpread환경변수2Local). A number outside the list is
+                            ' shown as blank.
                             varvalue_int = CInt(varvalue) - 1
 
                             If varvalue_int >= 0 And varvalue_int <= UBound(str_매입단가처리) Then
