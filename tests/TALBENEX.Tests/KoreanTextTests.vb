@@ -1,39 +1,11 @@
 ''' <summary>
 ''' Korean text through the program's ODBC path (MariaDB's driver, euckr tables), with 동 (U+B3D9),
 ''' whose UTF-16 low byte D9 the driver took for a surrogate pair until stubs/odbc-fix mended it.
-''' The database talbenex_kr is made by the program's own code and dropped afterwards.
 ''' </summary>
-Public Class KoreanTextFixture
-    Implements IDisposable
-    Public Shared ReadOnly DB명 As String = "talbenex_kr" & Process.GetCurrentProcess().Id
-
-    Public Sub New()
-        DataPathTests.placeProgramFiles()
-        With g_작업환경
-            .DB종류 = "MYSQL" : .DB서버 = "127.0.0.1" : .DB포트 = "3306" : .DB_UID = "talbenex" : .DB_PWD = "talbenex" : .DB명 = ""
-            DatabaseManager.g_strDBServer = .DB서버 : DatabaseManager.g_strDBPort = .DB포트
-            DatabaseManager.g_strID = .DB_UID : DatabaseManager.g_strPWD = .DB_PWD
-        End With
-        Dim oTable As New cls데이터테이블("")
-        oTable.테이블명변경("MYSQL")
-        DatabaseManager.openDB도소매관리(g_odbcConnection, Now, False)
-        StartDatabaseFixture.execute("DROP DATABASE IF EXISTS " & DB명)
-        cls데이터테이블.createDatabase("", DB명)
-        g_작업환경.DB명 = DB명
-        DatabaseManager.openDB도소매관리(g_odbcConnection, Now, False)
-        oTable.create전체("")
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        StartDatabaseFixture.execute("DROP DATABASE IF EXISTS " & DB명)
-        DatabaseManager.closeDB도소매관리()
-    End Sub
-End Class
-
 Public Class KoreanTextTests
-    Implements IClassFixture(Of KoreanTextFixture)
+    Implements IClassFixture(Of StartDatabaseFixture)
 
-    Public Sub New(ByVal fixture As KoreanTextFixture)
+    Public Sub New(ByVal fixture As StartDatabaseFixture)
     End Sub
 
     <Fact>

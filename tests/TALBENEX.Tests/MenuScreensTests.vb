@@ -1,53 +1,19 @@
 Imports System.Reflection
 
 ''' <summary>
-''' The company database of the menu screen tests, made as StartDatabaseFixture makes its own, under
-''' a name of its own.
-''' </summary>
-Public Class MenuScreensDatabaseFixture
-    Implements IDisposable
-    Public Shared ReadOnly DB명 As String = "talbenex_menu" & Process.GetCurrentProcess().Id
-
-    Public Sub New()
-        DataPathTests.placeProgramFiles()
-        With g_작업환경
-            .DB종류 = "MYSQL" : .DB서버 = "127.0.0.1" : .DB포트 = "3306" : .DB_UID = "talbenex" : .DB_PWD = "talbenex" : .DB명 = ""
-            DatabaseManager.g_strDBServer = .DB서버 : DatabaseManager.g_strDBPort = .DB포트
-            DatabaseManager.g_strID = .DB_UID : DatabaseManager.g_strPWD = .DB_PWD
-        End With
-        Dim oTable As New cls데이터테이블("")
-        oTable.테이블명변경("MYSQL")
-        DatabaseManager.openDB도소매관리(g_odbcConnection, Now, False)
-        StartDatabaseFixture.execute("DROP DATABASE IF EXISTS " & DB명)
-        cls데이터테이블.createDatabase("", DB명)
-        g_작업환경.DB명 = DB명
-        DatabaseManager.openDB도소매관리(g_odbcConnection, Now, False)
-        oTable.create전체("")
-        Dim 직원 As New cls직원마스터 With {.사용자아이디 = "tester", .사용자암호 = "pw", .직원번호 = "1", .직원명 = "홍길동"}
-        직원.필드값검사(직원)
-        직원.write직원마스터레코드(직원, DatabaseManager.cls작업종류.추가)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        StartDatabaseFixture.execute("DROP DATABASE IF EXISTS " & DB명)
-        DatabaseManager.closeDB도소매관리()
-    End Sub
-End Class
-
-''' <summary>
 ''' The existing screens of the menus, opened as the main menu opens them: each builds its designer
 ''' controls, its Load runs its initForms, and its toolbar reaches its handlers. Message boxes and
 ''' error dialogs are closed by a timer and counted as failures.
 ''' </summary>
 Public Class MenuScreensTests
-    Implements IClassFixture(Of MenuScreensDatabaseFixture), IDisposable
+    Implements IClassFixture(Of StartDatabaseFixture), IDisposable
 
     Private ReadOnly m_대화상자 As New List(Of String)
     Private WithEvents m_timer As New Timer With {.Interval = 200}
 
-    Public Sub New(ByVal fixture As MenuScreensDatabaseFixture)
+    Public Sub New(ByVal fixture As StartDatabaseFixture)
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ko-KR")
-        g_작업환경.DB명 = MenuScreensDatabaseFixture.DB명
+        g_작업환경.DB명 = StartDatabaseFixture.DB명
         DatabaseManager.openDB도소매관리(g_odbcConnection, Now, False)
         Assert.True(New frmLogin().login("tester", "pw"))
         g_작업환경.set작업일자(Today)
