@@ -30,11 +30,8 @@ Public Class ScreenDatabaseFixture
         직원.write직원마스터레코드(직원, DatabaseManager.cls작업종류.추가)
         Dim 은행 As New cls은행 With {.은행코드 = "04", .은행명 = "국민은행", .폐기여부 = "N"}
         은행.write레코드("", DatabaseManager.cls기록종류.추가)
-        ' The settings as the start loads them (check환경설정), with the purchase tables named (the
-        ' base data leaves 테이블명_BUY and 테이블명_BUY_ITEM empty).
-        g_작업환경.테이블명_buy = clsBuy.TBLNAME_buy
-        g_작업환경.테이블명_buy_item = clsBuyItem.TBLNAME_buy_item
-        g_작업환경.getDBConfig("")
+        ' The shared settings as the start loads them (check환경설정); they end in getDBConfig.
+        g_작업환경.환경설정.get공용환경값(g_작업환경)
     End Sub
 
     Public Shared Sub execute(ByVal strSQL As String)

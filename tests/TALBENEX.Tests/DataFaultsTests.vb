@@ -1,0 +1,102 @@
+Imports System.Reflection
+
+''' <summary>
+''' The data side of the menus on a new company database: the shared settings the start loads (the
+''' purchase and sale tables they name), the sale list of 2020 and the customer balances of 5300.
+''' Message boxes and error dialogs are closed by a timer and kept.
+''' </summary>
+Public Class DataFaultsTests
+    Implements IClassFixture(Of StartDatabaseFixture), IDisposable
+
+    Private ReadOnly m_대화상자 As New List(Of String)
+    Private WithEvents m_timer As New Timer With {.Interval = 200}
+
+    Public Sub New(ByVal fixture As StartDatabaseFixture)
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ko-KR")
+        g_작업환경.DB명 = StartDatabaseFixture.DB명
+        DatabaseManager.openDB도소매관리(g_odbcConnection, Now, False)
+        Assert.True(New frmLogin().login("tester", "pw"))
+        g_작업환경.set작업일자(Today)
+        g_작업환경.DB명_사업장정보 = g_작업환경.DB명
+        ' The shared settings as the start loads them (check환경설정); they end in getDBConfig.
+        Assert.True(g_작업환경.환경설정.get공용환경값(g_작업환경))
+        m_timer.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_timer.Dispose()
+    End Sub
+
+    Private Sub m_timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles m_timer.Tick
+        Dim forms As New List(Of Form)
+        For Each f As Form In Application.OpenForms
+            forms.Add(f)
+        Next
+        For Each f As Form In forms
+            If f.Visible AndAlso (TypeOf f Is MessageDialog OrElse f.GetType().Name = "MessageBoxForm") Then
+                m_대화상자.Add(If(TypeOf f Is MessageDialog, CType(f, MessageDialog).m_strMsg & " " & CStr(If(CType(f, MessageDialog).Exception, "").ToString()),
+                                 CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f))))
+                f.Close()
+            End If
+        Next
+    End Sub
+
+    Private Shared Sub 대기()
+        Dim sw As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
+        While sw.ElapsedMilliseconds < 500
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+    End Sub
+
+    ''' <summary>Opens the screen of key from the main menu and returns it.</summary>
+    Private Shared Function 열기(ByVal key As String) As Form
+        Dim 권한 As New cls사용권한("") With {.화면번호 = key, .사용자아이디 = "tester", .사용권한모든권한 = "Y", .사용권한조회 = "Y", .사용권한인쇄 = "Y", .사용거부 = "N"}
+        Assert.True(권한.write레코드(DatabaseManager.cls작업종류.추가))
+        Call New frmMain().launch화면(key)
+        대기()
+        Return CType(GetType(Dialog).GetField("Dialog" & key).GetValue(Nothing), Form)
+    End Function
+
+    Private Shared Function 필드(ByVal f As Form, ByVal name As String) As Object
+        Return f.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(f)
+    End Function
+
+    <Fact>
+    Public Sub SettingsNameThePurchaseAndSaleTablesInTheCompanyDatabase()
+        Dim DB명 As String = StartDatabaseFixture.DB명
+        Assert.Equal(DB명 & ".buy", clsBuy.TBLNAME_buy)
+        Assert.Equal(DB명 & ".buy_item", clsBuyItem.TBLNAME_buy_item)
+        Assert.Equal(DB명 & ".sale", clsSale.TBLNAME_sale)
+        Assert.Equal(DB명 & ".sale_item", clsSaleItem.TBLNAME_sale_item)
+    End Sub
+
+    <Fact>
+    Public Sub Menu2020ListsTheSalesOfTheDay()
+        Dim f As Form = 열기("2020")
+        Dim 필드들 As String() = CType(필드(f, "str매출전표FieldArray"), String())
+        Dim 조건 As New cls전표검색조건 With {.거래일자 = Today, .종료일자 = Today, .제약_n자료최대개수 = 5}
+        Dim bOK As Boolean = CType(필드(f, "m_clsSale"), clsSale).loadspread매출전표리스트(
+            CType(필드(f, "_spread매출전표리스트"), FarPoint.Win.Spread.FpSpread), 필드들, 필드들.Length, 조건, True, False, False, False)
+        대기()
+        f.Close()
+        Assert.True(bOK And m_대화상자.Count = 0, String.Join(" | ", m_대화상자.ToArray()))
+    End Sub
+
+    <Fact>
+    Public Sub Menu5300ShowsACustomersBalanceOnCredit()
+        Dim 거래처 As New cls거래처마스터("") With {.거래처코드 = "C5300", .거래처명 = "가나상사", .상호 = "가나상사", .거래처구분 = "3"}
+        Assert.True(거래처.write거래처마스터레코드(거래처, DatabaseManager.cls기록종류.추가))
+        Dim 전표 As New cls전표("") With {.거래일자 = Today, .전표종류 = cls전표종류.매출, .전표종류명 = cls전표종류명.매출, .전표보조종류 = "1",
+            .거래처코드 = "C5300", .계정코드 = cls계정코드.상품매출, .공급가액 = 1000, .부가세 = 100, .합계금액 = 1100, .외상금액 = 1100, .폐기여부 = "N"}
+        Assert.True(전표.write전표레코드("", 전표, DatabaseManager.cls기록종류.추가))
+        Assert.True(New cls자동분개().거래처관련자료기록("", 전표))
+        Dim f As Form = 열기("5300")
+        f.GetType().GetMethod("process검색", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, Nothing)
+        대기()
+        Dim 행수 As Integer = CType(필드(f, "_spread거래처외상잔액"), FarPoint.Win.Spread.FpSpread).ActiveSheet.RowCount
+        f.Close()
+        Assert.True(m_대화상자.Count = 0, String.Join(" | ", m_대화상자.ToArray()))
+        Assert.Equal(1, 행수)
+    End Sub
+End Class
