@@ -1,49 +1,23 @@
 Imports System.Reflection
 
 ''' <summary>
-''' The company database of the screen tests, made as StartDatabaseFixture makes its own, under a
-''' name of its own, with the user "tester" (password "pw").
+''' The company database of the screen tests: StartDatabaseFixture's, with a bank, the program's icon
+''' beside the test host, and the shared settings loaded as the start loads them.
 ''' </summary>
 Public Class ScreenDatabaseFixture
-    Implements IDisposable
-    Public Shared ReadOnly DB명 As String = "talbenex_screens" & Process.GetCurrentProcess().Id
+    Inherits StartDatabaseFixture
     Private ReadOnly m_strIcon As String = IO.Path.Combine(Application.StartupPath, "TALBENEX.ICO")
 
     Public Sub New()
         IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "TALBENEX.ICO"), m_strIcon, True)
-        DataPathTests.placeProgramFiles()
-        With g_작업환경
-            .DB종류 = "MYSQL" : .DB서버 = "127.0.0.1" : .DB포트 = "3306" : .DB_UID = "talbenex" : .DB_PWD = "talbenex" : .DB명 = ""
-            DatabaseManager.g_strDBServer = .DB서버 : DatabaseManager.g_strDBPort = .DB포트
-            DatabaseManager.g_strID = .DB_UID : DatabaseManager.g_strPWD = .DB_PWD
-        End With
-        Dim oTable As New cls데이터테이블("")
-        oTable.테이블명변경("MYSQL")
-        DatabaseManager.openDB도소매관리(g_odbcConnection, Now, False)
-        execute("DROP DATABASE IF EXISTS " & DB명)
-        cls데이터테이블.createDatabase("", DB명)
-        g_작업환경.DB명 = DB명
-        DatabaseManager.openDB도소매관리(g_odbcConnection, Now, False)
-        oTable.create전체("")
-        Dim 직원 As New cls직원마스터 With {.사용자아이디 = "tester", .사용자암호 = "pw", .직원번호 = "1", .직원명 = "홍길동"}
-        직원.필드값검사(직원)
-        직원.write직원마스터레코드(직원, DatabaseManager.cls작업종류.추가)
         Dim 은행 As New cls은행 With {.은행코드 = "04", .은행명 = "국민은행", .폐기여부 = "N"}
         은행.write레코드("", DatabaseManager.cls기록종류.추가)
         ' The shared settings as the start loads them (check환경설정); they end in getDBConfig.
         g_작업환경.환경설정.get공용환경값(g_작업환경)
     End Sub
 
-    Public Shared Sub execute(ByVal strSQL As String)
-        Dim cmd As Odbc.OdbcCommand = Nothing, rd As Odbc.OdbcDataReader = Nothing
-        DatabaseManager.setodbcCmd(cmd, rd)
-        cmd.CommandText = strSQL
-        cmd.ExecuteNonQuery()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        execute("DROP DATABASE IF EXISTS " & DB명)
-        DatabaseManager.closeDB도소매관리()
+    Public Overrides Sub Dispose()
+        MyBase.Dispose()
         IO.File.Delete(m_strIcon)
     End Sub
 End Class

@@ -34,7 +34,7 @@ Public Class StartDatabaseFixture
         cmd.ExecuteNonQuery()
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overridable Sub Dispose() Implements IDisposable.Dispose
         execute("DROP DATABASE IF EXISTS " & DB명)
         DatabaseManager.closeDB도소매관리()
     End Sub
