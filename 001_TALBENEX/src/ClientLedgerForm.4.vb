@@ -632,6 +632,8 @@ Partial Public Class ClientLedgerForm
             Case "미리보기" : process인쇄(True)
             Case "인쇄" : process인쇄(False)
             Case "닫기" : process닫기()
+            Case Else
+                clsMenuKey.open거래처관련화면(e.Tool.Key, ScreenId, getSplitValue(Trim(ed거래처명.Text), 1), dt시작일자.Value, dt종료일자.Value)
         End Select
     End Sub
 End Class

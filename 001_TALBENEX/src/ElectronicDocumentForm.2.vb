@@ -906,6 +906,8 @@ Partial Public Class ElectronicDocumentForm
         Select Case e.Tool.Key
             Case "신규발행" : process계산서발행("신")
             Case "재발행" : process계산서발행("재")
+            Case "발행취소"
+                If spread세금계산서.ActiveSheet.RowCount > 0 Then getRowValueSpread(spread세금계산서.ActiveSheet.ActiveRowIndex) : process계산서발행취소()
             Case "계산서수신" : process계산서가져오기()
             Case "매입계산서등록" : process매입계산서등록()
             Case "조회" : process조회()
@@ -915,6 +917,8 @@ Partial Public Class ElectronicDocumentForm
             Case "미리보기" : process인쇄(True)
             Case "인쇄" : process인쇄(False)
             Case "닫기" : Me.Close()
+            Case Else
+                clsMenuKey.open거래처관련화면(e.Tool.Key, ScreenId, m_cls계산서발행대장.거래처코드, dt시작일자.Value, dt종료일자.Value)
         End Select
     End Sub
 

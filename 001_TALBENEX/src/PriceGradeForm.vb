@@ -79,11 +79,11 @@ Partial Public Class PriceGradeForm
     Public m_str작업종류 As String
     Public m_str가격등급명 As String
 
-    Private m_사용권한 As cls사용권한
-    Private m_가격등급 As cls상품가격등급
-    Private m_분류별가격등급 As cls상품분류별가격등급
+    Private m_사용권한 As New cls사용권한("")
+    Private m_가격등급 As New cls상품가격등급(ScreenId)
+    Private m_분류별가격등급 As New cls상품분류별가격등급(ScreenId)
 
-    Private m_상품분류 As cls상품분류
+    Private m_상품분류 As New cls상품분류(ScreenId)
 
     Private m_bDoEvents As Boolean
     Private m_dlgStatus As ProgressForm
@@ -641,6 +641,79 @@ Partial Public Class PriceGradeForm
     Private Sub pd1_PrintPage(ByVal Sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
         e.HasMorePages = cls인쇄.printSpreadPage(e, spread가격등급, ScreenId, current_row, page_no)
         page_no += 1
+    End Sub
+#End Region
+#Region " 기록 / 등급자동추가 / 등급자동삭제 "
+    ' 트리에서 고른 상품분류의 가격등급을 보여준다.
+    Private Sub utree1_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles utree1.AfterSelect
+        If Not m_bDoEvents Then Exit Sub
+        Me.m_분류별가격등급.조건_상품분류코드 = e.Node.Name
+        Call displaySpread가격등급()
+    End Sub
+
+    Private Sub spread가격등급_LeaveCell(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.LeaveCellEventArgs) Handles spread가격등급.LeaveCell
+        If Not m_bDoEvents Then Exit Sub
+        Call getValueSpread가격등급(e.NewRow)
+        Call setValueDialogItems(Me.m_분류별가격등급)
+    End Sub
+
+    ' 추가는 고른 상품분류에 새 가격등급 자료를, 기록은 선택한 자료를 입력란의 값으로 기록한다.
+    Private Sub btnWrite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWrite.Click, btnAppend.Click
+        If Not m_bDoEvents Then Exit Sub
+        Try
+            Call getValueDialogItems(Me.m_분류별가격등급)
+            If sender Is btnAppend Then
+                Me.m_분류별가격등급.ID = 0
+                Me.m_분류별가격등급.상품분류코드 = Me.m_분류별가격등급.조건_상품분류코드
+            ElseIf Me.m_분류별가격등급.ID = 0 Then
+                Exit Sub
+            End If
+            If Me.m_분류별가격등급.write레코드() Then Call displaySpread가격등급()
+        Catch ex As Exception
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+    ' 고른 상품분류에 기본 가격등급을 모두 추가하거나(이미 있으면 그대로) 모두 삭제한다.
+    Private Sub btn등급자동추가_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn등급자동추가.Click, btn등급자동삭제.Click
+        If Not m_bDoEvents Then Exit Sub
+        Try
+            If utree1.SelectedNodes.Count = 0 Then
+                MsgBox("상품분류를 선택하지 않았습니다." & vbCrLf & "먼저 상품분류를 선택하세요!", MsgBoxStyle.Exclamation)
+                Exit Sub
+            End If
+            Dim str분류코드 As String = utree1.SelectedNodes(0).Key
+            If sender Is btn등급자동삭제 Then
+                Call Me.m_분류별가격등급.deleteAll레코드(str분류코드)
+            ElseIf Not Me.m_분류별가격등급.exist레코드(str분류코드) Then
+                Call Me.m_분류별가격등급.append가격등급(str분류코드)
+            End If
+            Me.m_분류별가격등급.조건_상품분류코드 = str분류코드
+            Call displaySpread가격등급()
+        Catch ex As Exception
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+    Private Sub utbm1_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles ToolbarsManager.ToolClick
+        If Not m_bDoEvents Then Exit Sub
+        Try
+            Select Case e.Tool.Key
+                Case "추가" : Call process추가(CType(e.Tool, Infragistics.Win.UltraWinToolbars.StateButtonTool))
+                Case "수정" : Call process수정(CType(e.Tool, Infragistics.Win.UltraWinToolbars.StateButtonTool))
+                Case "조회" : Call process조회(CType(e.Tool, Infragistics.Win.UltraWinToolbars.StateButtonTool))
+                Case "엑셀파일로저장" : cls인쇄.save엑셀파일(spread가격등급, ScreenId)
+                Case "미리보기"
+                    PrintPreviewDialog1.Document = UltraPrintDocument1
+                    PrintPreviewDialog1.ShowDialog()
+                Case "인쇄"
+                    PrintDialog1.Document = UltraPrintDocument1
+                    If PrintDialog1.ShowDialog() = DialogResult.OK Then UltraPrintDocument1.Print()
+                Case "닫기" : Me.Close()
+            End Select
+        Catch ex As Exception
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+        End Try
     End Sub
 #End Region
 #Region " 화면 Handling Event "

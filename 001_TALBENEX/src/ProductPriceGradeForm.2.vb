@@ -563,6 +563,12 @@ ERROR_PROC:
             Case "조회" : process조회(ToolsManager.Tools("조회"))
             Case "엑셀가져오기" : process엑셀가져오기()
             Case "엑셀파일로저장" : process엑셀파일로저장()
+            Case "미리보기"
+                PrintPreviewDialog1.Document = UltraPrintDocument1
+                PrintPreviewDialog1.ShowDialog()
+            Case "인쇄"
+                PrintDialog1.Document = UltraPrintDocument1
+                If PrintDialog1.ShowDialog() = DialogResult.OK Then UltraPrintDocument1.Print()
             Case "닫기" : Me.Close()
         End Select
     End Sub

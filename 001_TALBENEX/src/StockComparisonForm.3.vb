@@ -719,6 +719,7 @@ EndTrans:
                 Case "기초재고등록" : process기초재고등록()
                 Case "기초재고집계" : process기초재고집계()
                 Case "현재고집계" : process현재고집계()
+                Case "엑셀파일로저장" : cls인쇄.save엑셀파일(spread상품재고장, ScreenId)
                 Case "미리보기" : process인쇄(True)
                 Case "인쇄" : process인쇄(False)
                 Case "닫기" : process닫기()

@@ -153,6 +153,9 @@ Partial Public Class cls데이터테이블
             i성공 = cls거래처여신한도.create거래처여신한도(scrid) : If i성공 = False Then GoTo Error_Exit
             i성공 = cls사내게시판.create사내게시판(scrid) : If i성공 = False Then GoTo Error_Exit
             i성공 = cls상품매출가격.create상품매출가격(scrid) : If i성공 = False Then GoTo Error_Exit
+            i성공 = cls상품가격등급.create가격등급(scrid) : If i성공 = False Then GoTo Error_Exit
+            i성공 = cls상품분류별가격등급.create상품분류별가격등급(scrid) : If i성공 = False Then GoTo Error_Exit
+            i성공 = cls상품별가격등급.create상품별가격등급(scrid) : If i성공 = False Then GoTo Error_Exit
             i성공 = cls상품분류_필드정보_가져오기.createTable(scrid) : If i성공 = False Then GoTo Error_Exit
 
             i성공 = cls조립품정보.createTable(scrid) : If i성공 = False Then GoTo Error_Exit

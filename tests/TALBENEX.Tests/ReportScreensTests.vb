@@ -3,7 +3,7 @@ Imports System.Reflection
 ''' <summary>
 ''' The company database of the report screen tests: a purchase of 10 pens from 다라상사 and a sale of 5
 ''' of them to 가나상사 (salesperson 홍길동), paid by card at a 2% fee, written through the program's own
-''' classes.
+''' classes as a voucher's lines are (ledger, purchase price, current stock).
 ''' </summary>
 Public Class ReportScreensDatabaseFixture
     Implements IDisposable
@@ -46,13 +46,10 @@ Public Class ReportScreensDatabaseFixture
             Dim 공급가 As Double = CInt(거래(4)) * CDbl(거래(5))
             Dim 전표 As New cls전표("") With {.거래일자 = Today, .전표종류 = CStr(거래(0)), .전표종류명 = CStr(거래(1)), .전표보조종류 = "1",
                 .거래처코드 = CStr(거래(2)), .계정코드 = CStr(거래(3)), .공급가액 = 공급가, .부가세 = 공급가 / 10, .합계금액 = 공급가 * 1.1,
-                .외상금액 = 공급가 * 1.1, .고객담당자 = "홍길동", .폐기여부 = "N"}
+                .외상금액 = 공급가 * 1.1, .고객담당자 = "홍길동", .창고번호 = 1, .폐기여부 = "N"}
             If 전표.전표종류 = cls전표종류.매출 Then 전표.외상금액 = 0 : 전표.카드금액 = 전표.합계금액 : 전표.카드수수료율 = 2
             Assert.True(전표.write전표레코드("", 전표, DatabaseManager.cls기록종류.추가))
-            Dim 입출 As New cls매입매출장("") With {.거래일자 = Today, .거래구분 = "1", .전표번호 = 전표.전표번호, .전표종류 = 전표.전표종류,
-                .거래처코드 = 전표.거래처코드, .상품코드 = "P001", .창고번호 = 1, .수량 = CInt(거래(4)), .단가 = CDbl(거래(5)), .이전단가 = 800,
-                .공급가 = 공급가, .부가세 = 공급가 / 10, .합계금액 = 공급가 * 1.1, .고객담당자 = "홍길동", .폐기여부 = "N"}
-            Assert.True(입출.write레코드(DatabaseManager.cls기록종류.추가))
+            Assert.True(분개.상품관련자료기록_개별처리("", True, 전표, "P001", CInt(거래(4)), CDbl(거래(5)), 공급가, 공급가 / 10, 공급가 * 1.1, ""))
             Assert.True(분개.전표관련자료기록("", 전표))
             Assert.True(분개.거래처관련자료기록("", 전표))
         Next
@@ -108,9 +105,7 @@ Public Class ReportScreensTests
 
     ''' <summary>Opens the screen of a menu key as the main menu does, with all rights on it.</summary>
     Private Function 메뉴(ByVal key As String) As Form
-        Dim 권한 As New cls사용권한("") With {.화면번호 = key, .사용자아이디 = "tester", .사용권한모든권한 = "Y",
-            .사용권한추가 = "Y", .사용권한수정 = "Y", .사용권한폐기 = "Y", .사용권한조회 = "Y", .사용권한인쇄 = "Y", .사용거부 = "N"}
-        권한.write레코드(DatabaseManager.cls작업종류.추가)
+        권한(key)
         Dim main As New frmMain
         main.launch화면(key)
         대기()
@@ -120,6 +115,12 @@ Public Class ReportScreensTests
         사진(key)
         Return f
     End Function
+
+    Private Shared Sub 권한(ByVal key As String)
+        Dim 사용권한 As New cls사용권한("") With {.화면번호 = key, .사용자아이디 = "tester", .사용권한모든권한 = "Y",
+            .사용권한추가 = "Y", .사용권한수정 = "Y", .사용권한폐기 = "Y", .사용권한조회 = "Y", .사용권한인쇄 = "Y", .사용거부 = "N"}
+        사용권한.write레코드(DatabaseManager.cls작업종류.추가)
+    End Sub
 
     Private Shared Sub 사진(ByVal name As String)
         If Environment.GetEnvironmentVariable("REPORT_SHOTS") = "" Then Exit Sub
@@ -225,16 +226,36 @@ Public Class ReportScreensTests
         Assert.Equal("전체", f.Controls.Find("cb사업장", True)(0).Text)
         CType(f.Controls.Find("chk수량0포함", True)(0), CheckBox).Checked = True
         호출(f, "process검색")
-        Assert.Equal(1, s.RowCount)
-        Assert.Contains("볼펜", 행(s, 0))
+        Assert.Equal(2, s.RowCount)
+        Assert.Equal("볼펜|본사|5|소계", String.Join("|", s.Cells(0, 4).Text, s.Cells(0, 10).Text, s.Cells(0, 12).Text, s.Cells(1, 4).Text))
         f.Close()
     End Sub
     <Fact>
-    Public Sub Form6171_OpensWithItsDesignAndGrades()
+    Public Sub Form6171_AddsTheStandardGradesToTheChosenCategory()
+        Dim 분류단계 As New cls상품분류단계 With {.상품분류단계 = 1, .상품분류단계명 = "대분류", .상품분류코드길이 = 3, .상품분류단계폐기여부 = "N"}
+        분류단계.write상품분류단계레코드(분류단계, DatabaseManager.cls기록종류.추가)
+        Dim 분류 As New cls상품분류("") With {.상품분류명 = "필기구", .상품분류단계 = 1, .상품분류상위코드 = "", .상품분류폐기여부 = "N"}
+        Assert.True(분류.write상품분류레코드(분류, DatabaseManager.cls기록종류.추가))
+        Dim 등급 As New cls상품가격등급("") With {.가격등급코드 = 1, .가격등급명 = "도매", .기준항목 = "1", .사용여부 = "1"}
+        Assert.True(등급.write레코드())
         Dim f As Form = 메뉴("6171")
         Assert.StartsWith("6171", f.Text)
+        Dim tree = CType(f.Controls.Find("utree1", True)(0), TreeView)
+        tree.SelectedNode = tree.Nodes.Find(분류.상품분류코드, True)(0)
         Assert.Equal(0, sheet(f, "spread가격등급").RowCount)
-        Assert.Equal("0", f.Controls.Find("sed자료개수", True)(0).Text)
+        CType(f.Controls.Find("btn등급자동추가", True)(0), Button).PerformClick()
+        Assert.Equal("도매", sheet(f, "spread가격등급").Cells(0, 2).Text)
+        f.Close()
+    End Sub
+    <Fact>
+    Public Sub Form5210_OpensAClientReportFromItsToolbar()
+        Dim f As Form = 메뉴("5210")
+        권한("5602")
+        툴(f, "5602")
+        Dim f5602 As Form = Application.OpenForms.OfType(Of DialogForm5602)().FirstOrDefault()
+        Assert.NotNull(f5602)
+        Assert.True(f5602.Visible)
+        f5602.Close()
         f.Close()
     End Sub
 End Class
