@@ -27,6 +27,11 @@ Public Class ProductListForm6110
     Private m_cls상품분류 As New cls상품분류(ScreenId)
     Private m_bDoEvents As Boolean = False
 
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
     Private Sub initSpread상품분류()
         Dim ct As New FarPoint.Win.Spread.CellType.TextCellType
         With spread상품분류.ActiveSheet

@@ -24,6 +24,11 @@ Public Class frm6490
     Private m_cls부서 As New cls부서(ScreenId)
     Private m_bDoEvents As Boolean = False
 
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
     Private Sub initSpread부서()
         Dim ct As New FarPoint.Win.Spread.CellType.TextCellType
         With spread부서.ActiveSheet

@@ -22,11 +22,9 @@ Public Class ProductPurchaseImportScreensTests
                 .사용권한추가 = "Y", .사용권한수정 = "Y", .사용권한폐기 = "Y", .사용권한조회 = "Y", .사용권한인쇄 = "Y", .사용거부 = "N"}
             Assert.True(권한.write레코드(DatabaseManager.cls작업종류.추가))
         Next
-        ' The first level of product categories and of departments, as 6120 and 6491 register them.
+        ' The first level of product categories, as 6120 registers it (a new company has its department levels).
         Dim 분류단계 As New cls상품분류단계 With {.상품분류단계 = 1, .상품분류단계명 = "대분류", .상품분류코드길이 = 3, .상품분류단계폐기여부 = "N"}
         Assert.True(분류단계.write상품분류단계레코드(분류단계, DatabaseManager.cls기록종류.추가))
-        Dim 부서단계 As New cls부서단계("") With {.사업장코드 = g_작업환경.사업장코드, .부서단계 = 1, .부서단계명 = "본부", .부서코드길이 = 2, .폐기여부 = "N"}
-        Assert.True(부서단계.write부서단계레코드(부서단계, DatabaseManager.cls작업종류.추가))
         For Each 코드명 As String() In New String()() {New String() {"P100", "연필"}, New String() {"P200", "지우개"}}
             Dim 상품 As New cls상품마스터("") With {.상품코드 = 코드명(0), .상품명 = 코드명(1), .창고번호 = 1}
             Assert.True(상품.write상품마스터레코드(상품, DatabaseManager.cls기록종류.추가, False, False, False, False))
@@ -76,8 +74,8 @@ Public Class ProductPurchaseImportScreensTests
         AddHandler Application.Idle, h
     End Sub
 
-    ''' <summary>Answers the next message box (a plug-in screen's notice of its missing key) with OK.</summary>
-    Private Shared Sub 확인()
+    ''' <summary>Answers the next message box (a screen's notice on opening) with OK; returns its handler.</summary>
+    Private Shared Function 확인() As EventHandler
         Dim h As EventHandler = Nothing
         h = Sub(sender As Object, e As EventArgs)
                 For Each f As Form In Application.OpenForms
@@ -91,7 +89,8 @@ Public Class ProductPurchaseImportScreensTests
                 Next
             End Sub
         AddHandler Application.Idle, h
-    End Sub
+        Return h
+    End Function
 
     ''' <summary>Calls a screen's own (private) step, as its key or event does.</summary>
     Private Shared Sub 호출(ByVal obj As Object, ByVal name As String, ParamArray args As Object())
@@ -344,7 +343,10 @@ Public Class ProductPurchaseImportScreensTests
     <Fact>
     Public Sub ProductListForm6110_AddsACategoryFromTheProductMaster()
         Dim main As New frmMain
+        ' With no category yet the product master says so on opening.
+        Dim h확인 As EventHandler = 확인()
         main.launch화면("6100")
+        RemoveHandler Application.Idle, h확인
         Dim f6100 As ProductMasterForm = CType(GetType(Dialog).GetField("Dialog6100").GetValue(Nothing), ProductMasterForm)
         처리(Of ProductListForm6110)(Sub(f)
                                          툴클릭(f, "추가")
