@@ -29,17 +29,26 @@ Public Class ProductPurchaseImportScreensTests
             Dim 상품 As New cls상품마스터("") With {.상품코드 = 코드명(0), .상품명 = 코드명(1), .창고번호 = 1}
             Assert.True(상품.write상품마스터레코드(상품, DatabaseManager.cls기록종류.추가, False, False, False, False))
         Next
-        For Each 행 As Object() In New Object()() {New Object() {cls전표종류.매입, 20.0, 300.0}, New Object() {cls전표종류.매출, 5.0, 500.0},
-                                                    New Object() {cls전표종류.데모위탁, 3.0, 0.0}}
-            Dim 품목 As New cls매입매출장("") With {.거래일자 = Today, .거래구분 = "1", .전표번호 = 1, .전표종류 = 행(0), .거래처코드 = "",
-                .상품코드 = "P100", .창고번호 = 1, .수량 = 행(1), .단가 = 행(2), .공급가 = 행(1) * 행(2), .부가세 = 0, .합계금액 = 행(1) * 행(2),
-                .비고 = "", .고객담당자 = "", .폐기여부 = "N"}
-            Assert.True(품목.write레코드(DatabaseManager.cls기록종류.추가))
-        Next
-        ' Two demo erasers out at the opening (자료종류 1), the stock that the program's own recount counts.
+        ' Two demo erasers out at the opening (자료종류 1), then the program's own recount of the stock.
         Dim 기초 As New cls매입매출장("") With {.상품코드 = "P200", .창고번호 = 1, .수량 = 2}
         Assert.True(기초.write기초재고(cls전표종류.데모위탁))
         Assert.True(New cls매입매출장("").update현재고(True))
+        ' The slips of P100 as the voucher screen saves them: the voucher, then its lines through
+        ' cls자동분개.상품관련자료기록 (code, quantity, price, supply, total in its columns), which books the stock.
+        Dim 품목 As New FarPoint.Win.Spread.FpSpread
+        품목.Sheets.Add(New FarPoint.Win.Spread.SheetView With {.ColumnCount = 20, .RowCount = 1})
+        For Each 행 As Object() In New Object()() {New Object() {cls전표종류.매입, cls전표종류명.매입, 20.0, 300.0},
+                                                    New Object() {cls전표종류.매출, cls전표종류명.매출, 5.0, 500.0},
+                                                    New Object() {cls전표종류.데모위탁, cls전표종류명.데모위탁, 3.0, 0.0}}
+            Dim 전표 As New cls전표("") With {.거래일자 = Today, .전표종류 = 행(0), .전표종류명 = 행(1), .전표보조종류 = "1", .거래처코드 = "",
+                .공급가액 = 행(2) * 행(3), .합계금액 = 행(2) * 행(3), .창고번호 = 1, .폐기여부 = "N"}
+            Assert.True(전표.write전표레코드("", 전표, DatabaseManager.cls기록종류.추가))
+            For Each 칸 As Object() In New Object()() {New Object() {4, "P100"}, New Object() {10, 행(2)}, New Object() {11, 행(3)},
+                                                       New Object() {13, 행(2) * 행(3)}, New Object() {15, 행(2) * 행(3)}}
+                품목.ActiveSheet.Cells(0, 칸(0)).Text = CStr(칸(1))
+            Next
+            Assert.True(New cls자동분개().상품관련자료기록("", 전표, 품목, 4, 8, 10, 11, 13, 14, 15, 16, 9, 17, 18, 19, False))
+        Next
     End Sub
 
 #Region "helpers"
@@ -181,8 +190,8 @@ Public Class ProductPurchaseImportScreensTests
         Dim f = 메뉴(Of DialogForm4330)("4310", "Dialog4330")
         Assert.StartsWith("4310-", f.SCR_ID)
         Dim s = sheet(f, "spread재고장")
-        Dim r As Integer = 행(s, 11, "P200")
-        Assert.Equal("2", s.Cells(r, 8).Text)
+        Assert.Equal("2", s.Cells(행(s, 11, "P200"), 8).Text)
+        Assert.Equal("3", s.Cells(행(s, 11, "P100"), 8).Text)
         f.Close()
     End Sub
 
