@@ -114,6 +114,14 @@ Partial Public Class PositionForm
     Private components As System.ComponentModel.IContainer
     Private bFirstTime As Boolean
 
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+        m_사용권한 = New cls사용권한("")
+        m_직급정보 = New cls직급정보(SCR_ID)
+        m_사업장정보 = New cls사업장정보(SCR_ID)
+    End Sub
+
     Private Sub initSpread직급정보()
 
 
@@ -616,6 +624,129 @@ Partial Public Class PositionForm
     Private Sub pd1_PrintPage(ByVal Sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
         e.HasMorePages = cls인쇄.printSpreadPage(e, spread직급정보, SCR_ID, current_row, page_no)
         page_no += 1
+    End Sub
+#End Region
+
+#Region " 기록 / 검색 / 화면 Handling Event "
+    ' 추가는 입력란의 값을 새 직급정보로, 저장은 선택한 직급정보를 입력란의 값으로 기록한다.
+    Private Sub btnWrite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWrite.Click, btnAppend.Click
+        If m_bDoEvents = False Then Exit Sub
+        Try
+            If sender Is btnAppend Then
+                m_직급정보.initAll()
+                getValueDialogItems(m_직급정보)
+                If m_직급정보.write레코드() Then appendRowSpread직급정보(m_직급정보)
+                If chk항목초기화.Checked Then initDialogItems()
+            ElseIf m_직급정보.ID <> 0 Then
+                getValueDialogItems(m_직급정보)
+                If m_직급정보.write레코드() Then updateRowSpread직급정보(m_직급정보)
+            End If
+        Catch ex As Exception
+            disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+    ' 선택한 직급정보를 사용안함으로 기록하고 목록에서 뺀다(사용여부를 되돌리면 복원된다).
+    Private Sub process폐기()
+        If spread직급정보.ActiveSheet.RowCount <= 0 Then Exit Sub
+        getValueSpread직급정보(spread직급정보.ActiveSheet.ActiveRowIndex)
+        If m_직급정보.ID = 0 Then Exit Sub
+        If MsgBox("직급 [" & m_직급정보.직급명 & "]을(를) 폐기하겠습니까?", MsgBoxStyle.YesNo) <> MsgBoxResult.Yes Then Exit Sub
+        m_직급정보.사용여부 = cls사용여부.사용안함
+        If m_직급정보.write레코드() Then deleteRowSpread직급정보()
+    End Sub
+
+    Private Sub btn신규코드_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn신규코드.Click
+        If m_bDoEvents = False Then Exit Sub
+        Try
+            set신규코드()
+        Catch ex As Exception
+            disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+    Private Sub btn중복검사_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn중복검사.Click
+        If m_bDoEvents = False Then Exit Sub
+        Try
+            If m_직급정보.exist레코드(m_사업장정보.사업장코드, Trim(ed직급코드.Text)) Then
+                MsgBox("이미 등록된 직급코드입니다.", 64)
+                ed직급코드.Focus()
+            Else
+                MsgBox("사용할 수 있는 직급코드입니다.", 64)
+            End If
+        Catch ex As Exception
+            disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+    Private Sub btn검색_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn검색.Click
+        If m_bDoEvents = False Then Exit Sub
+        displaySpread직급정보()
+    End Sub
+
+    Private Sub spread직급정보_LeaveCell(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.LeaveCellEventArgs) Handles spread직급정보.LeaveCell
+        If m_bDoEvents = False Then Exit Sub
+        getValueSpread직급정보(e.NewRow)
+        setValueDialogItems(m_직급정보)
+    End Sub
+
+    Private Sub pm추가_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pm추가.Click, pm수정.Click, pm조회.Click
+        If m_bDoEvents = False Then Exit Sub
+        Dim str작업 As String = CType(sender, System.Windows.Forms.MenuItem).Text
+        Dim sbt As Infragistics.Win.UltraWinToolbars.StateButtonTool = toolbarsManager.Tools(str작업)
+        sbt.Checked = Not sbt.Checked
+        process작업선택(sbt, str작업)
+    End Sub
+
+    Private Sub toolbarsManager_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles toolbarsManager.ToolClick
+        If m_bDoEvents = False Then Exit Sub
+        Try
+            Select Case e.Tool.Key
+                Case "추가" : process추가(e.Tool)
+                Case "수정" : process수정(e.Tool)
+                Case "조회" : process조회(e.Tool)
+                Case "폐기" : process폐기()
+                Case "엑셀파일로저장" : cls인쇄.save엑셀파일(spread직급정보, SCR_ID)
+                Case "미리보기"
+                    PrintPreviewDialog1.Document = UltraPrintDocument1
+                    PrintPreviewDialog1.ShowDialog()
+                Case "인쇄"
+                    PrintDialog1.Document = UltraPrintDocument1
+                    If PrintDialog1.ShowDialog() = DialogResult.OK Then UltraPrintDocument1.Print()
+                Case "6490"
+                    Dim frm As New frm6490
+                    frm.ShowDialog()
+                Case "닫기" : Me.Close()
+            End Select
+        Catch ex As Exception
+            disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
+    Private Sub PositionForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Try
+            m_bDoEvents = False
+            bFirstTime = True
+            If initForms() = False Then
+                m_b오류발생 = True
+                Close()
+                Exit Sub
+            End If
+            m_bDoEvents = True
+        Catch ex As Exception
+            m_b오류발생 = True
+            disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+            Close()
+        End Try
+    End Sub
+
+    Private Sub PositionForm_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+        g_작업환경.화면보호기_시작시간 = Now
+        If bFirstTime Then
+            bFirstTime = False
+            displaySpread직급정보()
+        End If
+        cls작업상태.update작업상태(SCR_ID, "")
     End Sub
 #End Region
 End Class
