@@ -2,7 +2,7 @@ Imports System.Reflection
 
 ''' <summary>
 ''' The company database of the screen tests: StartDatabaseFixture's, with a bank, the program's icon
-''' beside the test host, and the shared settings loaded as the start loads them.
+''' beside the test host.
 ''' </summary>
 Public Class ScreenDatabaseFixture
     Inherits StartDatabaseFixture
@@ -12,8 +12,6 @@ Public Class ScreenDatabaseFixture
         IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "TALBENEX.ICO"), m_strIcon, True)
         Dim 은행 As New cls은행 With {.은행코드 = "04", .은행명 = "국민은행", .폐기여부 = "N"}
         은행.write레코드("", DatabaseManager.cls기록종류.추가)
-        ' The shared settings as the start loads them (check환경설정); they end in getDBConfig.
-        g_작업환경.환경설정.get공용환경값(g_작업환경)
     End Sub
 
     Public Overrides Sub Dispose()

@@ -17,9 +17,6 @@ Public Class DataFaultsTests
         DatabaseManager.openDB도소매관리(g_odbcConnection, Now, False)
         Assert.True(New frmLogin().login("tester", "pw"))
         g_작업환경.set작업일자(Today)
-        g_작업환경.DB명_사업장정보 = g_작업환경.DB명
-        ' The shared settings as the start loads them (check환경설정); they end in getDBConfig.
-        Assert.True(g_작업환경.환경설정.get공용환경값(g_작업환경))
         m_timer.Start()
     End Sub
 

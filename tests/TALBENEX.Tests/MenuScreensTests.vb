@@ -18,8 +18,6 @@ Public Class MenuScreensTests
         Assert.True(New frmLogin().login("tester", "pw"))
         g_작업환경.set작업일자(Today)
         ' The sites and the masters' field settings as the program reads them at its start.
-        g_작업환경.DB명_사업장정보 = g_작업환경.DB명
-        Assert.True(g_작업환경.getDBConfig(""))
         m_timer.Start()
     End Sub
 

@@ -9,8 +9,6 @@ Public Class PositionScreenTests
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ko-KR")
         Assert.True(New frmLogin().login("tester", "pw"))
         g_작업환경.set작업일자(Today)
-        g_작업환경.DB명_사업장정보 = g_작업환경.DB명
-        Assert.True(g_작업환경.환경설정.get공용환경값(g_작업환경))
         For Each 화면번호 As String In New String() {"6500", "6492"}
             Dim 권한 As New cls사용권한("") With {.화면번호 = 화면번호, .사용자아이디 = "tester", .사용권한모든권한 = "Y",
                 .사용권한추가 = "Y", .사용권한수정 = "Y", .사용권한폐기 = "Y", .사용권한조회 = "Y", .사용권한인쇄 = "Y", .사용거부 = "N"}

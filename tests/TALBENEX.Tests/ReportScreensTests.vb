@@ -6,32 +6,12 @@ Imports System.Reflection
 ''' classes as a voucher's lines are (ledger, purchase price, current stock).
 ''' </summary>
 Public Class ReportScreensDatabaseFixture
-    Implements IDisposable
-    Public Shared ReadOnly DB명 As String = "talbenex_report" & Process.GetCurrentProcess().Id
+    Inherits StartDatabaseFixture
 
     Public Sub New()
-        DataPathTests.placeProgramFiles()
-        With g_작업환경
-            .DB종류 = "MYSQL" : .DB서버 = "127.0.0.1" : .DB포트 = "3306" : .DB_UID = "talbenex" : .DB_PWD = "talbenex" : .DB명 = ""
-            DatabaseManager.g_strDBServer = .DB서버 : DatabaseManager.g_strDBPort = .DB포트
-            DatabaseManager.g_strID = .DB_UID : DatabaseManager.g_strPWD = .DB_PWD
-        End With
-        Dim oTable As New cls데이터테이블("")
-        oTable.테이블명변경("MYSQL")
-        DatabaseManager.openDB도소매관리(g_odbcConnection, Now, False)
-        StartDatabaseFixture.execute("DROP DATABASE IF EXISTS " & DB명)
-        cls데이터테이블.createDatabase("", DB명)
-        g_작업환경.DB명 = DB명
-        DatabaseManager.openDB도소매관리(g_odbcConnection, Now, False)
-        oTable.create전체("")
-        Dim 직원 As New cls직원마스터 With {.사용자아이디 = "tester", .사용자암호 = "pw", .직원번호 = "1", .직원명 = "홍길동"}
-        직원.필드값검사(직원)
-        직원.write직원마스터레코드(직원, DatabaseManager.cls작업종류.추가)
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ko-KR")
         Assert.True(New frmLogin().login("tester", "pw"))
         g_작업환경.set작업일자(Today)
-        g_작업환경.DB명_사업장정보 = g_작업환경.DB명
-        Assert.True(g_작업환경.getDBConfig(""))
 
         For Each 코드 As String() In New String()() {New String() {"C001", "가나상사"}, New String() {"C002", "다라상사"}}
             Dim 거래처 As New cls거래처마스터("") With {.거래처코드 = 코드(0), .거래처명 = 코드(1), .상호 = 코드(1), .거래처구분 = "3", .고객담당자 = "홍길동"}
@@ -54,11 +34,6 @@ Public Class ReportScreensDatabaseFixture
             Assert.True(분개.거래처관련자료기록("", 전표))
         Next
     End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        StartDatabaseFixture.execute("DROP DATABASE IF EXISTS " & DB명)
-        DatabaseManager.closeDB도소매관리()
-    End Sub
 End Class
 
 ''' <summary>
@@ -74,7 +49,7 @@ Public Class ReportScreensTests
 
     Public Sub New(ByVal fixture As ReportScreensDatabaseFixture)
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ko-KR")
-        g_작업환경.DB명 = ReportScreensDatabaseFixture.DB명
+        g_작업환경.DB명 = StartDatabaseFixture.DB명
         DatabaseManager.openDB도소매관리(g_odbcConnection, Now, False)
         Assert.True(New frmLogin().login("tester", "pw"))
         g_작업환경.set작업일자(Today)

@@ -25,6 +25,10 @@ Public Class StartDatabaseFixture
         Dim 직원 As New cls직원마스터 With {.사용자아이디 = "tester", .사용자암호 = "pw", .직원번호 = "1", .직원명 = "홍길동"}
         직원.필드값검사(직원)
         직원.write직원마스터레코드(직원, DatabaseManager.cls작업종류.추가)
+        ' The shared settings as the start loads them (check환경설정); they end in getDBConfig, which
+        ' names the tables of this database.
+        g_작업환경.DB명_사업장정보 = DB명
+        g_작업환경.환경설정.get공용환경값(g_작업환경)
     End Sub
 
     Public Shared Sub execute(ByVal strSQL As String)
