@@ -46,5 +46,8 @@ if ! xdpyinfo -display :99 >/dev/null 2>&1; then
   for i in $(seq 1 30); do xdpyinfo -display :99 >/dev/null 2>&1 && break; sleep 1; done
 fi
 # Mono raises a form's Activated only under a window manager.
-pgrep -f 'matchbox-window-manager' >/dev/null || DISPLAY=:99 setsid -f matchbox-window-manager -use_titlebar no >/dev/null 2>&1 < /dev/null
+if ! xprop -root -display :99 _NET_SUPPORTING_WM_CHECK 2>/dev/null | grep -q 'window id'; then
+  DISPLAY=:99 setsid -f matchbox-window-manager -use_titlebar no >/dev/null 2>&1 < /dev/null
+  for i in $(seq 1 10); do xprop -root -display :99 _NET_SUPPORTING_WM_CHECK 2>/dev/null | grep -q 'window id' && break; sleep 1; done
+fi
 echo "setup done: DISPLAY=:99, MariaDB on 3306 (user talbenex / talbenex)"
