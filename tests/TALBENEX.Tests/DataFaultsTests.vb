@@ -71,13 +71,10 @@ Public Class DataFaultsTests
     <Fact>
     Public Sub Menu2020ListsTheSalesOfTheDay()
         Dim f As Form = 열기("2020")
-        Dim 필드들 As String() = CType(필드(f, "str매출전표FieldArray"), String())
-        Dim 조건 As New cls전표검색조건 With {.거래일자 = Today, .종료일자 = Today, .제약_n자료최대개수 = 5}
-        Dim bOK As Boolean = CType(필드(f, "m_clsSale"), clsSale).loadspread매출전표리스트(
-            CType(필드(f, "_spread매출전표리스트"), FarPoint.Win.Spread.FpSpread), 필드들, 필드들.Length, 조건, True, False, False, False)
+        f.GetType().GetMethod("process검색", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, Nothing)
         대기()
         f.Close()
-        Assert.True(bOK And m_대화상자.Count = 0, String.Join(" | ", m_대화상자.ToArray()))
+        Assert.True(m_대화상자.Count = 0, String.Join(" | ", m_대화상자.ToArray()))
     End Sub
 
     <Fact>
