@@ -6,6 +6,10 @@ Public Class UpdateServerFixture
     Public ReadOnly m_bytesData(2500000) As Byte
     Public ReadOnly m_frm As frmUpdate
     Public ReadOnly m_upd As clsUpdate
+    ' What the login and account check left, before a test's own calls go on past it.
+    Public ReadOnly m_str업데이트가능여부 As String
+    Public ReadOnly m_bUpdateError As Boolean
+    Public ReadOnly m_strLog As String
 
     Public Sub New()
         For Each strDir As String In {m_strServed, m_strInstall}
@@ -41,6 +45,10 @@ Public Class UpdateServerFixture
             If clsPacket.m_bConnectDone Then Exit For
             Threading.Thread.Sleep(100)
         Next
+        m_upd.loginToUpdateServer(m_upd, True)
+        m_str업데이트가능여부 = clsUpdate.m_str업데이트가능여부
+        m_bUpdateError = clsPacket.m_bUpdateError
+        m_strLog = m_frm.Controls("txtBox").Text
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -55,14 +63,13 @@ Public Class UpdateTests
 
     Public Sub New(ByVal fixture As UpdateServerFixture)
         f = fixture
-        f.m_upd.loginToUpdateServer(f.m_upd, True)
     End Sub
 
     <Fact>
     Public Sub AccountCheckRefusesTheUpdate()
-        Assert.Equal("불가", clsUpdate.m_str업데이트가능여부)
-        Assert.True(clsPacket.m_bUpdateError)
-        Assert.EndsWith("업데이트 검토 결과 사용 가능한 업데이트가 없습니다." & vbCrLf, f.m_frm.Controls("txtBox").Text)
+        Assert.Equal("불가", f.m_str업데이트가능여부)
+        Assert.True(f.m_bUpdateError)
+        Assert.EndsWith("업데이트 검토 결과 사용 가능한 업데이트가 없습니다." & vbCrLf, f.m_strLog)
     End Sub
 
     <Fact>
