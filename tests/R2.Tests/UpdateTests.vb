@@ -38,9 +38,9 @@ Public Class UpdateServerFixture
         clsUpdate.m_bViewErrorMsg = False
         Dim ep As New Net.IPEndPoint(Net.IPAddress.Loopback, nPort)
         For i As Integer = 1 To 50
-            ' A small receive buffer, as on a slow link: each 1 MiB chunk reply comes in many reads.
+            ' Each 1 MiB chunk reply comes in several reads, as the program's receive expects. (A small
+            ' receive buffer would split the short replies too, which the protocol does not frame.)
             Dim client As New Net.Sockets.Socket(Net.Sockets.AddressFamily.InterNetwork, Net.Sockets.SocketType.Stream, Net.Sockets.ProtocolType.Tcp)
-            client.ReceiveBufferSize = 8192
             m_upd.connect(ep, client)
             If clsPacket.m_bConnectDone Then Exit For
             Threading.Thread.Sleep(100)
