@@ -6,45 +6,8 @@ Imports System.Reflection
 ''' Message boxes and error dialogs are closed by a timer and kept.
 ''' </summary>
 Public Class DataFaultsTests
-    Implements IClassFixture(Of StartDatabaseFixture), IDisposable
-
-    Private ReadOnly m_대화상자 As New List(Of String)
-    Private WithEvents m_timer As New Timer With {.Interval = 200}
-
-    Public Sub New(ByVal fixture As StartDatabaseFixture)
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ko-KR")
-        g_작업환경.DB명 = StartDatabaseFixture.DB명
-        DatabaseManager.openDB도소매관리(g_odbcConnection, Now, False)
-        Assert.True(New frmLogin().login("tester", "pw"))
-        g_작업환경.set작업일자(Today)
-        m_timer.Start()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        m_timer.Dispose()
-    End Sub
-
-    Private Sub m_timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles m_timer.Tick
-        Dim forms As New List(Of Form)
-        For Each f As Form In Application.OpenForms
-            forms.Add(f)
-        Next
-        For Each f As Form In forms
-            If f.Visible AndAlso (TypeOf f Is MessageDialog OrElse f.GetType().Name = "MessageBoxForm") Then
-                m_대화상자.Add(If(TypeOf f Is MessageDialog, CType(f, MessageDialog).m_strMsg & " " & CStr(If(CType(f, MessageDialog).Exception, "").ToString()),
-                                 CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f))))
-                f.Close()
-            End If
-        Next
-    End Sub
-
-    Private Shared Sub 대기()
-        Dim sw As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
-        While sw.ElapsedMilliseconds < 500
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-    End Sub
+    Inherits LoggedInScreenTests
+    Implements IClassFixture(Of StartDatabaseFixture)
 
     ''' <summary>Opens the screen of key from the main menu and returns it.</summary>
     Private Shared Function 열기(ByVal key As String) As Form

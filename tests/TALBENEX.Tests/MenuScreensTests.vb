@@ -6,51 +6,13 @@ Imports System.Reflection
 ''' error dialogs are closed by a timer and counted as failures.
 ''' </summary>
 Public Class MenuScreensTests
-    Implements IClassFixture(Of StartDatabaseFixture), IDisposable
-
-    Private ReadOnly m_대화상자 As New List(Of String)
-    Private WithEvents m_timer As New Timer With {.Interval = 200}
-
-    Public Sub New(ByVal fixture As StartDatabaseFixture)
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ko-KR")
-        g_작업환경.DB명 = StartDatabaseFixture.DB명
-        DatabaseManager.openDB도소매관리(g_odbcConnection, Now, False)
-        Assert.True(New frmLogin().login("tester", "pw"))
-        g_작업환경.set작업일자(Today)
-        ' The sites and the masters' field settings as the program reads them at its start.
-        m_timer.Start()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        m_timer.Dispose()
-    End Sub
-
-    Private Sub m_timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles m_timer.Tick
-        Dim forms As New List(Of Form)
-        For Each f As Form In Application.OpenForms
-            forms.Add(f)
-        Next
-        For Each f As Form In forms
-            If f.Visible AndAlso (TypeOf f Is MessageDialog OrElse f.GetType().Name = "MessageBoxForm") Then
-                m_대화상자.Add(If(TypeOf f Is MessageDialog, CType(f, MessageDialog).m_strMsg,
-                                 CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f))))
-                f.Close()
-            End If
-        Next
-    End Sub
+    Inherits LoggedInScreenTests
+    Implements IClassFixture(Of StartDatabaseFixture)
 
     Private Shared Sub 권한(ByVal 화면번호 As String, ByVal 사용거부 As String)
         Dim 권한 As New cls사용권한("") With {.화면번호 = 화면번호, .사용자아이디 = "tester", .사용권한모든권한 = "Y",
             .사용권한추가 = "Y", .사용권한수정 = "Y", .사용권한폐기 = "Y", .사용권한조회 = "Y", .사용권한인쇄 = "Y", .사용거부 = 사용거부}
         Assert.True(권한.write레코드(DatabaseManager.cls작업종류.수정))
-    End Sub
-
-    Private Shared Sub 대기()
-        Dim sw As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
-        While sw.ElapsedMilliseconds < 500
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
     End Sub
 
     Private Shared Function 툴(ByVal parent As Control, ByVal key As String) As ToolStripItem

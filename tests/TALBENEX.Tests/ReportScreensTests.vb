@@ -42,41 +42,8 @@ End Class
 ''' closed by a timer and kept.
 ''' </summary>
 Public Class ReportScreensTests
-    Implements IClassFixture(Of ReportScreensDatabaseFixture), IDisposable
-
-    Private ReadOnly m_대화상자 As New List(Of String)
-    Private WithEvents m_timer As New Timer With {.Interval = 200}
-
-    Public Sub New(ByVal fixture As ReportScreensDatabaseFixture)
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ko-KR")
-        g_작업환경.DB명 = StartDatabaseFixture.DB명
-        DatabaseManager.openDB도소매관리(g_odbcConnection, Now, False)
-        Assert.True(New frmLogin().login("tester", "pw"))
-        g_작업환경.set작업일자(Today)
-        m_timer.Start()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        m_timer.Dispose()
-    End Sub
-
-    Private Sub m_timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles m_timer.Tick
-        For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
-            If f.Visible AndAlso (TypeOf f Is MessageDialog OrElse f.GetType().Name = "MessageBoxForm") Then
-                m_대화상자.Add(If(TypeOf f Is MessageDialog, CType(f, MessageDialog).m_strMsg,
-                                 CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f))))
-                f.Close()
-            End If
-        Next
-    End Sub
-
-    Private Shared Sub 대기()
-        Dim sw As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
-        While sw.ElapsedMilliseconds < 500
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-    End Sub
+    Inherits LoggedInScreenTests
+    Implements IClassFixture(Of ReportScreensDatabaseFixture)
 
     ''' <summary>Opens the screen of a menu key as the main menu does, with all rights on it.</summary>
     Private Function 메뉴(ByVal key As String) As Form
@@ -87,7 +54,6 @@ Public Class ReportScreensTests
         Dim f As Form = CType(GetType(Dialog).GetField("Dialog" & key).GetValue(Nothing), Form)
         Assert.True(f.Visible, key & ": " & String.Join(" | ", m_대화상자.ToArray()))
         Assert.Empty(m_대화상자)
-        사진(key)
         Return f
     End Function
 
@@ -95,12 +61,6 @@ Public Class ReportScreensTests
         Dim 사용권한 As New cls사용권한("") With {.화면번호 = key, .사용자아이디 = "tester", .사용권한모든권한 = "Y",
             .사용권한추가 = "Y", .사용권한수정 = "Y", .사용권한폐기 = "Y", .사용권한조회 = "Y", .사용권한인쇄 = "Y", .사용거부 = "N"}
         사용권한.write레코드(DatabaseManager.cls작업종류.추가)
-    End Sub
-
-    Private Shared Sub 사진(ByVal name As String)
-        If Environment.GetEnvironmentVariable("REPORT_SHOTS") = "" Then Exit Sub
-        대기()
-        Diagnostics.Process.Start("import", "-window root -display :99 /tmp/report_" & name & ".png").WaitForExit()
     End Sub
 
     Private Shared Function sheet(ByVal f As Form, ByVal name As String) As FarPoint.Win.Spread.SheetView

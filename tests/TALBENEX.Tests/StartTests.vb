@@ -45,6 +45,49 @@ Public Class StartDatabaseFixture
 End Class
 
 ''' <summary>
+''' The tester logged in on the fixture's database, and a timer that closes message boxes and error
+''' dialogs and keeps their text in m_대화상자.
+''' </summary>
+Public MustInherit Class LoggedInScreenTests
+    Implements IDisposable
+
+    Protected ReadOnly m_대화상자 As New List(Of String)
+    Private WithEvents m_timer As New Timer With {.Interval = 200}
+
+    Protected Sub New()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ko-KR")
+        g_작업환경.DB명 = StartDatabaseFixture.DB명
+        DatabaseManager.openDB도소매관리(g_odbcConnection, Now, False)
+        Assert.True(New frmLogin().login("tester", "pw"))
+        g_작업환경.set작업일자(Today)
+        m_timer.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_timer.Dispose()
+    End Sub
+
+    Private Sub m_timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles m_timer.Tick
+        For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
+            If f.Visible AndAlso (TypeOf f Is MessageDialog OrElse f.GetType().Name = "MessageBoxForm") Then
+                m_대화상자.Add(If(TypeOf f Is MessageDialog, CType(f, MessageDialog).m_strMsg,
+                                 CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f))))
+                f.Close()
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Lets the program handle its messages for half a second.</summary>
+    Protected Shared Sub 대기()
+        Dim sw As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
+        While sw.ElapsedMilliseconds < 500
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+    End Sub
+End Class
+
+''' <summary>
 ''' The start (issue 10): the login against 직원마스터 and the menu dispatch of frmMain.
 ''' </summary>
 Public Class StartTests
