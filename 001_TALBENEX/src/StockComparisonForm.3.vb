@@ -783,7 +783,7 @@ EndTrans:
             Next
             For Each cb As ComboBox In get정렬항목()
                 Dim strVal As String = cls환경설정.getConfigString폴더별(cb.Name, strScrId)
-                If cb.Items.Contains(strVal) Then cb.Text = strVal
+                If Trim(strVal) <> "" AndAlso cb.Items.Contains(strVal) Then cb.Text = strVal
             Next
             pnl고급.Visible = chk고급.Checked
 
