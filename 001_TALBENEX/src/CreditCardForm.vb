@@ -469,6 +469,12 @@ Public Class CreditCardForm
                 If bRtn = False Then
                     GoTo rollback
                 End If
+                ' 기초잔액은 6200의 계좌처럼 카드내역의 기초 행으로 쓴다.
+                If .기초잔액.거래금액 <> 0 Then
+                    .기초잔액.카드구분 = .카드구분
+                    bRtn = .기초잔액.write기초잔액(ScreenId)
+                    If bRtn = False Then GoTo rollback
+                End If
             End With
 
             If bInTrans Then Call DatabaseManager.commitTrans()

@@ -595,16 +595,33 @@ Partial Public Class DialogForm6170
         displaySpread가격등급()
     End Sub
 
+    ' 추가는 입력한 가격등급을 새로 쓰고 목록에 넣으며, 수정은 선택한 가격등급을 고쳐 쓴다.
+    Private Sub btnWrite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWrite.Click, btnAppend.Click
+        If m_bDoEvents = False Then Exit Sub
+        Try
+            If sender Is btnAppend Then m_가격등급.initAll()
+            getValueDialogItems(m_가격등급)
+            If m_가격등급.write레코드() = False Then Exit Sub
+            If sender Is btnAppend Then appendRowSpread가격등급(m_가격등급) Else updateRowSpread가격등급(m_가격등급)
+        Catch ex As Exception
+            disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
     Private Sub utbm1_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles toolbarsManager.ToolClick
         If m_bDoEvents = False Then Exit Sub
-        Select Case e.Tool.Key
-            Case "추가" : process추가(toolbarsManager.Tools("추가"))
-            Case "수정" : process수정(toolbarsManager.Tools("수정"))
-            Case "조회" : process조회(toolbarsManager.Tools("조회"))
-            Case "엑셀파일로저장" : cls인쇄.save엑셀파일(spread가격등급, SCR_ID)
-            Case "미리보기" : cls인쇄.printSpread(spread가격등급, SCR_ID, UltraPrintDocument1, PrintDialog1, PrintPreviewDialog1, True)
-            Case "인쇄" : cls인쇄.printSpread(spread가격등급, SCR_ID, UltraPrintDocument1, PrintDialog1, PrintPreviewDialog1, False)
-            Case "닫기" : Me.Close()
-        End Select
+        Try
+            Select Case e.Tool.Key
+                Case "추가" : process추가(toolbarsManager.Tools("추가"))
+                Case "수정" : process수정(toolbarsManager.Tools("수정"))
+                Case "조회" : process조회(toolbarsManager.Tools("조회"))
+                Case "엑셀파일로저장" : cls인쇄.save엑셀파일(spread가격등급, SCR_ID)
+                Case "미리보기" : cls인쇄.printSpread(spread가격등급, SCR_ID, UltraPrintDocument1, PrintDialog1, PrintPreviewDialog1, True)
+                Case "인쇄" : cls인쇄.printSpread(spread가격등급, SCR_ID, UltraPrintDocument1, PrintDialog1, PrintPreviewDialog1, False)
+                Case "닫기" : Me.Close()
+            End Select
+        Catch ex As Exception
+            disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
     End Sub
 End Class

@@ -263,13 +263,14 @@ Public Class BankCardVoucherScreensTests
     End Sub
 
     <Fact>
-    Public Sub CardListForm_AddsACardThrough6310AndDiscardsIt()
+    Public Sub CardListForm_AddsACardWithItsOpeningBalanceThrough6310AndDiscardsIt()
         Dim frm As New frmMain
         frm.launch화면("6300")
         Application.DoEvents()
         처리(Of CreditCardForm)(Sub(f)
                                     ctl(Of TextBox)(f, "ed카드번호").Text = "9410-0001"
                                     ctl(Of TextBox)(f, "ed카드명").Text = "법인카드"
+                                    ctl(Of TextBox)(f, "ed기초잔액").Text = "30000"
                                     ctl(Of Control)(f, "btnAppend").Select()
                                     CType(ctl(Of Control)(f, "btnAppend"), Button).PerformClick()
                                     CType(ctl(Of Control)(f, "btnCancel"), Button).PerformClick()
@@ -278,6 +279,7 @@ Public Class BankCardVoucherScreensTests
         Dim cards = sheet(Dialog6300, "spread신용카드")
         Assert.True(행있음(cards, 2, "9410-0001"))
         Assert.Equal("N", 값("select 폐기여부 from " & cls신용카드.TBLNAME_신용카드 & " where 카드번호='9410-0001'"))
+        Assert.Equal(30000.0, CDbl(값("select 거래금액 from " & cls카드내역.TBLNAME_카드내역 & " where 카드번호='9410-0001' and 자료종류='1'")))
 
         행선택(cards, 2, "9410-0001")
         예()

@@ -15,7 +15,7 @@ Public Class MenuScreensTests
         Assert.True(권한.write레코드(DatabaseManager.cls작업종류.수정))
     End Sub
 
-    Private Shared Function 툴(ByVal parent As Control, ByVal key As String) As ToolStripItem
+    Friend Shared Function 툴(ByVal parent As Control, ByVal key As String) As ToolStripItem
         For Each c As Control In parent.Controls
             Dim found As ToolStripItem = If(TypeOf c Is ToolStrip, 툴(CType(c, ToolStrip).Items, key), 툴(c, key))
             If found IsNot Nothing Then Return found
@@ -37,7 +37,7 @@ Public Class MenuScreensTests
     <Fact>
     Public Sub MenuScreensLoadAndCloseFromTheirToolbar()
         For Each key As String In New String() {"6010", "5100", "6200", "2200", "4100", "4120", "4220", "4222", "5210", "5300", "5302",
-                                                "5606", "2510", "2530"}
+                                                "5606", "2510", "2530", "6172"}
             권한(key, "N")
             Dim main As New frmMain
             main.launch화면(key)
