@@ -1,10 +1,11 @@
 #!/bin/bash
-# Run once as root: installs what the build and the programs need, registers the ODBC driver
-# under the name the program asks for, and starts MariaDB and a virtual display when none runs.
+# Run once as root: installs what the build and the programs need, registers the ODBC drivers
+# under the names the program asks for, and starts MariaDB and a virtual display when none runs.
 set -e
 PKGS="mono-devel libmono-system-windows-forms4.0-cil libmono-system-data4.0-cil libmono-i18n4.0-all
  libmono-sqlite4.0-cil libgdiplus xvfb xauth fonts-nanum mariadb-server unixodbc odbc-mariadb xdg-utils
- cups printer-driver-cups-pdf cups-bsd matchbox-window-manager x11-utils locales sqlite3 gcc libc6-dev"
+ cups printer-driver-cups-pdf cups-bsd matchbox-window-manager x11-utils locales sqlite3 gcc libc6-dev
+ libsqliteodbc libsqlite3-dev unixodbc-dev"
 missing=""
 for p in $PKGS; do dpkg -s "$p" >/dev/null 2>&1 || missing="$missing $p"; done
 if [ -n "$missing" ]; then
@@ -20,6 +21,9 @@ fi
 # The program's connection string names {MySQL ODBC 3.51 Driver}: MariaDB's driver, wrapped so that
 # Korean text round-trips (stubs/odbc-fix says why).
 sh "$(dirname "$0")/stubs/odbc-fix/install.sh"
+# The 장돌뷰어 screens name {Microsoft Visual FoxPro Driver} and {Microsoft dBase Driver (*.dbf)} for a
+# folder of DBF files: a stand-in over the SQLite ODBC driver (stubs/dbf-odbc says how).
+sh "$(dirname "$0")/stubs/dbf-odbc/install.sh"
 
 # MariaDB on 127.0.0.1:3306, with the user that the settings screen, runs and tests log in with.
 if ! mysqladmin ping >/dev/null 2>&1; then

@@ -161,7 +161,7 @@ Public Class cls장돌거래처원장
     Public Sub check버전종류()
         Select Case m_환경.m_str버전종류
             Case "W"
-                cls거래처원장.TBLNAME_거래처원장 = "BWMIO"
+                cls장돌거래처원장.TBLNAME_거래처원장 = "BWMIO"
                 cls장돌거래처원장.TBLNAME_고객원장 = "BGOWMIO"
 
                 cls장돌거래처원장.fld거래처코드 = "FCIDNO"
@@ -197,7 +197,7 @@ Public Class cls장돌거래처원장
                 cls장돌거래처원장.fld삭제여부 = ""
 
             Case Else
-                cls거래처원장.TBLNAME_거래처원장 = "AWMIO"
+                cls장돌거래처원장.TBLNAME_거래처원장 = "AWMIO"
                 cls장돌거래처원장.TBLNAME_고객원장 = "ASOWIO"
 
                 cls장돌거래처원장.fld거래처코드 = "FACBUN"
