@@ -53,7 +53,7 @@ Partial Public Class frmMain
     End Sub
     Private Sub llb인증키요청_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llb인증키요청.LinkClicked
         If Not m_bDoEvents Then Exit Sub
-        System.Diagnostics.Process.Start("http://www.vendor.example/MyPage/code_preinsert.asp")
+        open링크("http://www.vendor.example/MyPage/code_preinsert.asp")
     End Sub
     Private Sub spread작업로그_LeaveCell(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.LeaveCellEventArgs) Handles spread작업로그.LeaveCell
         If Not m_bDoEvents Then Exit Sub

@@ -87,6 +87,9 @@ Partial Public Class frmMain
     ''' </summary>
     Public Sub launch화면(ByVal strKey As String)
         Dim 화면 As Action = Nothing
+        ' 기본툴바의 단추와 월결산[Ctrl+F6]은 그 화면의 키로 연다 (같은 사용권한 검사).
+        Dim n툴 As Integer = Array.IndexOf("전표입력 전표입력2 일괄매입 일괄매출 일괄카드 오픈마켓입금 일결산 현금출납장 계좌잔액 카드잔액 상품현재고 외상잔액 일마감작업 월결산".Split(" "c), strKey)
+        If n툴 >= 0 Then strKey = "2100 2102 2010 2020 2030 2032 2510 3010 3020 3030 4100 5300 3005 2520".Split(" "c)(n툴)
         Try
             Select Case strKey
                 Case "종료" : Close() : Exit Sub
@@ -186,6 +189,13 @@ Partial Public Class frmMain
                 Case "3340" : 화면 = Sub() show화면(new화면(Dialog3340))
                 Case "3350" : 화면 = Sub() show화면(new화면(Dialog3350))
                 Case "8005" : 화면 = Sub() show화면(new화면(Dialog8005))
+                Case "2520" : 화면 = Sub() show화면(New SettlementReportForm With {.SCR_ID = "2520-월결산보고서", .m_str작업종류 = "월"})
+                Case "9510" : 화면 = Sub() show화면(New SalesVoucherForm)
+                Case "9520" : 화면 = Sub() show화면(New CustomerBalanceForm2)
+                Case "9521" : 화면 = Sub() show화면(New VendorLedgerForm)
+                Case "9530" : 화면 = Sub() show화면(New PeddlerStockLedgerForm)
+                Case "9531" : 화면 = Sub() show화면(New StockLedgerForm)
+                Case "9590" : 화면 = Sub() Call New EnvironmentSettingsForm2().ShowDialog()
                 Case Else : Exit Sub
             End Select
 
@@ -433,14 +443,26 @@ Partial Public Class frmMain
         launch화면("7010")
     End Sub
 
+    ''' <summary>
+    ''' The shell opens a link with the system's browser or mail program. Mono's shell-execute never
+    ''' runs xdg-open (it throws "file not found"), so there the link goes to xdg-open itself.
+    ''' </summary>
+    Private Sub open링크(ByVal strLink As String)
+        Try
+            System.Diagnostics.Process.Start(strLink)
+        Catch ex As System.ComponentModel.Win32Exception
+            System.Diagnostics.Process.Start("xdg-open", strLink)
+        End Try
+    End Sub
+
     Private Sub llb만상웹사이트_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llb만상웹사이트.LinkClicked, llb만상공지사항보기.LinkClicked
         If Not m_bDoEvents Then Exit Sub
-        System.Diagnostics.Process.Start("http://" & llb만상웹사이트.Text)
+        open링크("http://" & llb만상웹사이트.Text)
     End Sub
 
     Private Sub llb만상고객지원_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llb만상고객지원.LinkClicked
         If Not m_bDoEvents Then Exit Sub
-        System.Diagnostics.Process.Start("mailto:" & g_작업환경.제품AS메일)
+        open링크("mailto:" & g_작업환경.제품AS메일)
     End Sub
 #End Region
 
