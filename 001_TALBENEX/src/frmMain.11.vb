@@ -93,6 +93,7 @@ Partial Public Class frmMain
         Try
             Select Case strKey
                 Case "종료" : Close() : Exit Sub
+                Case "10098" : open링크("http://" & llb만상웹사이트.Text) : Exit Sub
                 Case "1100" : 화면 = AddressOf launch1100
                 Case "1200" : 화면 = AddressOf launch1200
                 Case "2710" : 화면 = AddressOf launch2710
