@@ -621,6 +621,22 @@ Partial Public Class ClientLedgerForm
         process검색()
     End Sub
 
+    ' 엔터키: 거래처를 검색하여 선택한 거래처의 원장을 조회기간 그대로 다시 표시한다.
+    Private Sub ed거래처명_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ed거래처명.KeyDown
+        If m_bDoEvents = False Or e.KeyCode <> Keys.Enter Then Exit Sub
+        Dim frm As New CustomerSearchForm("")
+        frm.m_strCallerID = getScrId(ScreenId)
+        frm.m_str거래처명 = getSplitValue(Trim(ed거래처명.Text), 0)
+        frm.ShowDialog()
+        If frm.m_bSelected Then
+            m_str거래처코드 = frm.m_str거래처코드
+            m_dt시작일자 = dt시작일자.Value
+            m_dt종료일자 = dt종료일자.Value
+            If initDialogItems() AndAlso display잔액() Then process검색()
+        End If
+        frm.Dispose()
+    End Sub
+
     Private Sub utbm1_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles ToolbarsManager.ToolClick
         If m_bDoEvents = False Then Exit Sub
         Select Case e.Tool.Key

@@ -67,7 +67,10 @@ Partial Public Class ClientLedgerForm
 
     Public Const ScreenId As String = "5310-거래처원장"
 
-    Public strFieldArray() As String
+    ' 그리드의 열 순서(COL_LIST)대로 loadSpread거래처원장이 읽는 필드명
+    Public strFieldArray() As String = {"거래일자", "전표번호", "이전전표번호", "전표종류", "계정코드", "적요", "창고번호", "수량", "단가", "합계금액", _
+        "결제방법", "거래금액", "외상매출금", "외상매입금", "외상매출금차변", "외상매출금대변", "외상매출잔액", "카드외상매출금차변", "카드외상매출금대변", _
+        "카드외상매출잔액", "외상매입금차변", "외상매입금대변", "외상매입잔액", "외상잔액", "이전거래일자", "이전전표종류", "ID", "행구분"}
     Public m_strCallerID As String
     Public m_b오류발생 As Boolean
     Public m_str거래처코드 As String

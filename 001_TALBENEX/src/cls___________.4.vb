@@ -337,13 +337,13 @@ Public Class cls거래처별매입매출실적표
                     Case Else
                         ' Each flagged column is a SUM over CASE; rows of other slip types add 0,
                         ' so one scan yields purchase and sales sums side by side.
-                        If b매입 Then
+                        If b매입 And Not b세액미포함금액계산 Then
                             strSQL_매입매출 = strSQL_매입매출 & _
                             ",SUM(CASE WHEN 전표.전표종류='" & cls전표종류.매입 & "' THEN 전표.합계금액 ELSE 0 END) as 매입금액합계" & _
                             ",SUM(CASE WHEN 전표.전표종류='" & cls전표종류.매입 & "' THEN 전표.부가세 ELSE 0 END) as 매입부가세합계"
                         End If
 
-                        If b매출 Then
+                        If b매출 And Not b세액미포함금액계산 Then
                             strSQL_매입매출 = strSQL_매입매출 & _
                             ",SUM(CASE WHEN 전표.전표종류='" & cls전표종류.매출 & "' OR 전표.전표종류='" & cls전표종류.AS선출고 & "' THEN 전표.합계금액 ELSE 0 END) as 매출금액합계" & _
                             ",SUM(CASE WHEN 전표.전표종류='" & cls전표종류.매출 & "' OR 전표.전표종류='" & cls전표종류.AS선출고 & "' THEN 전표.부가세 ELSE 0 END) as 매출부가세합계" & _

@@ -888,6 +888,7 @@ Public Class clsUpdate
 
         If upd.m_listUpdateFile.Count <= 0 Or m_str업데이트가능여부 = "불가" Then
             frmUpdate.addlog("업데이트 검토 결과 사용 가능한 업데이트가 없습니다.", True)
+            If m_str업데이트가능여부 = "불가" Then m_dlgMain.lbMsg.Text = (cMSG_다운로드_불가 & vbCrLf & cMSG_잠시후_다시시도)
             m_bUpdateError = True
 
         Else

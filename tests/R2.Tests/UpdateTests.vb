@@ -10,6 +10,7 @@ Public Class UpdateServerFixture
     Public ReadOnly m_str업데이트가능여부 As String
     Public ReadOnly m_bUpdateError As Boolean
     Public ReadOnly m_strLog As String
+    Public ReadOnly m_strMsg As String
 
     Public Sub New()
         For Each strDir As String In {m_strServed, m_strInstall}
@@ -49,6 +50,7 @@ Public Class UpdateServerFixture
         m_str업데이트가능여부 = clsUpdate.m_str업데이트가능여부
         m_bUpdateError = clsPacket.m_bUpdateError
         m_strLog = m_frm.Controls("txtBox").Text
+        m_strMsg = m_frm.Controls.Find("lbMsg", True)(0).Text
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -70,6 +72,11 @@ Public Class UpdateTests
         Assert.Equal("불가", f.m_str업데이트가능여부)
         Assert.True(f.m_bUpdateError)
         Assert.EndsWith("업데이트 검토 결과 사용 가능한 업데이트가 없습니다." & vbCrLf, f.m_strLog)
+    End Sub
+
+    <Fact>
+    Public Sub RefusedAccountCheckShowsTheNoDownloadMessage()
+        Assert.Equal(clsUpdate.cMSG_다운로드_불가 & vbCrLf & clsUpdate.cMSG_잠시후_다시시도, f.m_strMsg)
     End Sub
 
     <Fact>
