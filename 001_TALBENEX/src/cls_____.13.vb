@@ -627,6 +627,7 @@ Public Class cls손익계산서
                         Exit Try
                     End If
                 End If
+                m_oldPageNo = m_pageNo
 
                 Call initData()
                 bDataOutput = True
@@ -774,8 +775,7 @@ Public Class cls손익계산서
                             Exit Try
                         End If
                         ' Any extra line drawn within one iteration can cross a page boundary, so
-                        ' the page is checked again here. m_oldPageNo only moves at the end of the
-                        ' iteration.
+                        ' the page is checked again here.
                         m_pageNo = Fix(m_row / 53) + 1
                         If m_pageNo <> m_oldPageNo Then
                             If m_oldPageNo <> -1 Then

@@ -566,6 +566,7 @@ Public Class cls대차대조표
                         GoTo gotoExit
                     End If
                 End If
+                m_oldPageNo = m_pageNo
                 Call initData()
                 분류레벨 = CInt(cls공통.checknull(rs.Item("분류레벨"), "N"))
                 계정분류코드 = cls공통.checknull(rs.Item("계정대분류"), "S")
