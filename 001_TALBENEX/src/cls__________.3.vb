@@ -436,6 +436,8 @@ Partial Public Class cls종합쇼핑몰매출주문서
                     Dim respStream As Stream = m_httpResp.GetResponseStream()
                     Dim sr As StreamReader = New StreamReader(respStream, System.Text.Encoding.GetEncoding("euc-kr"))
                     Dim strMsg As String = sr.ReadLine()
+                    ' Closed so that its connection goes back: Mono keeps two per server.
+                    m_httpResp.Close()
 
                     If strMsg = "성공" Then
                         b결과 = True

@@ -1,0 +1,80 @@
+Imports System.IO
+Imports System.Linq
+
+''' <summary>
+''' 2820 샵킬러 (issue 23): the import of a shop's orders (cls종합쇼핑몰매출주문서.importHTML, as
+''' SalesOrderForm.process매출자료가져오기 calls it for a ticked shop) against the shop web-service
+''' stand-in (stubs/ShopServer, a process on a free loopback port) serving two orders of two products.
+''' </summary>
+Public Class ShopImportTests
+    Inherits LoggedInScreenTests
+    Implements IClassFixture(Of StartDatabaseFixture)
+
+    Public Sub New(ByVal fixture As StartDatabaseFixture)
+    End Sub
+
+    <Fact>
+    Public Sub ImportTakesTheShopsOrdersWithTheirProducts()
+        Dim strShop As String = Path.Combine(Path.GetTempPath(), "talbenex-shop-" & Process.GetCurrentProcess().Id)
+        Directory.CreateDirectory(strShop)
+        Dim d As String = Today.ToString("yyyyMMdd")
+        파일(strShop, "orderSale.txt",
+             "마켓종류|마켓주문번호|솔루션주문번호|주문일|완료일|주문자아이디|주문자명|결제방법|상품총액|결제금액|상품분류코드|상품코드|상품명|수량|매출단가",
+             "01|M-1|S-1|" & d & "|" & d & "|kim01|김철수|현금|25000|25000|000001|P-100|볼펜|5|1000",
+             "||||||||||000001|P-200|공책|10|2000",
+             "02|M-2|S-2|" & d & "|" & d & "|lee02|이영희|외상|5000|5000|000001|P-100|볼펜|1|1000",
+             "||||||||||000001|P-200|공책|2|2000")
+        파일(strShop, "products.txt", "상품분류코드|상품코드|상품명|매입단가|매출단가", "000001|P-100|볼펜|600|1000", "000001|P-200|공책|1200|2000")
+        파일(strShop, "category.txt", "대분류코드|대분류명", "000001|문구")
+
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0) : listener.Start()
+        Dim nPort As Integer = CType(listener.LocalEndpoint, Net.IPEndPoint).Port : listener.Stop()
+        Dim psi As New ProcessStartInfo("mono", String.Format("""{0}"" ""{1}"" {2}", Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ShopServer.exe"), strShop, nPort))
+        psi.UseShellExecute = False : psi.RedirectStandardOutput = True
+        Dim server As Process = Process.Start(psi)
+        Try
+            server.StandardOutput.ReadLine() ' "serving ...": it listens.
+            Dim preload As New FarPoint.Win.Spread.FpSpread, products As New FarPoint.Win.Spread.FpSpread
+            preload.Sheets.Add(New FarPoint.Win.Spread.SheetView)
+            products.Sheets.Add(New FarPoint.Win.Spread.SheetView)
+            Dim 주문서 As New cls종합쇼핑몰매출주문서("")
+            ' The shop's name, its "아이디,암호" and its URL, as the ticked row of the shop list gives them.
+            Assert.True(주문서.importHTML(preload, products, cls전표종류.매출, "시험샵", "shopid,shoppw", "http://127.0.0.1:" & nPort,
+                                       Today.ToShortDateString, Today.ToShortDateString))
+
+            ' The list of 2820 behind the licence gate (5 rows at most), and each order's products.
+            With 주문서
+                .검색조건_상점명 = "시험샵" : .검색조건_거래구분 = cls전표종류.매출 : .검색조건_시작일자 = Today : .검색조건_종료일자 = Today
+                .검색조건_마켓종류 = "" : .검색조건_주문상태 = "" : .검색조건_배송방법 = "" : .검색조건_검색어 = ""
+                .검색조건_b전체 = True : .검색조건_b인증여부 = False : .검색조건_n최대개수 = 5
+            End With
+            Dim list As New FarPoint.Win.Spread.FpSpread
+            list.Sheets.Add(New FarPoint.Win.Spread.SheetView With {.ColumnCount = 33})
+            Assert.True(주문서.loadSpread(list))
+            Assert.Equal(2, list.ActiveSheet.RowCount)
+            For Each 주문번호 As String In New String() {"S-1", "S-2"}
+                Dim 상품 As New cls종합쇼핑몰매출주문상품("") With {.검색조건_상점명 = "시험샵", .검색조건_주문번호 = 주문번호,
+                    .검색조건_마켓종류 = If(주문번호 = "S-1", "01", "02")}
+                Dim items As New FarPoint.Win.Spread.FpSpread
+                items.Sheets.Add(New FarPoint.Win.Spread.SheetView With {.ColumnCount = 9})
+                Assert.True(상품.loadSpread(items))
+                Assert.Equal(2, items.ActiveSheet.RowCount)
+                ' Matched: the shop's products became the program's own (상품마스터) on the way.
+                Assert.Equal("True", items.ActiveSheet.Cells(0, 0).Text)
+            Next
+
+            ' The shop's next call goes through as well: the import hands its connections back.
+            Assert.True(주문서.importHTML(preload, products, cls전표종류.매출, "시험샵", "shopid,shoppw", "http://127.0.0.1:" & nPort,
+                                       Today.ToShortDateString, Today.ToShortDateString))
+            Assert.Empty(m_대화상자)
+        Finally
+            server.Kill()
+            Directory.Delete(strShop, True)
+        End Try
+    End Sub
+
+    ''' <summary>A file of the shop's folder: tab-separated ("|" here), the first line the column labels.</summary>
+    Private Shared Sub 파일(ByVal strShop As String, ByVal name As String, ParamArray lines As String())
+        File.WriteAllLines(Path.Combine(strShop, name), lines.Select(Function(l) l.Replace("|", vbTab)))
+    End Sub
+End Class
