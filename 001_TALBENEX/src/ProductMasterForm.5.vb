@@ -690,6 +690,16 @@ LOOP_LABEL_출력완료:
         process검색()
     End Sub
 
+    ' 사용자가 고른 행의 상품을 표시한다 (1열이 상품코드).
+    Private Sub spread상품마스터_LeaveCell(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.LeaveCellEventArgs) Handles spread상품마스터.LeaveCell
+        If m_bDoEvents = False Or e.NewRow < 0 Then Exit Sub
+        Try
+            setDialogItems(Trim(spread상품마스터.ActiveSheet.Cells(e.NewRow, 1).Text))
+        Catch ex As Exception
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
     Private Sub utbm1_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles ToolbarsManager.ToolClick
         If m_bDoEvents = False Then Exit Sub
         Try

@@ -37,6 +37,16 @@ Partial Public Class VoucherForm
         process검색()
     End Sub
 
+    ' 사용자가 고른 행의 전표를 표시한다.
+    Private Sub spread전표리스트_LeaveCell(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.LeaveCellEventArgs) Handles spread전표리스트.LeaveCell
+        If m_bDoEvents = False Or e.NewRow < 0 Then Exit Sub
+        Try
+            display전표(e.NewRow)
+        Catch ex As Exception
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
     ''' <summary>
     ''' Tool keys are matched as exact strings or clsMenuKey constants, and there is no Case Else.
     ''' Renaming a tool key in the toolbar without changing the matching Case here leaves that

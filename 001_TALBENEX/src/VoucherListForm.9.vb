@@ -32,6 +32,16 @@ Partial Public Class VoucherListForm
         process검색()
     End Sub
 
+    ' 사용자가 고른 행의 전표를 표시한다.
+    Private Sub spread전표리스트_LeaveCell(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.LeaveCellEventArgs) Handles spread전표리스트.LeaveCell
+        If m_bDoEvents = False Or e.NewRow < 0 Then Exit Sub
+        Try
+            display전표(e.NewRow)
+        Catch ex As Exception
+            disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        End Try
+    End Sub
+
     'TOOLBAR
     Private Sub utbm1_ToolClick(ByVal sender As System.Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles ToolbarsManager.ToolClick
         If m_bDoEvents = False Then Exit Sub

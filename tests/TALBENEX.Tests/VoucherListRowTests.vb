@@ -1,0 +1,30 @@
+''' <summary>
+''' 2100 거래 입력 및 조회 (issue 18): the voucher the user picks in the list shows in the voucher panel
+''' and its item list, over the report fixture's purchase (voucher 1) and sale (voucher 2).
+''' </summary>
+Public Class VoucherListRowTests
+    Inherits LoggedInScreenTests
+    Implements IClassFixture(Of ReportScreensDatabaseFixture)
+
+    <Fact>
+    Public Sub TheChosenRowShowsItsVoucher()
+        Dim 권한 As New cls사용권한("") With {.화면번호 = "2100", .사용자아이디 = "tester", .사용권한모든권한 = "Y", .사용권한조회 = "Y", .사용거부 = "N"}
+        권한.write레코드(DatabaseManager.cls작업종류.추가)
+        Call New frmMain().launch화면("2100")
+        대기()
+        Dim f As Form = Dialog2100
+        Try
+            Dim 칸 = Function(name As String) f.Controls.Find(name, True)(0)
+            Assert.Equal("2", 칸("ed전표번호").Text)
+            ' The user clicks the first row of the list: the purchase of 10 pens.
+            Dim grid As DataGridView = 칸("spread전표리스트").Controls.OfType(Of DataGridView)().First()
+            grid.CurrentCell = grid(11, 0)
+            Assert.Equal("1", 칸("ed전표번호").Text)
+            Assert.Equal("8,000", 칸("ed공급가액").Text)
+            Assert.Equal("10", CType(칸("spread상품리스트"), FarPoint.Win.Spread.FpSpread).Sheets(0).Cells(0, 8).Text)
+            Assert.Empty(m_대화상자)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+End Class
