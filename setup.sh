@@ -38,6 +38,8 @@ SQL
 pgrep -x cupsd >/dev/null || cupsd
 lpstat -p PDF >/dev/null 2>&1 || lpadmin -p PDF -v cups-pdf:/ -E -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd
 lpoptions -d PDF >/dev/null
+# Its Ghostscript, wrapped so that the text of Korean prints stays text (stubs/cups-pdf-gs says why).
+sh "$(dirname "$0")/stubs/cups-pdf-gs/install.sh"
 
 # A virtual display :99 for Windows Forms (a socket or lock left by an ended server is removed first).
 if ! xdpyinfo -display :99 >/dev/null 2>&1; then

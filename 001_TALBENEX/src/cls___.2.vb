@@ -102,10 +102,26 @@ Public Class cls인쇄
                                            ByRef current_row As Integer, _
                                            ByVal page_no As Integer) As Boolean
         Dim g As Graphics = e.Graphics
+        ' Mono의 프린터 쪽(PostScript)은 포인트 단위이고, 글자는 페이지 단위의 위치를 그대로 포인트로 읽어
+        ' 찍는다(선은 바꾼다). 프린터 해상도로 그리는 쪽이면 포인트 단위에서 1/100인치로 축척해 그리고,
+        ' 축척이 줄이는 만큼 글꼴을 키운다. 미리보기(화면 해상도의 그림)는 그대로 그린다. Mono는 프린터
+        ' 쪽의 글꼴 크기도 화면 해상도로 재어 dpi/72배 크게 찍는다.
+        Dim state As Drawing2D.GraphicsState = g.Save()
+        Dim d글꼴배율 As Single = 1
+        If g.DpiX = e.PageSettings.PrinterResolution.X Then
+            g.PageUnit = GraphicsUnit.Point
+            g.ScaleTransform(0.72F, 0.72F)
+            d글꼴배율 = 1 / 0.72F
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then
+                Using bmp As New Bitmap(1, 1), 화면 As Graphics = Graphics.FromImage(bmp)
+                    d글꼴배율 *= 72 / 화면.DpiX
+                End Using
+            End If
+        End If
         Dim str글꼴 As String = g_작업환경.일반보고서_자료글꼴_이름
-        Dim font제목 As New Font(str글꼴, 5, FontStyle.Bold, GraphicsUnit.Millimeter)
-        Dim font자료 As New Font(str글꼴, CSng(g_작업환경.일반보고서_자료글꼴_크기), FontStyle.Regular, GraphicsUnit.Millimeter)
-        Dim fontDemo As New Font("굴림", 50, FontStyle.Regular, GraphicsUnit.Millimeter)
+        Dim font제목 As New Font(str글꼴, 5 * d글꼴배율, FontStyle.Bold, GraphicsUnit.Millimeter)
+        Dim font자료 As New Font(str글꼴, CSng(g_작업환경.일반보고서_자료글꼴_크기) * d글꼴배율, FontStyle.Regular, GraphicsUnit.Millimeter)
+        Dim fontDemo As New Font("굴림", 50 * d글꼴배율, FontStyle.Regular, GraphicsUnit.Millimeter)
         Dim demoBrush As New SolidBrush(Color.LightPink)
         Dim base_x As Single = cls작업환경.mm2punit(CSng(g_작업환경.일반보고서_여백_왼쪽)) + e.MarginBounds.Left
         Dim base_y As Single = cls작업환경.mm2punit(CSng(g_작업환경.일반보고서_여백_위쪽))
@@ -171,6 +187,7 @@ Public Class cls인쇄
             s = "Page: " & Format(page_no, "#,##0")
             g.DrawString(s, font자료, Brushes.Black, base_x + d폭 - g.MeasureString(s, font자료).Width, end_y + cls작업환경.mm2punit(1))
 
+            g.Restore(state)
             Return current_row < .RowCount
         End With
     End Function

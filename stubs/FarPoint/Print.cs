@@ -48,8 +48,13 @@ namespace FarPoint.Win.Spread
                     using (var dlg = new PrintDialog { Document = doc, UseEXDialog = true })
                         if (dlg.ShowDialog(FindForm()) != DialogResult.OK) return;
                 if (info.Preview)
+                {
+                    // Mono's print dialog leaves its own controller on the document, and Mono's preview
+                    // then prints through that controller instead of its own: the preview starts anew.
+                    doc.PrintController = new StandardPrintController();
                     using (var pv = new PrintPreviewDialog { Document = doc, Width = 900, Height = 700 })
                         pv.ShowDialog(FindForm());
+                }
                 else
                     doc.Print();
             }
@@ -66,14 +71,15 @@ namespace FarPoint.Win.Spread
             doc.BeginPrint += (o, e) => nextRow = 0;
             doc.PrintPage += (o, e) =>
             {
-                nextRow = PrintPage(sheet, info, e.Graphics, e.MarginBounds, nextRow);
+                nextRow = PrintPage(sheet, info, e.Graphics, e.MarginBounds, nextRow, !doc.PrintController.IsPreview);
                 e.HasMorePages = nextRow < sheet.RowCount;
             };
             return doc;
         }
 
-        /// <summary>Draws the rows from firstRow on that fit the page; returns the first row left over.</summary>
-        static int PrintPage(SheetView s, PrintInfo info, Graphics g, Rectangle area, int firstRow)
+        /// <summary>Draws the rows from firstRow on that fit the page; returns the first row left over.
+        /// toPrinter: the page goes to the printer, not to a preview.</summary>
+        static int PrintPage(SheetView s, PrintInfo info, Graphics g, Rectangle area, int firstRow, bool toPrinter)
         {
             var cols = Enumerable.Range(0, s.ColumnCount).Where(c => s.Columns[c].Visible && s.Columns[c].Width >= 1).ToList();
             bool rowHeads = info.ShowRowHeaders && s.RowHeader.Visible;
@@ -82,8 +88,17 @@ namespace FarPoint.Win.Spread
             float totalW = headW + cols.Sum(c => s.Columns[c].Width);
             float scale = Math.Min(1f, totalW <= 0 ? 1f : area.Width / totalW);
             var state = g.Save();
-            g.TranslateTransform(area.Left, area.Top);
-            g.ScaleTransform(scale, scale);
+            // Mono's printer page is PostScript in points, where Mono puts text at its page-unit position
+            // read as points (lines it converts): the printer is drawn on in points, scaled to the
+            // hundredths of an inch of the page, and the fonts grow by what that scale takes from them.
+            // Mono also sizes a font there by the screen's resolution, dpi/72 times too large.
+            float unit = toPrinter ? 0.72f : 1f, grow = 1 / unit;
+            if (toPrinter && Type.GetType("Mono.Runtime") != null)
+                using (var bmp = new Bitmap(1, 1))
+                using (var screen = Graphics.FromImage(bmp)) grow *= 72 / screen.DpiX;
+            if (toPrinter) g.PageUnit = GraphicsUnit.Point;
+            g.TranslateTransform(area.Left * unit, area.Top * unit);
+            g.ScaleTransform(scale * unit, scale * unit);
             float height = area.Height / scale, y = 0;
             var font = SystemFonts.DefaultFont;
             var gridPen = new Pen(s.HorizontalGridLine?.Color ?? Color.LightGray);
@@ -103,7 +118,7 @@ namespace FarPoint.Win.Spread
                         g.FillRectangle(Brushes.WhiteSmoke, rect);
                         g.DrawRectangle(Pens.Gray, rect.X, rect.Y, rect.Width, rect.Height);
                         string text = hr == s.ColumnHeader.RowCount - 1 ? s.Columns[c].Label : s.ColumnHeader.Cells[hr, c].Text;
-                        DrawText(g, text, font, Color.Black, rect, CellHorizontalAlignment.Center, false);
+                        DrawText(g, text, font, grow, Color.Black, rect, CellHorizontalAlignment.Center, false);
                     }
                     y += h;
                 }
@@ -119,7 +134,7 @@ namespace FarPoint.Win.Spread
                     var rect = new RectangleF(0, y, headW, row.Height);
                     g.FillRectangle(Brushes.WhiteSmoke, rect);
                     g.DrawRectangle(Pens.Gray, rect.X, rect.Y, rect.Width, rect.Height);
-                    DrawText(g, row.Label, font, Color.Black, rect, CellHorizontalAlignment.Center, false);
+                    DrawText(g, row.Label, font, grow, Color.Black, rect, CellHorizontalAlignment.Center, false);
                 }
                 foreach (int c in cols)
                 {
@@ -137,7 +152,7 @@ namespace FarPoint.Win.Spread
                     var type = cell.EffectiveType;
                     string text = type is CellType.CheckBoxCellType ? (CellType.CheckBoxCellType.IsTrue(cell.Value) ? "☑" : "☐") : cell.Text;
                     var align = cell.HorizontalAlignment == CellHorizontalAlignment.General && type is CellType.NumberCellType ? CellHorizontalAlignment.Right : cell.HorizontalAlignment;
-                    DrawText(g, text, cell.Font ?? font, !cell.ForeColor.IsEmpty ? cell.ForeColor : Color.Black, rect, align, type.Wrap);
+                    DrawText(g, text, cell.Font ?? font, grow, !cell.ForeColor.IsEmpty ? cell.ForeColor : Color.Black, rect, align, type.Wrap);
                     if (cell.Border != null) PrintBorder(g, cell.Border, rect);
                 }
                 y += row.Height;
@@ -148,15 +163,16 @@ namespace FarPoint.Win.Spread
             return r;
         }
 
-        static void DrawText(Graphics g, string text, Font font, Color color, RectangleF rect, CellHorizontalAlignment align, bool wrap)
+        static void DrawText(Graphics g, string text, Font font, float grow, Color color, RectangleF rect, CellHorizontalAlignment align, bool wrap)
         {
             if (string.IsNullOrEmpty(text)) return;
+            using (var grown = grow == 1 ? null : new Font(font.FontFamily, font.SizeInPoints * grow, font.Style, GraphicsUnit.Point))
             using (var sf = new StringFormat { LineAlignment = StringAlignment.Center, Trimming = StringTrimming.Character })
             using (var b = new SolidBrush(color))
             {
                 sf.Alignment = align == CellHorizontalAlignment.Right ? StringAlignment.Far : align == CellHorizontalAlignment.Center ? StringAlignment.Center : StringAlignment.Near;
                 if (!wrap) sf.FormatFlags = StringFormatFlags.NoWrap;
-                g.DrawString(text, font, b, RectangleF.Inflate(rect, -2, 0), sf);
+                g.DrawString(text, grown ?? font, b, RectangleF.Inflate(rect, -2, 0), sf);
             }
         }
 

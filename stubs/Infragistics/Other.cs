@@ -17,6 +17,31 @@ namespace Infragistics.Win.Printing
     public class UltraPrintDocument : PrintDocument
     {
         public UltraPrintDocument(IContainer container) { container?.Add(this); }
+
+        // Mono's print dialog leaves its controller on the document, and so does Mono's preview: a
+        // preview after a print then goes to the printer (its page stays grey), and a print after a
+        // preview goes into the preview. Each job, once ended by its own controller, leaves a new one.
+        protected override void OnEndPrint(PrintEventArgs e)
+        {
+            base.OnEndPrint(e);
+            PrintController = new EndThenReset(PrintController);
+        }
+
+        /// <summary>Ends the job on the controller that ran it, then sets the document a new one.</summary>
+        sealed class EndThenReset : PrintController
+        {
+            readonly PrintController used;
+            public EndThenReset(PrintController used) { this.used = used; }
+            public override bool IsPreview => used.IsPreview;
+            public override void OnStartPrint(PrintDocument document, PrintEventArgs e) => used.OnStartPrint(document, e);
+            public override Graphics OnStartPage(PrintDocument document, PrintPageEventArgs e) => used.OnStartPage(document, e);
+            public override void OnEndPage(PrintDocument document, PrintPageEventArgs e) => used.OnEndPage(document, e);
+            public override void OnEndPrint(PrintDocument document, PrintEventArgs e)
+            {
+                used.OnEndPrint(document, e);
+                document.PrintController = new StandardPrintController();
+            }
+        }
     }
 }
 

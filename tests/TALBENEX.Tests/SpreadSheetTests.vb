@@ -3,7 +3,7 @@ Imports FarPoint.Win.Spread
 ''' <summary>
 ''' The grid (issue 4): the employee list's own load fills a sheet, a cell edited in the grid
 ''' raises LeaveCell with that cell's row and column and keeps the new text, and SaveExcel writes
-''' a real .xls that reads back.
+''' a real .xls that reads back. Its print (issue 22) puts the cells' text on the printer's page.
 ''' </summary>
 Public Class SpreadSheetTests
     Implements IClassFixture(Of StartDatabaseFixture)
@@ -49,6 +49,35 @@ Public Class SpreadSheetTests
             End Using
         Finally
             frm.Dispose()
+            IO.File.Delete(path)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub EmployeeListPrintsItsCellsAsText()
+        Dim spread As New FpSpread
+        spread.Sheets.Add(New SheetView)
+        spread.ActiveSheet.ColumnCount = cls직원마스터.COL_LIST.COUNT
+        Assert.True(New cls직원마스터().loadSpread직원마스터(spread))
+
+        ' The document that PrintSheet prints, here into a file: Mono's printer page (PostScript),
+        ' which Ghostscript reads back as text.
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "talbenex_print_test.ps")
+        Dim doc = CType(GetType(FpSpread).GetMethod("CreatePrintDocument", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static) _
+                        .Invoke(Nothing, New Object() {spread.ActiveSheet}), Drawing.Printing.PrintDocument)
+        doc.PrinterSettings.PrintToFile = True
+        doc.PrinterSettings.PrintFileName = path
+        doc.PrintController = New Drawing.Printing.StandardPrintController
+        Try
+            doc.Print()
+            Dim gs As Process = Process.Start(New ProcessStartInfo("gs", "-q -dNOPAUSE -dBATCH -dSAFER -sDEVICE=txtwrite -sOutputFile=- """ & path & """") _
+                                              With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Dim text As String = gs.StandardOutput.ReadToEnd()
+            gs.WaitForExit()
+            Assert.Contains("tester", text)
+            Assert.Contains("홍길동", text)
+        Finally
+            doc.Dispose()
             IO.File.Delete(path)
         End Try
     End Sub
