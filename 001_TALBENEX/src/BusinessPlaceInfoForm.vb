@@ -624,8 +624,8 @@ Partial Public Class BusinessPlaceInfoForm
                 Case "수정" : process수정(toolbarsManager.Tools("수정"))
                 Case "조회" : process조회(toolbarsManager.Tools("조회"))
                 Case "엑셀파일로저장" : cls인쇄.save엑셀파일(spread사업장정보, SCR_ID)
-                Case "미리보기" : cls인쇄.printSpread(spread사업장정보, SCR_ID, UltraPrintDocument1, PrintDialog1, PrintPreviewDialog1, True)
-                Case "인쇄" : cls인쇄.printSpread(spread사업장정보, SCR_ID, UltraPrintDocument1, PrintDialog1, PrintPreviewDialog1, False)
+                Case "미리보기" : cls인쇄.print문서(UltraPrintDocument1, PrintDialog1, PrintPreviewDialog1, SCR_ID, True)
+                Case "인쇄" : cls인쇄.print문서(UltraPrintDocument1, PrintDialog1, PrintPreviewDialog1, SCR_ID, False)
                 Case "닫기" : Me.Close()
             End Select
         Catch ex As Exception
