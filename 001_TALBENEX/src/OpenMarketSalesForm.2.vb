@@ -448,7 +448,7 @@ Partial Public Class OpenMarketSalesForm
             With spread매출상품.ActiveSheet
                 For row = 0 To .RowCount - 1
                     If get매입품목정보(buy_item, row) = False Then Exit Function
-                    doWrite_buy_item = buy_item.write레코드(SCR_ID)
+                    doWrite_buy_item = buy_item.write레코드(DatabaseManager.cls기록종류.추가)
                     If (doWrite_buy_item = False) Then Exit Function
                 Next
             End With

@@ -278,7 +278,7 @@ Partial Public Class OpenMarketSalesForm
                                         Select Case .오픈마켓번호
 
                                             Case cls오픈마켓종류.사용자_매입
-                                                bReturn = clsBuy_S.write레코드(SCR_ID)
+                                                bReturn = clsBuy_S.write레코드(DatabaseManager.cls기록종류.추가)
                                                 If bReturn = False Then GoTo END_LOOP
 
                                                 ' For 사용자_매입 orders, 승인번호 holds the purchase number,

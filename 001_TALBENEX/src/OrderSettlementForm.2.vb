@@ -392,7 +392,7 @@ Partial Public Class OrderSettlementForm
 
 
                     '<-- 매입품목 등록 -->
-                    ret_val = buy_item.write레코드(ScreenId)
+                    ret_val = buy_item.write레코드(DatabaseManager.cls기록종류.추가)
                     ' A failed write returns False at this row with no message. Earlier rows stay
                     ' written.
                     If ret_val = False Then Exit Function

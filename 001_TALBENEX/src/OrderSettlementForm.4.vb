@@ -301,7 +301,7 @@ Partial Public Class OrderSettlementForm
                                                     End If
                                                 Case cls허브메카주문서.cls정산자료종류.대리점정산, cls허브메카주문서.cls정산자료종류.대리점해지정산
                                                     '신규등록
-                                                    bRtn = h_Buy.write레코드(ScreenId)
+                                                    bRtn = h_Buy.write레코드(DatabaseManager.cls기록종류.추가)
 
                                                     If bRtn = False Then
                                                         GoTo PROC_EXIT

@@ -159,6 +159,13 @@ Public Class clsBuy
             Call DatabaseManager.setodbcCmd(odbcCmd, odbcRd)
             Select Case str기록방법
                 Case DatabaseManager.cls기록종류.추가
+                    '- 번호가 없는 새 매입은 그 날짜의 다음 번호를 받는다 (clsSale과 같이)
+                    If buy_no = 0 Then
+                        odbcCmd.CommandText = "select max(buy_no) from " & TBLNAME_buy & " where buy_date=?"
+                        odbcCmd.Parameters.AddWithValue("buy_date", If(buy_date, ""))
+                        buy_no = CInt(cls공통.checknull(odbcCmd.ExecuteScalar(), "N")) + 1
+                        odbcCmd.Parameters.Clear()
+                    End If
                     '- 등록하려는 코드가 이미 존재하는지 확인
                     str작업 = "select cust_code from " & TBLNAME_buy
                     str작업 = str작업 & " where buy_date='" & toSqlText(buy_date) & "'"

@@ -183,6 +183,14 @@ Public Class clsBuyItem
 
             Select Case str기록방법
                 Case DatabaseManager.cls기록종류.추가
+                    ' 번호가 없는 새 품목은 그 매입의 다음 순번을 받는다 (clsSaleItem과 같이)
+                    If ser_no = 0 Then
+                        odbc_cmd.CommandText = "select max(ser_no) from " & TBLNAME_buy_item & " where buy_date=? and buy_no=?"
+                        odbc_cmd.Parameters.Clear()
+                        addStringParam(odbc_cmd, "buy_date", Me.buy_date)
+                        odbc_cmd.Parameters.AddWithValue("buy_no", buy_no)
+                        ser_no = CInt(cls공통.checknull(odbc_cmd.ExecuteScalar(), "N")) + 1
+                    End If
                     ' A row found with the same full key blocks the insert rather than letting the
                     ' primary key reject it.
                     strSQL = "select item_code from " & TBLNAME_buy_item & _

@@ -565,6 +565,18 @@ Partial Public Class cls환경설정
                     Else
                         .디어몰매출관리_승인처리방법 = 1
                     End If
+                Case "오픈마켓매출관리_승인처리방법"
+                    If strVal = "전표에직접등록" Then
+                        .오픈마켓매출관리_승인처리방법 = 2
+                    Else
+                        .오픈마켓매출관리_승인처리방법 = 1
+                    End If
+                Case "허브메카정산관리_승인처리방법"
+                    If strVal = "전표에직접등록" Then
+                        .허브메카정산관리_승인처리방법 = 2
+                    Else
+                        .허브메카정산관리_승인처리방법 = 1
+                    End If
                 Case "제품명"
                     .제품명 = strVal
                 Case "제품버전"

@@ -275,7 +275,7 @@ Partial Public Class cls오픈마켓매출주문서
             .transport_cost = 배송비
             .docu_type = ""
             ' Cash leaves the bank and card fields as they already are on the slip. Credit clears
-            ' them. Any other method copies the stored codes, cut to widths of 2, 2, 1 and 2.
+            ' them. Any other method copies the stored codes, cut to widths of 2, 2, 1 and 24.
             Select Case 결제방법
                 Case cls오픈마켓_결제방법.현금
                 Case cls오픈마켓_결제방법.외상
@@ -290,7 +290,7 @@ Partial Public Class cls오픈마켓매출주문서
                     .open_no = DatabaseManager.EStr(만상_개설번호, 2)
                     .계좌번호 = 만상_계좌번호
                     .card_type = DatabaseManager.EStr(만상_카드구분, 1)
-                    .card_code = DatabaseManager.EStr(만상_카드번호, 2)
+                    .card_code = DatabaseManager.EStr(만상_카드번호, 24)
                     .카드수수료율 = 0
             End Select
 
@@ -425,7 +425,7 @@ Partial Public Class cls오픈마켓매출주문서
                             .open_no = DatabaseManager.EStr(만상_개설번호, 2)
                             .계좌번호 = 만상_계좌번호
                             .card_type = DatabaseManager.EStr(만상_카드구분, 1)
-                            .card_code = DatabaseManager.EStr(만상_카드번호, 2)
+                            .card_code = DatabaseManager.EStr(만상_카드번호, 24)
                             .카드수수료율 = 0
                     End Select
                     '전표일자

@@ -204,6 +204,8 @@ INSERT INTO 환경설정(isitlocal,can_modify,var_name,var_value,var_value_defau
 ('False','True','다나와매출관리_승인처리방법','1','1','1','1','1',''),
 ('False','True','디어몰매출관리_운반비추가여부','False','False','False','False','False',''),
 ('False','True','디어몰매출관리_승인처리방법','2','2','2','2','2',''),
+('False','True','오픈마켓매출관리_승인처리방법','전표에직접등록','전표에직접등록','전표에직접등록','전표에직접등록','전표에직접등록',''),
+('False','True','허브메카정산관리_승인처리방법','전표에직접등록','전표에직접등록','전표에직접등록','전표에직접등록','전표에직접등록',''),
 ('False','True','제품명','TALBENEX','TALBENEX','TALBENEX','TALBENEX','TALBENEX',''),
 ('False','True','제품버전','2.0','2.0','2.0','2.0','2.0',''),
 ('False','True','제품번호','','','','','',''),

@@ -1,8 +1,9 @@
 // Stand-in for the e-tax-invoice connector EB_CONNECTORLib.EB_Connector (a Windows COM object that sends
 // invoices to its maker's relay server). There is no COM and no server here: this plain class talks to
-// nobody. It keeps the invoices it is given (PubEbill), applies the commands sent for them (ProcessEbill,
-// NTSSend) and answers their status from what it keeps (GetEbillStatus). New EB_Connector, New
-// EB_ConnectorClass and CreateObject("EB_CONNECTORLib.EB_Connector") all give this class.
+// nobody. It keeps the invoices it is given (PubEbill), each with the approval number (issueid) it gives
+// it, applies the commands sent for them (ProcessEbill, NTSSend) and answers their status from what it
+// keeps (GetEbillStatus). New EB_Connector, New EB_ConnectorClass and
+// CreateObject("EB_CONNECTORLib.EB_Connector") all give this class.
 // Every call reports through its ByRef code (1 done, -1 refused) and message; the status answer is
 // <ebconnector_result><data pubcode docspec pubstatus pubtype status reason nts issueid/></ebconnector_result>.
 // Kept state lives for the process (Interop.EB_CONNECTORLib.EbillBook).
@@ -149,8 +150,10 @@ namespace Interop.EB_CONNECTORLib
     {
         private class Ebill
         {
-            public string Xml, PubStatus = "N", Status = "30", Reason = "", Nts = "10";
+            public string Xml, PubStatus = "N", Status = "30", Reason = "", Nts = "10", IssueId = "";
         }
+
+        private static int issued;
 
         private static readonly System.Collections.Generic.Dictionary<string, Ebill> bills =
             new System.Collections.Generic.Dictionary<string, Ebill>();
@@ -161,7 +164,9 @@ namespace Interop.EB_CONNECTORLib
             {
                 Ebill b;
                 bool again = bills.TryGetValue(pubCode, out b);
-                bills[pubCode] = new Ebill { Xml = xml, PubStatus = again ? "U" : "N" };
+                // Each issue gets its own 24-digit approval number (국세청승인번호): the issue time and a count.
+                string id = DateTime.Now.ToString("yyyyMMddHHmmssfff") + (++issued % 10000000).ToString("0000000");
+                bills[pubCode] = new Ebill { Xml = xml, PubStatus = again ? "U" : "N", IssueId = id };
             }
         }
 
@@ -188,7 +193,7 @@ namespace Interop.EB_CONNECTORLib
             {
                 Ebill b;
                 if (!bills.TryGetValue(pubCode, out b)) return null;
-                return new[] { pubCode, "02", b.PubStatus, "S", b.Status, b.Reason, b.Nts, "" };
+                return new[] { pubCode, "02", b.PubStatus, "S", b.Status, b.Reason, b.Nts, b.IssueId };
             }
         }
     }

@@ -234,10 +234,12 @@ namespace FarPoint.Win.Spread
         public void SetText(int row, int column, string value) => GetCell(row, column).Text = value;
         public void SetFormula(int row, int column, string value) => GetCell(row, column).Formula = value;
 
-        /// <summary>True where the user may change the cell: an unprotected sheet, or an unlocked cell.</summary>
-        internal bool CanEdit(int row, int column)
+        /// <summary>True where the user may change the cell: an unprotected sheet, or an unlocked cell.
+        /// The select modes take no typing, but a check box there still toggles (check true).</summary>
+        internal bool CanEdit(int row, int column, bool check = false)
         {
-            if (OperationMode != OperationMode.Normal && OperationMode != OperationMode.RowMode) return false;
+            if (OperationMode == OperationMode.ReadOnly) return false;
+            if (!check && OperationMode != OperationMode.Normal && OperationMode != OperationMode.RowMode) return false;
             return !(Protect && GetCell(row, column).Locked);
         }
 

@@ -528,7 +528,7 @@ namespace FarPoint.Win.Spread
             var s = ActiveSheet;
             if (row < 0 || row >= s.RowCount || column < 0 || column >= s.ColumnCount) return;
             var cell = s.Cells[row, column];
-            if (!(cell.EffectiveType is CheckBoxCellType) || !s.CanEdit(row, column)) return;
+            if (!(cell.EffectiveType is CheckBoxCellType) || !s.CanEdit(row, column, true)) return;
             cell.Value = !CheckBoxCellType.IsTrue(cell.Value);
             ButtonClicked?.Invoke(this, new EditorNotifyEventArgs(null, row, column));
         }

@@ -1,0 +1,223 @@
+Imports System.Reflection
+
+''' <summary>
+''' Issue 24: 2030's 입금 box in its SingleSelect grid, 2720's card number, the approval settings of
+''' 오픈마켓/허브메카 that fill 2010, and 국세청 전송 of an issued e-tax invoice; each against a company
+''' database of its own (ScreenDatabaseFixture: bank 04).
+''' </summary>
+Public Class BatchesAndEtaxTests
+    Implements IClassFixture(Of ScreenDatabaseFixture)
+
+    Private Shared ReadOnly 권한화면 As New HashSet(Of String)
+
+    Public Sub New(ByVal fixture As ScreenDatabaseFixture)
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ko-KR")
+        Assert.True(New frmLogin().login("tester", "pw"))
+        g_작업환경.set작업일자(Today)
+        For Each 화면번호 As String In New String() {"2030", "2100"}
+            If 권한화면.Add(화면번호) Then
+                Dim 권한 As New cls사용권한("") With {.화면번호 = 화면번호, .사용자아이디 = "tester", .사용권한모든권한 = "Y",
+                    .사용권한추가 = "Y", .사용권한수정 = "Y", .사용권한폐기 = "Y", .사용권한조회 = "Y", .사용권한인쇄 = "Y", .사용거부 = "N"}
+                Assert.True(권한.write레코드(DatabaseManager.cls작업종류.추가))
+            End If
+        Next
+    End Sub
+
+#Region "helpers"
+    ''' <summary>Answers every message box with Yes and closes the program's error dialogs, keeping their text.</summary>
+    Private Shared Function 대화상자응답(ByVal 기록 As List(Of String)) As EventHandler
+        Return Sub(s As Object, e As EventArgs)
+                   For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
+                       If Not f.Visible Then Continue For
+                       If TypeOf f Is MessageDialog Then
+                           기록.Add(CType(f, MessageDialog).m_strMsg) : f.Close()
+                       ElseIf f.GetType().Name = "MessageBoxForm" Then
+                           기록.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)))
+                           f.DialogResult = DialogResult.Yes : f.Close()
+                       End If
+                   Next
+               End Sub
+    End Function
+
+    Private Shared Sub 호출(ByVal obj As Object, ByVal name As String, ParamArray args As Object())
+        obj.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(obj, args)
+    End Sub
+
+    Private Shared Function 값(ByVal sql As String) As String
+        Dim cmd As Odbc.OdbcCommand = Nothing, rd As Odbc.OdbcDataReader = Nothing
+        DatabaseManager.setodbcCmd(cmd, rd)
+        cmd.CommandText = sql
+        Return Convert.ToString(cmd.ExecuteScalar())
+    End Function
+
+    ''' <summary>The client of a sale, as the order screens add one.</summary>
+    Private Shared Sub 거래처(ByVal str코드 As String, ByVal str사업자번호 As String)
+        Dim c As New cls거래처마스터("")
+        c.initAll()
+        c.거래처코드 = str코드 : c.거래처명 = str코드 : c.상호 = str코드 : c.사업자번호 = str사업자번호
+        Assert.True(c.write거래처마스터레코드(c, DatabaseManager.cls작업종류.추가, False))
+    End Sub
+
+    ''' <summary>A sale voucher posted with its related records, as the voucher screens post one.</summary>
+    Private Shared Function 매출전표(ByVal str거래처 As String, ByVal d합계 As Double, ByVal str카드번호 As String) As cls전표
+        Dim 전표 As New cls전표("") With {.거래일자 = Today, .전표종류 = cls전표종류.매출, .전표종류명 = cls전표종류명.매출,
+            .전표보조종류 = "1", .계정코드 = "매출", .거래처코드 = str거래처, .공급가액 = d합계 / 1.1, .부가세 = d합계 - d합계 / 1.1,
+            .합계금액 = d합계, .적요 = "매출", .폐기여부 = "N", .부가세율 = 10}
+        If str카드번호 = "" Then
+            전표.현금금액 = d합계
+        Else
+            전표.카드금액 = d합계 : 전표.카드구분 = "2" : 전표.카드번호 = str카드번호 : 전표.카드수수료율 = 2.5
+        End If
+        Assert.True(전표.write전표레코드("", 전표, DatabaseManager.cls기록종류.추가))
+        Assert.True(New cls자동분개().전표관련자료기록("", 전표))
+        Return 전표
+    End Function
+#End Region
+
+    <Fact>
+    Public Sub CardReceiptBatch2030_TicksTheSaleInItsSelectGridAndPostsTheDeposit()
+        ' The bank account and the sales card paid into it, then a card sale of 41,800.
+        Dim 계좌 As New cls은행계좌("") With {.은행코드 = "04", .예금종류 = "1", .계좌번호 = "111-222-333", .계좌명 = "주거래",
+                                             .예금주 = "", .전화번호 = "", .비고 = "", .폐기여부 = "N"}
+        Dim n As Integer
+        계좌.get신규개설번호(계좌.은행코드, n)
+        계좌.개설번호 = Format(n, "00")
+        Assert.True(계좌.write은행계좌레코드("", 계좌, DatabaseManager.cls기록종류.추가))
+        Dim 카드 As New cls신용카드("") With {.카드구분 = "2", .카드번호 = "9400-1111", .카드명 = "국민카드", .카드소유자 = "",
+            .거래은행코드 = "04", .거래개설번호 = 계좌.개설번호, .카드수수료율 = 2.5, .승인전화번호 = "", .가맹점번호 = "", .비고 = "", .폐기여부 = "N"}
+        Assert.True(카드.write신용카드레코드(카드, DatabaseManager.cls기록종류.추가))
+        거래처("카드고객", "")
+        매출전표("카드고객", 41800, "9400-1111")
+
+        Dim 기록 As New List(Of String)
+        Dim 응답 As EventHandler = 대화상자응답(기록)
+        AddHandler Application.Idle, 응답
+        Dim frm As New frmMain
+        Try
+            frm.launch화면("2030")
+            Dim spread As FarPoint.Win.Spread.FpSpread = Dialog2030.spread카드매출리스트
+            Dim list As FarPoint.Win.Spread.SheetView = spread.ActiveSheet
+            Assert.Equal(FarPoint.Win.Spread.OperationMode.SingleSelect, list.OperationMode)
+            Assert.Equal(1, list.RowCount)
+            Dim col As Integer = CardReceiptBatchForm.COL_LIST.입금여부
+
+            ' The user clicks the 입금 box of the row; typing into the grid stays off in this mode.
+            Dim grid As DataGridView = spread.Controls.OfType(Of DataGridView)().First()
+            grid.GetType().GetMethod("OnCellMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid,
+                New Object() {New DataGridViewCellMouseEventArgs(col, 0, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))})
+            Assert.Equal("True", list.Cells(0, col).Text)
+            Assert.Equal("40,755", list.Cells(0, CardReceiptBatchForm.COL_LIST.입금예정액).Text)
+            list.SetActiveCell(0, CardReceiptBatchForm.COL_LIST.거래금액)
+            spread.StartCellEditing(Nothing, False)
+            Assert.False(spread.EditMode)
+
+            호출(Dialog2030, "process일괄처리")
+            Assert.Equal("40755.0000", 값("select 은행금액 from " & cls전표.TBLNAME_전표 & " where 전표종류='1' and 카드번호='9400-1111'"))
+            Assert.Equal("1045.0000", 값("select 카드수수료 from " & cls전표.TBLNAME_전표 & " where 전표종류='1' and 카드번호='9400-1111'"))
+            Dialog2030.Close()
+        Finally
+            RemoveHandler Application.Idle, 응답
+            frm.Dispose()
+        End Try
+        Assert.DoesNotContain("처리할 자료가 선택되지 않았습니다", 기록)
+    End Sub
+
+    <Fact>
+    Public Sub OpenMarketOrder2720_KeepsTheWholeCardNumberOnSaleAndPurchase()
+        ' The order as 2720's approval has it after matching its card (cls오픈마켓신용카드).
+        Dim 주문 As New cls오픈마켓매출주문서("") With {.오픈마켓번호 = cls오픈마켓종류.사용자, .주문번호 = "A-1001", .주문자명 = "홍길동",
+            .주문자아이디 = "", .주문자전화번호 = "", .결제방법 = cls오픈마켓_결제방법.신용카드, .결제금액 = 41800, .주문금액 = 41800,
+            .만상_카드구분 = "2", .만상_카드번호 = "9400-1111", .승인일자 = Today, .주문일자 = Today}
+        Dim sale As New clsSale("")
+        주문.assignToSale(sale)
+        Assert.Equal("9400-1111", sale.card_code)
+
+        주문.오픈마켓번호 = cls오픈마켓종류.사용자_매입
+        Dim buy As New clsBuy("")
+        주문.assignToBuy(buy)
+        Assert.Equal("9400-1111", buy.card_code)
+    End Sub
+
+    <Fact>
+    Public Sub ApprovalSettings_ComeFromTheSharedSettingsAndNumberTheApprovedPurchases()
+        ' A new company holds both settings with their default, and the start loads them.
+        Assert.Equal(2, g_작업환경.오픈마켓매출관리_승인처리방법)
+        Assert.Equal(2, g_작업환경.허브메카정산관리_승인처리방법)
+        Try
+            ' The user sets 1 (7010 writes the shared setting); the next load takes it.
+            Assert.True(g_작업환경.환경설정.set공용변수값("", "오픈마켓매출관리_승인처리방법", "1"))
+            Assert.True(g_작업환경.환경설정.set공용변수값("", "허브메카정산관리_승인처리방법", "1"))
+            Assert.True(g_작업환경.환경설정.get공용환경값(g_작업환경))
+            Assert.Equal(1, g_작업환경.오픈마켓매출관리_승인처리방법)
+            Assert.Equal(1, g_작업환경.허브메카정산관리_승인처리방법)
+
+            ' With 1, an approved 사용자(매입) order is written as 2720's approval writes it: a new
+            ' purchase of the day with its line, numbered for 2010.
+            For Each str주문번호 As String In {"B-1", "B-2"}
+                Dim 주문 As New cls오픈마켓매출주문서("") With {.오픈마켓번호 = cls오픈마켓종류.사용자_매입, .주문번호 = str주문번호,
+                    .주문자명 = "문구도매", .주문자아이디 = "", .주문자전화번호 = "", .결제방법 = cls오픈마켓_결제방법.외상, .결제금액 = 30000,
+                    .승인일자 = Today}
+                Dim buy As New clsBuy("")
+                주문.assignToBuy(buy)
+                Assert.True(buy.write레코드(DatabaseManager.cls기록종류.추가))
+                Dim item As New clsBuyItem("")
+                item.initData()
+                item.buy_date = buy.buy_date : item.buy_no = buy.buy_no : item.item_code = "01000001" : item.qty = 3 : item.cost = 10000 : item.amt = 30000 : item.remarks = ""
+                Assert.True(item.write레코드(DatabaseManager.cls기록종류.추가))
+                Assert.Equal(str주문번호, 값("select ref_no from " & clsBuy.TBLNAME_buy & " where buy_date='" & buy.buy_date & "' and buy_no=" & buy.buy_no))
+            Next
+            Assert.Equal("1,2", 값("select group_concat(buy_no order by buy_no) from " & clsBuy.TBLNAME_buy))
+        Finally
+            g_작업환경.환경설정.set공용변수값("", "오픈마켓매출관리_승인처리방법", "전표에직접등록")
+            g_작업환경.환경설정.set공용변수값("", "허브메카정산관리_승인처리방법", "전표에직접등록")
+            g_작업환경.환경설정.get공용환경값(g_작업환경)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TaxInvoice2100_IssuedInvoiceReachesTheNtsSend()
+        g_작업환경.세금계산서_bEB사용여부 = True
+        g_작업환경.트러스빌_UserID = "tester"
+        g_작업환경.트러스빌_UserPassword = "pw"
+        거래처("계산서고객", "220-81-12345")
+        Dim 전표 As cls전표 = 매출전표("계산서고객", 11000, "")
+
+        Dim 기록 As New List(Of String)
+        Dim 응답 As EventHandler = 대화상자응답(기록)
+        ' The issue dialog (2106): electronic, not paper, not save-only, no preview; then closed.
+        Dim 발행 As EventHandler = Nothing
+        발행 = Sub(s As Object, e As EventArgs)
+                 Dim f As TaxInvoiceForm = Application.OpenForms.OfType(Of TaxInvoiceForm)().FirstOrDefault(Function(x) x.Visible)
+                 If f Is Nothing Then Exit Sub
+                 RemoveHandler Application.Idle, 발행
+                 f.chk저장만.Checked = False : f.chk종이세금계산서.Checked = False : f.chk미리보기.Checked = False
+                 호출(f, "process계산서발행")
+                 f.Close()
+             End Sub
+        AddHandler Application.Idle, 응답
+        AddHandler Application.Idle, 발행
+        Dim frm As New frmMain
+        Try
+            frm.launch화면("2100")
+            호출(Dialog2100, "process검색")
+            Dim list As FarPoint.Win.Spread.SheetView = Dialog2100.spread전표리스트.ActiveSheet
+            For row As Integer = 0 To list.RowCount - 1
+                If list.Cells(row, 11).Text = CStr(전표.전표번호) Then list.ActiveRowIndex = row
+            Next
+            호출(Dialog2100, "process계산서발행")
+            Dim str승인번호 As String = 값("select 국세청승인번호_NTS_ISSUEID from " & cls세금계산서원장.TBLNAME_세금계산서원장)
+            Assert.True(str승인번호 <> "", String.Join(" | ", 기록))
+            Assert.Equal(str승인번호, list.Cells(list.ActiveRowIndex, 30).Text)
+
+            호출(Dialog2100, "process국세청전송처리", "NTS_SND")
+            Assert.Contains("국세청 전송작업이 정상적으로 처리되었습니다.", 기록)
+            Assert.Equal("11", 값("select 전송여부_nts from " & cls세금계산서원장.TBLNAME_세금계산서원장))
+            Dialog2100.Close()
+        Finally
+            RemoveHandler Application.Idle, 응답
+            RemoveHandler Application.Idle, 발행
+            g_작업환경.세금계산서_bEB사용여부 = False
+            frm.Dispose()
+        End Try
+    End Sub
+End Class
