@@ -1910,7 +1910,7 @@ Public Class clsG마켓매출주문서
 
             '       카드번호
             .card_type = EStr(만상_카드구분, 1)
-            .card_code = EStr(만상_카드번호, 2)
+            .card_code = EStr(만상_카드번호, 24)
             .카드수수료율 = 0
 
             If 전표번호 <> 0 Then

@@ -2242,7 +2242,7 @@ table_exit:
             .계좌번호 = 만상_계좌번호
             '
             .card_type = EStr(만상_카드구분, 1)
-            .card_code = EStr(만상_카드번호, 2)
+            .card_code = EStr(만상_카드번호, 24)
             .카드수수료율 = 0.0
             '
             If (전표번호 <> 0) Then
