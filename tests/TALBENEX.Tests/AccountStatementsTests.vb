@@ -38,31 +38,15 @@ Public Class AccountStatementsTests
     Public Sub New()
         If m_bData Then Exit Sub
         m_bData = True
-        Dim 상품 As New cls상품마스터("") With {.상품코드 = "P001", .상품명 = "볼펜", .창고번호 = 1}
-        Assert.True(상품.write상품마스터레코드(상품, DatabaseManager.cls기록종류.추가, False, False, False, False))
-        Dim 분개 As New cls자동분개
-        For Each 거래 As Object() In New Object()() {New Object() {cls전표종류.매입, cls전표종류명.매입, cls계정코드.상품, 10, 800.0},
-                                                    New Object() {cls전표종류.매출, cls전표종류명.매출, cls계정코드.상품매출, 5, 1000.0}}
-            Dim 공급가 As Double = CInt(거래(3)) * CDbl(거래(4))
-            Dim 전표 As New cls전표("") With {.거래일자 = Today, .전표종류 = CStr(거래(0)), .전표종류명 = CStr(거래(1)), .전표보조종류 = "1",
-                .거래처코드 = "C001", .계정코드 = CStr(거래(2)), .공급가액 = 공급가, .부가세 = 공급가 / 10, .합계금액 = 공급가 * 1.1,
-                .외상금액 = 공급가 * 1.1, .창고번호 = 1, .폐기여부 = "N"}
-            Assert.True(전표.write전표레코드("", 전표, DatabaseManager.cls기록종류.추가))
-            Assert.True(분개.상품관련자료기록_개별처리("", True, 전표, "P001", CInt(거래(3)), CDbl(거래(4)), 공급가, 공급가 / 10, 공급가 * 1.1, ""))
-            Assert.True(분개.전표관련자료기록("", 전표))
-        Next
+        ReportScreensDatabaseFixture.거래처와상품()
+        ReportScreensDatabaseFixture.전표(cls전표종류.매입, "C002", 10, 800)
+        ReportScreensDatabaseFixture.전표(cls전표종류.매출, "C001", 5, 1000)
     End Sub
 
     ''' <summary>Opens a statement's screen from the menu, searches, and gives its sheet's rows below the
     ''' heads as "label|amount" (the amount column of level-2 lines and totals).</summary>
     Private Function 보고서(ByVal key As String, ByVal spreadName As String, ByVal col잔액 As Integer) As List(Of String)
-        Dim 권한 As New cls사용권한("") With {.화면번호 = key, .사용자아이디 = "tester", .사용권한모든권한 = "Y", .사용권한조회 = "Y",
-            .사용권한인쇄 = "Y", .사용거부 = "N"}
-        권한.write레코드(DatabaseManager.cls작업종류.추가)
-        Dim main As New frmMain
-        main.launch화면(key)
-        대기()
-        Dim f As Form = CType(GetType(Dialog).GetField("Dialog" & key).GetValue(Nothing), Form)
+        Dim f As Form = 메뉴(key)
         f.GetType().GetMethod("process검색", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, Nothing)
         Dim s = CType(f.Controls.Find(spreadName, True)(0), FarPoint.Win.Spread.FpSpread).ActiveSheet
         Dim 행 As New List(Of String)
@@ -70,7 +54,6 @@ Public Class AccountStatementsTests
             If s.Cells(r, 0).Text <> "" OrElse 행.Count = 0 Then 행.Add(s.Cells(r, 0).Text & "|" & s.Cells(r, col잔액).Text)
         Next
         f.Close()
-        main.Dispose()
         Assert.Empty(m_대화상자)
         Return 행
     End Function

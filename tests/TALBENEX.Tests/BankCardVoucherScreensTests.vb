@@ -162,13 +162,6 @@ Public Class BankCardVoucherScreensTests
         Assert.True(False, 앞부분 & " is not offered")
     End Sub
 
-    Private Shared Function 값(ByVal sql As String) As String
-        Dim cmd As Odbc.OdbcCommand = Nothing, rd As Odbc.OdbcDataReader = Nothing
-        DatabaseManager.setodbcCmd(cmd, rd)
-        cmd.CommandText = sql
-        Return Convert.ToString(cmd.ExecuteScalar())
-    End Function
-
     ''' <summary>A bank account of the first bank and deposit kind, with its opening balance.</summary>
     Private Shared Sub 계좌(ByVal str계좌번호 As String, Optional ByVal d기초잔액 As Double = 0)
         Dim cb As New ComboBox, cb종류 As New ComboBox
@@ -278,14 +271,14 @@ Public Class BankCardVoucherScreensTests
         툴클릭(Dialog6300, "추가")
         Dim cards = sheet(Dialog6300, "spread신용카드")
         Assert.True(행있음(cards, 2, "9410-0001"))
-        Assert.Equal("N", 값("select 폐기여부 from " & cls신용카드.TBLNAME_신용카드 & " where 카드번호='9410-0001'"))
-        Assert.Equal(30000.0, CDbl(값("select 거래금액 from " & cls카드내역.TBLNAME_카드내역 & " where 카드번호='9410-0001' and 자료종류='1'")))
+        Assert.Equal("N", StartDatabaseFixture.값("select 폐기여부 from " & cls신용카드.TBLNAME_신용카드 & " where 카드번호='9410-0001'"))
+        Assert.Equal(30000.0, CDbl(StartDatabaseFixture.값("select 거래금액 from " & cls카드내역.TBLNAME_카드내역 & " where 카드번호='9410-0001' and 자료종류='1'")))
 
         행선택(cards, 2, "9410-0001")
         예()
         툴클릭(Dialog6300, "폐기")
         Assert.False(행있음(cards, 2, "9410-0001"))
-        Assert.Equal("Y", 값("select 폐기여부 from " & cls신용카드.TBLNAME_신용카드 & " where 카드번호='9410-0001'"))
+        Assert.Equal("Y", StartDatabaseFixture.값("select 폐기여부 from " & cls신용카드.TBLNAME_신용카드 & " where 카드번호='9410-0001'"))
         Dialog6300.Close()
         frm.Dispose()
     End Sub
@@ -305,9 +298,9 @@ Public Class BankCardVoucherScreensTests
         ctl(Of TextBox)(f, "ed송금수수료").Text = "500"
         ctl(Of Button)(f, "btn저장후닫기").PerformClick()
 
-        Assert.Equal("1", 값("select count(*) from " & cls전표.TBLNAME_전표 & " where 전표종류='22' and 계좌번호='400-1' and 어음번호='400-2' and 은행금액=30000"))
-        Assert.Equal(30500.0, CDbl(값("select sum(출금액) from " & cls은행계좌내역.TBLNAME_계좌내역 & " where 계좌번호='400-1' and 자료종류='0'")))
-        Assert.Equal(30000.0, CDbl(값("select sum(입금액) from " & cls은행계좌내역.TBLNAME_계좌내역 & " where 계좌번호='400-2' and 자료종류='0'")))
+        Assert.Equal("1", StartDatabaseFixture.값("select count(*) from " & cls전표.TBLNAME_전표 & " where 전표종류='22' and 계좌번호='400-1' and 어음번호='400-2' and 은행금액=30000"))
+        Assert.Equal(30500.0, CDbl(StartDatabaseFixture.값("select sum(출금액) from " & cls은행계좌내역.TBLNAME_계좌내역 & " where 계좌번호='400-1' and 자료종류='0'")))
+        Assert.Equal(30000.0, CDbl(StartDatabaseFixture.값("select sum(입금액) from " & cls은행계좌내역.TBLNAME_계좌내역 & " where 계좌번호='400-2' and 자료종류='0'")))
         Dialog2100.Close()
         frm.Dispose()
     End Sub
@@ -353,7 +346,7 @@ Public Class BankCardVoucherScreensTests
         buy.get레코드()
         Assert.Equal("1", buy.approve_def)
         Assert.NotEqual(0, buy.slip_no)
-        Assert.Equal(cls전표종류.매입, 값("select 전표종류 from " & cls전표.TBLNAME_전표 & " where 전표번호=" & buy.slip_no & " and 거래일자='" & Today.ToString("yyyy-MM-dd") & "'"))
+        Assert.Equal(cls전표종류.매입, StartDatabaseFixture.값("select 전표종류 from " & cls전표.TBLNAME_전표 & " where 전표번호=" & buy.slip_no & " and 거래일자='" & Today.ToString("yyyy-MM-dd") & "'"))
         Dialog2010.Close()
         frm.Dispose()
     End Sub
@@ -370,7 +363,7 @@ Public Class BankCardVoucherScreensTests
         groups.Cells(groups.RowCount - 1, 0).Text = "G9"
         groups.Cells(groups.RowCount - 1, 1).Text = "기타그룹"
         툴클릭(f, "기록")
-        Assert.Equal("기타그룹", 값("select 그룹식별자 from " & cls계정그룹식별자.TBLNAME_계정그룹식별자 & " where 그룹식별자코드='G9'"))
+        Assert.Equal("기타그룹", StartDatabaseFixture.값("select 그룹식별자 from " & cls계정그룹식별자.TBLNAME_계정그룹식별자 & " where 그룹식별자코드='G9'"))
         f.Close()
         Dialog6400.Close()
         frm.Dispose()
@@ -388,7 +381,7 @@ Public Class BankCardVoucherScreensTests
         classes.Cells(classes.RowCount - 1, 0).Text = "99"
         classes.Cells(classes.RowCount - 1, 1).Text = "예비분류"
         툴클릭(f, "기록")
-        Assert.Equal("예비분류", 값("select 계정대분류명 from " & cls계정대분류.TBLNAME_계정대분류 & " where 계정대분류='99'"))
+        Assert.Equal("예비분류", StartDatabaseFixture.값("select 계정대분류명 from " & cls계정대분류.TBLNAME_계정대분류 & " where 계정대분류='99'"))
         f.Close()
         Dialog6400.Close()
         frm.Dispose()
@@ -417,7 +410,7 @@ Public Class BankCardVoucherScreensTests
         필드설정(ledger, "m_대장", 대장)
         sheet(ledger, "spread관리대장").RowCount = 1
         호출(ledger, "process접수증")
-        Assert.Equal("Y", 값("select 접수증출력여부 from " & clsAS관리대장.TBLNAME_AS관리대장 & " where ID=" & 대장.ID))
+        Assert.Equal("Y", StartDatabaseFixture.값("select 접수증출력여부 from " & clsAS관리대장.TBLNAME_AS관리대장 & " where ID=" & 대장.ID))
         ledger.Dispose()
     End Sub
 
@@ -488,7 +481,7 @@ Public Class BankCardVoucherScreensTests
                                          ctl(Of Button)(f, "btnWrite").PerformClick()
                                      End Sub)
         호출(editor, "process은행금액")
-        Assert.Equal(12000.0, CDbl(값("select 입금액 from " & cls은행계좌내역.TBLNAME_계좌내역임시 & " where 계좌번호='500-1' and 전표번호=55")))
+        Assert.Equal(12000.0, CDbl(StartDatabaseFixture.값("select 입금액 from " & cls은행계좌내역.TBLNAME_계좌내역임시 & " where 계좌번호='500-1' and 전표번호=55")))
         Assert.StartsWith("500-1=", ctl(Of ComboBox)(editor, "cb계좌번호").Text)
         editor.Dispose()
     End Sub

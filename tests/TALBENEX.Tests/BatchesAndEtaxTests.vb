@@ -8,19 +8,12 @@ Imports System.Reflection
 Public Class BatchesAndEtaxTests
     Implements IClassFixture(Of ScreenDatabaseFixture)
 
-    Private Shared ReadOnly 권한화면 As New HashSet(Of String)
-
     Public Sub New(ByVal fixture As ScreenDatabaseFixture)
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ko-KR")
         Assert.True(New frmLogin().login("tester", "pw"))
         g_작업환경.set작업일자(Today)
-        For Each 화면번호 As String In New String() {"2030", "2100"}
-            If 권한화면.Add(화면번호) Then
-                Dim 권한 As New cls사용권한("") With {.화면번호 = 화면번호, .사용자아이디 = "tester", .사용권한모든권한 = "Y",
-                    .사용권한추가 = "Y", .사용권한수정 = "Y", .사용권한폐기 = "Y", .사용권한조회 = "Y", .사용권한인쇄 = "Y", .사용거부 = "N"}
-                Assert.True(권한.write레코드(DatabaseManager.cls작업종류.추가))
-            End If
-        Next
+        LoggedInScreenTests.권한("2030")
+        LoggedInScreenTests.권한("2100")
     End Sub
 
 #Region "helpers"
@@ -42,13 +35,6 @@ Public Class BatchesAndEtaxTests
     Private Shared Sub 호출(ByVal obj As Object, ByVal name As String, ParamArray args As Object())
         obj.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(obj, args)
     End Sub
-
-    Private Shared Function 값(ByVal sql As String) As String
-        Dim cmd As Odbc.OdbcCommand = Nothing, rd As Odbc.OdbcDataReader = Nothing
-        DatabaseManager.setodbcCmd(cmd, rd)
-        cmd.CommandText = sql
-        Return Convert.ToString(cmd.ExecuteScalar())
-    End Function
 
     ''' <summary>The client of a sale, as the order screens add one.</summary>
     Private Shared Sub 거래처(ByVal str코드 As String, ByVal str사업자번호 As String)
@@ -112,8 +98,8 @@ Public Class BatchesAndEtaxTests
             Assert.False(spread.EditMode)
 
             호출(Dialog2030, "process일괄처리")
-            Assert.Equal("40755.0000", 값("select 은행금액 from " & cls전표.TBLNAME_전표 & " where 전표종류='1' and 카드번호='9400-1111'"))
-            Assert.Equal("1045.0000", 값("select 카드수수료 from " & cls전표.TBLNAME_전표 & " where 전표종류='1' and 카드번호='9400-1111'"))
+            Assert.Equal("40755.0000", StartDatabaseFixture.값("select 은행금액 from " & cls전표.TBLNAME_전표 & " where 전표종류='1' and 카드번호='9400-1111'"))
+            Assert.Equal("1045.0000", StartDatabaseFixture.값("select 카드수수료 from " & cls전표.TBLNAME_전표 & " where 전표종류='1' and 카드번호='9400-1111'"))
             Dialog2030.Close()
         Finally
             RemoveHandler Application.Idle, 응답
@@ -164,9 +150,9 @@ Public Class BatchesAndEtaxTests
                 item.initData()
                 item.buy_date = buy.buy_date : item.buy_no = buy.buy_no : item.item_code = "01000001" : item.qty = 3 : item.cost = 10000 : item.amt = 30000 : item.remarks = ""
                 Assert.True(item.write레코드(DatabaseManager.cls기록종류.추가))
-                Assert.Equal(str주문번호, 값("select ref_no from " & clsBuy.TBLNAME_buy & " where buy_date='" & buy.buy_date & "' and buy_no=" & buy.buy_no))
+                Assert.Equal(str주문번호, StartDatabaseFixture.값("select ref_no from " & clsBuy.TBLNAME_buy & " where buy_date='" & buy.buy_date & "' and buy_no=" & buy.buy_no))
             Next
-            Assert.Equal("1,2", 값("select group_concat(buy_no order by buy_no) from " & clsBuy.TBLNAME_buy))
+            Assert.Equal("1,2", StartDatabaseFixture.값("select group_concat(buy_no order by buy_no) from " & clsBuy.TBLNAME_buy))
         Finally
             g_작업환경.환경설정.set공용변수값("", "오픈마켓매출관리_승인처리방법", "전표에직접등록")
             g_작업환경.환경설정.set공용변수값("", "허브메카정산관리_승인처리방법", "전표에직접등록")
@@ -205,13 +191,13 @@ Public Class BatchesAndEtaxTests
                 If list.Cells(row, 11).Text = CStr(전표.전표번호) Then list.ActiveRowIndex = row
             Next
             호출(Dialog2100, "process계산서발행")
-            Dim str승인번호 As String = 값("select 국세청승인번호_NTS_ISSUEID from " & cls세금계산서원장.TBLNAME_세금계산서원장)
+            Dim str승인번호 As String = StartDatabaseFixture.값("select 국세청승인번호_NTS_ISSUEID from " & cls세금계산서원장.TBLNAME_세금계산서원장)
             Assert.True(str승인번호 <> "", String.Join(" | ", 기록))
             Assert.Equal(str승인번호, list.Cells(list.ActiveRowIndex, 30).Text)
 
             호출(Dialog2100, "process국세청전송처리", "NTS_SND")
             Assert.Contains("국세청 전송작업이 정상적으로 처리되었습니다.", 기록)
-            Assert.Equal("11", 값("select 전송여부_nts from " & cls세금계산서원장.TBLNAME_세금계산서원장))
+            Assert.Equal("11", StartDatabaseFixture.값("select 전송여부_nts from " & cls세금계산서원장.TBLNAME_세금계산서원장))
             Dialog2100.Close()
         Finally
             RemoveHandler Application.Idle, 응답

@@ -10,9 +10,7 @@ Public Class MainToolbarTests
     Public Sub ToolbarKeyOpensItsScreenUnderThatScreensRights()
         Dim main As New frmMain
         For Each 사용거부 As String In New String() {"Y", "N"}
-            Dim 권한 As New cls사용권한("") With {.화면번호 = "5300", .사용자아이디 = "tester", .사용권한모든권한 = "Y",
-                .사용권한조회 = "Y", .사용권한인쇄 = "Y", .사용거부 = 사용거부}
-            Assert.True(권한.write레코드(DatabaseManager.cls작업종류.수정))
+            권한("5300", 사용거부)
             main.launch화면("외상잔액")
             대기()
         Next

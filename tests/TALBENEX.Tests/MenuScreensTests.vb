@@ -9,12 +9,6 @@ Public Class MenuScreensTests
     Inherits LoggedInScreenTests
     Implements IClassFixture(Of StartDatabaseFixture)
 
-    Private Shared Sub 권한(ByVal 화면번호 As String, ByVal 사용거부 As String)
-        Dim 권한 As New cls사용권한("") With {.화면번호 = 화면번호, .사용자아이디 = "tester", .사용권한모든권한 = "Y",
-            .사용권한추가 = "Y", .사용권한수정 = "Y", .사용권한폐기 = "Y", .사용권한조회 = "Y", .사용권한인쇄 = "Y", .사용거부 = 사용거부}
-        Assert.True(권한.write레코드(DatabaseManager.cls작업종류.수정))
-    End Sub
-
     Friend Shared Function 툴(ByVal parent As Control, ByVal key As String) As ToolStripItem
         For Each c As Control In parent.Controls
             Dim found As ToolStripItem = If(TypeOf c Is ToolStrip, 툴(CType(c, ToolStrip).Items, key), 툴(c, key))

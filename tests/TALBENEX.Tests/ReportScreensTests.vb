@@ -9,6 +9,14 @@ Public Class ReportScreensDatabaseFixture
     Inherits StartDatabaseFixture
 
     Public Sub New()
+        거래처와상품()
+        전표(cls전표종류.매입, "C002", 10, 800)
+        전표(cls전표종류.매출, "C001", 5, 1000, True)
+    End Sub
+
+    ''' <summary>The tester logged in, with the clients 가나상사 (C001) and 다라상사 (C002) of salesperson 홍길동
+    ''' and the pen P001.</summary>
+    Friend Shared Sub 거래처와상품()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ko-KR")
         Assert.True(New frmLogin().login("tester", "pw"))
         g_작업환경.set작업일자(Today)
@@ -19,20 +27,23 @@ Public Class ReportScreensDatabaseFixture
         Next
         Dim 상품 As New cls상품마스터("") With {.상품코드 = "P001", .상품명 = "볼펜", .창고번호 = 1}
         Assert.True(상품.write상품마스터레코드(상품, DatabaseManager.cls기록종류.추가, False, False, False, False))
+    End Sub
 
+    ''' <summary>A purchase or sale of n pens with a client today, on credit or by card at a 2% fee, written
+    ''' through the program's own classes as a voucher's lines are (ledger, purchase price, current stock,
+    ''' the client's ledger).</summary>
+    Friend Shared Sub 전표(ByVal 종류 As String, ByVal 거래처코드 As String, ByVal n수량 As Integer, ByVal d단가 As Double, Optional ByVal b카드 As Boolean = False)
+        Dim b매입 As Boolean = (종류 = cls전표종류.매입)
+        Dim 공급가 As Double = n수량 * d단가
+        Dim 전표 As New cls전표("") With {.거래일자 = Today, .전표종류 = 종류, .전표종류명 = If(b매입, cls전표종류명.매입, cls전표종류명.매출), .전표보조종류 = "1",
+            .거래처코드 = 거래처코드, .계정코드 = If(b매입, cls계정코드.상품, cls계정코드.상품매출), .공급가액 = 공급가, .부가세 = 공급가 / 10, .합계금액 = 공급가 * 1.1,
+            .외상금액 = 공급가 * 1.1, .고객담당자 = "홍길동", .창고번호 = 1, .폐기여부 = "N"}
+        If b카드 Then 전표.외상금액 = 0 : 전표.카드금액 = 전표.합계금액 : 전표.카드수수료율 = 2
+        Assert.True(전표.write전표레코드("", 전표, DatabaseManager.cls기록종류.추가))
         Dim 분개 As New cls자동분개
-        For Each 거래 As Object() In New Object()() {New Object() {cls전표종류.매입, cls전표종류명.매입, "C002", cls계정코드.상품, 10, 800.0},
-                                                    New Object() {cls전표종류.매출, cls전표종류명.매출, "C001", cls계정코드.상품매출, 5, 1000.0}}
-            Dim 공급가 As Double = CInt(거래(4)) * CDbl(거래(5))
-            Dim 전표 As New cls전표("") With {.거래일자 = Today, .전표종류 = CStr(거래(0)), .전표종류명 = CStr(거래(1)), .전표보조종류 = "1",
-                .거래처코드 = CStr(거래(2)), .계정코드 = CStr(거래(3)), .공급가액 = 공급가, .부가세 = 공급가 / 10, .합계금액 = 공급가 * 1.1,
-                .외상금액 = 공급가 * 1.1, .고객담당자 = "홍길동", .창고번호 = 1, .폐기여부 = "N"}
-            If 전표.전표종류 = cls전표종류.매출 Then 전표.외상금액 = 0 : 전표.카드금액 = 전표.합계금액 : 전표.카드수수료율 = 2
-            Assert.True(전표.write전표레코드("", 전표, DatabaseManager.cls기록종류.추가))
-            Assert.True(분개.상품관련자료기록_개별처리("", True, 전표, "P001", CInt(거래(4)), CDbl(거래(5)), 공급가, 공급가 / 10, 공급가 * 1.1, ""))
-            Assert.True(분개.전표관련자료기록("", 전표))
-            Assert.True(분개.거래처관련자료기록("", 전표))
-        Next
+        Assert.True(분개.상품관련자료기록_개별처리("", True, 전표, "P001", n수량, d단가, 공급가, 공급가 / 10, 공급가 * 1.1, ""))
+        Assert.True(분개.전표관련자료기록("", 전표))
+        Assert.True(분개.거래처관련자료기록("", 전표))
     End Sub
 End Class
 
@@ -45,23 +56,12 @@ Public Class ReportScreensTests
     Inherits LoggedInScreenTests
     Implements IClassFixture(Of ReportScreensDatabaseFixture)
 
-    ''' <summary>Opens the screen of a menu key as the main menu does, with all rights on it.</summary>
-    Private Function 메뉴(ByVal key As String) As Form
-        권한(key)
-        Dim main As New frmMain
-        main.launch화면(key)
-        대기()
-        Dim f As Form = CType(GetType(Dialog).GetField("Dialog" & key).GetValue(Nothing), Form)
-        Assert.True(f.Visible, key & ": " & String.Join(" | ", m_대화상자.ToArray()))
+    ''' <summary>Opens the screen of a menu key as the main menu does; it opens with no message.</summary>
+    Private Shadows Function 메뉴(ByVal key As String) As Form
+        Dim f As Form = MyBase.메뉴(key)
         Assert.Empty(m_대화상자)
         Return f
     End Function
-
-    Private Shared Sub 권한(ByVal key As String)
-        Dim 사용권한 As New cls사용권한("") With {.화면번호 = key, .사용자아이디 = "tester", .사용권한모든권한 = "Y",
-            .사용권한추가 = "Y", .사용권한수정 = "Y", .사용권한폐기 = "Y", .사용권한조회 = "Y", .사용권한인쇄 = "Y", .사용거부 = "N"}
-        사용권한.write레코드(DatabaseManager.cls작업종류.추가)
-    End Sub
 
     Private Shared Function sheet(ByVal f As Form, ByVal name As String) As FarPoint.Win.Spread.SheetView
         Return CType(f.Controls.Find(name, True)(0), FarPoint.Win.Spread.FpSpread).ActiveSheet

@@ -38,6 +38,14 @@ Public Class StartDatabaseFixture
         cmd.ExecuteNonQuery()
     End Sub
 
+    ''' <summary>The first value that a query of the test reads.</summary>
+    Public Shared Function 값(ByVal sql As String) As String
+        Dim cmd As Odbc.OdbcCommand = Nothing, rd As Odbc.OdbcDataReader = Nothing
+        DatabaseManager.setodbcCmd(cmd, rd)
+        cmd.CommandText = sql
+        Return Convert.ToString(cmd.ExecuteScalar())
+    End Function
+
     Public Overridable Sub Dispose() Implements IDisposable.Dispose
         execute("DROP DATABASE IF EXISTS " & DB명)
         DatabaseManager.closeDB도소매관리()
@@ -76,6 +84,23 @@ Public MustInherit Class LoggedInScreenTests
             End If
         Next
     End Sub
+
+    ''' <summary>All rights on a screen for the tester, or none with 사용거부 "Y".</summary>
+    Friend Shared Sub 권한(ByVal 화면번호 As String, Optional ByVal 사용거부 As String = "N")
+        Dim 권한 As New cls사용권한("") With {.화면번호 = 화면번호, .사용자아이디 = "tester", .사용권한모든권한 = "Y",
+            .사용권한추가 = "Y", .사용권한수정 = "Y", .사용권한폐기 = "Y", .사용권한조회 = "Y", .사용권한인쇄 = "Y", .사용거부 = 사용거부}
+        Assert.True(권한.write레코드(DatabaseManager.cls작업종류.수정))
+    End Sub
+
+    ''' <summary>Opens the screen of a menu key as the main menu does, with all rights on it.</summary>
+    Protected Function 메뉴(ByVal key As String) As Form
+        권한(key)
+        Call New frmMain().launch화면(key)
+        대기()
+        Dim f As Form = CType(GetType(Dialog).GetField("Dialog" & key).GetValue(Nothing), Form)
+        Assert.True(f.Visible, key & ": " & String.Join(" | ", m_대화상자.ToArray()))
+        Return f
+    End Function
 
     ''' <summary>Lets the program handle its messages for half a second.</summary>
     Protected Shared Sub 대기()

@@ -8,11 +8,7 @@ Public Class VoucherListRowTests
 
     <Fact>
     Public Sub TheChosenRowShowsItsVoucher()
-        Dim 권한 As New cls사용권한("") With {.화면번호 = "2100", .사용자아이디 = "tester", .사용권한모든권한 = "Y", .사용권한조회 = "Y", .사용거부 = "N"}
-        권한.write레코드(DatabaseManager.cls작업종류.추가)
-        Call New frmMain().launch화면("2100")
-        대기()
-        Dim f As Form = Dialog2100
+        Dim f As Form = 메뉴("2100")
         Try
             Dim 칸 = Function(name As String) f.Controls.Find(name, True)(0)
             Assert.Equal("2", 칸("ed전표번호").Text)
