@@ -389,7 +389,9 @@ Partial Public Class cls자동분개
     End Function
 
     ''' <summary>
-    ''' Same order and failure rules as 전표관련자료기록, without the account-code lookup.
+    ''' Same order and failure rules as 전표관련자료기록, without the account-code lookup. It runs once
+    ''' per line: the voucher's lines written so far are first taken out of the day totals (which also
+    ''' clears the day's close flag), and 계정일계기록 then adds the whole voucher, so each line counts once.
     ''' </summary>
     Public Function 대체전표관련자료기록(ByVal scrid As String, ByRef 대체전표 As cls대체전표, Optional ByVal b일마감여부초기화 As Boolean = True) As Boolean
         Dim str이벤트명 As String, str작업내용 As String
@@ -405,6 +407,7 @@ Partial Public Class cls자동분개
                 str이벤트명 = "자료추가"
                 str작업내용 = "전표관련자료[" & 대체전표.전표종류명 & ", " & 대체전표.거래일자.ToShortDateString & ", " & 대체전표.전표번호 & ", " & 대체전표.거래처명 & "(" & 대체전표.거래처코드 & ")] 추가"
             End If
+            If 계정일계삭제(대체전표.거래일자, 대체전표.전표번호) = False Then Exit Try
             If 계정원장기록(대체전표) = False Then Exit Try
             If 계정일계기록(대체전표, b일마감여부초기화) = False Then Exit Try
             If 계좌내역기록(대체전표) = False Then Exit Try

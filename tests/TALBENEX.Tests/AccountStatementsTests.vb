@@ -76,3 +76,45 @@ Public Class AccountStatementsTests
                                    "IV.이익잉여금|", "자 본 총 계|", "부채와 자본 총계|9,300"}, 행.ToArray())
     End Sub
 End Class
+
+''' <summary>
+''' Issue 31: journal vouchers (2130) of two and three lines, saved and one of them edited, add each line
+''' once to the day and running totals, as 3005's forced close sums them from the ledger.
+''' </summary>
+Public Class TransferVoucherDayTotalsTests
+    Inherits LoggedInScreenTests
+    Implements IClassFixture(Of StartDatabaseFixture)
+
+    ''' <summary>Debit/credit per account of a table's rows of one kind.</summary>
+    Private Shared Function 합계(ByVal 표 As String, ByVal 자료종류 As String) As String
+        Return StartDatabaseFixture.값("select group_concat(concat(계정코드,':',차,'/',대) order by 계정코드) from (select 계정코드, round(sum(차변금액)) 차," &
+                                       " round(sum(대변금액)) 대 from " & 표 & " where 자료종류='" & 자료종류 & "' and 폐기여부='N' group by 계정코드) t")
+    End Function
+
+    ''' <summary>Opens 2130 as the voucher list 2100 does, puts "계정|차변|대변" into its lines and saves and closes.</summary>
+    Private Sub 대체전표(ByVal 작업종류 As String, ByVal n전표번호 As Integer, ByVal ParamArray 행() As String)
+        권한("2130")
+        Dim f As New TransferVoucherForm With {.m_거래일자 = Today, .m_전표번호 = n전표번호, .m_str전표종류 = cls전표종류.대체, .m_str작업종류 = 작업종류}
+        f.Show()
+        Dim s = CType(f.Controls.Find("spread계정과목", True)(0), FarPoint.Win.Spread.FpSpread).ActiveSheet
+        s.RowCount = 행.Length
+        For r As Integer = 0 To 행.Length - 1
+            Dim 칸() As String = 행(r).Split("|"c)
+            s.Cells(r, 0).Text = 칸(0) : s.Cells(r, 2).Text = 칸(1) : s.Cells(r, 3).Text = 칸(2)
+        Next
+        CType(f.Controls.Find("btn저장후닫기", True)(0), Button).PerformClick()
+        Assert.Empty(m_대화상자)
+    End Sub
+
+    <Fact>
+    Public Sub JournalVoucherLinesEnterTheDayTotalsOnce()
+        대체전표(DatabaseManager.cls작업종류.추가, 0, "소모품비=소모|30000|", "미지급금=미급||30000")
+        대체전표(DatabaseManager.cls작업종류.추가, 0, "소모품비=소모|1000|", "현금=현금|500|", "미지급금=미급||1500")
+        Assert.Equal("미급:0/31500,소모:31000/0,현금:500/0", 합계(cls계정일계.TBLNAME_계정일계, "2"))
+        대체전표(DatabaseManager.cls작업종류.수정, 2, "소모품비=소모|2000|", "현금=현금|500|", "미지급금=미급||2500")
+        Dim 원장 As String = 합계(cls계정원장.TBLNAME_계정원장, "0")
+        Assert.Equal("미급:0/32500,소모:32000/0,현금:500/0", 원장)
+        Assert.Equal(원장, 합계(cls계정일계.TBLNAME_계정일계, "2"))
+        Assert.Equal(원장, 합계(cls계정일계.TBLNAME_계정일계, "4"))
+    End Sub
+End Class
