@@ -170,14 +170,21 @@ ERROR_PROC:
       '권한추가여부 = False 인 경우 이 기능실행을 허용하지 않음!!!
       If ToolsManager.Tools("추가").SharedProps.Enabled = False Then Exit Sub
 
+      ' An add is refused until a product is chosen in the product list, whose code it takes.
+      If m_상품별가격등급.조건_상품코드 = "" Then
+        MsgBox("상품을 선택하지 않았습니다." & vbCrLf & "먼저 상품을 선택한 후에 [추가]를 클릭하세요!", MsgBoxStyle.Information)
+        Exit Sub
+      End If
+
       ed수정자.Text = "" : ed수정일시.Text = ""
 
       getValueDialogItems(m_상품별가격등급)
-      ' An add is refused when m_가격등급 already has a 가격등급코드.
-      If m_가격등급.가격등급코드 <> 0 Then
+      ' An add is refused when the record shown already has a 가격등급코드.
+      If m_상품별가격등급.가격등급코드 <> 0 Then
         MsgBox("가격등급코드가 대입되어 있어 신규로 자료를 추가할 수 없습니다.", MsgBoxStyle.Information)
         Exit Sub
       End If
+      m_상품별가격등급.상품코드 = m_상품별가격등급.조건_상품코드
       ' ID 0 marks the record as new before write레코드 is called.
       m_상품별가격등급.ID = 0
       m_bDoEvents = False

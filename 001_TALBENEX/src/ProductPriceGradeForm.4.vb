@@ -2,6 +2,20 @@ Partial Public Class ProductPriceGradeForm
     Inherits System.Windows.Forms.Form
 
 #Region " EVEND -> 상품분류코드선택 "
+    ' 트리에서 고른 상품분류의 상품을 보여주고, 상품을 고르기 전이므로 가격등급은 비운다.
+    Private Sub utree1_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles utree1.AfterSelect
+        If m_bDoEvents = False Then Exit Sub
+        m_분류별가격등급.상품분류코드 = e.Node.Name
+        display상품(m_분류별가격등급.상품분류코드)
+        display가격등급("")
+    End Sub
+
+    ' 상품목록에서 고른 상품(7열 상품코드)의 가격등급을 보여준다.
+    Private Sub spread상품_LeaveCell(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.LeaveCellEventArgs) Handles spread상품.LeaveCell
+        If m_bDoEvents = False Then Exit Sub
+        display가격등급(Trim(spread상품.ActiveSheet.Cells(e.NewRow, 7).Text))
+    End Sub
+
     Private Sub schk품목표시_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles schk품목표시.CheckedChanged
         If m_bDoEvents = False Then
             Exit Sub
@@ -191,6 +205,24 @@ Partial Public Class ProductPriceGradeForm
             ' the next product.
             Common.disErrMsg(ScreenId, "오류가 발생되었습니다.", ex.ToString, 0)
             Exit Sub
+        End Try
+    End Sub
+
+    ' 고른 상품에 그 상품분류의 가격등급을 모두 추가한다(이미 있으면 그대로).
+    Private Sub btn등급자동추가_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn등급자동추가.Click
+        If m_bDoEvents = False Then Exit Sub
+        Try
+            With m_상품별가격등급
+                If .조건_상품코드 = "" Then
+                    MsgBox("상품을 선택하지 않았습니다." & vbCrLf & _
+                           "먼저 상품을 선택한 후에 [등급자동추가]를 클릭하세요!", MsgBoxStyle.Exclamation)
+                    Exit Sub
+                End If
+                If Not .exist레코드(.조건_상품코드) Then .append가격등급(m_분류별가격등급.상품분류코드, .조건_상품코드)
+                display가격등급(.조건_상품코드)
+            End With
+        Catch ex As Exception
+            Common.disErrMsg(ScreenId, "오류가 발생되었습니다.", ex.ToString, 0)
         End Try
     End Sub
 

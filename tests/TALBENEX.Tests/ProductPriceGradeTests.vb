@@ -1,0 +1,41 @@
+''' <summary>
+''' 6172 상품별 가격등급 (issue 29): the class chosen in the tree lists its products, and 등급자동추가
+''' gives the product chosen in the list the class's grades; 추가 with no product chosen writes nothing.
+''' </summary>
+Public Class ProductPriceGradeTests
+    Inherits LoggedInScreenTests
+    Implements IClassFixture(Of StartDatabaseFixture)
+
+    <Fact>
+    Public Sub TheChosenProductGetsItsClassGrades()
+        Dim 분류단계 As New cls상품분류단계 With {.상품분류단계 = 1, .상품분류단계명 = "대분류", .상품분류코드길이 = 3, .상품분류단계폐기여부 = "N"}
+        분류단계.write상품분류단계레코드(분류단계, DatabaseManager.cls기록종류.추가)
+        Dim 분류 As New cls상품분류("") With {.상품분류명 = "필기구", .상품분류단계 = 1, .상품분류상위코드 = "", .상품분류폐기여부 = "N"}
+        Assert.True(분류.write상품분류레코드(분류, DatabaseManager.cls기록종류.추가))
+        Dim 상품 As New cls상품마스터("") With {.상품코드 = "P001", .상품명 = "볼펜", .상품분류코드 = 분류.상품분류코드, .창고번호 = 1}
+        Assert.True(상품.write상품마스터레코드(상품, DatabaseManager.cls기록종류.추가, False, False, False, False))
+        Assert.True(New cls상품가격등급("") With {.가격등급코드 = 1, .가격등급명 = "도매", .기준항목 = "1", .사용여부 = "1"}.write레코드())
+        Assert.True(New cls상품분류별가격등급("").append가격등급(분류.상품분류코드))
+
+        Dim f As Form = 메뉴("6172")
+        Try
+            Dim 칸 = Function(name As String) f.Controls.Find(name, True)(0)
+            Dim tree = CType(칸("utree1"), TreeView)
+            tree.SelectedNode = tree.Nodes.Find(분류.상품분류코드, True)(0)
+            Dim 상품목록 = CType(칸("spread상품"), FarPoint.Win.Spread.FpSpread)
+            Assert.Equal("볼펜", 상품목록.ActiveSheet.Cells(0, 3).Text)
+            CType(칸("btnAppend"), Button).PerformClick()
+            대기()
+            Assert.Equal("0", StartDatabaseFixture.값("SELECT COUNT(*) FROM " & cls상품별가격등급.TBLNAME_상품별가격등급))
+            Assert.StartsWith("상품을 선택하지 않았습니다.", m_대화상자.Single())
+            ' The user clicks the product's name, then 등급자동추가.
+            Dim grid As DataGridView = 상품목록.Controls.OfType(Of DataGridView)().First()
+            grid.CurrentCell = grid(3, 0)
+            CType(칸("btn등급자동추가"), Button).PerformClick()
+            Assert.Equal("P001|1", StartDatabaseFixture.값("SELECT CONCAT(상품코드, '|', 가격등급코드) FROM " & cls상품별가격등급.TBLNAME_상품별가격등급))
+            Assert.Equal("도매", CType(칸("spread가격등급"), FarPoint.Win.Spread.FpSpread).ActiveSheet.Cells(0, 2).Text)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+End Class
