@@ -121,6 +121,7 @@ Public Class cls인쇄
         Dim str글꼴 As String = g_작업환경.일반보고서_자료글꼴_이름
         Dim font제목 As New Font(str글꼴, 5 * d글꼴배율, FontStyle.Bold, GraphicsUnit.Millimeter)
         Dim font자료 As New Font(str글꼴, CSng(g_작업환경.일반보고서_자료글꼴_크기) * d글꼴배율, FontStyle.Regular, GraphicsUnit.Millimeter)
+        Dim font칸 As Font = font자료
         Dim fontDemo As New Font("굴림", 50 * d글꼴배율, FontStyle.Regular, GraphicsUnit.Millimeter)
         Dim demoBrush As New SolidBrush(Color.LightPink)
         Dim base_x As Single = cls작업환경.mm2punit(CSng(g_작업환경.일반보고서_여백_왼쪽)) + e.MarginBounds.Left
@@ -143,6 +144,10 @@ Public Class cls인쇄
                     d합계폭 += Math.Max(.Columns(c).Width, 1)
                 End If
             Next
+            ' 열은 화면 폭(1/96인치)의 비율로 쪽 폭(1/100인치)에 맞춘다. 열이 화면보다 좁아지면 칸의 글꼴도
+            ' 화면 글꼴에서 그만큼 줄여, 화면의 칸에 보이는 글자가 쪽의 칸에도 다 들어가게 한다.
+            Dim d칸글꼴 As Single = spread.Font.SizeInPoints * 25.4F / 72 * d폭 * 0.96F / d합계폭
+            If d칸글꼴 < CSng(g_작업환경.일반보고서_자료글꼴_크기) Then font칸 = New Font(str글꼴, d칸글꼴 * d글꼴배율, FontStyle.Regular, GraphicsUnit.Millimeter)
 
             ' 제목과 출력일시
             y = base_y
@@ -156,7 +161,7 @@ Public Class cls인쇄
             x = base_x
             For Each c As Integer In cols
                 d열폭 = d폭 * Math.Max(.Columns(c).Width, 1) / d합계폭
-                g.DrawString(.Columns(c).Label, font자료, Brushes.Black, New RectangleF(x, y, d열폭, data_step))
+                g.DrawString(.Columns(c).Label, font칸, Brushes.Black, New RectangleF(x, y, d열폭, data_step))
                 x += d열폭
             Next
             y += data_step
@@ -167,7 +172,7 @@ Public Class cls인쇄
                 x = base_x
                 For Each c As Integer In cols
                     d열폭 = d폭 * Math.Max(.Columns(c).Width, 1) / d합계폭
-                    g.DrawString(.Cells(current_row, c).Text, font자료, Brushes.Black, New RectangleF(x, y, d열폭, data_step))
+                    g.DrawString(.Cells(current_row, c).Text, font칸, Brushes.Black, New RectangleF(x, y, d열폭, data_step))
                     x += d열폭
                 Next
                 y += data_step

@@ -325,7 +325,8 @@ namespace FarPoint.Win.Spread
                 for (int r = 0; r < s.RowCount; r++)
                 {
                     var row = s.Rows[r];
-                    if (row.HeightSet) grid.Rows[r].Height = Clamp(row.Height, 2, 65536);
+                    // Mono's text cell draws nothing when a whole line does not fit (rows under 18 px).
+                    if (row.HeightSet) grid.Rows[r].Height = Clamp(row.Height, 18, 65536);
                     if (!row.Visible) grid.Rows[r].Visible = false;
                 }
                 bool rowMode = (s.OperationMode != OperationMode.Normal && s.OperationMode != OperationMode.ReadOnly) || s.SelectionUnit == SelectionUnit.Row;
