@@ -1036,7 +1036,7 @@ Public Class CardReceiptBatchForm
             If d정액수수료 <> 0 Then
                 d예정수수료 = d정액수수료
             Else
-                d예정수수료 = cls작업환경.round_internal(d카드매출액 * (d카드수수료율 / 100.0))
+                d예정수수료 = cls작업환경.round_internal_금액(d카드매출액 * (d카드수수료율 / 100.0))
             End If
 
             d예정입금액 = d카드매출액 - d예정수수료

@@ -345,7 +345,7 @@ Partial Public Class OpenMarketSalesForm
             sale_item.item_code = m_cls상품.만상_상품코드
             sale_item.qty = m_cls매출상품.수량
             sale_item.cost = m_cls매출상품.단가
-            sale_item.amt = m_cls매출상품.합계금액
+            sale_item.amt = m_cls매출상품.공급가액
             sale_item.vat = m_cls매출상품.세액
             ' The remark joins market number, order number and VAT flag. For example, market "3",
             ' order "A100" and no VAT give "3/A100/부가세=N".
@@ -393,7 +393,7 @@ Partial Public Class OpenMarketSalesForm
             buy_item.item_code = m_cls상품.만상_상품코드
             buy_item.qty = m_cls매출상품.수량
             buy_item.cost = m_cls매출상품.단가
-            buy_item.amt = m_cls매출상품.합계금액
+            buy_item.amt = m_cls매출상품.공급가액
             buy_item.vat = m_cls매출상품.세액
             buy_item.remarks = m_cls매출상품.오픈마켓번호 & "/" & m_cls매출상품.주문번호 & "/부가세=" & m_cls매출상품.부가세포함여부
             get매입품목정보 = True

@@ -85,6 +85,7 @@ Partial Public Class cls종합쇼핑몰매출주문서
             ' These catalogue entries are added inside the same transaction, so a failed import
             ' also undoes them.
             c매입매출.상점명 = str상점명
+            Call c매입매출.append운반비()
             Call c매입매출.append추가금()
             Call c매입매출.append적립금()
             Call c매입매출.append할인쿠폰()

@@ -62,7 +62,7 @@ Public Class BatchesAndEtaxTests
 
     <Fact>
     Public Sub CardReceiptBatch2030_TicksTheSaleInItsSelectGridAndPostsTheDeposit()
-        ' The bank account and the sales card paid into it, then a card sale of 41,800.
+        ' The bank account and the sales card paid into it, then a card sale of 16,500 (fee 2.5 %: 412.5).
         Dim 계좌 As New cls은행계좌("") With {.은행코드 = "04", .예금종류 = "1", .계좌번호 = "111-222-333", .계좌명 = "주거래",
                                              .예금주 = "", .전화번호 = "", .비고 = "", .폐기여부 = "N"}
         Dim n As Integer
@@ -73,7 +73,7 @@ Public Class BatchesAndEtaxTests
             .거래은행코드 = "04", .거래개설번호 = 계좌.개설번호, .카드수수료율 = 2.5, .승인전화번호 = "", .가맹점번호 = "", .비고 = "", .폐기여부 = "N"}
         Assert.True(카드.write신용카드레코드(카드, DatabaseManager.cls기록종류.추가))
         거래처("카드고객", "")
-        매출전표("카드고객", 41800, "9400-1111")
+        매출전표("카드고객", 16500, "9400-1111")
 
         Dim 기록 As New List(Of String)
         Dim 응답 As EventHandler = 대화상자응답(기록)
@@ -92,14 +92,14 @@ Public Class BatchesAndEtaxTests
             grid.GetType().GetMethod("OnCellMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid,
                 New Object() {New DataGridViewCellMouseEventArgs(col, 0, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))})
             Assert.Equal("True", list.Cells(0, col).Text)
-            Assert.Equal("40,755", list.Cells(0, CardReceiptBatchForm.COL_LIST.입금예정액).Text)
+            Assert.Equal("16,087", list.Cells(0, CardReceiptBatchForm.COL_LIST.입금예정액).Text)
             list.SetActiveCell(0, CardReceiptBatchForm.COL_LIST.거래금액)
             spread.StartCellEditing(Nothing, False)
             Assert.False(spread.EditMode)
 
             호출(Dialog2030, "process일괄처리")
-            Assert.Equal("40755.0000", StartDatabaseFixture.값("select 은행금액 from " & cls전표.TBLNAME_전표 & " where 전표종류='1' and 카드번호='9400-1111'"))
-            Assert.Equal("1045.0000", StartDatabaseFixture.값("select 카드수수료 from " & cls전표.TBLNAME_전표 & " where 전표종류='1' and 카드번호='9400-1111'"))
+            Assert.Equal("16087.0000", StartDatabaseFixture.값("select 은행금액 from " & cls전표.TBLNAME_전표 & " where 전표종류='1' and 카드번호='9400-1111'"))
+            Assert.Equal("413.0000", StartDatabaseFixture.값("select 카드수수료 from " & cls전표.TBLNAME_전표 & " where 전표종류='1' and 카드번호='9400-1111'"))
             Dialog2030.Close()
         Finally
             RemoveHandler Application.Idle, 응답
@@ -122,6 +122,26 @@ Public Class BatchesAndEtaxTests
         Dim buy As New clsBuy("")
         주문.assignToBuy(buy)
         Assert.Equal("9400-1111", buy.card_code)
+    End Sub
+
+    <Fact>
+    Public Sub OpenMarketOrder2720_LinesKeepTheirNetAmount()
+        ' A 사용자 order line, 키보드 3 x 10,000 + VAT, in 2720's item grid as it loads there.
+        Dim 상품 As New cls오픈마켓매출주문상품("") With {.오픈마켓번호 = cls오픈마켓종류.사용자_매입, .주문번호 = "C-1", .상품번호 = "",
+            .상품명 = "키보드", .수량 = 3, .단가 = 10000, .공급가액 = 30000, .세액 = 3000, .합계금액 = 33000, .부가세포함여부 = "N",
+            .검색조건_오픈마켓번호 = cls오픈마켓종류.사용자_매입, .검색조건_주문번호 = "C-1"}
+        Assert.True(상품.write레코드(DatabaseManager.cls기록종류.추가))
+        Dim f As New OpenMarketSalesForm
+        Assert.True(상품.loadSpread(f.spread매출상품))
+        ' The purchase line and the sale line that the approval writes from it: 30,000 / 3,000.
+        For Each 종류 As String In {"get매입품목정보", "get매출품목정보"}
+            Dim item As Object = If(종류 = "get매입품목정보", CObj(New clsBuyItem("")), New clsSaleItem(""))
+            Dim args As Object() = {item, 0}
+            Assert.True(CBool(f.GetType().GetMethod(종류, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, args)))
+            Assert.Equal(30000D, CDec(args(0).amt))
+            Assert.Equal(3000D, CDec(args(0).vat))
+        Next
+        f.Dispose()
     End Sub
 
     <Fact>

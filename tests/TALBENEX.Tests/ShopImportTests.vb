@@ -19,11 +19,11 @@ Public Class ShopImportTests
         Directory.CreateDirectory(strShop)
         Dim d As String = Today.ToString("yyyyMMdd")
         파일(strShop, "orderSale.txt",
-             "마켓종류|마켓주문번호|솔루션주문번호|주문일|완료일|주문자아이디|주문자명|결제방법|상품총액|결제금액|상품분류코드|상품코드|상품명|수량|매출단가",
-             "01|M-1|S-1|" & d & "|" & d & "|kim01|김철수|현금|25000|25000|000001|P-100|볼펜|5|1000",
-             "||||||||||000001|P-200|공책|10|2000",
-             "02|M-2|S-2|" & d & "|" & d & "|lee02|이영희|외상|5000|5000|000001|P-100|볼펜|1|1000",
-             "||||||||||000001|P-200|공책|2|2000")
+             "마켓종류|마켓주문번호|솔루션주문번호|주문일|완료일|주문자아이디|주문자명|결제방법|상품총액|배송비|결제금액|상품분류코드|상품코드|상품명|수량|매출단가",
+             "01|M-1|S-1|" & d & "|" & d & "|kim01|김철수|현금|25000|2500|27500|000001|P-100|볼펜|5|1000",
+             "|||||||||||000001|P-200|공책|10|2000",
+             "02|M-2|S-2|" & d & "|" & d & "|lee02|이영희|외상|5000||5000|000001|P-100|볼펜|1|1000",
+             "|||||||||||000001|P-200|공책|2|2000")
         파일(strShop, "products.txt", "상품분류코드|상품코드|상품명|매입단가|매출단가", "000001|P-100|볼펜|600|1000", "000001|P-200|공책|1200|2000")
         파일(strShop, "category.txt", "대분류코드|대분류명", "000001|문구")
 
@@ -38,9 +38,12 @@ Public Class ShopImportTests
             preload.Sheets.Add(New FarPoint.Win.Spread.SheetView)
             products.Sheets.Add(New FarPoint.Win.Spread.SheetView)
             Dim 주문서 As New cls종합쇼핑몰매출주문서("")
-            ' The shop's name, its "아이디,암호" and its URL, as the ticked row of the shop list gives them.
+            ' The shop's name, its "아이디,암호" and its URL, as the ticked row of the shop list gives them;
+            ' 운반비 추가 ticked in the import options (2,500 a unit).
             Assert.True(주문서.importHTML(preload, products, cls전표종류.매출, "시험샵", "shopid,shoppw", "http://127.0.0.1:" & nPort,
-                                       Today.ToShortDateString, Today.ToShortDateString))
+                                       Today.ToShortDateString, Today.ToShortDateString, False, True, True, 2500))
+            ' S-1's 배송비 is a 택배비 line whose product is in the shop's list, for 2821 to match.
+            Assert.Equal("1", StartDatabaseFixture.값("select count(*) from " & cls종합쇼핑몰상품정보.TBLNAME_종합쇼핑몰상품정보 & " where 상점명='시험샵' and 상품명='택배비'"))
 
             ' The list of 2820 behind the licence gate (5 rows at most), and each order's products.
             With 주문서
@@ -58,7 +61,7 @@ Public Class ShopImportTests
                 Dim items As New FarPoint.Win.Spread.FpSpread
                 items.Sheets.Add(New FarPoint.Win.Spread.SheetView With {.ColumnCount = 9})
                 Assert.True(상품.loadSpread(items))
-                Assert.Equal(2, items.ActiveSheet.RowCount)
+                Assert.Equal(If(주문번호 = "S-1", 3, 2), items.ActiveSheet.RowCount)
                 ' Matched: the shop's products became the program's own (상품마스터) on the way.
                 Assert.Equal("True", items.ActiveSheet.Cells(0, 0).Text)
             Next
