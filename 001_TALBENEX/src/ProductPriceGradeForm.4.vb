@@ -194,7 +194,7 @@ Partial Public Class ProductPriceGradeForm
     Private Sub do가격등급삭제(ByVal row As Integer, ByVal str분류코드 As String, ByVal str상품코드 As String)
         Try
             '해당상품의 가격등급 삭제
-            If Not m_상품별가격등급.deleteAll레코드(str상품코드) Then
+            If m_상품별가격등급.deleteAll레코드(str상품코드) Then
                 With spread상품.ActiveSheet
                     .SetFormula(row, 0, "False")
                 End With

@@ -119,7 +119,7 @@ Partial Public Class ProductPriceGradeForm
 
     Private m_bDoEvents As Boolean
 
-    Private m_dlgStatus As ProgressForm
+    Private m_dlgStatus As New ProgressForm
 
     Private Const FSIZE_제목 As Integer = 5
     Private Const FSIZE_사업장 As Double = 3.3

@@ -428,6 +428,7 @@ Partial Public Class TransferVoucherForm
         ed비고.Text = ""
         lb품명.Text = ""
         lb계좌잔액.Text = ""
+        Call set현금잔액()
         Call setDialog외상잔액(m_str거래처코드)
 
         If m_b스프레드초기화 Then spread계정과목.ActiveSheet.RowCount = 0
@@ -579,6 +580,15 @@ Partial Public Class TransferVoucherForm
 
         Call o계좌내역.get집계잔액(str계좌번호, dt기준일자, d잔액, True)
         lb계좌잔액.Text = cls작업환경.format_internal(d잔액) & "원"
+    End Sub
+
+    ' 작업일자까지의 현금 계정 잔액을 표시한다.
+    Private Sub set현금잔액()
+        Dim d차변, d대변, d잔액 As Double
+        Dim 검색조건 As New cls계정원장검색조건 With {.계정코드 = New String() {cls계정코드.현금}, .시작일자 = g_작업환경.작업일자}
+
+        Call New cls계정원장("").get계정원장잔액(검색조건, d차변, d대변, d잔액, True)
+        lb현금잔액.Text = cls작업환경.format_internal(d잔액) & "원"
     End Sub
 #End Region
 

@@ -118,3 +118,33 @@ Public Class TransferVoucherDayTotalsTests
         Assert.Equal(원장, 합계(cls계정일계.TBLNAME_계정일계, "4"))
     End Sub
 End Class
+
+''' <summary>
+''' Issue 34: 2130 shows the cash account's balance at the work date when it opens, and the new one
+''' after a cash voucher is saved, the same as 3010 현금출납장 shows.
+''' </summary>
+Public Class TransferVoucherCashTests
+    Inherits LoggedInScreenTests
+    Implements IClassFixture(Of StartDatabaseFixture)
+
+    <Fact>
+    Public Sub CashBalanceIsThe3010BalanceBeforeAndAfterACashVoucher()
+        권한("2130")
+        Dim f As New TransferVoucherForm With {.m_거래일자 = Today, .m_str전표종류 = cls전표종류.대체, .m_str작업종류 = DatabaseManager.cls작업종류.추가}
+        f.Show()
+        Dim 현금잔액 As Label = CType(f.Controls.Find("lb현금잔액", True)(0), Label)
+        Assert.Equal("0원", 현금잔액.Text)
+        Dim s = CType(f.Controls.Find("spread계정과목", True)(0), FarPoint.Win.Spread.FpSpread).ActiveSheet
+        s.RowCount = 2
+        s.Cells(0, 0).Text = "현금=현금" : s.Cells(0, 2).Text = "700"
+        s.Cells(1, 0).Text = "미지급금=미급" : s.Cells(1, 3).Text = "700"
+        CType(f.Controls.Find("btn저장후계속", True)(0), Button).PerformClick()
+        Assert.Equal("700원", 현금잔액.Text)
+        f.Close()
+        Dim 출납장 As Form = 메뉴("3010")
+        CType(출납장.Controls.Find("btn검색", True)(0), Button).PerformClick()
+        Assert.Equal("현금잔액: 700", 출납장.Controls.Find("lb현잔액", True)(0).Text)
+        출납장.Close()
+        Assert.Empty(m_대화상자)
+    End Sub
+End Class

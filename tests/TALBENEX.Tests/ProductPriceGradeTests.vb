@@ -1,6 +1,7 @@
 ''' <summary>
 ''' 6172 상품별 가격등급 (issue 29): the class chosen in the tree lists its products, and 등급자동추가
 ''' gives the product chosen in the list the class's grades; 추가 with no product chosen writes nothing.
+''' Issue 34: 수정 -> 기록 saves with no error, and 등급자동삭제 deletes the grades and clears the 설정 tick.
 ''' </summary>
 Public Class ProductPriceGradeTests
     Inherits LoggedInScreenTests
@@ -34,6 +35,19 @@ Public Class ProductPriceGradeTests
             CType(칸("btn등급자동추가"), Button).PerformClick()
             Assert.Equal("P001|1", StartDatabaseFixture.값("SELECT CONCAT(상품코드, '|', 가격등급코드) FROM " & cls상품별가격등급.TBLNAME_상품별가격등급))
             Assert.Equal("도매", CType(칸("spread가격등급"), FarPoint.Win.Spread.FpSpread).ActiveSheet.Cells(0, 2).Text)
+            MenuScreensTests.툴(f, "수정").PerformClick()
+            CType(칸("ed금액"), TextBox).Text = "1500"
+            CType(칸("btnWrite"), Button).PerformClick()
+            Assert.Equal("1500", StartDatabaseFixture.값("SELECT ROUND(금액) FROM " & cls상품별가격등급.TBLNAME_상품별가격등급))
+            Assert.Single(m_대화상자)
+            ' The class chosen again shows the product's tick; 등급자동삭제 clears it with the grades.
+            tree.SelectedNode = Nothing
+            tree.SelectedNode = tree.Nodes.Find(분류.상품분류코드, True)(0)
+            Assert.Equal("True", 상품목록.ActiveSheet.Cells(0, 0).Text)
+            grid.CurrentCell = grid(3, 0)
+            CType(칸("btn등급자동삭제"), Button).PerformClick()
+            Assert.Equal("0", StartDatabaseFixture.값("SELECT COUNT(*) FROM " & cls상품별가격등급.TBLNAME_상품별가격등급))
+            Assert.Equal("False", 상품목록.ActiveSheet.Cells(0, 0).Text)
         Finally
             f.Close()
         End Try
