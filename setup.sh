@@ -51,9 +51,12 @@ if ! xdpyinfo -display :99 >/dev/null 2>&1; then
   setsid -f Xvfb :99 -screen 0 1280x1024x24 -nolisten tcp >/dev/null 2>&1 < /dev/null
   for i in $(seq 1 30); do xdpyinfo -display :99 >/dev/null 2>&1 && break; sleep 1; done
 fi
-# Mono raises a form's Activated only under a window manager.
-if ! xprop -root -display :99 _NET_SUPPORTING_WM_CHECK 2>/dev/null | grep -q 'window id'; then
-  DISPLAY=:99 setsid -f matchbox-window-manager -use_titlebar no >/dev/null 2>&1 < /dev/null
-  for i in $(seq 1 10); do xprop -root -display :99 _NET_SUPPORTING_WM_CHECK 2>/dev/null | grep -q 'window id' && break; sleep 1; done
+# Mono raises a form's Activated only under a window manager (up while the window it names exists); its
+# messages go to /tmp/wm-99.log.
+wm_up() { xprop -display :99 -id "$(xprop -root -display :99 _NET_SUPPORTING_WM_CHECK 2>/dev/null | grep -o '0x[0-9a-f]*')" >/dev/null 2>&1; }
+if ! wm_up; then
+  echo "$(date) matchbox-window-manager starts on :99" >> /tmp/wm-99.log
+  DISPLAY=:99 setsid -f matchbox-window-manager -use_titlebar no >>/tmp/wm-99.log 2>&1 < /dev/null
+  for i in $(seq 1 10); do wm_up && break; sleep 1; done
 fi
 echo "setup done: DISPLAY=:99, MariaDB on 3306 (user talbenex / talbenex)"
