@@ -325,8 +325,9 @@ namespace FarPoint.Win.Spread
                 for (int r = 0; r < s.RowCount; r++)
                 {
                     var row = s.Rows[r];
-                    // Mono's text cell draws nothing when a whole line does not fit (rows under 18 px).
-                    if (row.HeightSet) grid.Rows[r].Height = Clamp(row.Height, 18, 65536);
+                    // Mono's text cell draws nothing when a whole line does not fit (rows under its font's height + 5 px;
+                    // a cell that spans rows draws its text across them).
+                    if (row.HeightSet) grid.Rows[r].Height = Clamp(row.Height, row.cells.Select(c => c?.RowSpan == 1 ? c.Font ?? grid.Font : grid.Font).DefaultIfEmpty(grid.Font).Max(f => f.Height) + 5, 65536);
                     if (!row.Visible) grid.Rows[r].Visible = false;
                 }
                 bool rowMode = (s.OperationMode != OperationMode.Normal && s.OperationMode != OperationMode.ReadOnly) || s.SelectionUnit == SelectionUnit.Row;
@@ -705,7 +706,9 @@ namespace FarPoint.Win.Spread
             base.OnCellFormatting(e);
             var s = Sheet;
             if (s == null || e.RowIndex < 0 || e.ColumnIndex < 0) return;
-            var cell = s.Cells[e.RowIndex, e.ColumnIndex];
+            // The cells a span covers take the style of its first cell.
+            var at = spans.TryGetValue(new Point(e.ColumnIndex, e.RowIndex), out var first) ? first : new Point(e.ColumnIndex, e.RowIndex);
+            var cell = s.Cells[at.Y, at.X];
             var st = e.CellStyle;
             if (!cell.BackColor.IsEmpty) st.BackColor = cell.BackColor;
             if (!cell.ForeColor.IsEmpty) st.ForeColor = cell.ForeColor;
@@ -715,11 +718,34 @@ namespace FarPoint.Win.Spread
             e.FormattingApplied = true;
         }
 
-        static DataGridViewContentAlignment Align(CellHorizontalAlignment h, CellVerticalAlignment v, bool number)
+        static DataGridViewContentAlignment Align(CellHorizontalAlignment h, CellVerticalAlignment v, bool number) =>
+            (DataGridViewContentAlignment)(1 << (int)TextAlign(h, v, number));
+
+        /// <summary>The alignment as text flags: Left, HorizontalCenter, Right (0, 1, 2) and Top, VerticalCenter,
+        /// Bottom (0, 4, 8) add up to the bit of the grid's content alignment.</summary>
+        static TextFormatFlags TextAlign(CellHorizontalAlignment h, CellVerticalAlignment v, bool number)
         {
             int col = h == CellHorizontalAlignment.Center ? 1 : h == CellHorizontalAlignment.Right || (h == CellHorizontalAlignment.General && number) ? 2 : 0;
             int row = v == CellVerticalAlignment.Top ? 0 : v == CellVerticalAlignment.Bottom ? 2 : 1;
-            return (DataGridViewContentAlignment)(1 << (row * 4 + col));
+            return (TextFormatFlags)(row * 4 + col);
+        }
+
+        // The cells spans cover (column, row), each with its span's first cell; found again at each paint.
+        readonly Dictionary<Point, Point> spans = new Dictionary<Point, Point>();
+
+        protected override void OnPaint(PaintEventArgs e)
+        {
+            spans.Clear();
+            var s = Sheet;
+            for (int r = 0; s != null && r < s.RowCount; r++)
+                for (int c = 0; c < s.Rows[r].cells.Count; c++)
+                {
+                    var cell = s.Rows[r].cells[c];
+                    if (cell == null || cell.ColumnSpan * cell.RowSpan == 1) continue;
+                    for (int i = 0; i < cell.RowSpan; i++)
+                        for (int j = 0; j < cell.ColumnSpan; j++) spans[new Point(c + j, r + i)] = new Point(c, r);
+                }
+            base.OnPaint(e);
         }
 
         protected override void OnCellPainting(DataGridViewCellPaintingEventArgs e)
@@ -733,6 +759,28 @@ namespace FarPoint.Win.Spread
                 e.PaintBackground(e.CellBounds, false);
                 TextRenderer.DrawText(e.Graphics, s.Rows[e.RowIndex].Label, Font, e.CellBounds, ForeColor,
                     TextFormatFlags.HorizontalCenter | TextFormatFlags.VerticalCenter);
+                e.Handled = true;
+                return;
+            }
+            if (e.RowIndex >= 0 && e.ColumnIndex >= 0 && spans.TryGetValue(new Point(e.ColumnIndex, e.RowIndex), out var at))
+            {
+                // A span: each cell it covers draws its part of the span, in the first cell's style (as
+                // formatted): the grid lines and border round the span, the first cell's text across it.
+                var a = s.Cells[at.Y, at.X];
+                var span = e.CellBounds;
+                for (int c = at.X; c < Math.Min(ColumnCount, at.X + a.ColumnSpan); c++)
+                    if (c != e.ColumnIndex && Columns[c].Visible) { span.Width += Columns[c].Width; if (c < e.ColumnIndex) span.X -= Columns[c].Width; }
+                for (int r = at.Y; r < Math.Min(RowCount, at.Y + a.RowSpan); r++)
+                    if (r != e.RowIndex && Rows[r].Visible) { span.Height += Rows[r].Height; if (r < e.RowIndex) span.Y -= Rows[r].Height; }
+                var state = e.Graphics.Save();
+                e.Graphics.IntersectClip(e.CellBounds);
+                e.Paint(e.CellBounds, DataGridViewPaintParts.Background | DataGridViewPaintParts.SelectionBackground);
+                using (var pen = new Pen(GridColor)) e.Graphics.DrawRectangle(pen, span.X - 1, span.Y - 1, span.Width, span.Height);
+                bool selected = (e.State & DataGridViewElementStates.Selected) != 0;
+                TextRenderer.DrawText(e.Graphics, a.Text, e.CellStyle.Font, Rectangle.Inflate(span, -2, 0), selected ? e.CellStyle.SelectionForeColor : e.CellStyle.ForeColor,
+                    TextAlign(a.HorizontalAlignment, a.VerticalAlignment, a.EffectiveType is NumberCellType) | (a.EffectiveType.Wrap ? TextFormatFlags.WordBreak : 0) | TextFormatFlags.NoPrefix);
+                BorderPainter.Paint(e.Graphics, a.Border, span);
+                e.Graphics.Restore(state);
                 e.Handled = true;
                 return;
             }
