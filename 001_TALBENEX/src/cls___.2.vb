@@ -105,12 +105,14 @@ Public Class cls인쇄
         ' Mono의 프린터 쪽(PostScript)은 포인트 단위이고, 글자는 페이지 단위의 위치를 그대로 포인트로 읽어
         ' 찍는다(선은 바꾼다). 프린터 해상도로 그리는 쪽이면 포인트 단위에서 1/100인치로 축척해 그리고,
         ' 축척이 줄이는 만큼 글꼴을 키운다. 미리보기(화면 해상도의 그림)는 그대로 그린다. Mono는 프린터
-        ' 쪽의 글꼴 크기도 화면 해상도로 재어 dpi/72배 크게 찍는다.
+        ' 쪽의 글꼴 크기도 화면 해상도로 재어 dpi/72배 크게 찍는다. 계단 없이(AntiAlias) 그려야 Mono가
+        ' 칸의 글자를 자르는 상자를 온 포인트로 반올림하지 않아, 칸의 첫 글자 왼쪽이 깎이지 않는다.
         Dim state As Drawing2D.GraphicsState = g.Save()
         Dim d글꼴배율 As Single = 1
         If g.DpiX = e.PageSettings.PrinterResolution.X Then
             g.PageUnit = GraphicsUnit.Point
             g.ScaleTransform(0.72F, 0.72F)
+            g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
             d글꼴배율 = 1 / 0.72F
             If Type.GetType("Mono.Runtime") IsNot Nothing Then
                 Using bmp As New Bitmap(1, 1), 화면 As Graphics = Graphics.FromImage(bmp)
@@ -124,6 +126,8 @@ Public Class cls인쇄
         Dim font칸 As Font = font자료
         Dim fontDemo As New Font("굴림", 50 * d글꼴배율, FontStyle.Regular, GraphicsUnit.Millimeter)
         Dim demoBrush As New SolidBrush(Color.LightPink)
+        ' 칸은 한 행 높이의 상자이므로 다 들어가는 줄만 그린다(반쯤 들어가는 줄은 다음 행을 덮는다).
+        Dim fmt칸 As New StringFormat(StringFormatFlags.LineLimit)
         Dim base_x As Single = cls작업환경.mm2punit(CSng(g_작업환경.일반보고서_여백_왼쪽)) + e.MarginBounds.Left
         Dim base_y As Single = cls작업환경.mm2punit(CSng(g_작업환경.일반보고서_여백_위쪽))
         Dim d폭 As Single = e.MarginBounds.Width
@@ -161,7 +165,7 @@ Public Class cls인쇄
             x = base_x
             For Each c As Integer In cols
                 d열폭 = d폭 * Math.Max(.Columns(c).Width, 1) / d합계폭
-                g.DrawString(.Columns(c).Label, font칸, Brushes.Black, New RectangleF(x, y, d열폭, data_step))
+                g.DrawString(.Columns(c).Label, font칸, Brushes.Black, New RectangleF(x, y, d열폭, data_step), fmt칸)
                 x += d열폭
             Next
             y += data_step
@@ -172,7 +176,11 @@ Public Class cls인쇄
                 x = base_x
                 For Each c As Integer In cols
                     d열폭 = d폭 * Math.Max(.Columns(c).Width, 1) / d합계폭
-                    g.DrawString(.Cells(current_row, c).Text, font칸, Brushes.Black, New RectangleF(x, y, d열폭, data_step))
+                    ' 이름표(Caption)가 있는 확인란 칸은 화면처럼 그 이름표를 찍는다.
+                    Dim ct확인란 As FarPoint.Win.Spread.CellType.CheckBoxCellType = TryCast(.Cells(current_row, c).CellType, FarPoint.Win.Spread.CellType.CheckBoxCellType)
+                    s = .Cells(current_row, c).Text
+                    If ct확인란 IsNot Nothing AndAlso ct확인란.Caption <> "" Then s = ct확인란.Caption
+                    g.DrawString(s, font칸, Brushes.Black, New RectangleF(x, y, d열폭, data_step), fmt칸)
                     x += d열폭
                 Next
                 y += data_step
