@@ -568,6 +568,7 @@ Partial Public Class ItemSearchForm
     Private Sub process검색()
         Dim 검색조건 As New cls매입매출장검색조건
         Dim 검색항목 As New List(Of String)
+        Dim d카드수수료 As Double = 0
 
         Try
             m_bDoEvents = False
@@ -588,6 +589,7 @@ Partial Public Class ItemSearchForm
             End With
 
             m_cls매입매출장.loadSpread상품별매출손익집계표(SCR_ID, StatusBar, spread집계표, [Enum].GetNames(GetType(COL_LIST)), COL_LIST.COUNT, 검색조건)
+            Call New cls전표(SCR_ID).get카드수수료집계(검색조건.시작일자, 검색조건.종료일자, d카드수수료)
             lb자료개수.Text = Format(검색조건.n자료개수, "#,##0")
             lb매입금액합계.Text = cls작업환경.format_internal(검색조건.매입금액합계)
             lb매출금액합계.Text = cls작업환경.format_internal(검색조건.매출금액합계)
@@ -598,6 +600,9 @@ Partial Public Class ItemSearchForm
             lb매출원가합계2.Text = cls작업환경.format_internal(검색조건.매출원가합계2)
             lb매출손익합계2.Text = cls작업환경.format_internal(검색조건.매출손익합계2)
             lb매출손익율2.Text = get손익율(검색조건.매출손익합계2, 검색조건.매출원가합계2)
+            lb카드수수료합계.Text = cls작업환경.format_internal(d카드수수료)
+            lb매출손익카드적용.Text = cls작업환경.format_internal(검색조건.매출손익합계 - d카드수수료)
+            lb매출손익율3.Text = get손익율(검색조건.매출손익합계 - d카드수수료, 검색조건.매출원가합계)
 
             If getValueSpreadRow기간별입출고집계표(0) Then Call setDialogItems()
         Catch ex As Exception

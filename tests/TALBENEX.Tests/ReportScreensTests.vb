@@ -135,6 +135,14 @@ Public Class ReportScreensTests
         f.Close()
     End Sub
     <Fact>
+    Public Sub Forms4220_4222_5606_ShowTheCardFeeAndTheProfitLessIt()
+        For Each key As String In New String() {"4220", "4222", "5606"}
+            Dim f As Form = 메뉴(key)
+            Assert.Equal(key & "|110|990", String.Join("|", key, f.Controls.Find("lb카드수수료합계", True)(0).Text, f.Controls.Find("lb매출손익카드적용", True)(0).Text))
+            f.Close()
+        Next
+    End Sub
+    <Fact>
     Public Sub Form2510_SettlesTheWorkingDay()
         Dim f As Form = 메뉴("2510")
         Dim s = sheet(f, "spread결산")
