@@ -135,7 +135,8 @@ Public Class cls인쇄
         Dim data_step As Single = cls작업환경.mm2punit(CSng(g_작업환경.일반보고서_자료글꼴_크기 + 1))
         Dim cols As New List(Of Integer)
         Dim d합계폭 As Single = 0
-        Dim d열폭 As Single
+        Dim d열폭, d칸폭 As Single
+        Dim n덮인끝 As Integer
         Dim x, y As Single
         Dim s As String
 
@@ -174,13 +175,21 @@ Public Class cls인쇄
             ' 자료
             Do While current_row < .RowCount AndAlso y + data_step <= end_y
                 x = base_x
+                n덮인끝 = 0
                 For Each c As Integer In cols
                     d열폭 = d폭 * Math.Max(.Columns(c).Width, 1) / d합계폭
+                    ' 여러 열에 걸친 칸은 걸친 보이는 열들의 폭에 찍고, 그 칸이 덮은 칸은 찍지 않는다.
+                    If c < n덮인끝 Then x += d열폭 : Continue For
+                    n덮인끝 = c + .Cells(current_row, c).ColumnSpan
+                    d칸폭 = 0
+                    For Each c2 As Integer In cols
+                        If c2 >= c AndAlso c2 < n덮인끝 Then d칸폭 += d폭 * Math.Max(.Columns(c2).Width, 1) / d합계폭
+                    Next
                     ' 이름표(Caption)가 있는 확인란 칸은 화면처럼 그 이름표를 찍는다.
                     Dim ct확인란 As FarPoint.Win.Spread.CellType.CheckBoxCellType = TryCast(.Cells(current_row, c).CellType, FarPoint.Win.Spread.CellType.CheckBoxCellType)
                     s = .Cells(current_row, c).Text
                     If ct확인란 IsNot Nothing AndAlso ct확인란.Caption <> "" Then s = ct확인란.Caption
-                    g.DrawString(s, font칸, Brushes.Black, New RectangleF(x, y, d열폭, data_step), fmt칸)
+                    g.DrawString(s, font칸, Brushes.Black, New RectangleF(x, y, d칸폭, data_step), fmt칸)
                     x += d열폭
                 Next
                 y += data_step

@@ -778,7 +778,7 @@ namespace FarPoint.Win.Spread
                 using (var pen = new Pen(GridColor)) e.Graphics.DrawRectangle(pen, span.X - 1, span.Y - 1, span.Width, span.Height);
                 bool selected = (e.State & DataGridViewElementStates.Selected) != 0;
                 TextRenderer.DrawText(e.Graphics, a.Text, e.CellStyle.Font, Rectangle.Inflate(span, -2, 0), selected ? e.CellStyle.SelectionForeColor : e.CellStyle.ForeColor,
-                    TextAlign(a.HorizontalAlignment, a.VerticalAlignment, a.EffectiveType is NumberCellType) | (a.EffectiveType.Wrap ? TextFormatFlags.WordBreak : 0) | TextFormatFlags.NoPrefix);
+                    TextAlign(a.HorizontalAlignment, a.VerticalAlignment, a.EffectiveType is NumberCellType) | (a.EffectiveType.Wrap ? TextFormatFlags.WordBreak : TextFormatFlags.SingleLine) | TextFormatFlags.NoPrefix);
                 BorderPainter.Paint(e.Graphics, a.Border, span);
                 e.Graphics.Restore(state);
                 e.Handled = true;

@@ -2,6 +2,7 @@
 ''' 6172 상품별 가격등급 (issue 29): the class chosen in the tree lists its products, and 등급자동추가
 ''' gives the product chosen in the list the class's grades; 추가 with no product chosen writes nothing.
 ''' Issue 34: 수정 -> 기록 saves with no error, and 등급자동삭제 deletes the grades and clears the 설정 tick.
+''' Issue 39: 등급자동추가 sets the chosen product's 설정 tick at once.
 ''' </summary>
 Public Class ProductPriceGradeTests
     Inherits LoggedInScreenTests
@@ -33,6 +34,7 @@ Public Class ProductPriceGradeTests
             Dim grid As DataGridView = 상품목록.Controls.OfType(Of DataGridView)().First()
             grid.CurrentCell = grid(3, 0)
             CType(칸("btn등급자동추가"), Button).PerformClick()
+            Assert.Equal("True", 상품목록.ActiveSheet.Cells(0, 0).Text)
             Assert.Equal("P001|1", StartDatabaseFixture.값("SELECT CONCAT(상품코드, '|', 가격등급코드) FROM " & cls상품별가격등급.TBLNAME_상품별가격등급))
             Assert.Equal("도매", CType(칸("spread가격등급"), FarPoint.Win.Spread.FpSpread).ActiveSheet.Cells(0, 2).Text)
             MenuScreensTests.툴(f, "수정").PerformClick()
