@@ -218,7 +218,8 @@ Partial Public Class ProductPriceGradeForm
                            "먼저 상품을 선택한 후에 [등급자동추가]를 클릭하세요!", MsgBoxStyle.Exclamation)
                     Exit Sub
                 End If
-                If Not .exist레코드(.조건_상품코드) AndAlso .append가격등급(m_분류별가격등급.상품분류코드, .조건_상품코드) Then
+                If Not .exist레코드(.조건_상품코드) AndAlso .append가격등급(m_분류별가격등급.상품분류코드, .조건_상품코드) _
+                   AndAlso .exist레코드(.조건_상품코드) Then
                     spread상품.ActiveSheet.SetFormula(spread상품.ActiveSheet.ActiveRowIndex, 0, "True")
                 End If
                 display가격등급(.조건_상품코드)

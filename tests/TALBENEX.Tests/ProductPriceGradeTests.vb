@@ -2,7 +2,7 @@
 ''' 6172 상품별 가격등급 (issue 29): the class chosen in the tree lists its products, and 등급자동추가
 ''' gives the product chosen in the list the class's grades; 추가 with no product chosen writes nothing.
 ''' Issue 34: 수정 -> 기록 saves with no error, and 등급자동삭제 deletes the grades and clears the 설정 tick.
-''' Issue 39: 등급자동추가 sets the chosen product's 설정 tick at once.
+''' Issue 39: 등급자동추가 sets the chosen product's 설정 tick at once; issue 42: not for a class with no grades.
 ''' </summary>
 Public Class ProductPriceGradeTests
     Inherits LoggedInScreenTests
@@ -18,6 +18,9 @@ Public Class ProductPriceGradeTests
         Assert.True(상품.write상품마스터레코드(상품, DatabaseManager.cls기록종류.추가, False, False, False, False))
         Assert.True(New cls상품가격등급("") With {.가격등급코드 = 1, .가격등급명 = "도매", .기준항목 = "1", .사용여부 = "1"}.write레코드())
         Assert.True(New cls상품분류별가격등급("").append가격등급(분류.상품분류코드))
+        Dim 빈분류 As New cls상품분류("") With {.상품분류명 = "사무가구", .상품분류단계 = 1, .상품분류상위코드 = "", .상품분류폐기여부 = "N"}
+        Assert.True(빈분류.write상품분류레코드(빈분류, DatabaseManager.cls기록종류.추가))
+        Assert.True(New cls상품마스터("").write상품마스터레코드(New cls상품마스터("") With {.상품코드 = "P002", .상품명 = "의자", .상품분류코드 = 빈분류.상품분류코드, .창고번호 = 1}, DatabaseManager.cls기록종류.추가, False, False, False, False))
 
         Dim f As Form = 메뉴("6172")
         Try
@@ -50,6 +53,14 @@ Public Class ProductPriceGradeTests
             CType(칸("btn등급자동삭제"), Button).PerformClick()
             Assert.Equal("0", StartDatabaseFixture.값("SELECT COUNT(*) FROM " & cls상품별가격등급.TBLNAME_상품별가격등급))
             Assert.Equal("False", 상품목록.ActiveSheet.Cells(0, 0).Text)
+            ' A class with no grades: 등급자동추가 adds nothing and leaves the tick off.
+            tree.SelectedNode = tree.Nodes.Find(빈분류.상품분류코드, True)(0)
+            grid.CurrentCell = grid(2, 0)
+            grid.CurrentCell = grid(3, 0)
+            CType(칸("btn등급자동추가"), Button).PerformClick()
+            Assert.Equal("0", StartDatabaseFixture.값("SELECT COUNT(*) FROM " & cls상품별가격등급.TBLNAME_상품별가격등급))
+            Assert.Equal("False", 상품목록.ActiveSheet.Cells(0, 0).Text)
+            Assert.Single(m_대화상자)
         Finally
             f.Close()
         End Try
