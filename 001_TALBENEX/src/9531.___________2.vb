@@ -274,14 +274,14 @@ Public Class StockLedgerForm
         Dim y, m, d As Integer
 
         ' This moves both pickers into the accounting year and keeps their month and day. A day
-        ' that does not exist in that year makes Date.Parse throw.
+        ' that does not exist in that year, such as 29 February, becomes the month's last day.
         y = CInt(cls공통.checknull(Common.g_장돌환경.m_str회계연도, "N"))
         m = Me.sdt시작일자.Value.Month
-        d = Me.sdt시작일자.Value.Day
+        d = Math.Min(Me.sdt시작일자.Value.Day, Date.DaysInMonth(y, m))
         Me.sdt시작일자.Value = Date.Parse(Format(y, "0000") & "-" & Format(m, "00") & "-" & Format(d, "00"))
 
         m = Me.sdt종료일자.Value.Month
-        d = Me.sdt종료일자.Value.Day
+        d = Math.Min(Me.sdt종료일자.Value.Day, Date.DaysInMonth(y, m))
         Me.sdt종료일자.Value = Date.Parse(Format(y, "0000") & "-" & Format(m, "00") & "-" & Format(d, "00"))
     End Sub
 
@@ -775,6 +775,7 @@ Public Class StockLedgerForm
 
 
                 End With
+                frm별도.Dispose()
 
         End Select
     End Sub
