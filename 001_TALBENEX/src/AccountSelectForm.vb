@@ -150,7 +150,7 @@ Public Class AccountSelectForm
         Try
             m_bSelected = True
             ' This takes the account last read by LeaveCell, not the row under the cursor now.
-            ' Choosing before any cell change returns whatever m_cls은행계좌 held before.
+            ' Choosing before any cell change returns the active row read when the list was loaded.
             m_계좌번호 = m_cls은행계좌.계좌번호
             Me.Close()
         Catch Excep As Exception
@@ -195,6 +195,7 @@ Public Class AccountSelectForm
             displaySpread = m_cls은행계좌.loadSpread은행계좌(SCR_ID, g_작업환경.작업일자, spread은행계좌, strFieldsArray, 8, "", m_n계좌개수, m_d총은행기초잔액, m_d총은행잔액, m_d총차입금잔액, False)
             If (Not displaySpread) Then Exit Try
 
+            getValueSpreadRow은행계좌(spread은행계좌.ActiveSheet.ActiveRowIndex)
             setDialogItems(m_cls은행계좌)
 
         Catch Excep As Exception
