@@ -218,7 +218,10 @@ ENDPROC:
             g_작업환경.화면보호기_시작시간 = Date.Now
             Me.Cursor = Cursors.WaitCursor
 
-            If Me.displaySpread() = False Then GoTo ENDPROC
+            If Me.displaySpread() = False Then
+                b = False
+                GoTo ENDPROC
+            End If
         Catch ex As Exception
             b = False
             MsgBox(ex.ToString, vbCritical)
