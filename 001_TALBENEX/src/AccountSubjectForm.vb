@@ -362,7 +362,7 @@ Partial Public Class AccountSubjectForm
 
                 Me.ed계정코드.Text = .계정코드
                 Me.ed계정명.Text = .계정명
-                Me.ed계정표기명.Text = .계정명
+                Me.ed계정표기명.Text = .계정표기명
                 Me.ed비고.Text = .비고
                 Me.cb분류레벨.Text = CStr(.분류레벨)
                 Me.ed내부계정코드.Text = .내부계정코드
