@@ -213,7 +213,7 @@ Partial Public Class AfterSalesLedgerForm
 
             Call cls공통.spread키재정의(spread관리대장, False)
 
-            celltype_text.WordWrap = False
+            celltype_text.WordWrap = True
             ' Each linked-document grid gets an identical layout, so the 18-column load in
             ' displaySpread fits all six.
             Call do_InitSpread(spread입고)
@@ -609,6 +609,7 @@ exit_function:
                 End If
             End If
         End With
+        Return True
     End Function
 
     ''' <summary>
