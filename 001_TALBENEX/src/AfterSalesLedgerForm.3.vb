@@ -645,8 +645,8 @@ DONE:
         dlg2204 = New ReceiptForm
 
         With dlg2204
-            ' This prints whichever case m_대장 last held from another action. The active row is not
-            ' reread here.
+            ' The case of the active row is reread first, so this prints the case that is selected now.
+            m_대장.read레코드(CLng(cls공통.checknull(spread관리대장.ActiveSheet.GetValue(spread관리대장.ActiveSheet.ActiveRowIndex, clsAS관리대장.COL_LIST.ID), "L")))
             .setAS대장(m_대장)
             .initMe()
             If .m_b오류발생 = False Then
