@@ -378,6 +378,7 @@ Partial Public Class AfterSalesLedgerForm
                     End If
                 End If
             End With
+            dlg계산서.Dispose()
 
         Catch ex As Exception
             disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
