@@ -636,6 +636,7 @@ Partial Public Class AfterSalesVoucherForm
             End With
 
         Catch ex As Exception
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
         End Try
     End Sub
 
