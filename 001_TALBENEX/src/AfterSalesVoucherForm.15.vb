@@ -174,7 +174,7 @@ Partial Public Class AfterSalesVoucherForm
                 .수리비 = c전표.카드수수료
 
                 .운반비 = c전표.운반비
-                If .운반비 <> 0 Then .합계금액 = .운반비
+                If .운반비 <> 0 Then .합계금액 = .합계금액 + .운반비
 
 
                 ' Receivables net minus payables net. Example: receivable debit 500 and credit
@@ -487,12 +487,16 @@ Partial Public Class AfterSalesVoucherForm
 
             dlg = New TaxInvoiceForm
 
-            With dlg
-                Call .set세금계산서(c세금계산서)
-                Call .ShowDialog()
+            Try
+                With dlg
+                    Call .set세금계산서(c세금계산서)
+                    Call .ShowDialog()
 
-                If .m_b오류발생 Then Exit Sub
-            End With
+                    If .m_b오류발생 Then Exit Sub
+                End With
+            Finally
+                dlg.Dispose()
+            End Try
 
         Catch ex As Exception
             Call disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
