@@ -409,13 +409,6 @@ Partial Public Class AfterSalesVoucherForm
                         If Not cls매입매출장.loadSpread매입매출장2120(spread환입, strFieldArray, 22, m_대장.환입일자, m_대장.환입전표번호, m_대장.환입전표종류, m_전표.창고번호, 반입금액, m_전표.부가세율) Then Return False
                     End If
 
-                    If Not g_작업환경.b단일계좌사용 AndAlso Not cls은행계좌내역.copy계좌내역레코드(m_전표.거래일자, m_이전전표.전표번호, m_전표.전표번호) Then
-                        Return False
-                    End If
-
-                    If Not g_작업환경.b단일카드사용 AndAlso Not cls카드내역.copy카드내역레코드(m_전표.거래일자, m_이전전표.전표번호, m_전표.전표번호) Then
-                        Return False
-                    End If
                     ' In view mode slip type, date and customer are disabled and the remarks
                     ' become read-only.
                     cb전표종류.Enabled = False
