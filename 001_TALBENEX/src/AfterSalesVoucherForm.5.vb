@@ -619,6 +619,7 @@ transfer_err:
 
 
         m_bDoEvents = True
+        frmNew전표.Dispose()
 
         Return b성공
     End Function
