@@ -104,7 +104,7 @@ Partial Public Class AfterSalesVoucherForm
         End With
 
         With 분개
-            If Not .상품관련자료기록(ScreenId, 매출전표, spread입고, 4, 8, 10, 11, 13, 14, 15, 16, 9, 17, 18, 19, True) Then Exit Function
+            If Not .상품관련자료기록(ScreenId, 매출전표, spread임시, 4, 8, 10, 11, 13, 14, 15, 16, 9, 17, 18, 19, True) Then Exit Function
             If Not .전표관련자료기록(ScreenId, 매출전표, True) Then Exit Function
             If Not .거래처관련자료기록(ScreenId, 매출전표) Then Exit Function
         End With
@@ -360,8 +360,8 @@ finished:
 
                 With m_대장
                     Select Case .처리상태
-                        ' Statuses 10, 11 and 12 keep the intake voucher as it is. There is no
-                        ' rewrite, no journal entry, and 접수전표번호 is left unchanged.
+                        ' Statuses 10, 11 and 12 cancel the case: the intake voucher voided above
+                        ' is not rewritten, there is no journal entry, and 접수전표번호 is left unchanged.
                         Case "10", "11", "12"
                         Case Else
                             With m_전표
@@ -605,8 +605,8 @@ ProcessDaein:
                                     .m_거래일자 = m_대장.선출고일자
                                 End If
                                 ' If the advance-shipment and return flags are both set, this
-                                ' block runs last. Its date then wins, and the same form number is
-                                ' stored in both ledger fields.
+                                ' block runs last. Its date then wins, and the form number is
+                                ' stored only as the return number.
                                 If b환입매입매출장대입 Then
                                     .m_str전표종류 = cls전표종류.AS선출고
                                     .m_str전표종류2 = ""
@@ -637,7 +637,7 @@ ProcessDaein:
                                 m_대장.교체전표종류 = frm.m_str전표종류
                                 m_대장.update교체전표()
                             End If
-                            If b선출고매입매출장대입 Then
+                            If b선출고매입매출장대입 And Not b환입매입매출장대입 Then
                                 m_대장.선출고전표번호 = frm.m_전표번호
                                 m_대장.선출고전표종류 = frm.m_str전표종류
                                 m_대장.update선출고전표()
@@ -692,6 +692,7 @@ DID:
         End If
 
         m_bDoEvents = True
+        frm.Dispose()
 
         If g_작업환경.b로그기록여부_전표작업 = True Then
             If bReturn = True Then
