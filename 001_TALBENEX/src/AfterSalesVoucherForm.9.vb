@@ -210,9 +210,9 @@ Partial Public Class AfterSalesVoucherForm
 		ButtonTool44.SharedProps.Caption = "재고조정"
 		Appearance12.Image = CType(resources.GetObject("Appearance18.Image"), Object)
 		ButtonTool12.SharedProps.AppearancesSmall.Appearance = Appearance12
-		ButtonTool12.SharedProps.Caption = "저장 후 명세서출력(CTRL+F12)"
+		ButtonTool12.SharedProps.Caption = "저장 후 명세서출력"
 		ButtonTool12.SharedProps.DisplayStyle = Infragistics.Win.UltraWinToolbars.ToolDisplayStyle.ImageAndText
-		ButtonTool12.SharedProps.Shortcut = System.Windows.Forms.Shortcut.CtrlF12
+		ButtonTool12.SharedProps.Shortcut = System.Windows.Forms.Shortcut.None
 		Appearance13.Image = CType(resources.GetObject("Appearance19.Image"), Object)
 		ButtonTool13.SharedProps.AppearancesSmall.Appearance = Appearance13
 		ButtonTool13.SharedProps.Caption = "저장 후 닫기(F12)"
