@@ -361,7 +361,7 @@ Partial Public Class AfterSalesVoucherForm
                 Exit Sub
             End If
 
-            get카드정보()
+            If Not get카드정보() Then Exit Sub
             lb카드은행명.Text = m_신용카드.거래은행명
             lb카드수수료율.Text = m_신용카드.카드수수료율
 
@@ -397,12 +397,13 @@ Partial Public Class AfterSalesVoucherForm
     '입고, 출고, 교체, 대금입금 등을 처리하기위해 전표종류, 작업종류를 지정하여 전표처리화면을
     '띠우게하는 함수
     Private Sub process전표(ByVal str전표종류 As String, ByVal str작업종류 As String)
-        Dim fm입출금 As New VoucherEntryForm
-        Dim fmAS전표 As New AfterSalesVoucherForm
+        Dim fm입출금 As VoucherEntryForm = Nothing
+        Dim fmAS전표 As AfterSalesVoucherForm = Nothing
         Dim pt As System.Drawing.Point
 
         Select Case str전표종류
             Case cls전표종류.입금, cls전표종류.출금
+                fm입출금 = New VoucherEntryForm
                 ' The child's lower right corner is aligned with this form's. For example, this
                 ' form at (100,50) with size 800x600 and a child of 400x300 gives (500,350).
                 pt = New Point(Me.Location.X + Me.Size.Width - fm입출금.Size.Width, Me.Location.Y + Me.Size.Height - fm입출금.Size.Height)
@@ -433,6 +434,7 @@ Partial Public Class AfterSalesVoucherForm
                 End If
 
             Case cls전표종류.매입, cls전표종류.매출, cls전표종류.AS선출고, cls전표종류.데모수탁, cls전표종류.데모위탁, cls전표종류.판매수탁, cls전표종류.판매위탁, cls전표종류.재고조정
+                fmAS전표 = New AfterSalesVoucherForm
                 fmAS전표.Text = "2210-A/S " & str작업종류
                 Select Case str작업종류
                     Case DatabaseManager.cls작업종류.추가
