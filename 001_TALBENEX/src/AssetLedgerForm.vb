@@ -334,9 +334,8 @@ Public Class AssetLedgerForm
     End Sub
 
     ''' <summary>
-    ''' The detail panel is read into m_유형자산관리대장 before loading. A non-numeric quantity, cost or
-    ''' useful life makes getItems throw. The Catch then leaves bret False, and the detail panel is
-    ''' cleared.
+    ''' The search conditions (account class, subject and keyword) are read into m_유형자산관리대장
+    ''' before loading. On an exception bret stays False, and the detail panel is cleared.
     ''' </summary>
     Private Sub process검색()
         '------------------------------------------------------------------------------------
@@ -354,7 +353,7 @@ Public Class AssetLedgerForm
             ' Any search counts as activity for the screen-saver timer.
             g_작업환경.화면보호기_시작시간 = DateTime.Now
             '검색을 실행한다.
-            Call getItems()
+            Call get검색조건()
             bret = m_유형자산관리대장.loadSpread비유동자산(ScreenId, spread비유동자산)
             If bret = True Then
                 Call set검색결과()
@@ -825,6 +824,7 @@ Public Class AssetLedgerForm
         current_row = 0
 
         FSIZE_자료 = g_작업환경.일반보고서_자료글꼴_크기
+        If Me.font자료 IsNot Nothing Then Me.font자료.Dispose()
         Me.font자료 = New System.Drawing.Font(g_작업환경.일반보고서_자료글꼴_이름, FSIZE_자료, FontStyle.Regular, GraphicsUnit.Millimeter)
 
     End Sub
@@ -873,17 +873,17 @@ Public Class AssetLedgerForm
         Dim slen_t As String
         Dim x, y As Single
 
-        strs(0) = "거래일자"
-        strs(1) = "전표번호"
-        strs(2) = "전표종류"
-        strs(3) = "매입수량"
-        strs(4) = "매입단가"
-        strs(5) = "매입금액"
-        strs(6) = "VAT"
-        strs(7) = "매출수량"
-        strs(8) = "매출단가"
-        strs(9) = "매출금액"
-        strs(10) = "VAT"
+        strs(0) = spread비유동자산.ActiveSheet.ColumnHeader.Cells(0, 0).Text
+        strs(1) = spread비유동자산.ActiveSheet.ColumnHeader.Cells(0, 1).Text
+        strs(2) = spread비유동자산.ActiveSheet.ColumnHeader.Cells(0, 2).Text
+        strs(3) = ""
+        strs(4) = spread비유동자산.ActiveSheet.ColumnHeader.Cells(0, 8).Text
+        strs(5) = ""
+        strs(6) = ""
+        strs(7) = ""
+        strs(8) = ""
+        strs(9) = ""
+        strs(10) = ""
         strs(11) = "비고"
 
         fldTitle = strs
@@ -964,7 +964,7 @@ Public Class AssetLedgerForm
 
                 For j = 0 To UBound(fld_x)
                     str = fldTitle(j)
-                    ss = e.Graphics.MeasureString(str, Me.Font)
+                    ss = e.Graphics.MeasureString(str, font자료타이틀)
                     curr_x = base_x + mm2unit(fld_x(j)) - ss.Width
                     e.Graphics.DrawString(str, font자료타이틀, brush, curr_x, curr_y)
                 Next j
@@ -984,7 +984,7 @@ Public Class AssetLedgerForm
                 data_step = mm2unit(FSIZE_자료 + 0.5)
 
                 ' Lines per page. With a 3.2 mm font: (272 − 32.4) / 3.7 ≈ 65 rows.
-                lLoop = (end_y - start_y) / data_step
+                lLoop = (end_y - start_y) \ data_step
 
                 '마지막 줄을 출력한다.
                 y = base_y + end_y
@@ -1057,6 +1057,8 @@ Public Class AssetLedgerForm
                                         str = cls작업환경.format_internal(CDbl(cls공통.checknull(.Cells(rowCount, 8).Text, "D")))
                                     Case 12
                                         str = Trim(cls공통.checknull(.Cells(rowCount, 12).Text, "S"))
+                                    Case Else
+                                        str = ""
                                 End Select
 
                                 ss = e.Graphics.MeasureString(str, font자료)
@@ -1087,6 +1089,8 @@ Public Class AssetLedgerForm
                 e.HasMorePages = True
             End If
         End With
+
+        myPen.Dispose()
 
 
     End Sub
@@ -1120,7 +1124,7 @@ Public Class AssetLedgerForm
                     .Landscape = False
                     ' PaperSize takes hundredths of an inch: 1169 is 296.9 mm tall, which leaves
                     ' room for the 272 mm bottom rule and the footer.
-                    .PaperSize = New PaperSize("A4", 807, 1169)
+                    .PaperSize = New PaperSize("A4", 827, 1169)
                     .Margins.Left = 0
                     .Margins.Top = 0
                     .Margins.Right = 0
@@ -1232,7 +1236,7 @@ Public Class AssetLedgerForm
             Case "처분"
                 Call Me.process처분()
 
-            Case "수정:"
+            Case "수정"
                 Me.process수정()
 
             Case "폐기"
