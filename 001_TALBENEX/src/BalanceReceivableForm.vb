@@ -87,6 +87,7 @@ Partial Public Class BalanceReceivableForm
         cls환경설정.setConfigString폴더별("상호열표시", CStr(chk상호.Checked), cls공통.getScrId(ScreenId))
         cls환경설정.setConfigString폴더별("거래처코드열표시", CStr(chk거래처코드.Checked), cls공통.getScrId(ScreenId))
         cls환경설정.setConfigString폴더별("대표자열표시", CStr(chk대표자.Checked), cls공통.getScrId(ScreenId))
+        cls환경설정.setConfigString폴더별("담당자열표시", CStr(chk담당자.Checked), cls공통.getScrId(ScreenId))
         cls환경설정.setConfigString폴더별("기초잔액열표시", CStr(chk기초잔액.Checked), cls공통.getScrId(ScreenId))
         cls환경설정.setConfigString폴더별("외상매출열표시", CStr(chk외상매출.Checked), cls공통.getScrId(ScreenId))
         cls환경설정.setConfigString폴더별("카드외상열표시", CStr(chk카드외상매출.Checked), cls공통.getScrId(ScreenId))
