@@ -130,6 +130,7 @@ Partial Public Class BankAccountForm
         With dlg6211
             .m_strCallerID = cls공통.getScrId(ScreenId)
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 
@@ -140,6 +141,7 @@ Partial Public Class BankAccountForm
         With dlg6212
             .m_strCallerID = cls공통.getScrId(ScreenId)
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 
@@ -260,6 +262,7 @@ Partial Public Class BankAccountForm
         Dim string_y As Single
         Dim string_x_end As Single
 
+restart_page:
         current_page = page_no
         pageskip = e.PageSettings.PrinterSettings.PrintRange
         from_page = e.PageSettings.PrinterSettings.FromPage
@@ -286,9 +289,9 @@ Partial Public Class BankAccountForm
         With spread은행계좌.ActiveSheet
 
             ' Pages are drawn only when PrintRange is 0 (AllPages), or 2 (SomePages) with page_no
-            ' inside FromPage..ToPage. On a skipped page no rows are consumed and current_row
-            ' stays where it was.
-            If (pageskip = 0 Or (pageskip = 2 And current_page >= from_page And current_page <= most)) And most_rows < .RowCount Then
+            ' up to ToPage. Pages before FromPage are laid out to consume their rows, then
+            ' cleared and not emitted.
+            If (pageskip = 0 Or (pageskip = 2 And current_page <= most)) And most_rows < .RowCount Then
                 left_margin = base_x + mm2unit(paper_width / 2)
                 top_margin = base_y + mm2unit(1)
                 string_x = left_margin
@@ -617,6 +620,7 @@ continue_multiline:
             End If
 
             page_no = page_no + 1
+            If pageskip = 2 And current_page < from_page And e.HasMorePages Then GoTo restart_page
         End With
     End Sub
 
