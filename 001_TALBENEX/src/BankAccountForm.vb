@@ -423,6 +423,7 @@ Partial Public Class BankAccountForm
             f.ShowDialog()
             m_bModified = f.m_bModified
             m_b기초잔액변경 = f.m_b기초잔액변경
+            f.Dispose()
 
             ' The opening balance total is recalculated only when the dialog reports that an
             ' opening balance changed.
