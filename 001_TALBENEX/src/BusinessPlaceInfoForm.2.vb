@@ -16,7 +16,7 @@ Partial Public Class BusinessPlaceInfoForm
     Private Sub btn우편번호_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn우편번호.Click
         If m_bDoEvents = False Then Exit Sub
         Try
-            Dim f As New PostalCodeSearchForm
+            Using f As New PostalCodeSearchForm
             f.ShowDialog()
             ' An empty postal code leaves both fields unchanged, as when the dialog closes without
             ' a pick.
@@ -27,6 +27,7 @@ Partial Public Class BusinessPlaceInfoForm
                 ' Caret goes after the address so the rest can be typed on.
                 ed주소.SelectionStart = Len(ed주소.Text)
             End If
+            End Using
 
         Catch ex As Exception
             Call disErrMsg(BusinessPlaceInfoForm.SCR_ID, "오류가 발생되었습니다.", ex, 0)
