@@ -61,6 +61,7 @@ Public Class CardAmountForm
     Public m_d카드수수료 As Double
     '-- 
     Private m_bDoEvents As Boolean = False
+    Private m_b기록완료 As Boolean = False
     '-- 영향을 미치는 table에 대한 Business Object
     Private m_cls신용카드 As New cls신용카드("")
     Private m_카드내역 As New cls카드내역("")
@@ -242,7 +243,9 @@ Public Class CardAmountForm
             '-- 관련전표정보 : 중복해서 사용할수 있으므로 특별히 취급
             m_카드내역.관련전표번호 = cls공통.checknull(spread카드내역.ActiveSheet.Cells(row, COL_관련전표번호).Text, "N")
             ' 관련일자 and 관련전표종류 are read only when the row has a related voucher number other than
-            ' 0. A blank date cell leaves 관련일자 unassigned.
+            ' 0. A blank date cell leaves 관련일자 at its default.
+            m_카드내역.관련일자 = Nothing
+            m_카드내역.관련전표종류 = Nothing
             If m_카드내역.관련전표번호 <> 0 Then
                 Dim str관련일자 As String
                 '
@@ -363,6 +366,7 @@ Public Class CardAmountForm
             ' Every event handler checks m_bDoEvents, so grid and key events raised while rows are
             ' read and written are ignored.
             m_bDoEvents = False 'No Event!!
+            m_b기록완료 = False
             '-- begin transaction
             Call DatabaseManager.beginTrans()
             bGoodDidFlag = True
@@ -405,7 +409,7 @@ Public Class CardAmountForm
                         m_d카드수수료율 = m_카드내역.카드수수료율
                     End If
                 Else
-                    Exit For
+                    GoTo ErrorExit
                 End If
             Next
 
@@ -415,6 +419,7 @@ Public Class CardAmountForm
             End If
             m_bModified = True
             m_bDoEvents = True 'Event정상화
+            m_b기록완료 = True
             ' Closing raises CardAmountForm_Closing, which runs process수정자료검사 before the form goes
             ' away.
             Me.Close()
@@ -424,7 +429,7 @@ Public Class CardAmountForm
             bGoodDidFlag = False
             MsgBox(ex.ToString, MsgBoxStyle.Critical)
         End Try
-' Reached by GoTo when the delete, a row write or the commit fails, and also after the Catch
+' Reached by GoTo when the delete, a row read or write or the commit fails, and after the Catch
 ' block. The Catch already rolls back and clears bGoodDidFlag, so this label does not roll back a
 ' second time. Every failure path turns m_bDoEvents back on.
 ErrorExit:
@@ -512,11 +517,12 @@ ErrorExit:
 
             ' The prompt appears only when at least one row has a card number and something
             ' changed. Otherwise closing goes ahead.
-            If b내용있음 And m_bModified Then
+            If b내용있음 And m_bModified And Not m_b기록완료 Then
                 Select Case MsgBox("수정된 내용이 있습니다. 기록하겠습니까?", _
                     MsgBoxStyle.ApplicationModal Or MsgBoxStyle.YesNoCancel)
                     Case MsgBoxResult.Yes
                         Call process기록()
+                        If Not m_b기록완료 Then Return False
                         m_bModified = False
                         Return True
 
