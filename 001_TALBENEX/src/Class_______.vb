@@ -255,6 +255,7 @@ Public Class cls상품매입가격
             dr.Close()
         Catch ex As Exception
             bOK = False
+            DatabaseManager.resetodbcCmd(cmd, dr)
             Throw New Exception(ex.ToString)
         End Try
         DatabaseManager.resetodbcCmd(cmd, dr)
