@@ -96,6 +96,7 @@ Partial Public Class ClientLedgerForm
                 ' Exit Function inside the Try skips the cursor reset at the end, so the
                 ' cursor is restored here first.
                 Cursor = Cursors.Default
+                displaySpread거래처원장 = False
                 Exit Function
             End If
             ' A failed load only sets the False result. Totals and the confirmation status
