@@ -271,14 +271,22 @@ Partial Public Class ClientLedgerForm
             cls공통.getSplitValue(Me.ed거래처명.Text, 0) & "_" & _
             DateTime.Now.ToShortDateString & ".xls"
 
+            Dim b보호(spread거래처원장.Sheets.Count - 1) As Boolean
             With spread거래처원장
-                ' Every sheet is unprotected before saving, and protection is not set back
+                ' Every sheet is unprotected before saving, and each sheet's protection is set back
                 ' afterwards.
                 For i = 0 To .Sheets.Count - 1
+                    b보호(i) = .Sheets(i).Protect
                     .Sheets(i).Protect = False
                 Next
             End With
-            spread거래처원장.SaveExcel(filename, FarPoint.Win.Spread.Model.IncludeHeaders.BothCustomOnly)
+            Try
+                spread거래처원장.SaveExcel(filename, FarPoint.Win.Spread.Model.IncludeHeaders.BothCustomOnly)
+            Finally
+                For i = 0 To b보호.Length - 1
+                    spread거래처원장.Sheets(i).Protect = b보호(i)
+                Next
+            End Try
 
 
         Catch ex As Exception
@@ -320,7 +328,10 @@ Partial Public Class ClientLedgerForm
     End Sub
 
     Private Sub pd1_EndPrint(ByVal Sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
-
+        If font자료 IsNot Nothing Then
+            font자료.Dispose()
+            font자료 = Nothing
+        End If
     End Sub
 
     Private Sub pd1_QueryPageSettings(ByVal Sender As Object, ByVal e As System.Drawing.Printing.QueryPageSettingsEventArgs)
