@@ -14,13 +14,14 @@ Partial Public Class ClientLedgerForm
 #Region "인쇄루틴"
     ''' <summary>
     ''' Runs once per printed page. current_row and page_no live outside the handler, so each call
-    ''' continues from the row where the previous page stopped, and page_no counts every call,
+    ''' continues from the row where the previous page stopped, and page_no counts every page,
     ''' including pages outside the chosen range.
     ''' </summary>
     Private Sub pd1_PrintPage(ByVal Sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
         Dim v_pos_code As Integer = e.PageSettings.PrinterSettings.PrintRange
         Dim v_page_from As Integer = e.PageSettings.PrinterSettings.FromPage
         Dim v_page_to As Integer = e.PageSettings.PrinterSettings.ToPage
+        Dim bSkip As Boolean = (v_pos_code = 2 And page_no < v_page_from)
         Dim bFinished As Boolean = False
         Dim color_내역 As Color = Color.Red
         Dim color_외출 As Color = Color.Blue
@@ -35,6 +36,7 @@ Partial Public Class ClientLedgerForm
         End If
         With e
             .Graphics.Clear(Color.White)
+            If bSkip Then .Graphics.SetClip(RectangleF.Empty)
             Dim v_row As Integer
             Dim sz As SizeF
             Dim msg As String
@@ -49,11 +51,12 @@ Partial Public Class ClientLedgerForm
             Try
                 With spread거래처원장.ActiveSheet
                     v_row = current_row
-                    ' PrintRange 0 is AllPages and 2 is SomePages. A page is drawn only when all
-                    ' pages are printed or page_no lies within FromPage..ToPage, and only while
-                    ' spread rows remain. Otherwise the body is skipped and only the HasMorePages
-                    ' decision below runs.
-                    If (v_pos_code = 0 Or (v_pos_code = 2 And (page_no >= v_page_from And page_no <= v_page_to))) And v_row < .RowCount Then
+                    ' PrintRange 0 is AllPages and 2 is SomePages. A page is laid out only when all
+                    ' pages are printed or page_no is at most ToPage, and only while spread rows
+                    ' remain. Pages before FromPage are laid out with an empty clip, so their rows
+                    ' are used up without drawing. Otherwise the body is skipped and only the
+                    ' HasMorePages decision below runs.
+                    If (v_pos_code = 0 Or (v_pos_code = 2 And page_no <= v_page_to)) And v_row < .RowCount Then
                         '제목
                         w = 210 - 13
                         h = 297 - 36
@@ -73,7 +76,7 @@ Partial Public Class ClientLedgerForm
                         y = base_y + mm2unit(10)
                         str_width = x
                         str_height = y
-                        msg = "거래처명: " + cls공통.getSplitValue(Trim(ed거래처명.Text), 0) + "(" + cls공통.getSplitValue(Trim(ed거래처명.Text), 0) + ")" + ", 전표종류: "
+                        msg = "거래처명: " + cls공통.getSplitValue(Trim(ed거래처명.Text), 0) + "(" + cls공통.getSplitValue(Trim(ed거래처명.Text), 1) + ")" + ", 전표종류: "
                         If m_cls검색조건.전표종류 = "" Then
                             msg += "전체"
                         Else
@@ -529,6 +532,10 @@ Partial Public Class ClientLedgerForm
                         End If
                     End If
                     page_no = page_no + 1
+                    If bSkip And e.HasMorePages Then
+                        e.Graphics.ResetClip()
+                        pd1_PrintPage(Sender, e)
+                    End If
                 End With
             Catch ex As Exception
             End Try
