@@ -438,11 +438,8 @@ Partial Class ClientMasterForm
         ed기초외상매입금액.Enabled = bVal
         ed기초외상매출금액.Enabled = bVal
 
-        ' This line runs even when bVal is True, so enableAllButton never enables the card
-        ' opening-balance field. Because enableAllButton(True) runs last in setAuthority, a
-        ' user with every right has the field disabled again even after the opening-balance
-        ' right enabled it.
-        ed기초카드외상매출금액.Enabled = False
+        ' The card opening-balance field follows bVal like the other opening-balance fields.
+        ed기초카드외상매출금액.Enabled = bVal
     End Sub
 
 
