@@ -387,6 +387,9 @@ Partial Public Class ClientMasterForm
                 Case 22
                     buf = CStr(거래처마스터.ID) 'ID
 
+                Case Else
+                    Continue For
+
             End Select
 
             spread거래처마스터.ActiveSheet.Cells(j, i).Text = buf
@@ -460,12 +463,14 @@ Partial Public Class ClientMasterForm
 
             With m_거래처
                 ' The master row, opening balances and credit terms are written in one
-                ' transaction. A False from the balance or credit write goes to LABEL_FAIL, which
-                ' rolls back.
+                ' transaction. A False from the master, balance or credit write goes to LABEL_FAIL,
+                ' which rolls back.
                 If .write거래처마스터레코드(m_거래처, cls기록종류.갱신, True) Then
                     If Not .기초잔액.write기초잔액() Then GoTo LABEL_FAIL
 
                     If Not m_거래처여신한도.write레코드() Then GoTo LABEL_FAIL
+                Else
+                    GoTo LABEL_FAIL
                 End If
             End With
 
