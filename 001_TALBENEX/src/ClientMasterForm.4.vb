@@ -333,6 +333,7 @@ L_ERR:
             frm.m_strCallerID = cls공통.getScrId(ScreenId)
             ' Modal, so this screen waits until the import form closes.
             frm.ShowDialog()
+            frm.Dispose()
         Catch ex As Exception
             disErrMsg(ScreenId, "오류가 발생되었습니다.", ex.ToString, 0)
         End Try
@@ -396,7 +397,10 @@ L_ERR:
 
         If Not e.PageSettings.Color Then
             ' A light gray mark is used when the page prints without color.
-            demoBrush = New SolidBrush(Color.LightGray)
+            Dim oldDemoBrush As SolidBrush = TryCast(demoBrush, SolidBrush)
+            If oldDemoBrush Is Nothing OrElse oldDemoBrush.Color <> Color.LightGray Then
+                demoBrush = New SolidBrush(Color.LightGray)
+            End If
         End If
 
         Dim dx, dx1, dy As Single
