@@ -74,8 +74,8 @@ Partial Public Class ClientMasterForm
     Private bFirstTime As Boolean = True
 
     Private Sub process인쇄()
-        Dim str작업내용 As String
-        Dim str작업구분 As String
+        Dim str작업내용 As String = "거래처 인쇄"
+        Dim str작업구분 As String = "자료 인쇄"
         Dim b인쇄 As Boolean
         Dim dlgResult As DialogResult
 
