@@ -539,6 +539,7 @@ Module DatabaseManager
             Catch ex As Exception
                 bReturn = False
                 Common.disErrMsg(scrid, "오류가 발생되었습니다.", ex, 0)
+                Exit While
             End Try
 
 			Application.DoEvents()
@@ -783,12 +784,14 @@ Module DatabaseManager
 						Case ConnectionState.Broken
 							bReturn = DatabaseManager.openDBTarget(g_odbcConnTarget, Common.g_작업환경.작업일자, False)
 							If bReturn = False Then
+								iRetry += 1
 								Continue Do
 							End If
 							Exit While
 						Case ConnectionState.Closed
 							bReturn = DatabaseManager.openDBTarget(g_odbcConnTarget, Common.g_작업환경.작업일자, False)
 							If bReturn = False Then
+								iRetry += 1
 								Continue Do
 							End If
 							Exit While
@@ -1269,6 +1272,7 @@ Module DatabaseManager
 
 		If b대화상자표시 = True Then
 			frmStatus.Visible = False
+			frmStatus.Dispose()
 		End If
 		Application.DoEvents()
 
