@@ -271,6 +271,12 @@ Partial Public Class DearMallSalesForm
                             End If
 
                             If Me.get매출품목정보(sale_item, j) = False Then
+                                If g_작업환경.DB종류 = "MYSQL" Then
+                                    If j > 0 Then
+                                        Call cls자동분개.상품관련자료삭제(SCR_ID, Me.m_전표, False)
+                                    End If
+                                    Call Me.m_전표.delete전표레코드(SCR_ID, False)
+                                End If
                                 GoTo RECOVER
                             End If
 
@@ -290,6 +296,7 @@ Partial Public Class DearMallSalesForm
                     ' Cost of sales is updated once, after every item row has been recorded.
                     If Me.m_전표.update매출원가(SCR_ID) = False Then
                         If g_작업환경.DB종류 = "MYSQL" Then
+                            Call cls자동분개.상품관련자료삭제(SCR_ID, Me.m_전표, False)
                             Call Me.m_전표.delete전표레코드(SCR_ID, False) 'add20121029
                         End If
 
@@ -569,7 +576,7 @@ RECOVER:
                             .주문번호 = Me.m_cls매출주문서.주문번호
                             result = .read레코드()
                             If result = False Then
-                                Exit For
+                                GoTo RECOVER
                             End If
 
                             Me.m_clsSale.sale_no = 0
@@ -583,7 +590,7 @@ RECOVER:
                                     Me.m_clsSale.sale_no = .승인번호
                                     result = Me.m_clsSale.read레코드()
                                     If result = False Then
-                                        Exit For
+                                        GoTo RECOVER
                                     End If
                                 End If
                             Else
@@ -724,7 +731,10 @@ RECOVER:
                                             End If
 
                                         Case Else
-                                            Call do전표직접등록("승인", cls매출건별, cls매출품목)
+                                            result = do전표직접등록("승인", cls매출건별, cls매출품목)
+                                            If result = False Then
+                                                GoTo RECOVER
+                                            End If
                                             .전표일자 = Me.m_전표.거래일자
                                             .전표번호 = Me.m_전표.전표번호
                                     End Select
@@ -751,7 +761,10 @@ RECOVER:
                                             cls매출건별.finance_date = Me.m_clsSale.finance_date
                                             cls매출건별.slip_no = Me.m_clsSale.slip_no
 
-                                            Call do전표직접등록("승인해지", cls매출건별, cls매출품목)
+                                            result = do전표직접등록("승인해지", cls매출건별, cls매출품목)
+                                            If result = False Then
+                                                GoTo RECOVER
+                                            End If
                                         End If
                                     End If
 
@@ -803,7 +816,16 @@ RECOVER:
                                             End If
 
                                         Case Else
-                                            Call do전표직접등록("승인해지", cls매출건별, cls매출품목)
+                                            If Me.m_clsSale.slip_no <> 0 Then
+                                                Call .assignToSale(cls매출건별, b매출상품)
+                                                cls매출건별.finance_date = Me.m_clsSale.finance_date
+                                                cls매출건별.slip_no = Me.m_clsSale.slip_no
+
+                                                result = do전표직접등록("승인해지", cls매출건별, cls매출품목)
+                                                If result = False Then
+                                                    GoTo RECOVER
+                                                End If
+                                            End If
                                     End Select
 
                                     .취소여부 = "Y"
