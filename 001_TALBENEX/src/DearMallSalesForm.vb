@@ -259,6 +259,7 @@ Partial Public Class DearMallSalesForm
             End With
 
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
