@@ -113,7 +113,7 @@ Public Class DearmallSalesImportForm
             spread아이디.ActiveSheet.RowCount = 20
 
         Catch ex As Exception
-
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
         End Try
 
         Me.Cursor = Cursors.Default
