@@ -449,6 +449,7 @@ Partial Public Class ElectronicDocumentForm
 
                     If spread세금계산서.ActiveSheet.RowCount > 0 Then
                         spread세금계산서.ActiveSheet.ActiveRowIndex = spread세금계산서.ActiveSheet.RowCount - 1
+                        process품목리스트검색(spread세금계산서.ActiveSheet.ActiveRowIndex)
                     End If
 
                 End If
