@@ -22,15 +22,24 @@ Partial Public Class ElectronicDocumentForm
             End If
             ' Time parts are joined with dots because Windows file names cannot contain colons.
             Dim fn As String = cls작업환경.출력문서폴더 & "\" & ScreenId & "_" & dt시작일자.Value.ToShortDateString & "_" & dt종료일자.Value.ToShortDateString & "_" & System.DateTime.Now.ToShortDateString & "_" & Format(System.DateTime.Now.Hour, "00") & "." & Format(System.DateTime.Now.Minute, "00") & "." & Format(System.DateTime.Now.Second, "00") & ".xls"
-            ' Protection is cleared on every sheet before saving and is not restored afterwards on
+            ' Protection is cleared on every sheet before saving and restored afterwards on
             ' screen.
+            Dim arrProtect(Me.spread세금계산서.Sheets.Count - 1) As Boolean
             With Me.spread세금계산서
                 Dim X As Integer
                 For X = 0 To .Sheets.Count - 1
+                    arrProtect(X) = .Sheets(X).Protect
                     .Sheets(X).Protect = False
                 Next
             End With
-            Me.spread세금계산서.SaveExcel(fn, FarPoint.Win.Spread.Model.IncludeHeaders.RowHeadersCustomOnly)
+            Try
+                Me.spread세금계산서.SaveExcel(fn, FarPoint.Win.Spread.Model.IncludeHeaders.RowHeadersCustomOnly)
+            Finally
+                Dim Y As Integer
+                For Y = 0 To arrProtect.Length - 1
+                    Me.spread세금계산서.Sheets(Y).Protect = arrProtect(Y)
+                Next
+            End Try
         Catch ex As Exception
             Common.disErrMsg(ScreenId, "엑셀파일로 저장중 오류가 발생하였습니다.", ex, 0)
         End Try
@@ -56,10 +65,12 @@ Partial Public Class ElectronicDocumentForm
 
         ' Resetting the counters here lets preview and then print each start from the first row.
         Me.FSIZE_자료 = CSng(g_작업환경.일반보고서_자료글꼴_크기)
+        If Me.font자료 IsNot Nothing Then Me.font자료.Dispose()
         Me.font자료 = New Font( _
             g_작업환경.일반보고서_자료글꼴_이름, Me.FSIZE_자료, FontStyle.Regular, GraphicsUnit.Millimeter _
         )
         ' 0.2mm smaller than the data font; used for the text columns of the aggregate layout.
+        If Me.font자료2 IsNot Nothing Then Me.font자료2.Dispose()
         Me.font자료2 = New Font(g_작업환경.일반보고서_자료글꼴_이름, CSng(Me.FSIZE_자료 - 0.2), FontStyle.Regular, GraphicsUnit.Millimeter)
     End Sub
 
@@ -80,12 +91,14 @@ Partial Public Class ElectronicDocumentForm
         from_page = e.PageSettings.PrinterSettings.FromPage
         to_page = e.PageSettings.PrinterSettings.ToPage
 
-        ' demoBrush is only replaced here, for monochrome output; process인쇄 sets Color from the
-        ' printer's SupportsColor.
+        ' For monochrome output a light gray demo brush is used for this page only; process인쇄
+        ' sets Color from the printer's SupportsColor.
+        Dim pageDemoBrush As Brush = Me.demoBrush
         If e.PageSettings.Color = False Then
-            Me.demoBrush = New SolidBrush(Color.LightGray)
+            pageDemoBrush = New SolidBrush(Color.LightGray)
         End If
 
+NEXT_PAGE:
         e.Graphics.Clear(Color.White)
 
         ' current_row and page_no live in fields, so each PrintPage call continues where the
@@ -93,11 +106,11 @@ Partial Public Class ElectronicDocumentForm
         Dim start_row As Integer = Me.current_row
         Dim sv As SheetView = Me.spread세금계산서.ActiveSheet
 
-        ' PrintRange 0 is AllPages and 2 is SomePages. Rows are drawn only when printing
-        ' everything or when this page lies in the range chosen in PrintDialog1, and only while
-        ' rows remain.
+        ' PrintRange 0 is AllPages and 2 is SomePages. Rows are laid out when printing
+        ' everything, or in SomePages mode for every page up to the last one chosen in
+        ' PrintDialog1, and only while rows remain. Pages before the range are cleared below.
         If ((str출력대상 = 0) Or _
-                ((str출력대상 = 2) And (page_no >= from_page) And (page_no <= to_page))) And _
+                ((str출력대상 = 2) And (page_no <= to_page))) And _
                 (start_row < sv.RowCount) Then
             Dim print_width As Double
             print_width = 195
@@ -285,8 +298,8 @@ Partial Public Class ElectronicDocumentForm
             ' demo text is drawn twice. It also replaces the company name printed in the footer.
             If g_작업환경.환경설정.valid인증키(g_작업환경) = False Or Mid(g_작업환경.회사정보.사업자번호, 1, 3) = cls환경설정.getZero3 Then
                 str = cls환경설정.GetDecodedManSangTable
-                e.Graphics.DrawString(str, Me.fontDemo, Me.demoBrush, Me.base_x, CSng(Me.base_y + 292.25))
-                e.Graphics.DrawString(str, Me.fontDemo, Me.demoBrush, Me.base_x, CSng(Me.base_y + 876.75))
+                e.Graphics.DrawString(str, Me.fontDemo, pageDemoBrush, Me.base_x, CSng(Me.base_y + 292.25))
+                e.Graphics.DrawString(str, Me.fontDemo, pageDemoBrush, Me.base_x, CSng(Me.base_y + 876.75))
             End If
             e.Graphics.DrawString(str, Me.font상호, Me.brush, tx, ty)
 
@@ -318,7 +331,10 @@ Partial Public Class ElectronicDocumentForm
 
                 Dim py As Single = ty
                 Dim max_y As Integer = CInt(ty)
+                ' The first pass only measures the row; it is drawn in the second pass if it fits.
+                Dim bMeasure As Boolean = True
 
+ROW_DRAW:
                 For X열번호 = 0 To UBound(arr열시작X)
                     ty = py
 
@@ -389,12 +405,12 @@ REDO:
 
 
                         If str2 <> "" Then
-                            e.Graphics.DrawString(str, fnt, Me.brush, tx, ty)
+                            If Not bMeasure Then e.Graphics.DrawString(str, fnt, Me.brush, tx, ty)
                             str = str2
                             ty += Me.data_step
                             GoTo REDO
                         End If
-                        e.Graphics.DrawString(str, fnt, Me.brush, tx, ty)
+                        If Not bMeasure Then e.Graphics.DrawString(str, fnt, Me.brush, tx, ty)
 
                     Else
                         fnt = Me.font자료
@@ -418,7 +434,7 @@ REDO:
                         tx = (Me.base_x + mm2unit(arr열시작X(X열번호))) - size.Width
 
                         Dim max_x As Integer = Me.base_x + mm2unit(arr열시작X(X열번호))
-                        e.Graphics.DrawString(str, fnt, Me.brush, tx, ty)
+                        If Not bMeasure Then e.Graphics.DrawString(str, fnt, Me.brush, tx, ty)
                     End If
 
                     If ty > max_y Then
@@ -426,6 +442,18 @@ REDO:
                     End If
 
                 Next
+
+                ' A row that would reach past the bottom rule moves to the next page, unless it is
+                ' the first row of the page.
+                If bMeasure Then
+                    If (max_y + Me.data_step > Me.end_y) And (i_row > 0) Then
+                        Exit Do
+                    End If
+                    bMeasure = False
+                    ty = py
+                    max_y = CInt(py)
+                    GoTo ROW_DRAW
+                End If
 
                 i_row += 1
                 current_row = current_row + 1
@@ -444,6 +472,16 @@ REDO:
             Loop
         End If
 
+        ' In SomePages mode a page before the range is cleared and the next page is laid out on
+        ' the same sheet.
+        If (str출력대상 = 2) And (page_no < from_page) Then
+            e.Graphics.Clear(Color.White)
+            If Me.current_row < sv.RowCount Then
+                Me.page_no += 1
+                GoTo NEXT_PAGE
+            End If
+        End If
+
         ' Stop when the rows run out, or in SomePages mode once the last requested page has been
         ' reached.
         If Me.current_row >= sv.RowCount Then
@@ -456,6 +494,7 @@ REDO:
             End If
         End If
 
+        If pageDemoBrush IsNot Me.demoBrush Then pageDemoBrush.Dispose()
         Me.page_no += 1
     End Sub
 
@@ -516,7 +555,7 @@ REDO:
     ''' </summary>
     Public Shared Sub threadCheckEBStatus_Method()
         Dim frm As ProgressForm = New ProgressForm
-        Dim objEB As New EB_CONNECTORLib.EB_Connector
+        Dim objEB As EB_CONNECTORLib.EB_Connector
         Dim nRet As Integer '함수 리턴값
         Dim wErrCode As Integer = 0 '에러 코드
         Dim sInitParam As String = ""
@@ -544,6 +583,8 @@ REDO:
 
         ' Flag stays True while the check runs and is reset at the end.
         m_bRunEBStatusCheckThread = True
+        Try
+        objEB = New EB_CONNECTORLib.EB_Connector
 
         frm.setMsg("전자세금계산서 상태 수신 중...", False, False)
         frm.setRightPostion(_instance.Left, _instance.Top, _instance.Width)
@@ -630,8 +671,15 @@ REDO:
             Next
         End With
 
-        frm.Hide()
-        m_bRunEBStatusCheckThread = False
+        Catch ex As System.Threading.ThreadAbortException
+        Catch ex As Exception
+            Common.disErrMsg(ScreenId, "전자세금계산서 상태 수신중 오류가 발생하였습니다.", ex, 0)
+        Finally
+            frm.Hide()
+            frm.Close()
+            frm.Dispose()
+            m_bRunEBStatusCheckThread = False
+        End Try
     End Sub
 
     Private Sub createEBStatusCheckThread()
