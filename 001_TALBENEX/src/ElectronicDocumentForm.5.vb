@@ -163,7 +163,7 @@ Partial Public Class ElectronicDocumentForm
 				ElseIf s_str = "위수탁" OrElse s_str = "위수탁(수정)" Then
 					mb.세금계산서구분 = "03" : mb.세금계산서종류_EBillKind = 3
 				ElseIf s_str = "중개" OrElse s_str = "중개(수정)" Then
-					mb.세금계산서종류_EBillKind = 2
+					mb.세금계산서구분 = "" : mb.세금계산서종류_EBillKind = 2
 				Else
 					MsgBox("세금계산서종류 값이 잘못되었습니다. 승인번호 [" & mc_ist2.국세청승인번호_NTS_ISSUEID & "]", MsgBoxStyle.Critical)
 					GoTo SubExit
