@@ -430,7 +430,7 @@ Partial Public Class ElectronicDocumentForm
             End With
         End With
 
-        cls공통.spread키재정의(spread세금계산서, False)
+        cls공통.spread키재정의(spread품목, False)
 
         Return True
     End Function
