@@ -226,6 +226,7 @@ Partial Public Class EmployeeMasterForm
         FSIZE_자료 = g_작업환경.일반보고서_자료글꼴_크기
         ' The data font and its size are re-read from the settings, so a change takes effect on
         ' the next run.
+        If font자료 IsNot Nothing Then font자료.Dispose()
         font자료 = New Font(g_작업환경.일반보고서_자료글꼴_이름, FSIZE_자료, FontStyle.Regular, GraphicsUnit.Millimeter)
         page_no = 1
         current_row = 0
@@ -252,6 +253,7 @@ Partial Public Class EmployeeMasterForm
 
         ' A monochrome page gets a light gray watermark instead of pink.
         If Not e.PageSettings.Color Then
+            demoBrush.Dispose()
             demoBrush = New SolidBrush(Color.LightGray)
         End If
         e.Graphics.Clear(Color.White)
@@ -398,7 +400,7 @@ Partial Public Class EmployeeMasterForm
 
                 ' Snaps the bottom rule to a whole number of data lines. For example, 900 units of
                 ' space with a 37-unit step gives 24 lines, so end_y moves up to start_y + 888.
-                Dim nlineCount As Integer = (end_y - start_y) / data_step
+                Dim nlineCount As Integer = CInt(Math.Floor((end_y - start_y) / data_step))
                 end_y = start_y + nlineCount * data_step
 
                 newX = base_x
