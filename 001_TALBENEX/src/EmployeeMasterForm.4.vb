@@ -92,7 +92,7 @@ Partial Public Class EmployeeMasterForm
         If m_bDoEvents = False Then Exit Sub
 
         Try
-            Dim dlg As New PostalCodeSearchForm
+            Using dlg As New PostalCodeSearchForm
 
             dlg.ShowDialog()
 
@@ -107,6 +107,7 @@ Partial Public Class EmployeeMasterForm
             ' The caret goes to the end of the filled-in address so the rest of it can be
             ' typed straight after.
             ed직원주소.SelectionStart = Len(ed직원주소.Text)
+            End Using
 
         Catch ex As Exception
             disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
