@@ -242,6 +242,8 @@ Partial Public Class EmployeeMasterForm
                         sVal = .직원주소
                     Case 18
                         sVal = .직원전자우편
+                    Case 19
+                        sVal = .직원은행코드
                     Case 20
                         sVal = .직원급여통장
                     Case 21
