@@ -309,7 +309,9 @@ Partial Public Class EnvironmentSettingsForm
         '** DB소유자_사업장정보
         Dim str소유자 As String = Trim(cls환경설정.getConfigString폴더별("DB소유자_사업장정보", ""))
         g_작업환경.DB소유자_사업장정보 = str소유자
-        If g_작업환경.DB명 = "MYSQL" Then
+        If str소유자 <> "" Then
+            g_작업환경.DB소유자_사업장정보 = str소유자
+        ElseIf g_작업환경.DB종류 = "MYSQL" Then
             g_작업환경.DB소유자_사업장정보 = ""
         Else
             g_작업환경.DB소유자_사업장정보 = "dbo"
