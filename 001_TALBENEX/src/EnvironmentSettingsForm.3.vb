@@ -741,6 +741,13 @@ process연결시험_End:
         page_no = page_no + 1
         ' The sheet always fits on one page.
         e.HasMorePages = False
+
+        pen.Dispose()
+        fnt8.Dispose()
+        ft_title.Dispose()
+        ft_text.Dispose()
+        ft_bold.Dispose()
+        br_black.Dispose()
     End Sub
 
     Private Sub process사용자정보출력()
@@ -754,7 +761,7 @@ process연결시험_End:
                 With .DefaultPageSettings
                     .Landscape = False    ' Landscape is False for portrait
                     ' PaperSize takes hundredths of an inch, so 1169 is about 297 mm.
-                    .PaperSize = New System.Drawing.Printing.PaperSize("A4", 807, 1169)
+                    .PaperSize = New System.Drawing.Printing.PaperSize("A4", 827, 1169)
                     '210mm * 297mm
                     .Margins.Left = 0   ' Left margin ; in 1/100 inch
                     .Margins.Top = 0    ' Top margin; in 1/100 inch
@@ -766,12 +773,15 @@ process연결시험_End:
 
 
                 ' Attach the event handler for the BeginPrint event.
+                RemoveHandler .BeginPrint, AddressOf Me.pd1_BeginPrint
                 AddHandler .BeginPrint, AddressOf Me.pd1_BeginPrint
 
                 ' Attach the event handler for the EndPrint event.
+                RemoveHandler .EndPrint, AddressOf Me.pd1_EndPrint
                 AddHandler .EndPrint, AddressOf Me.pd1_EndPrint
 
                 ' Attach the event handler for the PrintPage event.
+                RemoveHandler .PrintPage, AddressOf Me.pd1_PrintPage
                 AddHandler .PrintPage, AddressOf Me.pd1_PrintPage
             End With
             PrintPreviewDialog1.Document = PrintDocument1
