@@ -451,10 +451,10 @@ Partial Public Class EnvironmentSettingsForm
           Case "MSSQL"
             strDB포트 = "1433"
             ' A second part of DB서버 split on "\" makes the port come from the saved DB서버포트 value
-            ' instead of 1433, with 1435 when that value is blank.
+            ' instead of 1433, then from the MSDE port, with 1435 when both are blank.
             If getSplitValue(g_작업환경.DB서버, "\", 1) <> "" Then
               strDB포트 = Trim(getConfigString폴더별("DB서버포트", ""))
-              If strVal = "" Then strVal = Trim(getMSDEPort())
+              If strDB포트 = "" Then strDB포트 = Trim(getMSDEPort())
               If strDB포트 = "" Then strDB포트 = "1435"
             End If
           Case "MYSQL"
