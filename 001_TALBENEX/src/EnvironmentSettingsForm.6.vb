@@ -266,6 +266,8 @@ Partial Public Class EnvironmentSettingsForm
                         End If
                     End If
                 Catch ex As Exception
+                    Me.Cursor = Cursors.Default
+                    MsgBox(ex.ToString, MsgBoxStyle.Critical)
                 End Try
                 Me.Cursor = Cursors.Default
                 m_bDoEvents = True
@@ -340,8 +342,9 @@ Partial Public Class EnvironmentSettingsForm
                     End If
                 End If
             End With
+            itm0091.Dispose()
         Catch ex As Exception
-
+            MsgBox(ex.ToString, MsgBoxStyle.Critical)
         End Try
 
     End Sub
@@ -392,6 +395,8 @@ Partial Public Class EnvironmentSettingsForm
                     ' ServiceController.Stop throws on a service that is already stopped.
                     If sc.CanStop AndAlso sc.Status <> ServiceProcess.ServiceControllerStatus.Stopped Then
                         sc.Stop()
+                    ElseIf sc.Status <> ServiceProcess.ServiceControllerStatus.Stopped AndAlso sc.Status <> ServiceProcess.ServiceControllerStatus.StopPending Then
+                        Throw New InvalidOperationException("MSDE 서비스를 중지할 수 없습니다.")
                     End If
                     Me.Cursor = Cursors.WaitCursor
 
@@ -407,7 +412,8 @@ Partial Public Class EnvironmentSettingsForm
                     Application.DoEvents()
                     ' The new port is saved to the folder settings only when changeMSDEPort
                     ' returns True; the service is started again either way.
-                    If cls시스템환경.changeMSDEPort(str포트) Then
+                    Dim b포트변경 As Boolean = cls시스템환경.changeMSDEPort(str포트)
+                    If b포트변경 Then
                         cls환경설정.setConfigString폴더별("DB서버포트", str포트, "")
                     End If
 
@@ -419,10 +425,17 @@ Partial Public Class EnvironmentSettingsForm
                     While sc.Status <> ServiceProcess.ServiceControllerStatus.Running
                         Application.DoEvents()
                         sc.Refresh()
+                        If sc.Status = ServiceProcess.ServiceControllerStatus.Stopped Then
+                            Throw New InvalidOperationException("MSDE 서비스를 시작하지 못하였습니다.")
+                        End If
                     End While
 
-                    frm0092.setMsg("MSDE가 시작되었습니다.", False, False)
-                    edDB_포트.Text = str포트
+                    If b포트변경 Then
+                        frm0092.setMsg("MSDE가 시작되었습니다.", False, False)
+                        edDB_포트.Text = str포트
+                    Else
+                        MsgBox("MSDE 포트를 변경하지 못하였습니다.", MsgBoxStyle.Exclamation)
+                    End If
 
                 End If
             End With
