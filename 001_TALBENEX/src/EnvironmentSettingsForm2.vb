@@ -51,8 +51,8 @@ Public Class EnvironmentSettingsForm2
     Private Sub check장돌버전()
         Dim strSrcFolder As String = ""
 
-        ' The connection is closed before every probe and reopened only by a successful
-        ' validation.
+        ' The connection is closed before every probe and reopened by validation, with the
+        ' new settings or the previous ones.
         g_장돌환경.closeConn()
         strSrcFolder = Trim(ed데이터폴더.Text) & "\" & Trim(ed회계연도.Text)
 
@@ -76,6 +76,7 @@ Public Class EnvironmentSettingsForm2
         ' settings change only when a connection opens.
         Dim strSrcYear As String = g_장돌환경.m_str회계연도
         Dim strSrcFolder As String = g_장돌환경.m_str데이터폴더
+        Dim strSrcKind As String = g_장돌환경.m_str버전종류
         Dim strFile As String = ""
 
         strFile = ""
@@ -89,6 +90,8 @@ Public Class EnvironmentSettingsForm2
             Case Else
                 MsgBox("해당 폴더에서 장돌뱅이 자료를 찾을 수 없습니다." & vbCrLf & _
                        "다시 한번 확인하여 주십시오.", 48)
+                g_장돌환경.m_str버전종류 = strSrcKind
+                g_장돌환경.openConn()
                 Return False
         End Select
 
@@ -107,6 +110,8 @@ Public Class EnvironmentSettingsForm2
 
         g_장돌환경.m_str회계연도 = strSrcYear
         g_장돌환경.m_str데이터폴더 = strSrcFolder
+        g_장돌환경.m_str버전종류 = strSrcKind
+        g_장돌환경.openConn()
 
         Return False
     End Function
