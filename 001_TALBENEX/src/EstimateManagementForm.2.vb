@@ -403,8 +403,8 @@ exit_function:
         Dim d매출손익3 As Double = 0
         Try
             Me.StatusBar.Panels(0).Text = ""
-            ' Only the fee-adjusted box is cleared here. ed매출손익 keeps its text until a load
-            ' succeeds.
+            ' Both profit boxes are cleared here and filled again only when a load succeeds.
+            Me.ed매출손익.Text = ""
             Me.ed매출손익3.Text = ""
             Me.spread상품리스트.Sheets(0).RowCount = 0
             Select Case m_전표.전표종류
