@@ -272,9 +272,13 @@ Partial Public Class EstimateManagementForm
             Me.m_전표.DB명 = ""
             Me.m_전표.DB소유자 = ""
 
-            ' On a failed delete this jumps to endsub, which skips the commit, the row removal and
-            ' the rest of this method.
-            If Me.m_전표.delete전표(ScreenId, False) = False Then GoTo endsub
+            ' On a failed delete this rolls back and jumps to endsub, which skips the commit, the
+            ' row removal and the rest of this method.
+            If Me.m_전표.delete전표(ScreenId, False) = False Then
+                rollbackTrans()
+                b계산서대장삭제 = False
+                GoTo endsub
+            End If
 
             ' This keeps a copy of the voided voucher. m_전표 is pointed at the partner branch below
             ' and gets its values back from this copy.
@@ -340,6 +344,10 @@ Partial Public Class EstimateManagementForm
             Me.spread전표리스트.ActiveSheet.RemoveRows(row현재전표, 1)
 
         Catch ex As Exception
+            If b계산서대장삭제 = True Then
+                b계산서대장삭제 = False
+                rollbackTrans()
+            End If
             '//선택된 행에서 전표정보 구하기
             Call getValuespread전표리스트(row현재전표)
             Call disErrMsg(ScreenId, "오류가 발생되었습니다.", "오류가 발생되어 견적서를 폐기하지 못하였습니다." & vbCrLf & "자세한 오류 내용:" & vbCrLf & ex.ToString, 0)
