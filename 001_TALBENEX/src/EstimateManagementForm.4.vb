@@ -213,6 +213,7 @@ Partial Public Class EstimateManagementForm
 
 
             Frm2020 = New TaxInvoiceForm
+            Try
             With Frm2020
                 .set세금계산서(cls계산서)
                 .ShowDialog()
@@ -234,6 +235,9 @@ Partial Public Class EstimateManagementForm
                     End If
                 End If
             End With
+            Finally
+                Frm2020.Dispose()
+            End Try
 
 
 
