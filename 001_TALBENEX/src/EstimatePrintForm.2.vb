@@ -144,7 +144,7 @@ Partial Public Class EstimatePrintForm
                     sz = e.Graphics.MeasureString(tt, font상단주석)
 
                     If x + (sz.Width) >= xs Then
-                        tt = tt2 & ", " & tt1
+                        tt = tt2
                     End If
 
                     e.Graphics.DrawString(tt, font출력일시, b_글자브러시, x, y) 'print right alignment
@@ -661,6 +661,7 @@ Partial Public Class EstimatePrintForm
                             ' tn keeps the row's first-line top so the numeric columns stay level
                             ' with the start of a wrapped name.
                             tn = y
+                            r = line2
 
                             sz = e.Graphics.MeasureString(tt, font품명)
                             ' An over-wide name moves up 1 mm to make room for the extra line. tn
@@ -702,6 +703,7 @@ Partial Public Class EstimatePrintForm
                             End If
                             GoTo 167
 20:
+                            line2 = r
                             Hline = y + mm2unit(FSIZE_품명)
                             x = x + mm2unit(rsize)
 
@@ -754,9 +756,9 @@ Partial Public Class EstimatePrintForm
 
                             dblTotal = CDbl(cls공통.checknull(.Cells(i1, 12).Text, "D"))
                             ' When quantity × price equals the supply amount, the total column
-                            ' prints the supply amount instead of column 12.
+                            ' prints the supply amount plus VAT instead of column 12.
                             If dblQty * dblPrice = CDbl(cls공통.checknull(.Cells(i1, ROW_상품).Text, "D")) Then
-                                dblTotal = CDbl(cls공통.checknull(.Cells(i1, ROW_상품).Text, "D"))
+                                dblTotal = CDbl(cls공통.checknull(.Cells(i1, ROW_상품).Text, "D")) + dblVat
                             End If
                             tt = cls작업환경.format_internal(dblTotal)
                             sz = e.Graphics.MeasureString(tt, font금액)
