@@ -14,6 +14,11 @@ Partial Public Class EstimatePrintForm
             If Not components Is Nothing Then
                 components.Dispose()
             End If
+            For Each f As System.Drawing.Font In New System.Drawing.Font() {font제목, font출력일시, font상단주석, font전표종류, font거래일자, font결제방법, _
+                    font거래처명, font거래처전화, font거래처주소, font상호, font주소, font대표자, font전화팩스, font합계금액, font상품제목, font공급가액, _
+                    font영수청구, font외상잔액, font하단전달사항, font하단주석, font하단내부전달, font고객담당자, font작업자, font만상}
+                f.Dispose()
+            Next
         End If
         MyBase.Dispose(Disposing)
     End Sub
@@ -271,7 +276,7 @@ Partial Public Class EstimatePrintForm
                     .Landscape = False
                     ' PaperSize takes hundredths of an inch. For the height, A4's 297 mm / 25.4 ×
                     ' 100 = 1169.29, kept as the whole number 1169.
-                    .PaperSize = New Drawing.Printing.PaperSize("A4", 807, A4_HEIGHT)
+                    .PaperSize = New Drawing.Printing.PaperSize("A4", 827, A4_HEIGHT)
                 End With
                 ' Printing directly and previewing are mutually exclusive. In preview mode nothing
                 ' is printed here; output then comes only from the preview window.
@@ -302,7 +307,7 @@ Partial Public Class EstimatePrintForm
         mm2unit = cls작업환경.mm2punit(mm)
     End Function
     Private Function unit2mm(ByVal mm As Single) As Single
-        unit2mm = cls작업환경.mm2punit(mm)
+        unit2mm = cls작업환경.punit2mm(mm)
     End Function
 
     Private Sub process닫기()
