@@ -433,6 +433,7 @@ Partial Public Class EstimatePrintForm
             FSIZE_품명 = 3
         End If
 
+        If font품명 IsNot Nothing Then font품명.Dispose()
         font품명 = New Font(strFontName, CSng(FSIZE_품명), FontStyle.Regular, GraphicsUnit.Millimeter)
 
         FSIZE_수량 = Common.g_작업환경.견적서_수량글꼴크기
@@ -441,6 +442,7 @@ Partial Public Class EstimatePrintForm
             FSIZE_수량 = 2.5
         End If
 
+        If font수량 IsNot Nothing Then font수량.Dispose()
         font수량 = New Font(strFontName, CSng(FSIZE_수량), FontStyle.Regular, GraphicsUnit.Millimeter)
 
         FSIZE_단가 = Common.g_작업환경.견적서_글꼴크기
@@ -449,6 +451,7 @@ Partial Public Class EstimatePrintForm
             FSIZE_단가 = 3
         End If
 
+        If font단가 IsNot Nothing Then font단가.Dispose()
         font단가 = New Font(strFontName, CSng(FSIZE_단가), FontStyle.Regular, GraphicsUnit.Millimeter)
 
         FSIZE_금액 = Common.g_작업환경.견적서_글꼴크기
@@ -457,6 +460,7 @@ Partial Public Class EstimatePrintForm
             FSIZE_금액 = 3
         End If
 
+        If font금액 IsNot Nothing Then font금액.Dispose()
         font금액 = New Font(strFontName, CSng(FSIZE_금액), FontStyle.Regular, GraphicsUnit.Millimeter)
 
     End Sub
@@ -495,9 +499,11 @@ Partial Public Class EstimatePrintForm
                 Next
 
                 ' After the loop, j is the first prefix length that is too wide, so j - 1 is the
-                ' longest prefix that still fits. Mid is 1-based, so Mid(strVal, j + 1) starts
-                ' right after that prefix.
+                ' longest prefix that still fits, but at least one character is drawn so the loop
+                ' always moves on. Mid is 1-based, so Mid(strVal, j + 1) starts right after that
+                ' prefix.
                 j = j - 1
+                If j < 1 Then j = 1
 
                 strPrev = Mid(strVal, 1, j)
                 strNext = Mid(strVal, j + 1)
