@@ -481,16 +481,7 @@ Partial Public Class InterBranchEntryForm
                     If cls매입매출장.loadSpread매입매출장2120(spread매입매출장, strFieldArray, 22, m_전표.거래일자, m_전표.전표번호, m_전표.전표종류, m_전표.창고번호, d공급가액, m_전표.부가세율) = False Then
                         Return False
                     End If
-                    If g_작업환경.b단일계좌사용 = False Then
-                        If cls은행계좌내역.copy계좌내역레코드(m_전표.거래일자, m_이전전표.전표번호, m_전표.전표번호) = False Then
-                            Return False
-                        End If
-                    End If
-                    If g_작업환경.b단일카드사용 = False Then
-                        If cls카드내역.copy카드내역레코드(m_전표.거래일자, m_이전전표.전표번호, m_전표.전표번호) = False Then
-                            Return False
-                        End If
-                    End If
+                    ' View mode is read-only and has no previous voucher, so nothing is copied.
                     ucb전표종류.Enabled = False
                     dt거래일자.Enabled = False
                     cb거래처코드.Enabled = False
