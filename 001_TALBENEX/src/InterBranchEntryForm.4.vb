@@ -594,8 +594,8 @@ ErrorExit:
             bResult = True
         End If
 
-        ' An empty summary reports no change even when other fields differ.
-        If m_전표.적요 = "" Then
+        ' An empty summary reports no change only when no client is set, since such a voucher cannot be saved.
+        If m_전표.적요 = "" AndAlso m_전표.거래처코드 = "" Then
             bResult = False
         End If
 
