@@ -497,7 +497,7 @@ Partial Public Class InterBranchEntryForm
                             ' Answering No keeps VAT calculation off and clears the typed VAT.
                             dou부가세액 = 0
                         Else
-                            Exit Sub
+                            Exit Try
                         End If
                     End If
                     dou입고금액세액포함 = dou입고금액 + dou부가세액
