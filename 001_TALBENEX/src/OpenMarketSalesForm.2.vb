@@ -187,7 +187,8 @@ Partial Public Class OpenMarketSalesForm
 
             value = Trim(checknull(.Cells(row, 47).Text, "S")) : If (value = "") Then value = "0001-01-01"
             m_cls매출주문서.승인일자 = Date.Parse(value)
-            m_cls매출주문서.승인번호 = CInt(Trim(checknull(.Cells(row, 48).Text, "S")))
+            value = Trim(checknull(.Cells(row, 48).Text, "S")) : If (value = "") Then value = "0"
+            m_cls매출주문서.승인번호 = CInt(value)
             m_cls매출주문서.금액변동여부 = Trim(checknull(.Cells(row, 49).Text, "S"))
 
             '------------------------------------------------------------------------------------------------------------------------
