@@ -234,7 +234,10 @@ Partial Public Class OpenMarketSalesForm
                     '매출원가 합계 업데이트
                     If Not (m_전표.update매출원가(SCR_ID)) Then
                         'rollback처리
-                        If g_작업환경.DB종류 = "MYSQL" Then m_전표.delete전표레코드(SCR_ID, False)
+                        If g_작업환경.DB종류 = "MYSQL" Then
+                            c자동분개.상품관련자료삭제(SCR_ID, m_전표, False) 'rollback delete상품관련
+                            m_전표.delete전표레코드(SCR_ID, False)
+                        End If
                         GoTo write_error
                     End If
 
