@@ -81,9 +81,9 @@ Partial Public Class OpenMarketSalesForm
 
                             bReturn = .read레코드()
 
-                            ' Exit For stops at this row without opening a transaction. Rows after
+                            ' The jump stops at this row without opening a transaction. Rows after
                             ' it are not processed.
-                            If bReturn = False Then Exit For
+                            If bReturn = False Then GoTo END_LOOP
 
 
                             ' Clears the previous row's numbers, so a stale sale number or slip
@@ -98,7 +98,7 @@ Partial Public Class OpenMarketSalesForm
                                     m_clsSale.sale_no = .승인번호
                                     bReturn = m_clsSale.read레코드()
 
-                                    If bReturn = False Then Exit For
+                                    If bReturn = False Then GoTo END_LOOP
                                 End If
                             ' With no approval number, the purchase slip starts out equal to the
                             ' sale slip. The block below replaces it only when a separate purchase
