@@ -109,6 +109,7 @@ Partial Public Class OpenMarketSalesForm
         ' The progress form is hidden even after an error, because this line runs after the
         ' Try block.
         frm1.Visible = False
+        frm1.Dispose()
 
         Me.Cursor = Cursors.Default
 
