@@ -221,8 +221,8 @@ Partial Public Class OpenMarketSalesForm
         Dim b As Boolean = False
         Dim b존재 As Boolean = False
 
-        ' Any failure in this block, including the write, is caught and dropped. The caller
-        ' carries on with no sign of whether the customer record exists.
+        ' Any failure in this block, including the write, is caught and shown as an error
+        ' message. The caller is not told whether the customer record exists.
         Try
             With cls거래처
 
@@ -326,6 +326,7 @@ Partial Public Class OpenMarketSalesForm
                 .write거래처마스터레코드(cls거래처, DatabaseManager.cls기록종류.갱신, True)
             End With
         Catch ex As Exception
+            disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
         End Try
     End Sub
     ''' <summary>
