@@ -233,6 +233,7 @@ Partial Public Class cls오픈마켓매출주문서
                     End If
                     ' Text with a dash is parsed as a date. Anything else is read as an OLE
                     ' Automation serial number, the form a numeric spreadsheet cell takes.
+                    If s값 Like "####.*.*" Then s값 = s값.Replace(".", "-")
                     If InStr(s값, "-") <> 0 Then
                         배송일자 = DateTime.Parse(s값)
                     Else
@@ -254,6 +255,7 @@ Partial Public Class cls오픈마켓매출주문서
                         If s값 = "" Or Mid(s값, 1, 4) = "0000" Then
                             s값 = "0001-01-01"
                         End If
+                        If s값 Like "####.*.*" Then s값 = s값.Replace(".", "-")
                         If InStr(s값, "-") <> 0 Then
                             결제일자 = DateTime.Parse(s값)
                         Else
@@ -730,7 +732,7 @@ Partial Public Class cls오픈마켓매출주문서
         Catch ex As Exception
             ' On an exception the transaction is rolled back and the command released. The error
             ' is then raised again as a plain Exception carrying the full text of the original.
-            ' This path leaves through Throw, so the steps after exit_function don't run.
+            ' This path leaves through Throw, so it restores the cursor and hides the dialog itself.
             If b트랜젝션시작 Then
                 Call DatabaseManager.rollbackTrans()
             End If
@@ -738,6 +740,8 @@ Partial Public Class cls오픈마켓매출주문서
             ''''''''''''''''
             DatabaseManager.resetodbcCmd(odbcCmd, odbcReader)
             ''''''''''''''''
+            spread.Cursor = Cursors.Default
+            dlgStat.Visible = False
             Throw New Exception(ex.ToString)
         End Try
 
