@@ -181,10 +181,13 @@ Partial Public Class OrderSettlementForm
                 End If
             End With
         Catch ex As Exception
+            Me.Cursor = System.Windows.Forms.Cursors.Default
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+            Return False
         End Try
 
         Me.Cursor = System.Windows.Forms.Cursors.Default
-        ' Callers always get True, whether the load succeeded or threw.
+        ' Callers get True unless the search threw.
         Return True
     End Function
 
