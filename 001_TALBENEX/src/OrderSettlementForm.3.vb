@@ -82,6 +82,7 @@ Partial Public Class OrderSettlementForm
                                     ' On any other database type, nothing written so far is
                                     ' deleted here.
                                     If g_작업환경.DB종류 = "MYSQL" Then
+                                        ac.상품관련자료삭제(ScreenId, m_전표, False)
                                         m_전표.delete전표레코드(ScreenId, False)
                                     End If
                                     Exit Try
@@ -92,6 +93,7 @@ Partial Public Class OrderSettlementForm
                                 '주문 상품 관련 자료 등록
                                 If ac.상품관련자료기록_개별처리(ScreenId, b첫건, m_전표, buy_item.item_code, buy_item.qty, buy_item.cost, buy_item.amt, buy_item.vat, (buy_item.amt + buy_item.vat), buy_item.remarks) = False Then
                                     If g_작업환경.DB종류 = "MYSQL" Then
+                                        ac.상품관련자료삭제(ScreenId, m_전표, False)
                                         m_전표.delete전표레코드(ScreenId, False)
                                     End If
                                     Exit Try
@@ -108,6 +110,7 @@ Partial Public Class OrderSettlementForm
                         Case cls허브메카주문서.cls정산자료종류.모점정산, cls허브메카주문서.cls정산자료종류.모점해지정산
                             If Not m_전표.update매출원가(ScreenId) Then
                                 If g_작업환경.DB종류 = "MYSQL" Then
+                                    ac.상품관련자료삭제(ScreenId, m_전표, False)
                                     m_전표.delete전표레코드(ScreenId, False)
                                 End If
                                 Exit Try
