@@ -86,10 +86,10 @@ Partial Public Class OrderSettlementForm
                             bRtn = .read레코드()
                         End With
 
-                        ' Exit For leaves the loop, not the method. Control still reaches bRtn =
-                        ' True after the loop, and the rows after this one are not processed.
+                        ' A failed read goes to PROC_EXIT with bRtn still False, and the rows after
+                        ' this one are not processed.
                         If bRtn = False Then
-                            Exit For
+                            GoTo PROC_EXIT
                         Else
                             Select Case m_주문서.자료종류
                                 Case cls허브메카주문서.cls정산자료종류.모점정산, cls허브메카주문서.cls정산자료종류.모점해지정산
@@ -121,21 +121,21 @@ Partial Public Class OrderSettlementForm
                                         m_Sale.sale_no = h.승인번호
                                         bRtn = m_Sale.read레코드()
                                         If bRtn = False Then
-                                            Exit For
+                                            GoTo PROC_EXIT
                                         End If
                                     Case cls허브메카주문서.cls정산자료종류.대리점정산, cls허브메카주문서.cls정산자료종류.대리점해지정산
                                         m_Buy.buy_date = cls공통.getStrDate2(h.승인일자, False)
                                         m_Buy.buy_no = h.승인번호
                                         bRtn = m_Buy.read레코드()
                                         If bRtn = False Then
-                                            Exit For
+                                            GoTo PROC_EXIT
                                         End If
                                     Case cls허브메카주문서.cls정산자료종류.가입자정산
                                         m_Buy.buy_date = cls공통.getStrDate2(h.승인일자, False)
                                         m_Buy.buy_no = h.승인번호
                                         bRtn = m_Buy.read레코드()
                                         If bRtn = False Then
-                                            Exit For
+                                            GoTo PROC_EXIT
                                         End If
                                     Case Else
 
@@ -453,6 +453,16 @@ Partial Public Class OrderSettlementForm
 
                                             End Select
                                         Case Else
+                                            Select Case m_주문서.자료종류
+                                                Case cls허브메카주문서.cls정산자료종류.모점정산, cls허브메카주문서.cls정산자료종류.모점해지정산
+                                                    .assignToSale(h_Sale, 승인상세여부)
+                                                    h_Sale.finance_date = m_Sale.finance_date
+                                                    h_Sale.slip_no = m_Sale.slip_no
+                                                Case cls허브메카주문서.cls정산자료종류.대리점정산, cls허브메카주문서.cls정산자료종류.대리점해지정산, cls허브메카주문서.cls정산자료종류.가입자정산
+                                                    .assignToBuy(h_Buy, 승인상세여부)
+                                                    h_Buy.finance_date = m_Buy.finance_date
+                                                    h_Buy.slip_no = m_Buy.slip_no
+                                            End Select
                                             Call do전표직접등록("승인해지", h_Sale, i_Sale, h_Buy, i_Buy)
                                     End Select
 
