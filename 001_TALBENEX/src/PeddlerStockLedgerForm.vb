@@ -381,6 +381,7 @@ Public Class PeddlerStockLedgerForm
     Private Sub process환경설정()
         Dim oForm As EnvironmentSettingsForm2 = New EnvironmentSettingsForm2
         Call oForm.ShowDialog()
+        Call oForm.Dispose()
         ' Search reruns so the list reflects the changed settings.
         Call process검색()
     End Sub
