@@ -195,7 +195,7 @@ Partial Public Class ProductInfoForm2
         With spread매출단가.ActiveSheet
             Dim row As Integer
             row = .ActiveRowIndex
-            If row = .RowCount - 1 Then .AddRows(row, 1)
+            If row = .RowCount - 1 Then .AddRows(row + 1, 1)
 
             ' An ID of 0 marks a row not yet saved. It gets the work environment's tax-included
             ' default and is marked as in use.
