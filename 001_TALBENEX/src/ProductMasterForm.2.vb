@@ -12,7 +12,7 @@ Partial Public Class ProductMasterForm
     Private Sub save설정값()
         setConfigString폴더별("분류표시", chk분류.Checked, getScrId(ScreenId))
         setConfigString폴더별("품번표시", chk상품코드.Checked, getScrId(ScreenId))
-        setConfigString폴더별("규격", chk상품규격.Checked, getScrId(ScreenId))
+        setConfigString폴더별("규격표시", chk상품규격.Checked, getScrId(ScreenId))
         setConfigString폴더별("단위", chk단위.Checked, getScrId(ScreenId))
         setConfigString폴더별("상세설명", chk상품설명.Checked, getScrId(ScreenId))
 
@@ -38,7 +38,7 @@ Partial Public Class ProductMasterForm
         Str = getConfigString폴더별("품번표시", getScrId(ScreenId))
         If Str = "" Then Str = "True"
         chk상품코드.Checked = CBool(Str)
-        Str = getConfigString폴더별("규격", getScrId(ScreenId))
+        Str = getConfigString폴더별("규격표시", getScrId(ScreenId))
         If Str = "" Then Str = "True"
         chk상품규격.Checked = CBool(Str)
         Str = getConfigString폴더별("단위", getScrId(ScreenId))
@@ -191,6 +191,10 @@ Partial Public Class ProductMasterForm
             ' each column's Visible from its checkbox. A checked box would show a column for a
             ' missing field again. Column 2 has no checkbox, so it is hidden directly.
             With spread상품마스터.ActiveSheet
+                If g_작업환경.DB분리여부_상품마스터 AndAlso g_작업환경.m_cls상품마스터_필드정보.상품분류코드 = "" Then
+                    chk분류.Checked = False
+                    chk분류.Enabled = False
+                End If
                 If g_작업환경.m_cls상품마스터_필드정보.상품코드 = "" Then
                     chk상품코드.Checked = False
                     chk상품코드.Enabled = False
