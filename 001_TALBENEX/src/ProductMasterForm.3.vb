@@ -385,8 +385,10 @@ Partial Public Class ProductMasterForm
                     f.m_cls상품.loadSpread상품마스터(f.spread상품마스터, f.strFieldsList, f.strColumnList)
                 End If
             End With
-        Catch ex As Exception
+        Catch ex As ThreadAbortException
             검색_완료()
+        Catch ex As Exception
+            disErrMsg(m_frm6100.ScreenId, "오류가 발생되었습니다.", ex, 0)
         End Try
         검색_완료()
     End Sub
@@ -422,15 +424,15 @@ Partial Public Class ProductMasterForm
                 ' The thread method and 검색_준비/검색_완료 reach the form only through this shared field,
                 ' so it must be set before Start.
                 m_frm6100 = Me
-                With 검색_thread
-                    .IsBackground = True
-                    .Start()
-                End With
-
                 검색_bRun = True
 
                 btn검색.Text = "취소"
                 btn검색.Refresh()
+
+                With 검색_thread
+                    .IsBackground = True
+                    .Start()
+                End With
             End If
         Catch ex As Exception
             disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
