@@ -387,6 +387,10 @@ Partial Public Class ProductMasterForm
         current_row = 0
     End Sub
     Private Sub pd1_EndPrint(ByVal Sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
+        If font자료 IsNot Nothing Then
+            font자료.Dispose()
+            font자료 = Nothing
+        End If
     End Sub
 
     Private Sub pd1_QueryPageSettings(ByVal Sender As Object, ByVal e As System.Drawing.Printing.QueryPageSettingsEventArgs)
