@@ -174,6 +174,7 @@ Partial Public Class ProductMasterForm
         ' On a monochrome page the watermark brush is replaced with light gray. The replacement is
         ' kept in the field for later pages and later print jobs.
         If e.PageSettings.Color = False Then
+            demoBrush.Dispose()
             demoBrush = New System.Drawing.SolidBrush(Color.LightGray)
         End If
 
@@ -643,6 +644,7 @@ LOOP_LABEL_출력완료:
 
             'Show the form.
             frmTmp.ShowDialog()
+            frmTmp.Dispose()
         Catch ex As Exception
             Common.disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
         End Try
