@@ -162,6 +162,7 @@ Partial Public Class ProductMasterForm
             Else
                 ' In this branch the field names come straight from strArrayFields, and the column
                 ' number equals the position.
+                strColumnList.Clear()
                 With strFieldsList
                     .Clear()
 
