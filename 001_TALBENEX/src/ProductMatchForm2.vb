@@ -65,6 +65,7 @@ Partial Public Class ProductMatchForm2
         With ToolbarsManager
             .Tools("만상상품찾기").SharedProps.Enabled = bVal
             .Tools("만상상품으로등록하기").SharedProps.Enabled = bVal
+            .Tools("품명정리").SharedProps.Enabled = bVal
 
         End With
     End Sub
@@ -282,6 +283,8 @@ Partial Public Class ProductMatchForm2
             ' Any exception leaves bSt False, so the grid is not reloaded.
             bSt = Me.m_cls상품.assign완전매칭(Me.spread상품목록, Me.StatusBar2)
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
 
         End Try
 
