@@ -208,16 +208,16 @@ ERROR_PROC:
 
       ' When the form was opened only to add, it closes after the first successful add and returns
       ' here.
-      If m_str작업종류 = DatabaseManager.cls작업종류.추가 Then
-        Me.Close()
-        Exit Sub
-      End If
-
       m_bDoEvents = True
 
       '[로그기록-작업성공]
       If g_작업환경.b로그기록여부_등록 Then
         cls작업이벤트.write레코드(ScreenId, g_작업환경.작업자아이디, log설명 & " 성공", log종류, "1", "", 0)
+      End If
+
+      If m_str작업종류 = DatabaseManager.cls작업종류.추가 Then
+        Me.Close()
+        Exit Sub
       End If
 
       Exit Sub
@@ -353,6 +353,7 @@ ERROR_PROC:
     Catch ex As Exception
       ' On an error the edit toggle is undone so the tool does not stay checked in a half-set
       ' state.
+      sbt = ToolsManager.Tools("수정")
       If sbt.Checked Then sbt.Checked = Not (sbt.Checked)
       disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
       '여기서 에러처리 않음.
@@ -446,13 +447,21 @@ ERROR_PROC:
         cls작업이벤트.write레코드(ScreenId, g_작업환경.작업자아이디, log설명 & " 시작", log종류, "1", "", 0)
       End If
 
+      Dim b_protect(spread가격등급.Sheets.Count - 1) As Boolean
       With spread가격등급
-        ' Protection is cleared on every sheet before SaveExcel and is not set again afterwards.
+        ' Protection is cleared on every sheet before SaveExcel and restored afterwards.
         For i = 0 To .Sheets.Count - 1
+          b_protect(i) = .Sheets(i).Protect
           .Sheets(i).Protect = False
         Next
       End With
-      spread가격등급.SaveExcel(book, FarPoint.Win.Spread.Model.IncludeHeaders.ColumnHeadersCustomOnly)
+      Try
+        spread가격등급.SaveExcel(book, FarPoint.Win.Spread.Model.IncludeHeaders.ColumnHeadersCustomOnly)
+      Finally
+        For i = 0 To spread가격등급.Sheets.Count - 1
+          spread가격등급.Sheets(i).Protect = b_protect(i)
+        Next
+      End Try
 
       '[로그기록-출력]
       If g_작업환경.b로그기록여부_출력 Then
