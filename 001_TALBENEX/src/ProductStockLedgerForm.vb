@@ -319,7 +319,7 @@ Partial Public Class ProductStockLedgerForm
             ary_title(3) = "현재고"
             ary_title(4) = "현재고금액"
             str_첫열 = ary_title
-            str_둘째열 = New String() {"C", "C", "C", "D", "D"}
+            str_둘째열 = New String() {"C", "C", "C", "N", "D"}
             ' These are spread column numbers and match positions in strFieldsArray: 14 is 상품현재고
             ' and 18 is 재고금액.
             str_열번호 = New String() {"0", "2", "4", "14", "18"}
@@ -471,6 +471,7 @@ Partial Public Class ProductStockLedgerForm
                     Dim old_posy As Single = posy1 - mm2unit(0.1)
                     Dim old_posy2 As Single = old_posy
                     e.Graphics.DrawLine(line_소계, old_posx, old_posy, old_posx2, old_posy2)
+                    line_소계.Dispose()
                     ' The 5-row count restarts at each category separator, so the lines below fall
                     ' every fifth row within a category.
                     total_count = 0
@@ -541,7 +542,7 @@ Partial Public Class ProductStockLedgerForm
                             '그 외항목들
                             str행자료(j) = ""
                             If str_둘째열(j) = "N" Then  '수량
-                                str_tmp = Format(CInt(cls공통.checknull(.Cells(current_row, CInt(str_열번호(j))).Text, "N")), "#,##0")
+                                str_tmp = cls작업환경.format_internal_qty(CDbl(cls공통.checknull(.Cells(current_row, CInt(str_열번호(j))).Text, "D")))
                             Else '금액
                                 str_tmp = cls작업환경.format_internal(CDbl(cls공통.checknull(.Cells(current_row, CInt(str_열번호(j))).Text, "D")))
                             End If
@@ -631,6 +632,7 @@ NextWord:
                     Dim old_posy2 As Single = old_posy
 
                     e.Graphics.DrawLine(line_소계, old_posx, old_posy, old_posx2, old_posy2)
+                    line_소계.Dispose()
                 End If
 
                 If posy1 >= end_y Then
