@@ -108,8 +108,9 @@ Partial Public Class PurchaseSalesVoucherForm
         Else
 
             If g_작업환경.거래처외상잔액_b상계후잔액표시여부 Then
-                ' This subtracts the earlier sales balance, not d외상매입금, whatever the tooltip on
-                ' chk상계후잔액 says. Example: 외상매출금 500,000 and 이전외상매출잔액 120,000 show as 380,000.
+                ' get거래처외상잔액 fills its outputs by position (payables, receivables, card
+                ' receivables), so d이전외상매출잔액 holds the payables balance here and this is
+                ' 외상매출금잔액 - 외상매입금잔액, as the tooltip on chk상계후잔액 says.
                 dAmt = d외상매출금 - d이전외상매출잔액
             Else
 
@@ -644,18 +645,6 @@ Partial Public Class PurchaseSalesVoucherForm
                                 Return False
                             End If
                         End With
-                    End If
-
-                    If g_작업환경.b단일계좌사용 = False Then
-                        If cls은행계좌내역.copy계좌내역레코드(m_전표.거래일자, m_이전전표.전표번호, m_전표.전표번호) = False Then
-                            Return False
-                        End If
-                    End If
-
-                    If g_작업환경.b단일카드사용 = False Then
-                        If cls카드내역.copy카드내역레코드(m_전표.거래일자, m_이전전표.전표번호, m_전표.전표번호) = False Then
-                            Return False
-                        End If
                     End If
 
                     ' View-only mode locks the kind, date, customer and text fields against
