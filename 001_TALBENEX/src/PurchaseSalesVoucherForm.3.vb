@@ -711,24 +711,28 @@ Partial Public Class PurchaseSalesVoucherForm
         Dim dlg As New BankBalanceForm
 
         dlg.ShowDialog()
+        dlg.Dispose()
     End Sub
 
     Private Sub process현금출납장()
         Dim dlg As New DialogForm3010(False)
 
         dlg.ShowDialog()
+        dlg.Dispose()
     End Sub
 
     Private Sub process신용카드()
         Dim dlg As New CardBalanceForm
 
         dlg.ShowDialog()
+        dlg.Dispose()
     End Sub
 
     Private Sub process카드미수금()
         Dim dlg As New CardReceiptBatchForm
 
         dlg.ShowDialog()
+        dlg.Dispose()
     End Sub
 
     Private Sub process닫기()
