@@ -97,14 +97,6 @@ Partial Public Class PurchaseSalesVoucherForm
 
                                         dbl부품수량 = checknull(arr부품수량(i), "D")
 
-                                        ' Component quantity is the assembly quantity times the
-                                        ' per-assembly quantity, so 3 assemblies needing 2 each
-                                        ' give 6.
-                                        .SetValue(n부품수, 10, dbl수량 * dbl부품수량)
-                                        ' The "/조립부품" mark in column 16 is what calc조립부품수량 looks
-                                        ' for when it later rescales these rows.
-                                        .SetValue(n부품수, 16, "/조립부품")
-
                                         With cls상품
                                             .상품코드 = arr부품코드(i)
                                             .창고번호 = getSplitValue(cb창고번호.Text, 1)
@@ -116,6 +108,13 @@ Partial Public Class PurchaseSalesVoucherForm
                                             End If
                                         End With
 
+                                        ' Component quantity is the assembly quantity times the
+                                        ' per-assembly quantity, so 3 assemblies needing 2 each
+                                        ' give 6.
+                                        .SetValue(n부품수, 10, dbl수량 * dbl부품수량)
+                                        ' The "/조립부품" mark in column 16 is what calc조립부품수량 looks
+                                        ' for when it later rescales these rows.
+                                        .SetValue(n부품수, 16, "/조립부품")
 
                                         updateRowSpread매입매출장(n부품수, cls상품, True)
                                         n부품수 += 1
