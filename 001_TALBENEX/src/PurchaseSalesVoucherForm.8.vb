@@ -541,7 +541,7 @@ Partial Public Class PurchaseSalesVoucherForm
             End If
             Select Case e.KeyValue
                 Case Keys.Up, Keys.PageUp
-                    cb영업담당자.Focus()
+                    chk폐기여부.Focus()
                 ' Down from this button goes to 저장후닫기, then to 취소.
                 Case Keys.Down, Keys.PageDown
                     btn저장후닫기.Focus()
@@ -699,10 +699,13 @@ Partial Public Class PurchaseSalesVoucherForm
             End With
             ' The kind passed is the earlier voucher's kind. If it is not 견적서, process전표 throws,
             ' and the Catch below reports it.
-            process전표(m_전표.전표종류, cls작업종류.조회)
-            ' Runs after the modal dialog closes and puts the snapshot back into m_전표, so later
-            ' saves and lookups use this form's own voucher again.
-            str현재전표.copy전표번호To(m_전표)
+            Try
+                process전표(m_전표.전표종류, cls작업종류.조회)
+            Finally
+                ' Runs after the modal dialog closes, or when process전표 throws, and puts the
+                ' snapshot back into m_전표, so later saves and lookups use this form's own voucher again.
+                str현재전표.copy전표번호To(m_전표)
+            End Try
         Catch ex As Exception
             disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
         End Try
