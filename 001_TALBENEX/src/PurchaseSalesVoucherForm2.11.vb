@@ -263,9 +263,9 @@ Partial Public Class PurchaseSalesVoucherForm2
                 ' this branch.
                 Exit Sub
             Else
-                ' The return value is not checked. The labels below show whatever m_신용카드 holds
-                ' after the call.
-                get카드정보()
+                ' When the card text cannot be read, the handler stops before the labels and the
+                ' card's customer record are updated.
+                If Not get카드정보() Then Exit Sub
                 lb카드은행명.Text = m_신용카드.거래은행명
                 lb카드수수료율.Text = m_신용카드.카드수수료율
                 lb카드수수료.Text = m_신용카드.정액수수료
@@ -395,8 +395,7 @@ Partial Public Class PurchaseSalesVoucherForm2
         Try
             If MainToolbarsManager.Tools("조회").SharedProps.Enabled <> True Then Exit Sub
             ' The current date, number and type are saved so m_전표 can be pointed at the previous
-            ' voucher for viewing and then restored. The restore runs only if process전표 returns
-            ' normally.
+            ' voucher for viewing and then restored. The restore also runs if process전표 throws.
             m_전표.copy전표번호To(이전전표)
 
             ' A zero previous number means there is no earlier version to show.
@@ -408,8 +407,11 @@ Partial Public Class PurchaseSalesVoucherForm2
                 .전표종류 = .이전전표종류
             End With
 
-            process전표(m_전표.전표종류, DatabaseManager.cls작업종류.조회)
-            이전전표.copy전표번호To(m_전표)
+            Try
+                process전표(m_전표.전표종류, DatabaseManager.cls작업종류.조회)
+            Finally
+                이전전표.copy전표번호To(m_전표)
+            End Try
 
         Catch ex As System.Exception
             disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
