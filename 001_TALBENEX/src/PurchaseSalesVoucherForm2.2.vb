@@ -192,6 +192,8 @@ Partial Public Class PurchaseSalesVoucherForm2
         lb전달사항.Text = "전달사항:"
         lb영업담당자.Text = "영업담당자:"
         lb재고이동안내.Visible = False
+        cb거래처코드.Enabled = True
+        If cb거래처코드.Text = cls작업환경.자사_거래처명 + "=" + cls작업환경.자사_거래처코드 Then cb거래처코드.Text = ""
 
         Select Case m_전표.전표종류
             Case cls전표종류.AS입고
