@@ -335,19 +335,6 @@ Partial Public Class PurchaseSalesVoucherForm2
                         Return False
                     End If
 
-                    If (Common.g_작업환경.b단일계좌사용 = False) Then
-                        If (cls은행계좌내역.copy계좌내역레코드(m_전표.거래일자, _
-                                m_이전전표.전표번호, m_전표.전표번호) = False) Then
-                            Return False
-                        End If
-                    End If
-                    If (Common.g_작업환경.b단일카드사용 = False) Then
-                        If (cls카드내역.copy카드내역레코드(m_전표.거래일자, _
-                                m_이전전표.전표번호, m_전표.전표번호) = False) Then
-                            Return False
-                        End If
-                    End If
-
                     ' View mode locks the header fields, so the loaded voucher cannot be altered
                     ' from this screen.
                     ucb전표종류.Enabled = False
