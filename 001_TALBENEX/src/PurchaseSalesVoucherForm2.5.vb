@@ -455,9 +455,11 @@ Partial Public Class PurchaseSalesVoucherForm2
                 m_카드내역.delete카드내역임시레코드(m_전표.거래일자, m_전표.전표번호)
             End If
 
-            DatabaseManager.commitTrans()
+            bResult = DatabaseManager.commitTrans()
+            If Not bResult Then
+                Exit Try
+            End If
             bTrans = False
-            bResult = True
 
             m_b품목수정됨 = False
             m_전표번호 = m_전표.전표번호
@@ -677,7 +679,7 @@ Partial Public Class PurchaseSalesVoucherForm2
                        m_전표.거래처명 & "(" & m_전표.거래처코드 & ")]"
             End If
 
-            ' Unlike the add path, the commit result is checked, and a failed commit reports
+            ' As in the add path, the commit result is checked, and a failed commit reports
             ' failure.
             bResult = DatabaseManager.commitTrans()
             If Not bResult Then
