@@ -172,8 +172,8 @@ Partial Public Class PurchaseSalesVoucherForm2
                     '전표의 금액이 0 : 일반 전표임
                     If m_str전표종류2 = cls전표종류.AS교체 Then
                     Else
-                        If m_b자동저장 Then m_b오류발생 = True
                         If MsgBox("합계금액=0 입니다. 계속하시겠습니까?", 52) <> MsgBoxResult.Yes Then
+                            If m_b자동저장 Then m_b오류발생 = True
                             ed합계금액.Focus()
                             Exit Sub
                         End If
@@ -295,6 +295,7 @@ Partial Public Class PurchaseSalesVoucherForm2
                     End If
                 End If
             End With
+            fm.Dispose()
             ' Clears m_bFinished after the dialog.
             m_bFinished = False
         Catch ex As Exception
@@ -347,6 +348,7 @@ Partial Public Class PurchaseSalesVoucherForm2
                     lb카드은행명.Text = .m_str첫번째카드은행명
                 End If
             End With
+            fm.Dispose()
             m_bFinished = False
 
         Catch ex As Exception
@@ -599,8 +601,9 @@ Partial Public Class PurchaseSalesVoucherForm2
             check수정된자료 = True
         End If
 
-        ''적요 변경만하거나 추가으로 적요입력만 한 상태
-        If m_전표.적요 = "" Then check수정된자료 = False
+        ' A new voucher with no memo and no total has nothing worth keeping, even though fields
+        ' such as the own-company client differ from the blank previous voucher.
+        If m_str작업종류 = cls작업종류.추가 And m_전표.적요 = "" And m_전표.합계금액 = 0 Then check수정된자료 = False
 
     End Function
 
