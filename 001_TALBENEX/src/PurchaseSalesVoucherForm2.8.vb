@@ -345,10 +345,6 @@ Partial Public Class PurchaseSalesVoucherForm2
                             exp부품수량 = CDbl(cls공통.checknull(arr부품수량(i), "D"))
                             ' Each component quantity is assembled quantity × per-unit quantity,
                             ' e.g. 3 × 2 = 6.
-                            .SetValue(n, 10, exp조립품수량 * exp부품수량) '부품수량
-                            ' This remark is what calc조립부품수량 uses to recognise component rows.
-                            .SetValue(n, 16, "/조립부품") '비고
-
                             With cls상품
                                 .상품코드 = arr부품코드(i)
                                 .창고번호 = CInt(cls공통.getSplitValue(cb창고번호.Text, 1))
@@ -358,6 +354,10 @@ Partial Public Class PurchaseSalesVoucherForm2
                                     Exit For
                                 End If
                             End With
+
+                            .SetValue(n, 10, exp조립품수량 * exp부품수량) '부품수량
+                            ' This remark is what calc조립부품수량 uses to recognise component rows.
+                            .SetValue(n, 16, "/조립부품") '비고
 
                             updateRowSpread매입매출장(n, cls상품, True)
                             n = n + 1
