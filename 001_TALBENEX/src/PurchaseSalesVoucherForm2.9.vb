@@ -715,6 +715,7 @@ Partial Public Class PurchaseSalesVoucherForm2
         Dim d운반비 As Double = CDbl(checknull(Me.ed운반비.Text, "D"))
 
         Dim d외상금액, d현금금액, d은행금액, d카드금액 As Double
+        d외상금액 = CDbl(checknull(Me.ed외상금액.Text, "D"))
         d현금금액 = CDbl(checknull(Me.ed현금금액.Text, "D"))
         d은행금액 = CDbl(checknull(Me.ed은행금액.Text, "D"))
         d카드금액 = CDbl(checknull(Me.ed카드금액.Text, "D"))
