@@ -283,6 +283,7 @@ Public Class ReceiptConfirmForm
 
     Private Sub spread발주서_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles spread발주서.KeyPress
         If m_bDoEvents = False Then Return
+        If Not Char.IsControl(e.KeyChar) Then Return
         Select Case Asc(e.KeyChar)
             Case Keys.F8
                 With Me.spread발주서
