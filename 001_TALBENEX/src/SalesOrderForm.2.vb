@@ -95,7 +95,7 @@ Partial Public Class SalesOrderForm
             ' the loop, and rows written before it stay inside the caller's transaction.
             For i As Integer = 0 To sp.RowCount - 1
                 If Me.get매출품목정보(sale_item, i) = False Then
-                    Exit Function
+                    Return False
                 End If
 
                 doWrite_sale_item = sale_item.write레코드(SCR_ID)
@@ -209,6 +209,7 @@ Partial Public Class SalesOrderForm
 
                     If Me.m_전표.update매출원가(SCR_ID) = False Then
                         If Common.g_작업환경.DB종류 = "MYSQL" Then
+                            auto.상품관련자료삭제(Me.SCR_ID, Me.m_전표, False)
                             Me.m_전표.delete전표레코드(SCR_ID, False)
                         End If
                         Exit Try
@@ -308,6 +309,12 @@ Partial Public Class SalesOrderForm
 
         If rtn_val = False Then
             error_cnt = error_cnt + 1
+            If Common.g_작업환경.b단일계좌사용 = False Then
+                mirae_part.delete계좌내역임시레코드(Me.m_전표.거래일자, Me.m_전표.전표번호)
+            End If
+            If Common.g_작업환경.b단일카드사용 = False Then
+                mirae_card.delete카드내역임시레코드(Me.m_전표.거래일자, Me.m_전표.전표번호)
+            End If
         End If
 
         If Common.g_작업환경.b로그기록여부_일괄처리 = True Then
@@ -604,7 +611,10 @@ Partial Public Class SalesOrderForm
                                             End If
                                         End If
                                     Case Else
-                                        do전표직접등록("승인", sale, sale_item)
+                                        rtn_val = do전표직접등록("승인", sale, sale_item)
+                                        If rtn_val = False Then
+                                            Exit Try
+                                        End If
                                         매출주문서.전표일자 = Me.m_전표.거래일자
                                         매출주문서.전표번호 = Me.m_전표.전표번호
                                 End Select
@@ -626,7 +636,10 @@ Partial Public Class SalesOrderForm
                                 ElseIf Me.m_Sale.slip_no <> 0 Then
                                     sale.finance_date = Me.m_Sale.finance_date
                                     sale.slip_no = Me.m_Sale.slip_no
-                                    do전표직접등록("승인해지", sale, sale_item)
+                                    rtn_val = do전표직접등록("승인해지", sale, sale_item)
+                                    If rtn_val = False Then
+                                        Exit Try
+                                    End If
                                 End If
                                 매출주문서.승인여부 = "N"
                                 매출주문서.승인번호 = 0
@@ -667,7 +680,12 @@ Partial Public Class SalesOrderForm
                                             Exit Try
                                         End If
                                     Case Else
-                                        do전표직접등록("승인해지", sale, sale_item)
+                                        sale.finance_date = Me.m_Sale.finance_date
+                                        sale.slip_no = Me.m_Sale.slip_no
+                                        rtn_val = do전표직접등록("승인해지", sale, sale_item)
+                                        If rtn_val = False Then
+                                            Exit Try
+                                        End If
                                 End Select
 
                                 매출주문서.취소여부 = "Y"
