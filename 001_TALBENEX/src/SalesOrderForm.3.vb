@@ -143,6 +143,8 @@ _exit:
             Me.Cursor = Cursors.Default
             _retBool = False
             disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
+        Finally
+            화면.Dispose()
         End Try
         Me.Cursor = Cursors.Default
         If _retBool Then
