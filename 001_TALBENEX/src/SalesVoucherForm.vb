@@ -270,7 +270,9 @@ Public Class SalesVoucherForm
         ucb전표종류.SelectedIndex = 0
         sed검색어.Text = ""
         sed자료개수.Text = ""
-
+        Call init전표항목()
+    End Sub
+    Private Sub init전표항목()
         dt거래일자.Value = Date.Now
         ed전표번호.Text = ""
         ucb전표종류.Text = ""
@@ -299,8 +301,8 @@ Public Class SalesVoucherForm
     End Sub
     ''' <summary>
     ''' Keeps each picker's month and day but replaces its year with the fiscal year. For example,
-    ''' month 3 and day 5 become 회계연도 &amp; "-03-05". A 02-29 value cannot be parsed when the fiscal
-    ''' year is not a leap year, and the exception reaches the caller.
+    ''' month 3 and day 5 become 회계연도 &amp; "-03-05". A 02-29 value becomes 02-28 when the fiscal
+    ''' year is not a leap year.
     ''' </summary>
     Private Sub setDateYear()
         Dim year As Integer = CInt(cls공통.checknull(g_장돌환경.m_str회계연도, "N"))
@@ -308,11 +310,11 @@ Public Class SalesVoucherForm
         Dim day As Integer
 
         month = sdt시작일자.Value.Month
-        day = sdt시작일자.Value.Day
+        day = Math.Min(sdt시작일자.Value.Day, Date.DaysInMonth(year, month))
         sdt시작일자.Value = Date.Parse(Format(year, "0000") & "-" & Format(month, "00") & "-" & Format(day, "00"))
 
         month = sdt종료일자.Value.Month
-        day = sdt종료일자.Value.Day
+        day = Math.Min(sdt종료일자.Value.Day, Date.DaysInMonth(year, month))
         sdt종료일자.Value = Date.Parse(Format(year, "0000") & "-" & Format(month, "00") & "-" & Format(day, "00"))
     End Sub
     Private Sub initForms()
@@ -396,7 +398,10 @@ Public Class SalesVoucherForm
 
         With spread상품.ActiveSheet
             .ActiveRowIndex = 0
+            .RowCount = 0
         End With
+
+        Call init전표항목()
     End Sub
     Private Sub set검색결과()
         sed자료개수.Text = Format(m_전표.결과_자료개수, "#,##0")
