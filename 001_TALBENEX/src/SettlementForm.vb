@@ -62,10 +62,13 @@ Public Class SettlementForm
         Try
             With Me.spread
                 ' Protection is lifted only for the save and then set to True whatever it was
-                ' before; if SaveExcel throws, the sheet stays unprotected.
+                ' before, even if SaveExcel throws.
                 .ActiveSheet.Protect = False
-                bSuccess = .SaveExcel(saveFile, FarPoint.Win.Spread.Model.IncludeHeaders.ColumnHeadersCustomOnly)
-                .ActiveSheet.Protect = True
+                Try
+                    bSuccess = .SaveExcel(saveFile, FarPoint.Win.Spread.Model.IncludeHeaders.ColumnHeadersCustomOnly)
+                Finally
+                    .ActiveSheet.Protect = True
+                End Try
             End With
 
             ' SaveExcel can report failure by returning False without throwing, so both paths need
