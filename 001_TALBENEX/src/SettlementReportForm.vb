@@ -130,7 +130,7 @@ Partial Public Class SettlementReportForm
                     End If
                     ' Keeps the start day of the current period.
                     dt전일 = DateTime.Parse(Format(year2, "0000") & "-" & Format(month2, "00") & "-" & _
-                                            Format(day1, "00"))
+                                            Format(Math.Min(day1, DateTime.DaysInMonth(year2, month2)), "00"))
                     ' The previous period ends on the day before the current start.
                     dt전일마지막날짜 = dt시작일자.Value.Subtract(TimeSpan.FromDays(1))
                     ' This is the only place the flag is set, so in the period case the
@@ -142,7 +142,7 @@ Partial Public Class SettlementReportForm
 
             lb전표개수.Text = Format(m_당일결산.전표.전표개수, "#,##0")
 
-            ' This is the day before the start. The daily and period cases use it as both start
+            ' This is the day before the start. The daily case uses it as both start
             ' and end of the previous period.
             Dim dt당일 As DateTime = dt시작일자.Value.Subtract(TimeSpan.FromDays(1))
 
@@ -184,8 +184,8 @@ Partial Public Class SettlementReportForm
 
                 Case Else   '기간별 집계
                     If bTrue당기금액세액포함 = True Then
-                        전기결산.시작일자 = dt당일
-                        전기결산.종료일자 = dt당일
+                        전기결산.시작일자 = dt전일
+                        전기결산.종료일자 = dt전일마지막날짜
 
                         If 전기결산.집계처리(SCR_ID, False) = False Then Exit Try
                     End If
@@ -285,7 +285,7 @@ Partial Public Class SettlementReportForm
             '실적자료 입력............................
             n매출원가 = m_당일결산.상품.상품매출원가.매출원가
 
-            n전일매출원가 = m_전일결산.상품.상품매출원가.매출원가
+            n전일매출원가 = 전기결산.상품.상품매출원가.매출원가
 
             ' Cost of sales has to be stored before the profits are derived. Each figure depends
             ' on the one above it.
@@ -299,13 +299,13 @@ Partial Public Class SettlementReportForm
                                         m_당일결산.실적.영업외수익 - _
                                         m_당일결산.실적.영업외비용
 
-            m_전일결산.실적.상품매출원가 = n전일매출원가
-            m_전일결산.실적.상품매출이익 = m_전일결산.실적.상품매출액 - m_전일결산.실적.상품매출원가
+            전기결산.실적.상품매출원가 = n전일매출원가
+            전기결산.실적.상품매출이익 = 전기결산.실적.상품매출액 - 전기결산.실적.상품매출원가
 
-            m_전일결산.실적.영업이익 = m_전일결산.실적.상품매출이익 - m_전일결산.실적.판매비와관리비
-            m_전일결산.실적.경상이익 = m_전일결산.실적.영업이익 + _
-                                        m_전일결산.실적.영업외수익 - _
-                                        m_전일결산.실적.영업외비용
+            전기결산.실적.영업이익 = 전기결산.실적.상품매출이익 - 전기결산.실적.판매비와관리비
+            전기결산.실적.경상이익 = 전기결산.실적.영업이익 + _
+                                        전기결산.실적.영업외수익 - _
+                                        전기결산.실적.영업외비용
 
             Dim b영업외수익금액 As Boolean = True
             Dim b영업외비용금액 As Boolean = True
@@ -582,8 +582,8 @@ Partial Public Class SettlementReportForm
 
                 .Cells(20, 6).Text = cls작업환경.format_internal(전기결산.시재.부채.외상매입금)
                 .Cells(21, 6).Text = cls작업환경.format_internal(전기결산.시재.부채.지급어음)
-                .Cells(22, 6).Text = cls작업환경.format_internal(전기결산.시재.부채.미지급금)
                 If m_사용권한.have모든권한() = True Then
+                    .Cells(22, 6).Text = cls작업환경.format_internal(전기결산.시재.부채.미지급금)
                     .Cells(23, 6).Text = cls작업환경.format_internal(전기결산.시재.부채.차입금)
                     .Cells(24, 6).Text = cls작업환경.format_internal(전기결산.시재.부채.선수금)
                     If .Cells(25, 4).Text = "True" Then
@@ -644,8 +644,8 @@ Partial Public Class SettlementReportForm
 
                 .Cells(20, 7).Text = cls작업환경.format_internal(m_당일결산.시재.부채.외상매입금 - 전기결산.시재.부채.외상매입금)
                 .Cells(21, 7).Text = cls작업환경.format_internal(m_당일결산.시재.부채.지급어음 - 전기결산.시재.부채.지급어음)
-                .Cells(22, 7).Text = cls작업환경.format_internal(m_당일결산.시재.부채.미지급금 - 전기결산.시재.부채.미지급금)
                 If m_사용권한.have모든권한() = True Then
+                    .Cells(22, 7).Text = cls작업환경.format_internal(m_당일결산.시재.부채.미지급금 - 전기결산.시재.부채.미지급금)
                     .Cells(23, 7).Text = cls작업환경.format_internal(m_당일결산.시재.부채.차입금 - 전기결산.시재.부채.차입금)
                     .Cells(24, 7).Text = cls작업환경.format_internal(m_당일결산.시재.부채.선수금 - 전기결산.시재.부채.선수금)
                     If .Cells(25, 4).Text = "True" Then
@@ -686,6 +686,7 @@ Partial Public Class SettlementReportForm
         ' Runs on every path, including Exit Try and caught errors, so the cursor and progress
         ' form are always restored.
         fm.Hide()
+        fm.Dispose()
         spread결산.Focus()
         Me.Cursor = Cursors.Default
         m_bDoEvents = True
