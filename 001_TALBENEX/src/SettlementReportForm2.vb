@@ -54,9 +54,9 @@ Partial Public Class SettlementReportForm2
 			m_당일결산.b통합집계 = True
 			If m_당일결산.사업장코드 <> "" Then m_당일결산.b통합집계 = False
 
-			m_전일결산.사업장코드 = cls공통.getSplitValue(Me.cb사업장.Text, 1)
-			m_전일결산.b통합집계 = True
-			If m_전일결산.사업장코드 <> "" Then m_전일결산.b통합집계 = False
+			c전기결산.사업장코드 = cls공통.getSplitValue(Me.cb사업장.Text, 1)
+			c전기결산.b통합집계 = True
+			If c전기결산.사업장코드 <> "" Then c전기결산.b통합집계 = False
 
 			m_당일결산.시작일자 = Me.dt시작일자.Value
 			m_당일결산.종료일자 = Me.dt종료일자.Value
@@ -90,7 +90,7 @@ Partial Public Class SettlementReportForm2
 
                     i전월 = If(now월 - intGap月이전 >= 1, now월 - intGap月이전, 12 + (now월 - intGap月이전))
                     i전년 = If(now월 - intGap月이전 >= 1, now년, now년 - 1)
-                    dt전월 = DateTime.Parse(Format(i전년, "0000") & "-" & Format(i전월, "00") & "-" & Format(now일, "00"))
+                    dt전월 = DateTime.Parse(Format(i전년, "0000") & "-" & Format(i전월, "00") & "-" & Format(Math.Min(now일, DateTime.DaysInMonth(i전년, i전월)), "00"))
                     dt전월말 = Me.dt시작일자.Value.Subtract(TimeSpan.FromDays(1))
                     b분기월처리 = True
             End Select
@@ -147,10 +147,10 @@ Partial Public Class SettlementReportForm2
                     Me.spread결산.ActiveSheet.Cells(16, 6).Text = "전" & "월"
                 Case Else
                     If b분기월처리 Then
-                        ' Quarter, half-year and year reports are compared against the single day
-                        ' before the start date.
-                        c전기결산.시작일자 = prevDate
-                        c전기결산.종료일자 = prevDate
+                        ' Quarter, half-year and year reports are compared against the preceding
+                        ' period of the same length.
+                        c전기결산.시작일자 = dt전월
+                        c전기결산.종료일자 = dt전월말
                         If Not c전기결산.집계처리(Me.SCR_ID, False) Then
                             Me.Cursor = System.Windows.Forms.Cursors.Default
                             Return False
@@ -231,7 +231,7 @@ Partial Public Class SettlementReportForm2
 			End With
 
             n매출원가 = m_당일결산.상품.상품매출원가.매출원가
-            n전월매출원가 = m_전일결산.상품.상품매출원가.매출원가
+            n전월매출원가 = c전기결산.상품.상품매출원가.매출원가
 
             ' The tax-excluded cost replaces the performance cost, so rows 8 to 11 agree with cell
             ' (3, 2). Sales of 1,000, cost 700, selling and admin 200, non-operating income 50 and
@@ -241,10 +241,10 @@ Partial Public Class SettlementReportForm2
             m_당일결산.실적.영업이익 = m_당일결산.실적.상품매출이익 - m_당일결산.실적.판매비와관리비
             m_당일결산.실적.경상이익 = m_당일결산.실적.영업이익 + m_당일결산.실적.영업외수익 - m_당일결산.실적.영업외비용
 
-            m_전일결산.실적.상품매출원가 = n전월매출원가
-            m_전일결산.실적.상품매출이익 = m_전일결산.실적.상품매출액 - m_전일결산.실적.상품매출원가
-            m_전일결산.실적.영업이익 = m_전일결산.실적.상품매출이익 - m_전일결산.실적.판매비와관리비
-            m_전일결산.실적.경상이익 = m_전일결산.실적.영업이익 + m_전일결산.실적.영업외수익 - m_전일결산.실적.영업외비용
+            c전기결산.실적.상품매출원가 = n전월매출원가
+            c전기결산.실적.상품매출이익 = c전기결산.실적.상품매출액 - c전기결산.실적.상품매출원가
+            c전기결산.실적.영업이익 = c전기결산.실적.상품매출이익 - c전기결산.실적.판매비와관리비
+            c전기결산.실적.경상이익 = c전기결산.실적.영업이익 + c전기결산.실적.영업외수익 - c전기결산.실적.영업외비용
 
             b순이익_흑자 = True
             b순이익_지출 = True
@@ -508,8 +508,8 @@ Partial Public Class SettlementReportForm2
 
             sp.Cells(17, 6).Text = cls작업환경.format_internal(c전기결산.시재.부채.외상매입금)
             sp.Cells(18, 6).Text = cls작업환경.format_internal(c전기결산.시재.부채.지급어음)
-            sp.Cells(19, 6).Text = cls작업환경.format_internal(c전기결산.시재.부채.미지급금)
             If m_사용권한.have모든권한() Then
+                sp.Cells(19, 6).Text = cls작업환경.format_internal(c전기결산.시재.부채.미지급금)
                 sp.Cells(20, 6).Text = cls작업환경.format_internal(c전기결산.시재.부채.차입금)
                 sp.Cells(21, 6).Text = cls작업환경.format_internal(c전기결산.시재.부채.선수금)
                 If sp.Cells(22, 4).Text = "True" Then
@@ -568,8 +568,8 @@ Partial Public Class SettlementReportForm2
 
 			sp.Cells(17, 7).Text = cls작업환경.format_internal(m_당일결산.시재.부채.외상매입금 - c전기결산.시재.부채.외상매입금)
 			sp.Cells(18, 7).Text = cls작업환경.format_internal(m_당일결산.시재.부채.지급어음 - c전기결산.시재.부채.지급어음)
-			sp.Cells(19, 7).Text = cls작업환경.format_internal(m_당일결산.시재.부채.미지급금 - c전기결산.시재.부채.미지급금)
 			If m_사용권한.have모든권한() Then
+				sp.Cells(19, 7).Text = cls작업환경.format_internal(m_당일결산.시재.부채.미지급금 - c전기결산.시재.부채.미지급금)
 				sp.Cells(20, 7).Text = cls작업환경.format_internal(m_당일결산.시재.부채.차입금 - c전기결산.시재.부채.차입금)
                 sp.Cells(21, 7).Text = cls작업환경.format_internal(m_당일결산.시재.부채.선수금 - c전기결산.시재.부채.선수금)
                 If sp.Cells(22, 4).Text = "True" Then
@@ -595,6 +595,8 @@ Partial Public Class SettlementReportForm2
 
 		Catch ex As Exception
 			Common.disErrMsg(Me.SCR_ID, "오류가 발생되었습니다.", ex, 0)
+			Me.Cursor = System.Windows.Forms.Cursors.Default
+			Return False
 		End Try
 
 		Me.spread결산.Focus()
