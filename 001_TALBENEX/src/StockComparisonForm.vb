@@ -112,10 +112,13 @@ Partial Public Class StockComparisonForm
 
         Dim spOBJ As FarPoint.Win.Spread.SheetView = spread상품재고장.ActiveSheet
 
-        ' Only pages inside the chosen range, with rows still left, are drawn. page_no still
+        ' Only pages inside the chosen range, with rows still left, are drawn. Pages outside it
+        ' are laid out under an empty clip so the rows still advance. page_no still
         ' advances at the end for skipped pages.
-        If (print_range = PrintRange.AllPages Or (print_range = PrintRange.SomePages And page_no >= page_from And page_no <= page_to)) And
-            r_idx < spOBJ.RowCount Then
+        If Not (print_range = PrintRange.AllPages Or (print_range = PrintRange.SomePages And page_no >= page_from And page_no <= page_to)) Then
+            e.Graphics.SetClip(New Rectangle(0, 0, 0, 0))
+        End If
+        If r_idx < spOBJ.RowCount Then
 
             Dim h As Double = 195
             w = 263
@@ -326,6 +329,7 @@ Partial Public Class StockComparisonForm
                     ry = ly
 
                     e.Graphics.DrawLine(p, lx, ly, rx, ry)
+                    p.Dispose()
 
                     intLine = 0
 
@@ -464,6 +468,7 @@ get_next_word:
                     ry = ly
 
                     e.Graphics.DrawLine(p, lx, ly, rx, ry)
+                    p.Dispose()
 
                 End If
 
