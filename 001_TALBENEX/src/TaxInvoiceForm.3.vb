@@ -326,6 +326,7 @@ Partial Public Class TaxInvoiceForm
                     End If
                     ' 20160321 업태 길이에 따라서 자동 줄바꿈 
                     len_limit = 26
+                    If f_temp IsNot Nothing Then f_temp.Dispose()
                     f_temp = New Font("돋움", 3, FontStyle.Regular, GraphicsUnit.Millimeter)
 
                     sizeF = e.Graphics.MeasureString(p_str_temp, f_temp)
@@ -363,6 +364,7 @@ Partial Public Class TaxInvoiceForm
                         tmp1 = tmp1 + MM2Unit(3)
                     End If
 
+                    If f_temp IsNot Nothing Then f_temp.Dispose()
                     f_temp = New Font("돋움", 3, FontStyle.Regular, GraphicsUnit.Millimeter)
 
                     sizeF = e.Graphics.MeasureString(p_str_temp, f_temp)
@@ -395,6 +397,7 @@ Partial Public Class TaxInvoiceForm
                 tmp1 = s_x + MM2Unit(2)
                 tmp_y = p_fy_문구 + MM2Unit(63)
                 p_str_temp = .연월일
+                If f_temp IsNot Nothing Then f_temp.Dispose()
                 f_temp = New Font("돋움", 5, FontStyle.Regular, GraphicsUnit.Millimeter)
                 ' The first six characters of 연월일 print as three 2-character pairs, 6mm apart.
                 For kk = 1 To 3
@@ -420,11 +423,10 @@ Partial Public Class TaxInvoiceForm
                 Next
 
                 tmp1 = tmp1 + MM2Unit(2)
-                ' The tax digits follow a 2mm gap and are shifted by the same blank count. That
-                ' count comes from the supply amount's length, not the tax amount's.
-                tmp1 = tmp1 + MM2Unit((4 * CInt(p_str_temp_a)))
-
+                ' The tax digits follow a 2mm gap and are right-aligned into 10 boxes of 4mm by
+                ' the tax amount's own length.
                 p_str_temp = CStr(.합계세액)
+                tmp1 = tmp1 + MM2Unit(4 * (10 - p_str_temp.Length))
                 For kk = 1 To p_str_temp.Length
                     e.Graphics.DrawString(Mid(p_str_temp, kk, 1), f_temp, brush1, tmp1, tmp_y)
                     tmp1 = tmp1 + MM2Unit(4)
@@ -439,6 +441,7 @@ Partial Public Class TaxInvoiceForm
                 p_str_temp = .비고
 
 
+                If f_temp IsNot Nothing Then f_temp.Dispose()
                 f_temp = New Font("돋움", 2.8, FontStyle.Regular, GraphicsUnit.Millimeter)
                 sizeF = e.Graphics.MeasureString(p_str_temp, f_temp)
 
@@ -492,6 +495,7 @@ Partial Public Class TaxInvoiceForm
                     tmp1 = s_x + MM2Unit(3)
 
                     p_str_temp = .월일(i)
+                    If f_temp IsNot Nothing Then f_temp.Dispose()
                     f_temp = New Font("굴림", font_size_품목, FontStyle.Regular, GraphicsUnit.Millimeter)
                     For kk = 1 To 2
                         e.Graphics.DrawString(Mid(p_str_temp, ((kk - 1) * 2) + 1, 2), f_temp, brush1, tmp1, tmp_y)
@@ -568,6 +572,7 @@ Partial Public Class TaxInvoiceForm
 
                     ' Only the unit price uses the 단가 font size. The 품목 size is restored right
                     ' after.
+                    If f_temp IsNot Nothing Then f_temp.Dispose()
                     f_temp = New Font("굴림", font_size_단가, FontStyle.Regular, GraphicsUnit.Millimeter)
 
                     p_str_temp = cls작업환경.format_internal_price(.단가(i))
@@ -578,6 +583,7 @@ Partial Public Class TaxInvoiceForm
                     tmp1 = tmp1 + (MM2Unit(14) - sizeF.Width)
                     e.Graphics.DrawString(p_str_temp, f_temp, brush1, tmp1, tmp_y)
                     tmp1 = tmp_x2
+                    If f_temp IsNot Nothing Then f_temp.Dispose()
                     f_temp = New Font("굴림", font_size_품목, FontStyle.Regular, GraphicsUnit.Millimeter)
                     tmp1 = tmp1 + MM2Unit(17)
 
@@ -618,6 +624,7 @@ Partial Public Class TaxInvoiceForm
 
                 tmp1 = s_x + MM2Unit(3)
                 tmp_y = p_fy_문구 + MM2Unit(115)
+                If f_temp IsNot Nothing Then f_temp.Dispose()
                 f_temp = New Font("돋움", 3, FontStyle.Regular, GraphicsUnit.Millimeter)
 
 
@@ -682,10 +689,10 @@ Partial Public Class TaxInvoiceForm
                 ' raw units, not millimetres.
                 If .b영수 Then
                     tmp_y = tmp_y - MM2Unit(2.5)
-                    e.Graphics.DrawEllipse(New Pen(Color.Black), New RectangleF(tmp1 - 5, tmp_y - 3, MM2Unit(10), MM2Unit(6)))
+                    e.Graphics.DrawEllipse(lpen, New RectangleF(tmp1 - 5, tmp_y - 3, MM2Unit(10), MM2Unit(6)))
                 ElseIf .b청구 Then
                     tmp_y = p_fy_문구 + MM2Unit(115)
-                    e.Graphics.DrawEllipse(New Pen(Color.Black), New RectangleF(tmp1 - 5, tmp_y - 3, MM2Unit(10), MM2Unit(6)))
+                    e.Graphics.DrawEllipse(lpen, New RectangleF(tmp1 - 5, tmp_y - 3, MM2Unit(10), MM2Unit(6)))
                 End If
 
                 ' The operator name goes in parentheses, 15mm left of the form origin and 120mm
@@ -697,6 +704,16 @@ Partial Public Class TaxInvoiceForm
 
             Next
         End With
+        If f_temp IsNot Nothing Then f_temp.Dispose()
+        f1.Dispose()
+        f2.Dispose()
+        f3.Dispose()
+        f_tmp.Dispose()
+        f_tmp_상호.Dispose()
+        f_tmp_대표자.Dispose()
+        f_tmp_사업장주소.Dispose()
+        brush1.Dispose()
+        lpen.Dispose()
         e.HasMorePages = False
     End Sub
 
