@@ -295,7 +295,7 @@ Partial Public Class TaxInvoiceForm
                                        ByVal str사업자번호 As String) As String
 
         ' Builds the connector envelope and wraps the standard TaxInvoice document inside its data
-        ' element. Values are inserted as they are, and line items come from at most four form
+        ' element. Text values are XML-escaped, and line items come from at most four form
         ' rows.
         Dim doc As String
         Dim sdate As String
@@ -378,7 +378,7 @@ Partial Public Class TaxInvoiceForm
 
             '
             strTaxInvoiceDocument = strTaxInvoiceDocument & "  <TypeCode>" & doc_code & "</TypeCode>" & vbNewLine
-            strTaxInvoiceDocument = strTaxInvoiceDocument & "  <DescriptionText>" & 발행대장.비고 & "</DescriptionText>" & vbNewLine
+            strTaxInvoiceDocument = strTaxInvoiceDocument & "  <DescriptionText>" & EscXml(발행대장.비고) & "</DescriptionText>" & vbNewLine
             strTaxInvoiceDocument = strTaxInvoiceDocument & "  <IssueDateTime>" & cls공통.getStrDate2(.등록일자, False) & "</IssueDateTime>" & vbNewLine
             ' 영수/청구 여부 01: 영수, 02, 청구
             Dim ysYN As String
@@ -411,23 +411,23 @@ Partial Public Class TaxInvoiceForm
             ' Hyphens are removed before the 13-character limit, so "123-45-67890" becomes
             ' "1234567890".
             strTaxInvoiceDocument = strTaxInvoiceDocument & "   <ID>" & DatabaseManager.EStr(str사업자번호.Replace("-", ""), 13) & "</ID>" & vbNewLine
-            strTaxInvoiceDocument = strTaxInvoiceDocument & "   <TypeCode>" & DatabaseManager.EStr(str업태, 40) & "</TypeCode>" & vbNewLine
-            strTaxInvoiceDocument = strTaxInvoiceDocument & "   <NameText>" & DatabaseManager.EStr(str상호, 70) & "</NameText>" & vbNewLine
-            strTaxInvoiceDocument = strTaxInvoiceDocument & "   <ClassificationCode>" & DatabaseManager.EStr(str업종, 40) & "</ClassificationCode>" & vbNewLine
+            strTaxInvoiceDocument = strTaxInvoiceDocument & "   <TypeCode>" & EscXml(DatabaseManager.EStr(str업태, 40)) & "</TypeCode>" & vbNewLine
+            strTaxInvoiceDocument = strTaxInvoiceDocument & "   <NameText>" & EscXml(DatabaseManager.EStr(str상호, 70)) & "</NameText>" & vbNewLine
+            strTaxInvoiceDocument = strTaxInvoiceDocument & "   <ClassificationCode>" & EscXml(DatabaseManager.EStr(str업종, 40)) & "</ClassificationCode>" & vbNewLine
 
             strTaxInvoiceDocument = strTaxInvoiceDocument & "   <SpecifiedPerson>" & vbNewLine
-            strTaxInvoiceDocument = strTaxInvoiceDocument & "    <NameText>" & DatabaseManager.EStr(str대표자, 30) & "</NameText>" & vbNewLine
+            strTaxInvoiceDocument = strTaxInvoiceDocument & "    <NameText>" & EscXml(DatabaseManager.EStr(str대표자, 30)) & "</NameText>" & vbNewLine
             strTaxInvoiceDocument = strTaxInvoiceDocument & "   </SpecifiedPerson>" & vbNewLine
 
             strTaxInvoiceDocument = strTaxInvoiceDocument & "   <DefinedContact>" & vbNewLine
-            strTaxInvoiceDocument = strTaxInvoiceDocument & "    <DepartmentNameText>" & DatabaseManager.EStr(str담당부서, 40) & "</DepartmentNameText>" & vbNewLine
-            strTaxInvoiceDocument = strTaxInvoiceDocument & "    <PersonNameText>" & DatabaseManager.EStr(str담당자명, 30) & "</PersonNameText>" & vbNewLine
-            strTaxInvoiceDocument = strTaxInvoiceDocument & "    <TelephoneCommunication>" & DatabaseManager.EStr(str담당자전화번호.Replace("-", ""), 20) & "</TelephoneCommunication>" & vbNewLine
-            strTaxInvoiceDocument = strTaxInvoiceDocument & "    <URICommunication>" & DatabaseManager.EStr(str담당자이메일, 40) & "</URICommunication>" & vbNewLine
+            strTaxInvoiceDocument = strTaxInvoiceDocument & "    <DepartmentNameText>" & EscXml(DatabaseManager.EStr(str담당부서, 40)) & "</DepartmentNameText>" & vbNewLine
+            strTaxInvoiceDocument = strTaxInvoiceDocument & "    <PersonNameText>" & EscXml(DatabaseManager.EStr(str담당자명, 30)) & "</PersonNameText>" & vbNewLine
+            strTaxInvoiceDocument = strTaxInvoiceDocument & "    <TelephoneCommunication>" & EscXml(DatabaseManager.EStr(str담당자전화번호.Replace("-", ""), 20)) & "</TelephoneCommunication>" & vbNewLine
+            strTaxInvoiceDocument = strTaxInvoiceDocument & "    <URICommunication>" & EscXml(DatabaseManager.EStr(str담당자이메일, 40)) & "</URICommunication>" & vbNewLine
             strTaxInvoiceDocument = strTaxInvoiceDocument & "   </DefinedContact>" & vbNewLine
 
             strTaxInvoiceDocument = strTaxInvoiceDocument & "   <SpecifiedAddress>" & vbNewLine
-            strTaxInvoiceDocument = strTaxInvoiceDocument & "    <LineOneText>" & DatabaseManager.EStr(str주소, 150) & "</LineOneText>" & vbNewLine
+            strTaxInvoiceDocument = strTaxInvoiceDocument & "    <LineOneText>" & EscXml(DatabaseManager.EStr(str주소, 150)) & "</LineOneText>" & vbNewLine
             strTaxInvoiceDocument = strTaxInvoiceDocument & "   </SpecifiedAddress>" & vbNewLine
 
             strTaxInvoiceDocument = strTaxInvoiceDocument & "  </InvoicerParty>" & vbNewLine
@@ -436,27 +436,27 @@ Partial Public Class TaxInvoiceForm
             ' 공급받는 자(실제 고객)
             strTaxInvoiceDocument = strTaxInvoiceDocument & "  <InvoiceeParty>" & vbNewLine
             strTaxInvoiceDocument = strTaxInvoiceDocument & "   <ID>" & DatabaseManager.EStr(.사업자번호.Replace("-", ""), 13) & "</ID>" & vbNewLine
-            strTaxInvoiceDocument = strTaxInvoiceDocument & "   <TypeCode>" & DatabaseManager.EStr(.업태, 40) & "</TypeCode>" & vbNewLine
-            strTaxInvoiceDocument = strTaxInvoiceDocument & "   <NameText>" & DatabaseManager.EStr(.상호, 70) & "</NameText>" & vbNewLine
-            strTaxInvoiceDocument = strTaxInvoiceDocument & "   <ClassificationCode>" & DatabaseManager.EStr(.종목, 40) & "</ClassificationCode>" & vbNewLine
+            strTaxInvoiceDocument = strTaxInvoiceDocument & "   <TypeCode>" & EscXml(DatabaseManager.EStr(.업태, 40)) & "</TypeCode>" & vbNewLine
+            strTaxInvoiceDocument = strTaxInvoiceDocument & "   <NameText>" & EscXml(DatabaseManager.EStr(.상호, 70)) & "</NameText>" & vbNewLine
+            strTaxInvoiceDocument = strTaxInvoiceDocument & "   <ClassificationCode>" & EscXml(DatabaseManager.EStr(.종목, 40)) & "</ClassificationCode>" & vbNewLine
 
             strTaxInvoiceDocument = strTaxInvoiceDocument & "   <SpecifiedOrganization>" & vbNewLine
             strTaxInvoiceDocument = strTaxInvoiceDocument & "    <BusinessTypeCode>01</BusinessTypeCode>" & vbNewLine
             strTaxInvoiceDocument = strTaxInvoiceDocument & "   </SpecifiedOrganization>" & vbNewLine
 
             strTaxInvoiceDocument = strTaxInvoiceDocument & "   <SpecifiedPerson>" & vbNewLine
-            strTaxInvoiceDocument = strTaxInvoiceDocument & "    <NameText>" & DatabaseManager.EStr(.대표자성명, 30) & "</NameText>" & vbNewLine
+            strTaxInvoiceDocument = strTaxInvoiceDocument & "    <NameText>" & EscXml(DatabaseManager.EStr(.대표자성명, 30)) & "</NameText>" & vbNewLine
             strTaxInvoiceDocument = strTaxInvoiceDocument & "   </SpecifiedPerson>" & vbNewLine
 
             strTaxInvoiceDocument = strTaxInvoiceDocument & "   <PrimaryDefinedContact>" & vbNewLine
-            strTaxInvoiceDocument = strTaxInvoiceDocument & "    <DepartmentNameText>" & DatabaseManager.EStr(.담당부서명, 40) & "</DepartmentNameText>" & vbNewLine
-            strTaxInvoiceDocument = strTaxInvoiceDocument & "    <PersonNameText>" & DatabaseManager.EStr(.담당자명, 30) & "</PersonNameText>" & vbNewLine
-            strTaxInvoiceDocument = strTaxInvoiceDocument & "    <TelephoneCommunication>" & DatabaseManager.EStr(.담당자전화번호.Replace("-", ""), 20) & "</TelephoneCommunication>" & vbNewLine
-            strTaxInvoiceDocument = strTaxInvoiceDocument & "    <URICommunication>" & DatabaseManager.EStr(.담당자이메일, 40) & "</URICommunication>" & vbNewLine
+            strTaxInvoiceDocument = strTaxInvoiceDocument & "    <DepartmentNameText>" & EscXml(DatabaseManager.EStr(.담당부서명, 40)) & "</DepartmentNameText>" & vbNewLine
+            strTaxInvoiceDocument = strTaxInvoiceDocument & "    <PersonNameText>" & EscXml(DatabaseManager.EStr(.담당자명, 30)) & "</PersonNameText>" & vbNewLine
+            strTaxInvoiceDocument = strTaxInvoiceDocument & "    <TelephoneCommunication>" & EscXml(DatabaseManager.EStr(.담당자전화번호.Replace("-", ""), 20)) & "</TelephoneCommunication>" & vbNewLine
+            strTaxInvoiceDocument = strTaxInvoiceDocument & "    <URICommunication>" & EscXml(DatabaseManager.EStr(.담당자이메일, 40)) & "</URICommunication>" & vbNewLine
             strTaxInvoiceDocument = strTaxInvoiceDocument & "   </PrimaryDefinedContact>" & vbNewLine
 
             strTaxInvoiceDocument = strTaxInvoiceDocument & "   <SpecifiedAddress>" & vbNewLine
-            strTaxInvoiceDocument = strTaxInvoiceDocument & "    <LineOneText>" & DatabaseManager.EStr(.사업장주소, 150) & "</LineOneText>" & vbNewLine
+            strTaxInvoiceDocument = strTaxInvoiceDocument & "    <LineOneText>" & EscXml(DatabaseManager.EStr(.사업장주소, 150)) & "</LineOneText>" & vbNewLine
             strTaxInvoiceDocument = strTaxInvoiceDocument & "   </SpecifiedAddress>" & vbNewLine
 
             strTaxInvoiceDocument = strTaxInvoiceDocument & "  </InvoiceeParty>" & vbNewLine
@@ -538,11 +538,11 @@ Partial Public Class TaxInvoiceForm
                 strTaxInvoiceDocument = strTaxInvoiceDocument & " <TaxInvoiceTradeLineItem>" & vbNewLine
                 ' Row index plus one, two digits: row 0 gives "01".
                 strTaxInvoiceDocument = strTaxInvoiceDocument & "  <SequenceNumeric>" & Format(iNthItem + 1, "00") & "</SequenceNumeric>" & vbNewLine
-                strTaxInvoiceDocument = strTaxInvoiceDocument & "  <DescriptionText>" & DatabaseManager.EStr(.비고, 100) & "</DescriptionText>" & vbNewLine
+                strTaxInvoiceDocument = strTaxInvoiceDocument & "  <DescriptionText>" & EscXml(DatabaseManager.EStr(.비고, 100)) & "</DescriptionText>" & vbNewLine
                 strTaxInvoiceDocument = strTaxInvoiceDocument & "  <InvoiceAmount>" & .공급가액 & "</InvoiceAmount>" & vbNewLine
                 strTaxInvoiceDocument = strTaxInvoiceDocument & "  <ChargeableUnitQuantity>" & .수량 & "</ChargeableUnitQuantity>" & vbNewLine
-                strTaxInvoiceDocument = strTaxInvoiceDocument & "  <InformationText>" & DatabaseManager.EStr(.규격, 60) & "</InformationText>" & vbNewLine
-                strTaxInvoiceDocument = strTaxInvoiceDocument & "  <NameText>" & DatabaseManager.EStr(.품목명, 100) & "</NameText>" & vbNewLine
+                strTaxInvoiceDocument = strTaxInvoiceDocument & "  <InformationText>" & EscXml(DatabaseManager.EStr(.규격, 60)) & "</InformationText>" & vbNewLine
+                strTaxInvoiceDocument = strTaxInvoiceDocument & "  <NameText>" & EscXml(DatabaseManager.EStr(.품목명, 100)) & "</NameText>" & vbNewLine
                 ' Century plus year plus 월일. With sdate "2024" and 월일 "0315" this gives
                 ' "20240315".
                 strTaxInvoiceDocument = strTaxInvoiceDocument & "  <PurchaseExpiryDateTime>" & DatabaseManager.EStr(sdate & .월일, 8) & "</PurchaseExpiryDateTime>" & vbNewLine
@@ -575,6 +575,14 @@ Partial Public Class TaxInvoiceForm
         doc = doc & "</ebconnector_rule>" & vbNewLine
 
         Return doc
+    End Function
+
+    ' XML 요소 내용에 넣을 문자열의 특수문자를 엔티티로 바꾼다.
+    Private Shared Function EscXml(ByVal s As String) As String
+        If s Is Nothing Then
+            Return ""
+        End If
+        Return System.Security.SecurityElement.Escape(s)
     End Function
 
 '----------------------------------------------------------------------
