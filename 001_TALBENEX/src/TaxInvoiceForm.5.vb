@@ -614,9 +614,8 @@ Partial Public Class TaxInvoiceForm
     End Sub
 
     ''' <summary>
-    ''' Back-calculates row 1 from the gross total at a fixed 1.1 divisor, independent of the
-    ''' configured rate. A total of 110,000 gives supply 100,000 and tax 10,000, and a quantity of 4
-    ''' gives a unit price of 25,000.
+    ''' Back-calculates row 1 from the gross total at the configured rate. At 10 percent a total of
+    ''' 110,000 gives supply 100,000 and tax 10,000, and a quantity of 4 gives a unit price of 25,000.
     ''' </summary>
     Private Sub process단가재계산()
         ' The caller's flag is restored at the end instead of forcing True.
@@ -629,13 +628,17 @@ Partial Public Class TaxInvoiceForm
 
                 .수량(0) = cls공통.checknull(ed수량1.Text, "D")
 
-                .공급가액(0) = cls작업환경.round_internal(.합계금액 / 1.1)
+                .공급가액(0) = cls작업환경.round_internal(.합계금액 / ((g_작업환경.d부가세율 + 100) / 100))
                 ' Tax is taken as the remainder so that supply plus tax equals the entered total
                 ' exactly.
                 .세액(0) = .합계금액 - .공급가액(0)
-                ' A quantity of 0 makes this Double division give infinity or NaN rather than
-                ' throw.
-                .단가(0) = cls작업환경.round_internal(.공급가액(0) / .수량(0))
+                ' A quantity of 0 would make this Double division give infinity or NaN, so the
+                ' unit price is left at 0 then.
+                If .수량(0) <> 0 Then
+                    .단가(0) = cls작업환경.round_internal(.공급가액(0) / .수량(0))
+                Else
+                    .단가(0) = 0
+                End If
 
                 .합계공급가액 = .공급가액(0)
                 .합계세액 = .세액(0)
