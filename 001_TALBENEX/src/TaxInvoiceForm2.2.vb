@@ -354,6 +354,7 @@ Partial Public Class TaxInvoiceForm2
                         Space_Y += mm2unit(2)
                         e.Graphics.DrawString(str업종, f업태업종, Brush1, Space_x, Space_Y)
                     End If
+                    f업태업종.Dispose()
                 Next
 
                 Space_x = base_x + mm2unit(2)      '연월일
@@ -390,10 +391,10 @@ Partial Public Class TaxInvoiceForm2
 
                 '합계금액 세액을 출력-------------------------------------------------------
                 Space_x = Space_x + mm2unit(2)
-                ' The tax digits are offset by the same n_Len, which comes from the supply total's
-                ' length, not from the tax's own length.
-                Space_x = Space_x + mm2unit(4 * CInt(n_Len))
+                ' The tax digits are right-aligned in 10 cells of 4 mm, offset by the tax's own
+                ' length.
                 str내용1 = .합계세액
+                Space_x = Space_x + mm2unit(4 * (10 - str내용1.Length))
 
                 For i = 1 To str내용1.Length
                     e.Graphics.DrawString(Mid(str내용1, i, 1), f월일, Brush1, Space_x, Space_Y)
@@ -545,6 +546,9 @@ Partial Public Class TaxInvoiceForm2
                     Space_x = i_space_x + mm2unit(23)
                     str내용1 = .상품비고(i_count)
                     e.Graphics.DrawString(str내용1, f공급가액, Brush1, Space_x, Space_Y)
+                    f월일2.Dispose()
+                    f단가.Dispose()
+                    f공급가액.Dispose()
 
                     Space_Y += mm2unit(8)
                     i_count = i_count + 1
@@ -609,10 +613,10 @@ Partial Public Class TaxInvoiceForm2
                 ' nothing is circled.
                 If .b영수 Then
                     Space_Y -= mm2unit(2.5)
-                    e.Graphics.DrawEllipse(New Pen(Color.Black), New RectangleF(Space_x - 5, Space_Y - 3, mm2unit(10), mm2unit(6)))
+                    e.Graphics.DrawEllipse(Pen1, New RectangleF(Space_x - 5, Space_Y - 3, mm2unit(10), mm2unit(6)))
                 ElseIf .b청구 Then
                     Space_Y = save_y + mm2unit(115)
-                    e.Graphics.DrawEllipse(New Pen(Color.Black), New RectangleF(Space_x - 5, Space_Y - 3, mm2unit(10), mm2unit(6)))
+                    e.Graphics.DrawEllipse(Pen1, New RectangleF(Space_x - 5, Space_Y - 3, mm2unit(10), mm2unit(6)))
                 End If
 
                 ' The operator name is printed 15 mm to the left of the left margin, 120 mm below
@@ -622,12 +626,25 @@ Partial Public Class TaxInvoiceForm2
 
                 str내용1 = "(" + g_작업환경.작업자명 + ")"
                 e.Graphics.DrawString(str내용1, f합계금액2, Brush1, Space_x, Space_Y)
+                f합계금액2.Dispose()
+                f월일.Dispose()
+                f비고.Dispose()
 
             Next
         End With
 
         ' Both copies always fit on one sheet, so printing never asks for another page.
         e.HasMorePages = False
+
+        f합계금액.Dispose()
+        f날짜.Dispose()
+        f내용.Dispose()
+        f내용_회사명_Series6.Dispose()
+        f내용_사업장상호.Dispose()
+        f내용_사업장상호_Series6.Dispose()
+        f주소.Dispose()
+        Brush1.Dispose()
+        Pen1.Dispose()
 
     End Sub
 
