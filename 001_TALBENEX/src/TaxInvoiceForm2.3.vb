@@ -120,7 +120,7 @@ Partial Public Class TaxInvoiceForm2
                     '
                 End If
 
-                If bStartTrans = True Then
+                If bStartTrans = True And bRet = True Then
                     DatabaseManager.commitTrans() : bStartTrans = False
                 End If
 
@@ -385,12 +385,12 @@ Partial Public Class TaxInvoiceForm2
             m_bDoEvents = False
 
             With m_cls세금계산서
-                ' This works backwards from the typed total using a fixed factor of 1.1, not the
-                ' stored rate. Only row 1 is rewritten, and the totals are taken from row 1 alone.
+                ' This works backwards from the typed total using the stored rate. Only row 1 is
+                ' rewritten, and the totals are taken from row 1 alone.
                 .합계금액 = CDbl(cls공통.checknull(ed합계금액.Text, "D"))
                 .수량(0) = CDbl(cls공통.checknull(ed수량1.Text, "D"))
                 ' Total 11,000 with quantity 2 gives supply 10,000, tax 1,000 and price 5,000.
-                .공급가액(0) = cls작업환경.round_internal(.합계금액 / 1.1)
+                .공급가액(0) = cls작업환경.round_internal(.합계금액 / ((g_작업환경.d부가세율 + 100) / 100))
                 ' Tax is the remainder, so supply plus tax always equals the total exactly.
                 .세액(0) = .합계금액 - .공급가액(0)
                 ' A quantity of zero gives a non-finite Double here, not an exception.
