@@ -305,9 +305,9 @@ Partial Public Class TradeStatementPrintForm
             ' An agreed payment date text takes priority over the monthly day number.
             If m_cls거래명세서.약정결제일 = "" And m_cls거래명세서.결제일자 <> 0 Then
 
-                tstr = "<br/>(결제안내: 약정된 결제일은 매월 " & m_cls거래명세서.결제일자 & "일 입니다)"
+                tstr = tstr & "<br/>(결제안내: 약정된 결제일은 매월 " & m_cls거래명세서.결제일자 & "일 입니다)"
             ElseIf m_cls거래명세서.약정결제일 <> "" Then
-                tstr = "<br/>(결제안내: 약정된 결제일은 " & m_cls거래명세서.약정결제일 & " 입니다)"
+                tstr = tstr & "<br/>(결제안내: 약정된 결제일은 " & m_cls거래명세서.약정결제일 & " 입니다)"
             End If
         End If
 
@@ -517,6 +517,9 @@ Partial Public Class TradeStatementPrintForm
 
         ' Pens are yellow on colour pages and black when the page is printed without colour.
         If e.PageSettings.Color = False Then
+            myPen.Dispose()
+            myPen1.Dispose()
+            myPen2.Dispose()
             myPen = New System.Drawing.Pen(Drawing.Color.Black)
             myPen1 = New System.Drawing.Pen(Color.Black, mm2unit(0.02))
             myPen2 = New System.Drawing.Pen(Color.Black, mm2unit(0.2))
@@ -664,6 +667,13 @@ Partial Public Class TradeStatementPrintForm
                 m_nPage = m_nPage + 1
 
         End Select
+
+        cur_font.Dispose()
+        black_brush.Dispose()
+        font_brush.Dispose()
+        myPen.Dispose()
+        myPen1.Dispose()
+        myPen2.Dispose()
 
     End Sub
 
