@@ -252,6 +252,7 @@ Partial Public Class TradeStatementPrintForm
                         Select Case m_nPaperKind
                             Case PAPER_KIND.B7W
                                 ' B7W right-aligns the header line at 197.
+                                type_size = e.Graphics.MeasureString(buf, font출력일시)
                                 px = x0q + mm2unit(197) - type_size.Width
                         End Select
                         e.Graphics.DrawString(buf, font출력일시, Brushes.Black, px, py)
@@ -731,7 +732,7 @@ Partial Public Class TradeStatementPrintForm
                                     type_font = New Font("굴림", 4, FontStyle.Bold, GraphicsUnit.Millimeter)
                                     type_brush = New SolidBrush(clr청색)
                                 End If
-                                type_size = e.Graphics.MeasureString(buf, font합계금액)
+                                type_size = e.Graphics.MeasureString(buf, type_font)
                                 e.Graphics.DrawString(buf, type_font, type_brush, px + mm2unit(hw) - type_size.Width, py)
 
                                 py = py + mm2unit(5)
@@ -1625,7 +1626,10 @@ Partial Public Class TradeStatementPrintForm
                                         bNextPage = True
                                         buf = "*** 다음 페이지에 계속 ***"
                                         font계속 = New Font("굴림", 4, FontStyle.Bold, GraphicsUnit.Millimeter)
-                                        e.Graphics.DrawString(buf, font계속, New SolidBrush(clr청색), px + mm2unit(70), py - mm2unit(2))
+                                        Using brush계속 As New SolidBrush(clr청색)
+                                            e.Graphics.DrawString(buf, font계속, brush계속, px + mm2unit(70), py - mm2unit(2))
+                                        End Using
+                                        font계속.Dispose()
                                         Exit Do
                                     End If
                                 Case PAPER_KIND.B7W
@@ -1633,7 +1637,10 @@ Partial Public Class TradeStatementPrintForm
                                         bNextPage = True
                                         buf = "*** 다음 페이지에 계속 ***"
                                         font계속 = New Font("굴림", 4, FontStyle.Bold, GraphicsUnit.Millimeter)
-                                        e.Graphics.DrawString(buf, font계속, New SolidBrush(clr청색), px + mm2unit(54), py)
+                                        Using brush계속 As New SolidBrush(clr청색)
+                                            e.Graphics.DrawString(buf, font계속, brush계속, px + mm2unit(54), py)
+                                        End Using
+                                        font계속.Dispose()
                                         Exit Do
                                     End If
                                 Case Else
@@ -1641,7 +1648,10 @@ Partial Public Class TradeStatementPrintForm
                                         bNextPage = True
                                         buf = "*** 다음 페이지에 계속 ***"
                                         font계속 = New Font("굴림", 4, FontStyle.Bold, GraphicsUnit.Millimeter)
-                                        e.Graphics.DrawString(buf, font계속, New SolidBrush(clr청색), px, py)
+                                        Using brush계속 As New SolidBrush(clr청색)
+                                            e.Graphics.DrawString(buf, font계속, brush계속, px, py)
+                                        End Using
+                                        font계속.Dispose()
                                         Exit Do
                                     End If
                             End Select
@@ -1656,7 +1666,10 @@ Partial Public Class TradeStatementPrintForm
                                 buf = " (결제안내: 약정된 결제일은 " & m_cls거래명세서.약정결제일 & " 입니다)"
                             End If
                             font계속 = New Font("굴림", 4, FontStyle.Bold, GraphicsUnit.Millimeter)
-                            e.Graphics.DrawString(buf, font계속, New SolidBrush(clr적색), px, py)
+                            Using brush결제 As New SolidBrush(clr적색)
+                                e.Graphics.DrawString(buf, font계속, brush결제, px, py)
+                            End Using
+                            font계속.Dispose()
                         End If
                         sheet = Nothing
 
@@ -1805,7 +1818,7 @@ Partial Public Class TradeStatementPrintForm
                         Select Case m_nPaperKind
                             Case PAPER_KIND.NOM1, PAPER_KIND.NOM2
                                 px = x0q
-                                py = mm2unit(y9)
+                                py = y_margin + mm2unit(y9)
                                 If g_작업환경.거래명세서_b카드매출표시여부 Then
                                     py = py + mm2unit(7.0 + 여백사이즈 * 2)
                                 End If
@@ -2154,10 +2167,16 @@ Partial Public Class TradeStatementPrintForm
                                 py = y_margin + mm2unit(y9)
                                 px = x0q + mm2unit(131)
                                 hw = 24
-                                If g_작업환경.거래명세서_b세액분리표시여부 Then
-                                    buf = cls작업환경.format_internal(sum공급가액)
+                                If bNextPage Then
+                                    If g_작업환경.거래명세서_b세액분리표시여부 Then
+                                        buf = cls작업환경.format_internal(sum공급가액)
+                                    Else
+                                        buf = cls작업환경.format_internal(sum합계)
+                                    End If
+                                ElseIf g_작업환경.거래명세서_b세액분리표시여부 Then
+                                    buf = cls작업환경.format_internal(m_cls전표.공급가액)
                                 Else
-                                    buf = cls작업환경.format_internal(sum합계)
+                                    buf = cls작업환경.format_internal(m_cls전표.합계금액)
                                 End If
                                 type_size = e.Graphics.MeasureString(buf, font공급가액)
                                 px = px + mm2unit(hw) - type_size.Width
@@ -2165,7 +2184,11 @@ Partial Public Class TradeStatementPrintForm
                                 px = x0q + mm2unit(158)
                                 hw = 19
                                 If g_작업환경.거래명세서_b세액분리표시여부 Then
-                                    buf = cls작업환경.format_internal(sum부가세)
+                                    If bNextPage Then
+                                        buf = cls작업환경.format_internal(sum부가세)
+                                    Else
+                                        buf = cls작업환경.format_internal(m_cls전표.부가세)
+                                    End If
                                 Else
                                     buf = "VAT포함"
                                     If sum부가세 = 0 Then
@@ -2283,6 +2306,13 @@ Partial Public Class TradeStatementPrintForm
             ' update from whatever row was reached.
             disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
         End Try
+
+        brush문자.Dispose()
+        pen검은실선.Dispose()
+        pen보통선.Dispose()
+        penBold.Dispose()
+        pen적색.Dispose()
+        pen청색.Dispose()
 
         ' 현재행을 증가
         m_nCurrentRow = bill_row
