@@ -177,7 +177,7 @@ Partial Public Class TradeStatementPrintForm
 
     Private Function unit2mm(ByVal mm As Single) As Single
 
-        Return cls작업환경.mm2punit(mm)
+        Return mm / cls작업환경.mm2punit(1.0F)
     End Function
 
     Private Sub process닫기()
