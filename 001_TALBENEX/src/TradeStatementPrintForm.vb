@@ -361,12 +361,12 @@ Partial Public Class TradeStatementPrintForm
                g_작업환경.거래명세서_b이메일전송여부 And m_cls거래명세서.이메일전송여부 Then
 
 
-                Dim httpWReq1 As System.Net.HttpWebRequest
-                Dim httpWReq2 As System.Net.HttpWebRequest
+                Dim httpWReq1 As System.Net.HttpWebRequest = Nothing
+                Dim httpWReq2 As System.Net.HttpWebRequest = Nothing
 
                 Dim byteArray As Byte()
-                Dim requestStream As System.IO.Stream
-                Dim requestStream2 As System.IO.Stream
+                Dim requestStream As System.IO.Stream = Nothing
+                Dim requestStream2 As System.IO.Stream = Nothing
 
                 Dim enc As New System.Text.UTF8Encoding()
                 Dim strReceiver As String
@@ -475,6 +475,11 @@ Partial Public Class TradeStatementPrintForm
                     ' printing and reaches initMe's handler, which shows the error and closes the
                     ' form.
                     Throw New Exception(ex.ToString)
+                Finally
+                    If httpWReq1 IsNot Nothing Then httpWReq1.Abort()
+                    If httpWReq2 IsNot Nothing Then httpWReq2.Abort()
+                    If requestStream IsNot Nothing Then requestStream.Close()
+                    If requestStream2 IsNot Nothing Then requestStream2.Close()
                 End Try
 
             End If
@@ -622,7 +627,7 @@ Partial Public Class TradeStatementPrintForm
                 운반비총액 = 운반비수량 * 운반비단가
                 운반비부가세액 = 0
                 If m_cls거래명세서.b부가세포함 Then
-                    운반비부가세액 = cls작업환경.round_internal(운반비금액 * 부가세율)
+                    운반비부가세액 = cls작업환경.round_internal(운반비총액 * 부가세율 / (1 + 부가세율))
                 End If
                 운반비금액 = 운반비총액 - 운반비부가세액
                 With spread거래명세서.ActiveSheet
