@@ -498,7 +498,10 @@ Partial Public Class TransferVoucherForm
                 Next
             End With
 
-            DatabaseManager.commitTrans()
+            bSuccess = DatabaseManager.commitTrans()
+
+            If Not bSuccess Then Exit Try
+
             bTransactionBegun = False
 
             bSuccess = True
@@ -692,10 +695,10 @@ Partial Public Class TransferVoucherForm
 
         If bSuccess Then
             m_bCanceld = False
+            ' Leaves one empty row for the next voucher.
+            spread계정과목.ActiveSheet.RowCount = 1
         End If
 
-        ' Leaves one empty row for the next voucher.
-        spread계정과목.ActiveSheet.RowCount = 1
         spread계정과목.Focus()
     End Sub
     Private Sub process저장후닫기(Optional ByVal b명세서출력 As Boolean = False)
