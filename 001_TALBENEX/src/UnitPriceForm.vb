@@ -91,8 +91,8 @@ Public Class UnitPriceForm
 		Dim b부가세포함단가 As Boolean = False
 		Dim d임의거래단가 As Double = 0.0
 		
-		' If the lookup fails, the array may stay unset; UBound then throws and the empty
-		' Catch keeps only the rows added so far.
+		' If the lookup fails, get최근거래단가 has already emptied the array, so no recent rows
+		' are shown and the other prices are still listed.
 		If Not m_매입매출장.get최근거래단가(SCR_ID, b지정거래처, m_str거래처코드, m_str품번, m_str전표종류, m_b부가세계산, d최근단가) Then
 		End If
 	End Sub
