@@ -262,13 +262,13 @@ Public Class VendorLedgerForm
         Dim nYear As Integer = CInt(cls공통.checknull(g_장돌환경.m_str회계연도, "N"))
         Dim nMonth As Integer = Me.sdt시작일자.Value.Month
         Dim nDay As Integer = Me.sdt시작일자.Value.Day
-        ' Rebuilds the date in the accounting year, keeping month and day. DateTime.Parse throws
-        ' if that day does not exist in the target year, such as 29 February in a non-leap year.
-        Me.sdt시작일자.Value = DateTime.Parse(Format(nYear, "0000") & "-" & Format(nMonth, "00") & "-" & Format(nDay, "00"))
+        ' Rebuilds the date in the accounting year, keeping month and day. A day that does not
+        ' exist in the target year, such as 29 February in a non-leap year, becomes the month's last day.
+        Me.sdt시작일자.Value = New DateTime(nYear, nMonth, Math.Min(nDay, DateTime.DaysInMonth(nYear, nMonth)))
 
         nMonth = Me.sdt종료일자.Value.Month
         nDay = Me.sdt종료일자.Value.Day
-        Me.sdt종료일자.Value = DateTime.Parse(Format(nYear, "0000") & "-" & Format(nMonth, "00") & "-" & Format(nDay, "00"))
+        Me.sdt종료일자.Value = New DateTime(nYear, nMonth, Math.Min(nDay, DateTime.DaysInMonth(nYear, nMonth)))
     End Sub
 
     Private Sub initDialogItems()
@@ -490,14 +490,22 @@ Public Class VendorLedgerForm
                             "_" & cls공통.getStr현재시각() & _
                             ".xls"
 
+            Dim bProtect(Me.spread거래처원장.Sheets.Count - 1) As Boolean
             With Me.spread거래처원장
                 ' Protection is cleared on every sheet before saving, so the saved file is not
                 ' written with sheet protection.
                 For n = 0 To .Sheets.Count - 1
+                    bProtect(n) = .Sheets(n).Protect
                     .Sheets(n).Protect = False
                 Next
             End With
-            Me.spread거래처원장.SaveExcel(saveFileName, FarPoint.Win.Spread.Model.IncludeHeaders.ColumnHeadersCustomOnly)
+            Try
+                Me.spread거래처원장.SaveExcel(saveFileName, FarPoint.Win.Spread.Model.IncludeHeaders.ColumnHeadersCustomOnly)
+            Finally
+                For n = 0 To bProtect.Length - 1
+                    Me.spread거래처원장.Sheets(n).Protect = bProtect(n)
+                Next
+            End Try
 
         Catch ex As Exception
             Call disErrMsg(Me.SCR_ID, "오류가 발생되었습니다.", ex, 0)
@@ -515,8 +523,9 @@ Public Class VendorLedgerForm
     Private Sub process환경설정()
 
 
-        Dim settingsForm As New EnvironmentSettingsForm2()
-        settingsForm.ShowDialog()
+        Using settingsForm As New EnvironmentSettingsForm2()
+            settingsForm.ShowDialog()
+        End Using
         ' Settings may change the accounting year, so both search dates are moved into the new
         ' year.
         setDateYear()
