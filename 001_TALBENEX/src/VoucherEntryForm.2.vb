@@ -280,13 +280,6 @@ Partial Public Class VoucherEntryForm
                     .전표번호 = m_전표번호
 
                     If setDialogItems() = False Then Return False
-                    If (g_작업환경.b단일계좌사용 = False) Then
-                        If cls은행계좌내역.copy계좌내역레코드(.거래일자, m_이전전표.전표번호, .전표번호) = False Then Return False
-                    End If
-
-                    If (g_작업환경.b단일카드사용 = False) Then
-                        If cls카드내역.copy카드내역레코드(.거래일자, m_이전전표.전표번호, m_전표.전표번호) = False Then Return False
-                    End If
                     ' View mode locks the kind, the customer and the note. The save buttons stay
                     ' disabled.
                     ucb전표종류.Enabled = False
