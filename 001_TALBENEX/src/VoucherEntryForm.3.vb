@@ -155,7 +155,7 @@ Partial Public Class VoucherEntryForm
             Call disErrMsg(ScreenId, "오류가 발생되었습니다.", Excep, 0)
         End Try
         ' A form shown with ShowDialog is not disposed when closed, so it is released here.
-        oDlg.Dispose()
+        If oDlg IsNot Nothing Then oDlg.Dispose()
     End Sub
 
     Private Sub process속성조회()
