@@ -247,6 +247,7 @@ Partial Public Class VoucherEntryForm
                         If CDbl(cls공통.checknull(Trim(ed상대계정금액.Text), "D")) = 0 Then
                             ed상대계정금액.Text = ed합계금액.Text
                         End If
+                        ed상대계정금액.ReadOnly = False
                         ed상대계정금액.Focus()
                         ' Exit Try lands on the flag reset after End Try, so m_bDoEvents is set
                         ' back to True on every path, including this early exit.
