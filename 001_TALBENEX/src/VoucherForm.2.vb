@@ -327,7 +327,7 @@ Partial Public Class VoucherForm
         ' The 폐기 tool follows the permission, but a voucher already marked "Y" turns it off
         ' regardless of permission, since a discarded voucher cannot be discarded again.
         pm전표폐기.Enabled = True
-        If m_사용권한.have폐기권한 Then
+        If m_사용권한.have폐기권한 Or m_사용권한.have모든권한 Then
             MainToolbarsManager.Tools.Item("폐기").SharedProps.Enabled = True
         Else
             MainToolbarsManager.Tools.Item("폐기").SharedProps.Enabled = False
@@ -353,7 +353,11 @@ Partial Public Class VoucherForm
             Case cls전표종류.매출, cls전표종류.AS선출고
                 val = 전표.공급가액 - 전표.매출원가
                 ed매출손익.Text = format_internal(val)
-                lb매출손익비율.Text = "(" & Format(val / 전표.공급가액 * 100, "#,##0.00") & "%)"
+                If 전표.공급가액 <> 0 Then
+                    lb매출손익비율.Text = "(" & Format(val / 전표.공급가액 * 100, "#,##0.00") & "%)"
+                Else
+                    lb매출손익비율.Text = ""
+                End If
                 If val > 0 Then
                     ed매출손익.ForeColor = Color.Red
                 ElseIf val < 0 Then
