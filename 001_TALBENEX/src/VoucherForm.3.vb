@@ -247,7 +247,13 @@ Partial Public Class VoucherForm
                                     dsc계산서발행대장.DB소유자 = Me.m_전표.DB소유자
                                     dsc계산서발행대장.delete레코드BY전표번호(Me.m_전표.거래일자, Me.m_전표.전표번호)
                             End Select
+                        Else
+                            dsc수탁전표.copyTo(Me.m_전표)
+                            GoTo ExitProc
                         End If
+                    Else
+                        dsc수탁전표.copyTo(Me.m_전표)
+                        GoTo ExitProc
                     End If
 
                     dsc수탁전표.copyTo(Me.m_전표)
