@@ -354,6 +354,8 @@ Partial Public Class VoucherForm
             End With
         Catch ex As Exception
             disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
+        Finally
+            If Not frm Is Nothing Then frm.Dispose()
         End Try
 
     End Sub
