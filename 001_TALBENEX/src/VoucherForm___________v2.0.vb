@@ -116,7 +116,8 @@ Partial Public Class VoucherForm
             End With
             cls공통.spread키재정의(spread전표리스트, False) ' 스프레드의 엔터키를 탭키로 
 
-            ' Item sheets get the same text type, but without word wrap.
+            ' Item sheets get a text type of their own, without word wrap.
+            tct_total = New FarPoint.Win.Spread.CellType.TextCellType
             tct_total.WordWrap = False
             For i1 As Integer = 0 To 2
                 With spread상품리스트.Sheets(i1)
@@ -461,7 +462,7 @@ Partial Public Class VoucherForm
                                 ed매출손익2.Text = cls작업환경.format_internal(매출손익)
                                 ' The ratio is taken over the tax-inclusive total, not the supply
                                 ' amount.
-                                lb매출손익비율2.Text = "(" + Format(매출손익 / m_전표.합계금액 * 100, "#,##0.00") + "%)"
+                                If m_전표.합계금액 <> 0 Then lb매출손익비율2.Text = "(" + Format(매출손익 / m_전표.합계금액 * 100, "#,##0.00") + "%)"
                                 ' Positive profit is shown in red and a loss in blue. Zero keeps
                                 ' the form's colour.
                                 If 매출손익 > 0 Then
@@ -484,7 +485,7 @@ Partial Public Class VoucherForm
                                     End If
                                 End If
                                 ed매출손익3.Text = cls작업환경.format_internal(매출손익3)
-                                lb매출손익비율3.Text = "(" + Format(매출손익3 / m_전표.합계금액 * 100, "#,##0.00") + "%)"
+                                If m_전표.합계금액 <> 0 Then lb매출손익비율3.Text = "(" + Format(매출손익3 / m_전표.합계금액 * 100, "#,##0.00") + "%)"
                                 If 매출손익3 > 0 Then
                                     ed매출손익3.ForeColor = System.Drawing.Color.Red
                                 ElseIf 매출손익3 < 0 Then
