@@ -113,6 +113,7 @@ Partial Public Class VoucherListForm
 
             spread키재정의(spread전표리스트, False)
 
+            txtCell = New FarPoint.Win.Spread.CellType.TextCellType
             txtCell.WordWrap = False
 
             For i = 0 To 2
@@ -495,7 +496,7 @@ Exit_Function:
                         ' 88,000 = 22,000.
                         f매출손익2 = f부가세포함총금액 - (m_전표.매출원가 * d부가세율)
                         ed매출손익2.Text = format_internal(f매출손익2)
-                        lb매출손익비율2.Text = "(" & Format(f매출손익2 / m_전표.합계금액 * 100, "#,##0.00") & "%)"
+                        If m_전표.합계금액 <> 0 Then lb매출손익비율2.Text = "(" & Format(f매출손익2 / m_전표.합계금액 * 100, "#,##0.00") & "%)"
 
                         ' Positive profit shows red, negative blue, zero in the form's own colour.
                         If (f매출손익2 > 0) Then
@@ -519,7 +520,7 @@ Exit_Function:
                         End If
 
                         ed매출손익3.Text = format_internal(f매출손익3)
-                        lb매출손익비율3.Text = "(" & Format(f매출손익3 / m_전표.합계금액 * 100, "#,##0.00") & "%)"
+                        If m_전표.합계금액 <> 0 Then lb매출손익비율3.Text = "(" & Format(f매출손익3 / m_전표.합계금액 * 100, "#,##0.00") & "%)"
                         If (f매출손익3 > 0) Then
                             ed매출손익3.ForeColor = Color.Red
                         ElseIf (f매출손익3 < 0) Then
