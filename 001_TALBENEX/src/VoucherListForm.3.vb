@@ -279,7 +279,11 @@ Partial Public Class VoucherListForm
                 ' (20.00%). Profit shows red and loss shows blue.
                 d = 전표.공급가액 - 전표.매출원가
                 Me.ed매출손익.Text = cls작업환경.format_internal(d)
-                Me.lb매출손익비율.Text = "(" & Format(d / 전표.공급가액 * 100, "#,##0.00") & "%)"
+                If 전표.공급가액 <> 0 Then
+                    Me.lb매출손익비율.Text = "(" & Format(d / 전표.공급가액 * 100, "#,##0.00") & "%)"
+                Else
+                    Me.lb매출손익비율.Text = ""
+                End If
                 If d > 0 Then
                     Me.ed매출손익.ForeColor = Color.Red
                 ElseIf d < 0 Then
