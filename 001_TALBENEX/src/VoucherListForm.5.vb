@@ -450,6 +450,7 @@ Partial Public Class VoucherListForm
             End With
             '----------------------------------------------------------------------------------
 L거래처마스터출력:
+            If Not (dlg2106 Is Nothing) Then dlg2106.Dispose()
 
         Catch ex As Exception
             disErrMsg(SCR_ID, "오류가 발생되었습니다.", ex, 0)
