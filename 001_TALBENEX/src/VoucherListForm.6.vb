@@ -1,4 +1,5 @@
 Imports System.Threading
+Imports System.Diagnostics
 
 Partial Public Class VoucherListForm
     Inherits System.Windows.Forms.Form
@@ -328,6 +329,9 @@ Partial Public Class VoucherListForm
 
 #Region "전자세금계산서 관련"
 
+    '계산서 발행상태 조회 - 목록 사본 (29열, 3열)
+    Private Shared m_arrEBStatusRows As List(Of String())
+
     '계산서 발행상태 조회 - 쓰레드
     Public Shared Sub threadCheckEBStatus_Method()
         ' Runs on its own thread and reaches the form only through the shared m_frmMe, so m_frmMe
@@ -346,7 +350,9 @@ Partial Public Class VoucherListForm
         Dim sResultStataus As String
         Dim cls As cls계산서발행대장
         Dim sPrevStatus As String
+        Dim rows As List(Of String()) = m_arrEBStatusRows
 
+        Try
         mode = 1
         flag = 1
         pubKind = 0
@@ -387,10 +393,10 @@ Partial Public Class VoucherListForm
 
         '계산서 서버 설정
         eb.EBSetServer(g_작업환경.트러스빌_서버IP, CStr(g_작업환경.트러스빌_서버_전송_PORT))
-        ' Reads the list grid row by row. Column 29 holds the pub code and column 3 holds the
+        ' Reads the grid snapshot row by row. Column 29 holds the pub code and column 3 holds the
         ' status as "name=code".
-        With m_frmMe.spread전표리스트.ActiveSheet
-            For ii = 0 To .RowCount - 1
+        With rows
+            For ii = 0 To .Count - 1
                 ' Checked once per row, so a stop request takes effect before the next row is
                 ' queried, not during a call in progress.
                 If m_frmMe.m_bStop문서상태수신 Then
@@ -398,10 +404,10 @@ Partial Public Class VoucherListForm
                 End If
 
                 '발행코드 추출
-                sResultStataus = cls공통.checknull(.Cells(ii, 29).Text, "S")
+                sResultStataus = cls공통.checknull(.Item(ii)(0), "S")
 
                 '기상태 추출
-                sPrevStatus = cls공통.getSplitValue(.Cells(ii, 3).Text, 1)
+                sPrevStatus = cls공통.getSplitValue(.Item(ii)(1), 1)
 
                 '발행된 후 수신자 반송 상태가 아닌것
                 If sResultStataus <> "" And sPrevStatus <> "50" And sPrevStatus <> "99" Then
@@ -464,12 +470,17 @@ Partial Public Class VoucherListForm
             Next
         End With
 
-        '안내창 제거
-        frm0092.Hide()
+        Catch ex As Exception
+            Debug.WriteLine(ex.ToString())
+        Finally
+            '안내창 제거
+            frm0092.Close()
+            frm0092.Dispose()
 
-        ' Cleared before the event is set, so a waiter that wakes up sees the run as finished.
-        m_bRunEBStatusCheckThread = False
-        m_frmMe.m_ev문서상태수신.Set()
+            ' Cleared before the event is set, so a waiter that wakes up sees the run as finished.
+            m_bRunEBStatusCheckThread = False
+            m_frmMe.m_ev문서상태수신.Set()
+        End Try
     End Sub
 
     '계산서 상태 수신 - 쓰레드 생성
@@ -479,8 +490,17 @@ Partial Public Class VoucherListForm
         If m_threadCheckEBStatus IsNot Nothing Then
             If m_threadCheckEBStatus.IsAlive Then
                 m_threadCheckEBStatus.Abort()
+                m_threadCheckEBStatus.Join()
             End If
         End If
+
+        Dim rows As New List(Of String())
+        With m_frmMe.spread전표리스트.ActiveSheet
+            For r As Integer = 0 To .RowCount - 1
+                rows.Add(New String() {.Cells(r, 29).Text, .Cells(r, 3).Text})
+            Next
+        End With
+        m_arrEBStatusRows = rows
 
         ' Reset before the new thread starts, otherwise a stop request left from the last run
         ' would end the new loop at once.
