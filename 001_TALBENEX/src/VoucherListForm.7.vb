@@ -103,10 +103,11 @@ Partial Public Class VoucherListForm
                 If .RowCount <= 0 Then Exit Function
 
                 nIndex = .ActiveRowIndex
-                ' From here on the return value is whatever this call gave. The Exit Function
+                ' From here on the return value is False. The Exit Function
                 ' calls that follow keep that value until it is set again.
                 process계산서처리 = getValuespread전표리스트(nIndex)
                 If Not process계산서처리 Then Exit Function
+                process계산서처리 = False
 
                 sPubid = cls공통.checknull(.Cells(nIndex, 29).Text, "S")
                 strPubID = cls공통.getSplitValue(.Cells(nIndex, 3).Text, 1)
@@ -294,6 +295,7 @@ Partial Public Class VoucherListForm
                 nIndex = .ActiveRowIndex
                 process국세청전송처리 = getValuespread전표리스트(nIndex)
                 If Not process국세청전송처리 Then Exit Function
+                process국세청전송처리 = False
 
                 sPubid = cls공통.checknull(.Cells(nIndex, 29).Text, "S")
                 strPubID = cls공통.getSplitValue(.Cells(nIndex, 3).Text, 1)
