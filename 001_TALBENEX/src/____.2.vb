@@ -215,6 +215,7 @@ Public Class cls대체전표
             .비고 = DatabaseManager.EStr(.비고, LEN_비고)
             .폐기여부 = DatabaseManager.EStr(.폐기여부, LEN_폐기여부)
         End With
+        Return True
     End Function
     Public Function get신규자료순서() As Boolean
         Dim bReturn As Boolean = True
@@ -327,8 +328,8 @@ Public Class cls대체전표
                 ' prior value and True is still returned.
                 Call initData()
 
-                ' ID and the amount fields further down go through CInt. Fractional values
-                ' therefore come back as whole numbers, rounded half to even (2.5 becomes 2).
+                ' ID goes through CInt. The amount fields further down go through CDbl and keep
+                ' their fractional part.
                 RecordId = CInt(checknull(odbcReader.Item("ID"), "N"))
                 사업장코드 = checknull(odbcReader.Item("사업장코드"))
 
@@ -345,18 +346,18 @@ Public Class cls대체전표
                 고객담당자 = checknull(odbcReader.Item("고객담당자"))
                 계정코드 = checknull(odbcReader.Item("계정코드"))
                 차대변구분 = checknull(odbcReader.Item("차대변구분"))
-                금액 = CInt(checknull(odbcReader.Item("금액"), "D"))
-                은행금액 = CInt(checknull(odbcReader.Item("은행금액"), "D"))
+                금액 = CDbl(checknull(odbcReader.Item("금액"), "D"))
+                은행금액 = CDbl(checknull(odbcReader.Item("은행금액"), "D"))
 
                 계좌번호 = checknull(odbcReader.Item("계좌번호"), "S")
                 은행코드 = checknull(odbcReader.Item("은행코드"), "S")
                 개설번호 = checknull(odbcReader.Item("개설번호"), "S")
 
-                카드금액 = CInt(checknull(odbcReader.Item("카드금액"), "D"))
+                카드금액 = CDbl(checknull(odbcReader.Item("카드금액"), "D"))
                 카드구분 = checknull(odbcReader.Item("카드구분"), "S")
                 카드번호 = checknull(odbcReader.Item("카드번호"), "S")
 
-                어음금액 = CInt(checknull(odbcReader.Item("어음금액"), "D"))
+                어음금액 = CDbl(checknull(odbcReader.Item("어음금액"), "D"))
                 어음번호 = checknull(odbcReader.Item("어음번호"), "S")
                 적요 = checknull(odbcReader.Item("적요"))
 
@@ -743,9 +744,9 @@ Public Class cls대체전표
 
                             Case 5
                                 If checknull(odbcReader.Item("카드구분"), "S") <> "" Then
-                                    ' The last part is 은행명 from the line's bank-account join, not
-                                    ' 카드은행명.
-                                    strTmp = checknull(odbcReader.Item("카드구분"), "S") & "=" & checknull(odbcReader.Item("카드번호"), "S") & "=" & checknull(odbcReader.Item("카드명"), "S") & "=" & checknull(odbcReader.Item("은행명"), "S")
+                                    ' The last part is 카드은행명, the bank of the card, not the
+                                    ' line's own account bank.
+                                    strTmp = checknull(odbcReader.Item("카드구분"), "S") & "=" & checknull(odbcReader.Item("카드번호"), "S") & "=" & checknull(odbcReader.Item("카드명"), "S") & "=" & checknull(odbcReader.Item("카드은행명"), "S")
                                 End If
 
                             Case 6
