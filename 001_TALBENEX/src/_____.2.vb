@@ -209,10 +209,10 @@ Partial Module 결산보고서
                             str필드SQL = str필드SQL & ", SUM(CASE WHEN A.전표종류='" & cls전표종류.매출 & "'"
                             str필드SQL = str필드SQL & "     OR A.전표종류='" & cls전표종류.AS선출고 & "' THEN A.카드금액*A.카드수수료율/100 ELSE 0 END) AS 매출카드수수료"
                             str필드SQL = str필드SQL & ", SUM(CASE WHEN A.전표종류='" & cls전표종류.매출 & "'"
-                            ' The fee excluding tax divides by 1.1 only for vouchers with nonzero
-                            ' VAT. Example: card 110,000 at a 2% rate gives a fee of 2,200, or
-                            ' 2,000 excluding tax.
-                            str필드SQL = str필드SQL & "     OR A.전표종류='" & cls전표종류.AS선출고 & "' THEN (CASE WHEN A.부가세 <> 0 THEN A.카드금액*A.카드수수료율/100/1.1 ELSE A.카드금액*A.카드수수료율/100 END)  ELSE 0 END) AS 매출카드수수료세액미포함"
+                            ' The fee excluding tax divides by the VAT multiplier v only for vouchers
+                            ' with nonzero VAT. Example: card 110,000 at a 2% rate gives a fee of
+                            ' 2,200, or 2,000 excluding tax at a 10% VAT rate.
+                            str필드SQL = str필드SQL & "     OR A.전표종류='" & cls전표종류.AS선출고 & "' THEN (CASE WHEN A.부가세 <> 0 THEN A.카드금액*A.카드수수료율/100/" & v & " ELSE A.카드금액*A.카드수수료율/100 END)  ELSE 0 END) AS 매출카드수수료세액미포함"
 
                             '//사업장간입출고정보(타사업장이동)
                             str필드SQL = str필드SQL & ", SUM(CASE WHEN A.전표종류='" & cls전표종류.사업장입고 & "' THEN A.합계금액 ELSE 0 END) AS 사업장입고합계"
