@@ -158,6 +158,7 @@ Partial Module 결산보고서
                     If OdbcDr.HasRows = True Then
                         OdbcDr.Read()
                         상품매출원가 = 상품매출원가 + CDbl(cls공통.checknull(OdbcDr.GetValue(OdbcDr.GetOrdinal("매출원가")), "D")) '<-- 매출원가임시 저장변수. 최종적으로 상품매출원가 = 매출액-매출원가
+                        상품매출이익 = 상품매출이익 + CDbl(cls공통.checknull(OdbcDr.GetValue(OdbcDr.GetOrdinal("매출액")), "D")) - CDbl(cls공통.checknull(OdbcDr.GetValue(OdbcDr.GetOrdinal("매출원가")), "D"))
                         판매비와관리비 = 판매비와관리비 + CDbl(cls공통.checknull(OdbcDr.GetValue(OdbcDr.GetOrdinal("판관비")), "D"))
                         영업이익 = 상품매출이익 - 판매비와관리비
                         영업외수익 = 영업외수익 + CDbl(cls공통.checknull(OdbcDr.GetValue(OdbcDr.GetOrdinal("영업외수익")), "D"))
@@ -609,7 +610,7 @@ Partial Module 결산보고서
                     OdbcDr.Close()
                     ' With the stock book, inventory comes from 상품현재고 instead of the ledger
                     ' column. 재평익 and 재평실 are still filled from the ledger.
-                    If g_작업환경.b결산보고서_재고자산_재고장사용여부 = True Then
+                    If g_작업환경.b결산보고서_재고자산_재고장사용여부 = True And (c_Cnt_matching = 0 Or 조건_b통합집계 = False Or 조건_사업장코드 <> "") Then
                         '재고장 사용시
 
                         n_qty_재고 = 0
@@ -630,10 +631,11 @@ Partial Module 결산보고서
                         재고자산 = 재고자산 + n_qty_재고
                     End If
 
-                    유동자산 = 유동자산 + (당좌자산합계 + 재고자산)
+                    유동자산 = 당좌자산합계 + 재고자산
 
-                    자산총계 = 자산총계 + (유동자산 + 비유동자산 + 기타비유동자산)
+                    자산총계 = 유동자산 + 비유동자산 + 기타비유동자산
 
+                    If c_Cnt_matching = 0 Or 조건_b통합집계 = False Or 조건_사업장코드 <> "" Then
                     카드내역.조건_사업장코드 = 조건_사업장코드
                     카드내역.조건_b통합집계 = 조건_b통합집계
                     ' 카드잔액 is reported on its own and takes no part in 유동자산 or 자산총계. A failed
@@ -643,6 +645,7 @@ Partial Module 결산보고서
                         Exit Try
                     End If
                     카드잔액 = 카드잔액 + n_집계금액
+                    End If
 
                     '다음사업장
                     c_Cnt_matching = c_Cnt_matching + 1
