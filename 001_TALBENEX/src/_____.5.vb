@@ -388,12 +388,12 @@ endprocess:
                 Loop
             Catch ex As Exception
                 b_result = False
-                Call DatabaseManager.setodbcCmd(odbcCmd, ojbReader)
+                Call DatabaseManager.resetodbcCmd(odbcCmd, ojbReader)
                 Throw New Exception(ex.ToString)
             End Try
 
 endprocess:
-            Call DatabaseManager.setodbcCmd(odbcCmd, ojbReader)
+            Call DatabaseManager.resetodbcCmd(odbcCmd, ojbReader)
 
             Return b_result
         End Function
@@ -562,12 +562,12 @@ endprocess:
                 Loop
             Catch ex As Exception
                 b_result = False
-                Call DatabaseManager.setodbcCmd(odbcCmd, ojbReader)
+                Call DatabaseManager.resetodbcCmd(odbcCmd, ojbReader)
                 Throw New Exception(ex.ToString)
             End Try
 
 endprocess:
-            Call DatabaseManager.setodbcCmd(odbcCmd, ojbReader)
+            Call DatabaseManager.resetodbcCmd(odbcCmd, ojbReader)
 
             Return b_result
         End Function
