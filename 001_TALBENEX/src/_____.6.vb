@@ -258,6 +258,7 @@ Nexti:
                 If dr.HasRows Then
                     dr.Read()
                     전표개수 += CLng(cls공통.checknull(dr("전표개수"), "L"))
+                    If g_작업환경.DB종류 <> "MDB" Then
                     입금전표개수 += CLng(cls공통.checknull(dr("입금전표개수"), "L"))
                     출금전표개수 += CLng(cls공통.checknull(dr("출금전표개수"), "L"))
                     매입전표개수 += CLng(cls공통.checknull(dr("매입전표개수"), "L"))
@@ -291,6 +292,7 @@ Nexti:
                     전표수정개수 += CLng(cls공통.checknull(dr("전표수정개수"), "L"))
                     전표폐기개수 += CLng(cls공통.checknull(dr("전표폐기개수"), "L"))
                     전표폐기개수 -= CLng(cls공통.checknull(dr("전표수정개수"), "L"))
+                    End If
                 End If
                 dr.Close()
                 idx += 1
