@@ -55,19 +55,19 @@ Partial Module 결산보고서
 			Try
 				실적.조건_사업장코드 = 사업장코드
 				실적.조건_b통합집계 = b통합집계
-				If 실적.get결산실적(scrid, 시작일자, 종료일자, b매출원가재계산) = False Then Exit Function
+				If 실적.get결산실적(scrid, dt시작일자, dt종료일자, b매출원가재계산) = False Then Exit Function
 				
 				상품.조건_사업장코드 = 사업장코드
 				상품.조건_b통합집계 = b통합집계
-				If 상품.get상품집계금액(scrid, 시작일자, 종료일자) = False Then Exit Function
+				If 상품.get상품집계금액(scrid, dt시작일자, dt종료일자) = False Then Exit Function
 				
 				시재.조건_사업장코드 = 사업장코드
 				시재.조건_b통합집계 = b통합집계
-				If 시재.get시재(scrid, 종료일자) = False Then Exit Function
+				If 시재.get시재(scrid, dt종료일자) = False Then Exit Function
 				
 				전표.조건_사업장코드 = 사업장코드
 				전표.조건_b통합집계 = b통합집계
-				If 전표.get집계(scrid, 시작일자, 종료일자) = False Then Exit Function
+				If 전표.get집계(scrid, dt시작일자, dt종료일자) = False Then Exit Function
 				
 				Return True
 				
@@ -240,6 +240,7 @@ Partial Module 결산보고서
                         rs.Read()
                         'UPGRADE_WARNING: LongType을(를) System.Double에 복사하면 데이터가 잘릴 수 있습니다. 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="FAE78A8D-8978-4FD4-8208-5B7324A8F795"'을(를) 클릭하십시오.
                         전표개수 = 전표개수 + CLng(cls공통.checknull(rs.Item("전표개수"), "L"))
+                        If g_작업환경.DB종류 <> "MDB" Then
                         입금전표개수 = 입금전표개수 + CLng(cls공통.checknull(rs.Item("입금전표개수"), "L"))
                         출금전표개수 = 출금전표개수 + CLng(cls공통.checknull(rs.Item("출금전표개수"), "L"))
                         매입전표개수 = 매입전표개수 + CLng(cls공통.checknull(rs.Item("매입전표개수"), "L"))
@@ -304,6 +305,7 @@ Partial Module 결산보고서
                         '이거 정책적인 문제지? 흠.. 생각좀.. 폐기 2개 입력 1개(수정된 1개)
                         'UPGRADE_WARNING: LongType을(를) System.Double에 복사하면 데이터가 잘릴 수 있습니다. 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="FAE78A8D-8978-4FD4-8208-5B7324A8F795"'을(를) 클릭하십시오.
                         전표폐기개수 = 전표폐기개수 - CLng(cls공통.checknull(rs.Item("전표수정개수"), "L"))
+                        End If
 
                     End If
                     ' The reader is closed before the next database because a connection allows
@@ -385,19 +387,19 @@ Partial Module 결산보고서
             Try
                 실적.조건_사업장코드 = 사업장코드
                 실적.조건_b통합집계 = b통합집계
-                If 실적.get결산실적(scrid, 시작일자, 종료일자, b매출원가재계산) = False Then Exit Function
+                If 실적.get결산실적(scrid, dt시작일자, dt종료일자, b매출원가재계산) = False Then Exit Function
 
                 상품.조건_사업장코드 = 사업장코드
                 상품.조건_b통합집계 = b통합집계
-                If 상품.get상품집계금액(scrid, 시작일자, 종료일자) = False Then Exit Function
+                If 상품.get상품집계금액(scrid, dt시작일자, dt종료일자) = False Then Exit Function
 
                 시재.조건_사업장코드 = 사업장코드
                 시재.조건_b통합집계 = b통합집계
-                If 시재.get시재(scrid, 종료일자) = False Then Exit Function
+                If 시재.get시재(scrid, dt종료일자) = False Then Exit Function
 
                 전표.조건_사업장코드 = 사업장코드
                 전표.조건_b통합집계 = b통합집계
-                If 전표.get집계(scrid, 시작일자, 종료일자) = False Then Exit Function
+                If 전표.get집계(scrid, dt시작일자, dt종료일자) = False Then Exit Function
                 
                 Return True
 
