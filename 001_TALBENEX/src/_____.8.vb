@@ -419,7 +419,11 @@ Public Class cls견적서품목
                 End If
 
                 sql &= " FROM " & TBLNAME_견적서품목 & " A"
-                sql &= " LEFT JOIN " & cls상품마스터.TBLNAME_상품마스터 & " B ON A.품번=B." & .상품코드
+                If .상품코드 <> "" Then
+                    sql &= " LEFT JOIN " & cls상품마스터.TBLNAME_상품마스터 & " B ON A.품번=B." & .상품코드
+                Else
+                    sql &= " LEFT JOIN " & cls상품마스터.TBLNAME_상품마스터 & " B ON 1=0"
+                End If
                 Dim str상품분류코드 As String = .상품분류코드
                 With g_작업환경.m_cls상품분류_필드정보
                     If .분류코드 <> "" Then
