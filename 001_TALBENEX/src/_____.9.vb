@@ -377,6 +377,7 @@ Module 일월보고서
                     ' Heading and summary rows put labels in column 5 and amounts in column 8. The
                     ' field list must keep its label and amount columns at those positions.
                     spread전표일보.ActiveSheet.Cells(i설정행, 5).Text = "전일 현금잔액"
+                    spread전표일보.ActiveSheet.Cells(i설정행, 8).Text = cls작업환경.format_internal(n전일현금잔액)
                     i설정행 = i설정행 + 1
                 End If
 
@@ -919,7 +920,7 @@ Module 일월보고서
 
         Dim lineborder As FarPoint.Win.LineBorderFactory
 
-        Dim w As System.IO.StreamWriter
+        Dim w As System.IO.StreamWriter = Nothing
 
         ' 2016-06-10
         ' 복표번호 기준 같은 두줄을 하나로 통합하여 출력
@@ -1211,9 +1212,9 @@ Module 일월보고서
                         i설정행 = i설정행 + 1
 
                         If bSaveCSV = True Then
-                            ' In CSV summary lines the label is the fifth field and the amount is
-                            ' the eighth.
-                            strLine = ",,,,금일현금잔액,,," & cls작업환경.format_internal(p전일현금잔액)
+                            ' In CSV summary lines the label is the sixth field and the amount is
+                            ' the ninth.
+                            strLine = ",,,,,금일현금잔액,,," & cls작업환경.format_internal(p전일현금잔액)
                             w.WriteLine(strLine)
                             strLine = ""
                         End If
@@ -1227,7 +1228,7 @@ Module 일월보고서
                     i설정행 = i설정행 + 1
 
                     If bSaveCSV = True Then
-                        strLine = ",,,,전일현금잔액,,," & cls작업환경.format_internal(p전일현금잔액)
+                        strLine = ",,,,,전일현금잔액,,," & cls작업환경.format_internal(p전일현금잔액)
                         w.WriteLine(strLine)
                         strLine = ""
                     End If
@@ -1308,7 +1309,7 @@ Module 일월보고서
                         Case cls전표종류.매입
 
                             With 검색조건
-                                .d매입금액 = .d매입금액 + p금액
+                                .d매입금액 = .d매입금액 + p공급가액
                                 .d현금지출 = .d현금지출 + p현금금액
 
                                 Select Case str계좌계정코드
@@ -1322,7 +1323,7 @@ Module 일월보고서
 
                         Case cls전표종류.매출, cls전표종류.AS선출고
                             With 검색조건
-                                .d매출금액 = .d매출금액 + p금액
+                                .d매출금액 = .d매출금액 + p공급가액
                                 .d현금수입 = .d현금수입 + p현금금액
 
                                 Select Case str계좌계정코드
@@ -1445,7 +1446,7 @@ Module 일월보고서
             i설정행 = i설정행 + 1
 
             If bSaveCSV = True Then
-                strLine = ",,,,금일현금잔액,,," & cls작업환경.format_internal(p전일현금잔액)
+                strLine = ",,,,,금일현금잔액,,," & cls작업환경.format_internal(p전일현금잔액)
                 w.WriteLine(strLine)
             End If
 
@@ -1456,7 +1457,7 @@ Module 일월보고서
             i설정행 = i설정행 + 1
 
             If bSaveCSV = True Then
-                strLine = ",,,,총매입금액,,," & cls작업환경.format_internal(검색조건.d매입금액)
+                strLine = ",,,,,총매입금액,,," & cls작업환경.format_internal(검색조건.d매입금액)
                 w.WriteLine(strLine)
             End If
 
@@ -1466,7 +1467,7 @@ Module 일월보고서
             i설정행 = i설정행 + 1
 
             If bSaveCSV = True Then
-                strLine = ",,,,총매출금액,,," & cls작업환경.format_internal(검색조건.d매출금액)
+                strLine = ",,,,,총매출금액,,," & cls작업환경.format_internal(검색조건.d매출금액)
                 w.WriteLine(strLine)
             End If
 
@@ -1476,7 +1477,7 @@ Module 일월보고서
             i설정행 = i설정행 + 1
 
             If bSaveCSV = True Then
-                strLine = ",,,,현금입금,,," & cls작업환경.format_internal(검색조건.d현금수입)
+                strLine = ",,,,,현금입금,,," & cls작업환경.format_internal(검색조건.d현금수입)
                 w.WriteLine(strLine)
             End If
 
@@ -1486,9 +1487,12 @@ Module 일월보고서
             i설정행 = i설정행 + 1
 
             If bSaveCSV = True Then
-                strLine = ",,,,현금출금,,," & cls작업환경.format_internal(검색조건.d현금지출)
+                strLine = ",,,,,현금출금,,," & cls작업환경.format_internal(검색조건.d현금지출)
                 w.WriteLine(strLine)
             End If
+
+            검색조건.d반품출고 = p당기매입금액
+            검색조건.d반품입고 = p당기매출금액
 
             spread전표일보.ActiveSheet.AddRows(i설정행, 1)
             spread전표일보.ActiveSheet.Cells(i설정행, 5).Text = "반품출고액"
@@ -1496,7 +1500,7 @@ Module 일월보고서
             i설정행 = i설정행 + 1
 
             If bSaveCSV = True Then
-                strLine = ",,,,반품출고액,,," & cls작업환경.format_internal(검색조건.d반품출고)
+                strLine = ",,,,,반품출고액,,," & cls작업환경.format_internal(검색조건.d반품출고)
                 w.WriteLine(strLine)
             End If
 
@@ -1506,15 +1510,16 @@ Module 일월보고서
             i설정행 = i설정행 + 1
 
             If bSaveCSV = True Then
-                strLine = ",,,,반품입고액,,," & cls작업환경.format_internal(검색조건.d반품입고)
+                strLine = ",,,,,반품입고액,,," & cls작업환경.format_internal(검색조건.d반품입고)
                 w.WriteLine(strLine)
-                ' The writer is only closed here, after the last summary line.
+                ' On success the writer is closed here, after the last summary line.
                 w.Flush()
                 w.Close()
             End If
 
 
         Catch ex As Exception
+            If w IsNot Nothing Then w.Close()
             spread전표일보.Cursor = System.Windows.Forms.Cursors.Default
             MsgBox(ex.ToString, MsgBoxStyle.Critical)
 
@@ -1901,7 +1906,7 @@ Module 일월보고서
                     End If
 
                     ' Begin -----------------------------------------------------------------------------
-                    If nIndex일 <> nTmp일 Then
+                    If nIndex일 <> nTmp일 Or nIndex월 <> nTmp월 Then
                         ' 일계
                         spread현금일보.ActiveSheet.Rows.Add(i눈금행, 1)
                         ' Written before the current voucher is added, so it covers only the
