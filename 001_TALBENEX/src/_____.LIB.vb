@@ -222,7 +222,7 @@ Partial Module 결산보고서
                     ' With the inventory ledger, inventory comes from clsIV under the same site
                     ' and consolidation conditions. Only the tax-excluded amount enters 재고자산; the
                     ' tax-included one is kept separately.
-                    If g_작업환경.b결산보고서_재고자산_재고장사용여부 = True Then
+                    If g_작업환경.b결산보고서_재고자산_재고장사용여부 = True And (lngMin = 0 Or 조건_b통합집계 = False Or 조건_사업장코드 <> "") Then
                         Dim d재고금액세액미포함 As Double = 0
                         Dim d재고금액세액포함 As Double = 0
                         clsIV.조건_사업장코드 = 조건_사업장코드
@@ -243,9 +243,11 @@ Partial Module 결산보고서
                     clsACC.조건_b통합집계 = 조건_b통합집계
                     ' The card balance is read separately from clsACC and kept outside the asset
                     ' totals.
-                    b = clsACC.get집계잔액("", "", dt기준일자, d카드잔액, True, True)
-                    If Not b Then GoTo EXIT_PROC
-                    카드잔액 = 카드잔액 + d카드잔액
+                    If lngMin = 0 Or 조건_b통합집계 = False Or 조건_사업장코드 <> "" Then
+                        b = clsACC.get집계잔액("", "", dt기준일자, d카드잔액, True, True)
+                        If Not b Then GoTo EXIT_PROC
+                        카드잔액 = 카드잔액 + d카드잔액
+                    End If
 
                     lngMin = lngMin + 1
                     ' Only a consolidated run with no site code goes on to the next database.
