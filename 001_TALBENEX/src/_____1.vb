@@ -163,8 +163,8 @@ Partial Public Class cls상품현재고
             '---------------------------------
             If g_canDoQuery(scrid) = False Then
                 MsgBox("잠시 후에 다시 시도하여주십시오.", MsgBoxStyle.Information)
-                ' When busy, the method returns True without changing anything. Callers cannot
-                ' tell this apart from a successful move.
+                ' When busy, the method returns False without changing anything.
+                updateAll창고번호 = False
                 Exit Try
             End If
             '---------------------------------
@@ -192,7 +192,8 @@ Partial Public Class cls상품현재고
             '---------------------------------
             If g_canDoQuery(scrid) = False Then
                 MsgBox("잠시 후에 다시 시도하여주십시오.", MsgBoxStyle.Information)
-                ' When busy, the method returns False, the same as a warehouse with no rows.
+                ' When busy, the method returns True, so the warehouse is treated as still holding rows.
+                exist창고번호 = True
                 Exit Try
             End If
             '---------------------------------
