@@ -210,8 +210,15 @@ Partial Public Class cls오픈마켓매출주문서
                         If cls오픈마켓매출주문서.EXCEL_COL_LIST_이셀러스2.결제일 <> -1 Then
                             tmp = cls공통.checknull(spread.ActiveSheet.GetValue(r, cls오픈마켓매출주문서.EXCEL_COL_LIST_이셀러스2.결제일), "S").Replace("&nbsp;", "")
                         End If
-                        ' The payment date is converted only as an OLE Automation serial.
-                        .결제일자 = Date.FromOADate(tmp)
+                        ' An empty payment date keeps the "no date" value. Text containing a dash is
+                        ' parsed as a date string; anything else is taken as an OLE Automation serial.
+                        If tmp = "" Then
+                            .결제일자 = Date.Parse("0001-01-01")
+                        ElseIf InStr(tmp, "-") <> 0 Then
+                            .결제일자 = Date.Parse(tmp)
+                        Else
+                            .결제일자 = Date.FromOADate(tmp)
+                        End If
                         ' Precedence for the booking date: a user-supplied sales date first. Next
                         ' comes the shipping date, when the service fee option is on and a
                         ' shipping date exists. Otherwise the payment date is used.
