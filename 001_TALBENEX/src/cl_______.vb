@@ -1106,11 +1106,11 @@ Public Class cls은행계좌내역
 
             odbcCmd.ExecuteNonQuery()
 
-            ' The select list uses "전표번호=" & 신규전표번호. In SQL Server syntax this names the constant
-            ' as the column, so the copied rows carry 신규전표번호.
+            ' The select list puts 신규전표번호 as a constant in the 전표번호 position, so the copied
+            ' rows carry 신규전표번호.
             odbcCmd.CommandText = "insert into " & TBLNAME_계좌내역임시 _
               & "(거래일자, 자료종류, 전표번호,전표종류,거래처코드,계좌번호,적요,입금액,출금액,비고,폐기여부)" _
-              & " select 거래일자, 자료종류, 전표번호=" & 신규전표번호 & ",전표종류,거래처코드,계좌번호,적요,입금액,출금액,비고,폐기여부 from " & TBLNAME_계좌내역 _
+              & " select 거래일자, 자료종류, " & 신규전표번호 & ",전표종류,거래처코드,계좌번호,적요,입금액,출금액,비고,폐기여부 from " & TBLNAME_계좌내역 _
               & " where 거래일자=" & sz거래일자 _
               & " and 자료종류='" & "0" & "'" _
               & " and 전표번호=" & 전표번호 _
