@@ -362,8 +362,12 @@ Public Class clsBuyItem
 
             ' Left join, so a line whose item_code has no master row is still listed, with empty
             ' product fields.
-            strQuery = strQuery & " left join " & cls상품마스터.TBLNAME_상품마스터 & " 상품" & _
-                                " on (입출.item_code=상품." & cls.상품코드 & ")"
+            strQuery = strQuery & " left join " & cls상품마스터.TBLNAME_상품마스터 & " 상품"
+            If (cls.상품코드 <> "") Then
+                strQuery = strQuery & " on (입출.item_code=상품." & cls.상품코드 & ")"
+            Else
+                strQuery = strQuery & " on (1=0)"
+            End If
 
             If cls.상품분류코드 <> "" Then
                 Dim 상품_분류코드 As String = cls.상품분류코드
