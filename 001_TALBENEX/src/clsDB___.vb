@@ -236,7 +236,7 @@ Partial Public Class cls상품마스터
                     상품최대주문허용수량 = 0
                 End If
 
-                상품현재고.상품코드 = cls공통.checknull(odbcRd.GetValue(odbcRd.GetOrdinal(.상품코드)), "S")
+                상품현재고.상품코드 = 상품코드
                 ' 상품현재고 is Shared, so every instance writes into the same stock object, and it
                 ' must already exist before this method runs.
                 If only상품마스터 = False Then
