@@ -98,7 +98,7 @@ Public Class clsG마켓상품정보
 
         상품코드 = 128
         상품명 = 255
-        규격 = 255
+        규격 = 128
         단위 = 32
 
         매입부가세포함여부 = 1
@@ -818,12 +818,13 @@ Exit1:
         Try
             setodbcCmd(cmd, dr)
 
-            ' MySQL names both tables in the UPDATE clause. The other branch uses UPDATE ... FROM
-            ' with a LEFT JOIN, where a missing master row leaves B's columns NULL so that the
+            ' MySQL puts the LEFT JOIN in the UPDATE clause. The other branch uses UPDATE ... FROM
+            ' with a LEFT JOIN. Either way a missing master row leaves B's columns NULL so that the
             ' WHERE picks the row.
             If g_작업환경.DB종류 = "MYSQL" Then
                 strQuery = "UPDATE " & TBLNAME_G마켓상품정보 & " A"
-                strQuery = strQuery & ", " & cls상품마스터.TBLNAME_상품마스터 & " B"
+                strQuery = strQuery & " LEFT JOIN " & cls상품마스터.TBLNAME_상품마스터 & " B"
+                strQuery = strQuery & " ON A.만상_상품코드=B." & g_작업환경.m_cls상품마스터_필드정보.상품코드
             Else
                 strQuery = "UPDATE " & TBLNAME_G마켓상품정보
             End If
