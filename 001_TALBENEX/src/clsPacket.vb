@@ -253,6 +253,13 @@ Public Class clsPacket
             ' 타 변수에 의해 블로킹 상태에서 즉시 복귀한다. 프로세스는 아니고 스레드라서 인터럽트 가능하다.
             state.readBytes = client.EndReceive(ar)
 
+            ' 0바이트 수신은 서버가 연결을 종료했다는 의미이므로 수신을 중단한다.
+            If state.readBytes = 0 Then
+                m_bUpdateError = True
+                m_rcvDone.Set() ' 수신 완료. 블로킹을 해지시킨다.
+                Exit Sub
+            End If
+
             ' 읽은 크기 양수이면 데이터가 추가로 존재. 실제 데이터 읽기 시작.
             If state.readBytes > 0 Then
                 Dim ms As New MemoryStream(state.buffer, 0, state.readBytes)
