@@ -404,6 +404,7 @@ Public Class clsSale
             lngResult = False
             ' The original exception text is rethrown inside a new Exception, so callers see an
             ' exception and never a False result.
+            DatabaseManager.resetodbcCmd(SqlCmd, Msdr)
             Throw New Exception(exc.ToString)
 		End Try
 
@@ -924,10 +925,11 @@ Public Class clsSale
 
                                     DatabaseManager.beginTrans()
                                     ' If the customer write fails, the transaction is rolled back
-                                    ' and the jump skips the remaining rows. rtn is still True, so
-                                    ' the caller gets True with only the rows filled so far.
+                                    ' and the jump skips the remaining rows. rtn is set to False, so
+                                    ' the caller gets False with only the rows filled so far.
                                     If Not oClsCust.write거래처마스터레코드(oClsCust, DatabaseManager.cls기록종류.추가, False) Then
                                         DatabaseManager.rollbackTrans()
+                                        rtn = False
                                         GoTo 루틴종료
                                     End If
                                     DatabaseManager.commitTrans()
