@@ -127,7 +127,7 @@ Public Class clsSaleItem
 		Dim da As New OdbcDataAdapter
 		Dim dt As New DataTable
 		Dim row As DataRow
-		Dim bRet As Boolean = True
+		Dim bRet As Boolean = False
 		Dim col As Integer
 		Dim sValue As String
 		Dim sql, sale조인테이블명 As String
@@ -245,6 +245,7 @@ Public Class clsSaleItem
 			Me.상품매출원가 = 0
 			For i = 0 To row_count - 1
 				row = dt.Rows(i)
+				Dim b상품재등록 As Boolean = False
 
 				spread상품리스트.ActiveSheet.Rows.Add(row_index, 1)
 
@@ -352,6 +353,7 @@ Public Class clsSaleItem
                                         spread상품리스트.ActiveSheet.SetValue(row_index, 6, .상품규격)
 										spread상품리스트.ActiveSheet.SetValue(row_index, 7, .상품단위)
                                         spread상품리스트.ActiveSheet.SetValue(row_index, 14, .상품코드)
+                                        b상품재등록 = True
                                         
 										sValue = .상품명
 									End With
@@ -377,7 +379,9 @@ Public Class clsSaleItem
 							End If
 					End Select
 
-					spread상품리스트.ActiveSheet.Cells(row_index, col).Text = sValue
+					If Not (b상품재등록 And (col = 6 Or col = 7 Or col = 14)) Then
+						spread상품리스트.ActiveSheet.Cells(row_index, col).Text = sValue
+					End If
 				Next
 
 				If g_작업환경.매출일괄처리_조립품_부품자동추가여부 = True Then
