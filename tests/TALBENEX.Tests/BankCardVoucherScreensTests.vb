@@ -415,6 +415,26 @@ Public Class BankCardVoucherScreensTests
     End Sub
 
     <Fact>
+    Public Sub ReceiptForm_PrintsTheCaseOfTheSelectedRowIn2200()
+        Dim 앞 = AS접수("C001", "전원 불량")
+        Dim 뒤 = AS접수("C001", "액정 파손")
+        Dim 앞ID As Long = 앞.ID
+        g_작업환경.AS접수증_b미리보기여부 = False
+        Dim ledger As New AfterSalesLedgerForm
+        ' The first case was loaded by an earlier action, then the user selected the second row.
+        필드설정(ledger, "m_대장", 앞)
+        Dim cases = sheet(ledger, "spread관리대장")
+        cases.RowCount = 2
+        cases.SetValue(0, clsAS관리대장.COL_LIST.ID, 앞ID)
+        cases.SetValue(1, clsAS관리대장.COL_LIST.ID, 뒤.ID)
+        cases.ActiveRowIndex = 1
+        호출(ledger, "process접수증")
+        Assert.Equal("Y", StartDatabaseFixture.값("select 접수증출력여부 from " & clsAS관리대장.TBLNAME_AS관리대장 & " where ID=" & 뒤.ID))
+        Assert.NotEqual("Y", StartDatabaseFixture.값("select 접수증출력여부 from " & clsAS관리대장.TBLNAME_AS관리대장 & " where ID=" & 앞ID))
+        ledger.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub Frm2201_ListsTheCasesOfTheClientOf2210()
         AS접수("C002", "소음 발생")
         AS접수("C003", "다른 고객")
