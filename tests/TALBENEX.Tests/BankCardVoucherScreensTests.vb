@@ -507,6 +507,44 @@ Public Class BankCardVoucherScreensTests
     End Sub
 
     <Fact>
+    Public Sub CardAmountForm_KeepsTheStoredLinesWhenARowHasNoCard()
+        Dim 카드 As New cls신용카드("") With {.카드구분 = cls카드구분.판매, .카드번호 = "9410-0112", .카드명 = "법인카드", .카드소유자 = "", .거래은행코드 = "",
+                                             .거래개설번호 = "", .승인전화번호 = "", .가맹점번호 = "", .비고 = "", .폐기여부 = "N"}
+        Assert.True(카드.write신용카드레코드(카드, DatabaseManager.cls기록종류.추가))
+        Dim 내역 As New cls카드내역("") With {.거래일자 = Today, .전표번호 = 57, .전표종류 = cls전표종류.매출, .거래처코드 = "", .카드구분 = cls카드구분.판매,
+            .카드번호 = "9410-0112", .카드거래종류 = cls카드거래종류.거래, .적요 = "", .거래금액 = 12000, .비고 = "", .입출금여부 = "N", .폐기여부 = "N"}
+        Assert.True(내역.write카드내역임시레코드(내역, DatabaseManager.cls기록종류.추가))
+        ' Every message box is answered: No where it asks, else its only button.
+        Dim 답 As EventHandler = Sub(s As Object, e As EventArgs)
+                                    For Each mb As Form In Application.OpenForms
+                                        If mb.Visible AndAlso mb.GetType().Name = "MessageBoxForm" Then
+                                            Dim bs As List(Of Button) = 찾기(Of Button)(mb)
+                                            Dim no As Button = bs.Find(Function(x) x.Text.Replace("&", "").StartsWith("No") Or x.Text.StartsWith("아니"))
+                                            If no Is Nothing Then no = bs(0)
+                                            no.PerformClick()
+                                            Exit Sub
+                                        End If
+                                    Next
+                                End Sub
+        AddHandler Application.Idle, 답
+        Dim f As New CardAmountForm With {.m_str작업종류 = DatabaseManager.cls작업종류.수정, .m_거래일자 = Today, .m_전표번호 = 57,
+            .m_전표종류 = cls전표종류.매출, .m_전표종류명 = cls전표종류명.매출, .m_카드거래종류 = cls카드거래종류.거래, .m_d카드금액 = 12000}
+        처리(Of CardAmountForm)(Sub(dlg)
+                                    ' A blank row above the stored one: its card number is refused on writing.
+                                    sheet(dlg, "spread카드내역").Rows.Add(0, 1)
+                                    ctl(Of Button)(dlg, "btnWrite").PerformClick()
+                                    ctl(Of Button)(dlg, "btnCancel").PerformClick()
+                                End Sub)
+        Try
+            f.ShowDialog()
+        Finally
+            RemoveHandler Application.Idle, 답
+        End Try
+        Assert.Equal("1", StartDatabaseFixture.값("select count(*) from " & cls카드내역.TBLNAME_카드내역임시 & " where 전표번호=57 and 카드번호='9410-0112' and 거래금액=12000"))
+        f.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub DiscardForm_GivesTheReasonOnlyWhenConfirmed()
         처리(Of DiscardForm)(Sub(f)
                                  ctl(Of TextBox)(f, "ed폐기사유").Text = "중복 입력"
