@@ -146,8 +146,9 @@ Partial Public Class PurchaseSalesVoucherForm
             bModified = True
         End If
 
-        ' An empty 적요 always makes the result False, even when other header fields differ.
-        If m_전표.적요 = "" Then
+        ' An empty 적요 makes the result False only when no client is set, since such a voucher
+        ' cannot be saved.
+        If m_전표.적요 = "" AndAlso m_전표.거래처코드 = "" Then
             bModified = False
         End If
 
