@@ -31,7 +31,7 @@ Partial Public Class VoucherEntryForm
         m_이전전표.비고 <> m_전표.비고 Then
             check수정된자료 = True
         End If
-        If m_전표.적요 = "" Then
+        If m_전표.적요 = "" AndAlso m_전표.거래처코드 = "" Then
             check수정된자료 = False
         End If
     End Function
