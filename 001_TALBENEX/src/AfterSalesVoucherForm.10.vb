@@ -84,7 +84,7 @@ Partial Public Class AfterSalesVoucherForm
         End If
 
 
-        If m_전표.적요 = "" Then
+        If m_전표.적요 = "" And Trim(m_전표.거래처코드) = "" Then
             b수정됨 = False
         End If
 
