@@ -474,7 +474,7 @@ Public Class ProductAsSummaryForm
                 start_y = s_y
                 end_y = base_y + mm2unit(용지높이)
                 data_step = mm2unit(FSIZE_자료 + 0.5)
-                k = (end_y - start_y) / data_step
+                k = (end_y - start_y) \ data_step
                 end_y = start_y + k * data_step
 
                 y1 = end_y
