@@ -474,7 +474,7 @@ Public Class BankBalanceForm
                 start_y = y
                 end_y = base_y + mm2unit(VerticalMargin)
                 data_step = mm2unit(FSIZE_자료 + 0.5)
-                rowcount = (end_y - start_y) / data_step
+                rowcount = (end_y - start_y) \ data_step
                 end_y = start_y + rowcount * data_step
 
                 x1 = base_x
