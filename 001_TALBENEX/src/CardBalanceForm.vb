@@ -683,7 +683,7 @@ Public Class CardBalanceForm
       data_step = mm2unit(FSIZE_자료 + 0.5)
 
       ' 1번째 rectangle만 출력되도록 조절
-      Dim iMok As Integer = (end_y - start_y) / data_step
+      Dim iMok As Integer = (end_y - start_y) \ data_step
 
       end_y = start_y + iMok * data_step
 
