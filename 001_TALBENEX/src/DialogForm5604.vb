@@ -585,7 +585,7 @@ Public Class DialogForm5604
                 start_y = CType(yy, Integer)
                 end_y = CType(base_y + mm2unit(n_row), Integer) '한장에 출력될 데이타 행에서 LIMIT 설정할 때 필요             
                 data_step = mm2unit(FSIZE_자료 + 0.5)
-                Dim nn As Integer = CInt((end_y - start_y) / data_step)
+                Dim nn As Integer = (end_y - start_y) \ data_step
                 end_y = start_y + nn * data_step
 
                 ' boder 
