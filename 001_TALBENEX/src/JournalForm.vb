@@ -605,7 +605,7 @@ Public Class JournalForm
                 start_y = ht
                 end_y = base_y + mm2unit(출력가능높이)
                 data_step = mm2unit(FSIZE_자료 + 0.5)
-                line_count = (end_y - start_y) / data_step
+                line_count = (end_y - start_y) \ data_step
                 end_y = start_y + line_count * data_step
 
                 wid = base_x
