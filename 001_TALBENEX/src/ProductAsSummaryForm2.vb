@@ -561,7 +561,7 @@ Public Class ProductAsSummaryForm2
                 start_y = y
                 end_y = base_y + mm2unit(mm_height)
                 data_step = mm2unit(FSIZE_자료 + 0.5)
-                Dim rows As Integer = CInt((end_y - start_y) / data_step) '한 page의 출력가능행 수
+                Dim rows As Integer = (end_y - start_y) \ data_step '한 page의 출력가능행 수
                 end_y = start_y + (rows * data_step)
 
                 '자료 끝줄 line
