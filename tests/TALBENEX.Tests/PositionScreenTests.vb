@@ -76,4 +76,19 @@ Public Class PositionScreenTests
         f6500.Close()
         main.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub EmployeeMaster_ListShowsTheBankOfTheSavedEmployee()
+        ' As 6500's save adds the written employee to its list.
+        Dim f6500 As New EmployeeMasterForm
+        Dim 직원 As New cls직원마스터 With {.직원번호 = "E1", .직원명 = "홍길동", .직원재직여부 = "Y",
+            .직원전자우편 = "hong@example.com", .직원은행코드 = "04", .직원급여통장 = "123-45"}
+        f6500.GetType().GetMethod("appendRowSpread직원마스터", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f6500, New Object() {직원})
+        With ctl(Of FarPoint.Win.Spread.FpSpread)(f6500, "spread직원마스터").ActiveSheet
+            Assert.Equal("hong@example.com", .Cells(.ActiveRowIndex, 18).Text)
+            Assert.Equal("04", .Cells(.ActiveRowIndex, 19).Text)
+            Assert.Equal("123-45", .Cells(.ActiveRowIndex, 20).Text)
+        End With
+        f6500.Dispose()
+    End Sub
 End Class
