@@ -39,6 +39,7 @@ Public Class ProductMatchForm
         With ToolbarManager
             .Tools("만상상품찾기").SharedProps.Enabled = bVal
             .Tools("만상상품으로등록하기").SharedProps.Enabled = bVal
+            .Tools("품명정리").SharedProps.Enabled = bVal
         End With
     End Sub
 
