@@ -145,6 +145,27 @@ Public Class BatchesAndEtaxTests
     End Sub
 
     <Fact>
+    Public Sub OpenMarketImport2720_TakesATransactionDateWrittenWithDots()
+        ' A 사용자 sheet whose 거래일자 is typed year.month.day, as many sheets have it.
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "점날짜주문.xls")
+        Dim 제목 As String() = {"주문번호", "거래일자", "거래처명", "결제카드계좌", "결제금액", "상품명", "수량", "단가", "합계금액"}
+        Dim 값 As String() = {"D-1", "2024.03.05", "홍길동", "", "11000", "볼펜", "1", "11000", "11000"}
+        Dim spread As New FarPoint.Win.Spread.FpSpread
+        spread.Sheets.Add(New FarPoint.Win.Spread.SheetView With {.SheetName = "점날짜주문", .ColumnCount = 제목.Length, .RowCount = 2})
+        For c As Integer = 0 To 제목.Length - 1
+            spread.ActiveSheet.Cells(0, c).Text = 제목(c)
+            spread.ActiveSheet.Cells(1, c).Text = 값(c)
+        Next
+        spread.SaveExcel(path)
+        Dim 주문 As New cls오픈마켓매출주문서("") With {.오픈마켓번호 = cls오픈마켓종류.사용자}
+        Using dlg As New Form, sb As New StatusBar
+            sb.Panels.Add("")
+            Assert.True(주문.importHTML_사용자(dlg, sb, New FarPoint.Win.Spread.FpSpread, path, False, Today))
+        End Using
+        Assert.Equal("2024-03-05", CDate(StartDatabaseFixture.값("select 배송일자 from " & cls오픈마켓매출주문서.TBLNAME_오픈마켓매출주문서 & " where 주문번호='D-1'")).ToString("yyyy-MM-dd"))
+    End Sub
+
+    <Fact>
     Public Sub ApprovalSettings_ComeFromTheSharedSettingsAndNumberTheApprovedPurchases()
         ' A new company holds both settings with their default, and the start loads them.
         Assert.Equal(2, g_작업환경.오픈마켓매출관리_승인처리방법)
