@@ -153,6 +153,29 @@ Public Class ReportScreensTests
     End Sub
 
     <Fact>
+    Public Sub Form2510_ComparesAPeriodWithThePeriodBeforeIt()
+        Dim f As Form = 메뉴("2510")
+        CType(f.Controls.Find("rb기간", True)(0), RadioButton).Checked = True
+        CType(f.Controls.Find("dt시작일자", True)(0), DateTimePicker).Value = Today.AddDays(2)
+        CType(f.Controls.Find("dt종료일자", True)(0), DateTimePicker).Value = Today.AddDays(2)
+        호출(f, "process검색", False)
+        ' The period before it runs from a month earlier up to tomorrow, so it holds today's sale.
+        Assert.Equal("0|5,000", sheet(f, "spread결산").Cells(10, 1).Text & "|" & sheet(f, "spread결산").Cells(10, 2).Text)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Form2510_SettlesAPeriodStartingOnThe31st()
+        Dim f As Form = 메뉴("2510")
+        CType(f.Controls.Find("rb기간", True)(0), RadioButton).Checked = True
+        CType(f.Controls.Find("dt시작일자", True)(0), DateTimePicker).Value = New Date(Today.Year, 3, 31)
+        CType(f.Controls.Find("dt종료일자", True)(0), DateTimePicker).Value = New Date(Today.Year, 3, 31)
+        호출(f, "process검색", False)
+        Assert.Empty(m_대화상자)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Form2530_SettlesAllPlacesOverTheMonth()
         Dim f As Form = 메뉴("2530")
         CType(f.Controls.Find("rb월", True)(0), RadioButton).Checked = True
