@@ -147,4 +147,20 @@ Public Class TransferVoucherCashTests
         출납장.Close()
         Assert.Empty(m_대화상자)
     End Sub
+
+    <Fact>
+    Public Sub SaveAndContinueRefusedForUnequalTotalsKeepsTheLines()
+        권한("2130")
+        Dim f As New TransferVoucherForm With {.m_거래일자 = Today, .m_str전표종류 = cls전표종류.대체, .m_str작업종류 = DatabaseManager.cls작업종류.추가}
+        f.Show()
+        Dim s = CType(f.Controls.Find("spread계정과목", True)(0), FarPoint.Win.Spread.FpSpread).ActiveSheet
+        s.RowCount = 2
+        s.Cells(0, 0).Text = "현금=현금" : s.Cells(0, 2).Text = "700"
+        s.Cells(1, 0).Text = "미지급금=미급" : s.Cells(1, 3).Text = "500"
+        CType(f.Controls.Find("btn저장후계속", True)(0), Button).PerformClick()
+        Assert.Contains("차변과 대변의 합계금액이 일치하지 않습니다.", m_대화상자)
+        Assert.Equal(2, s.RowCount)
+        Assert.Equal("미지급금=미급", s.Cells(1, 0).Text)
+        f.Dispose()
+    End Sub
 End Class
