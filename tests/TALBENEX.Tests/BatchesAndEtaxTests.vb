@@ -247,4 +247,48 @@ Public Class BatchesAndEtaxTests
             frm.Dispose()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub TaxInvoice2100_ClientNameWithAmpersandIsIssued()
+        g_작업환경.세금계산서_bEB사용여부 = True
+        g_작업환경.트러스빌_UserID = "tester"
+        g_작업환경.트러스빌_UserPassword = "pw"
+        거래처("A&B상사", "220-81-54321")
+        Dim 전표 As cls전표 = 매출전표("A&B상사", 22000, "")
+
+        Dim 기록 As New List(Of String)
+        Dim 응답 As EventHandler = 대화상자응답(기록)
+        Dim 발행 As EventHandler = Nothing
+        발행 = Sub(s As Object, e As EventArgs)
+                 Dim f As TaxInvoiceForm = Application.OpenForms.OfType(Of TaxInvoiceForm)().FirstOrDefault(Function(x) x.Visible)
+                 If f Is Nothing Then Exit Sub
+                 RemoveHandler Application.Idle, 발행
+                 f.chk저장만.Checked = False : f.chk종이세금계산서.Checked = False : f.chk미리보기.Checked = False
+                 호출(f, "process계산서발행")
+                 f.Close()
+             End Sub
+        AddHandler Application.Idle, 응답
+        AddHandler Application.Idle, 발행
+        Dim frm As New frmMain
+        Dim str원장 As String = " from " & cls세금계산서원장.TBLNAME_세금계산서원장 & " where 공급받는자상호_RecCoName='A&B상사'"
+        Try
+            frm.launch화면("2100")
+            호출(Dialog2100, "process검색")
+            Dim list As FarPoint.Win.Spread.SheetView = Dialog2100.spread전표리스트.ActiveSheet
+            For row As Integer = 0 To list.RowCount - 1
+                If list.Cells(row, 11).Text = CStr(전표.전표번호) Then list.ActiveRowIndex = row
+            Next
+            호출(Dialog2100, "process계산서발행")
+            ' The service reads the sent document as XML, so the "&" of the name must reach it escaped.
+            Assert.True(StartDatabaseFixture.값("select 국세청승인번호_NTS_ISSUEID" & str원장) <> "", String.Join(" | ", 기록))
+            Dialog2100.Close()
+        Finally
+            RemoveHandler Application.Idle, 응답
+            RemoveHandler Application.Idle, 발행
+            g_작업환경.세금계산서_bEB사용여부 = False
+            frm.Dispose()
+            ' The other case of this class reads the ledger's only invoice.
+            StartDatabaseFixture.execute("delete" & str원장)
+        End Try
+    End Sub
 End Class
