@@ -563,9 +563,10 @@ Partial Public Class cls전표
         Dim bResult As Boolean = True
 
         Try
-            ' When refused, a notice is shown and True is returned with nothing changed.
+            ' When refused, a notice is shown and False is returned with nothing changed.
             If g_canDoQuery(scrid) = False Then
                 MsgBox("잠시 후에 다시 시도하여주십시오.", MsgBoxStyle.OkOnly + MsgBoxStyle.Information)
+                bResult = False
                 Exit Try
             End If
 
