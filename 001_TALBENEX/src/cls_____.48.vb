@@ -500,8 +500,9 @@ Partial Public Class cls매입매출장
         Try
             If DatabaseManager.g_canDoQuery(scrid) = False Then
                 MsgBox("잠시 후에 다시 시도하여주십시오.", vbOKOnly + vbInformation)
-                ' When the query gate refuses, the function still returns True without updating
+                ' When the query gate refuses, the function returns False without updating
                 ' anything.
+                updateAll창고번호 = False
                 Exit Try
             End If
 
