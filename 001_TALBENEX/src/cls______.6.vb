@@ -170,7 +170,8 @@ Public Class cls상품실사재고
         Try
             If (g_canDoQuery(scrid) = False) Then
                 MsgBox("잠시 후에 다시 시도하여주십시오.", MsgBoxStyle.Information)
-                ' Exit Try leaves result True, so a refused query still reports success.
+                ' A refused query reports failure.
+                result = False
                 Exit Try
             End If
             Call setodbcCmd(odbccmd, odbcdr)
