@@ -152,11 +152,11 @@ Partial Public Class cls결산상품계
 
                             Field &= ", SUM(CASE WHEN A.전표종류='" & cls전표종류.매출 & "'"
                             ' Card fee = card amount × rate / 100, e.g. 110,000 × 2.5 / 100 =
-                            ' 2,750. The tax-free variant divides by 1.1 when the slip has VAT,
-                            ' e.g. 2,750 / 1.1 = 2,500.
+                            ' 2,750. The tax-free variant divides by the VAT multiplier when the slip
+                            ' has VAT, e.g. 2,750 / 1.1 = 2,500 at a 10% rate.
                             Field &= "     OR A.전표종류='" & cls전표종류.AS선출고 & "' THEN A.카드금액*A.카드수수료율/100 ELSE 0 END) AS 매출카드수수료"
                             Field &= ", SUM(CASE WHEN A.전표종류='" & cls전표종류.매출 & "'"
-                            Field &= "     OR A.전표종류='" & cls전표종류.AS선출고 & "' THEN (CASE WHEN A.부가세 <> 0 THEN A.카드금액*A.카드수수료율/100/1.1 ELSE A.카드금액*A.카드수수료율/100 END)  ELSE 0 END) AS 매출카드수수료세액미포함"
+                            Field &= "     OR A.전표종류='" & cls전표종류.AS선출고 & "' THEN (CASE WHEN A.부가세 <> 0 THEN A.카드금액*A.카드수수료율/100/" & 부가세율 & " ELSE A.카드금액*A.카드수수료율/100 END)  ELSE 0 END) AS 매출카드수수료세액미포함"
 
                             Field &= ", SUM(CASE WHEN A.전표종류='" & cls전표종류.사업장입고 & "' THEN A.합계금액 ELSE 0 END) AS 사업장입고합계"
                             Field &= ", SUM(CASE WHEN A.전표종류='" & cls전표종류.사업장입고 & "' THEN A.공급가액 ELSE 0 END) AS 사업장입고공급가액"
