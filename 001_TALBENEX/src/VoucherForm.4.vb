@@ -146,6 +146,9 @@ Partial Public Class VoucherForm
 #End Region
 
 #Region " EB연결 관련 처리 "
+    'EB 상태 체크 - 목록 사본 (29열, 3열)
+    Private Shared m_arrEBStatusRows As List(Of String())
+
     'EB 상태 체크 스레드 메소드(스레드에 의해 호출되는 메소드)
     Public Shared Sub threadCheckEBStatus_Method()
         Dim v_frm0092 As New ProgressForm   '처리진행중 폼
@@ -155,8 +158,10 @@ Partial Public Class VoucherForm
         Dim v_retstr As String = ""
         Dim v_args As String
         Dim v_command As String
+        Dim rows As List(Of String()) = m_arrEBStatusRows
         v_first = 1 : v_last = 1 : v_info = 0
 
+        Try
         m_bRunEBStatusCheckThread = True
         v_frm0092.setMsg("전자세금계산서 상태 수신 중...", False, False)
         ' The progress form is placed relative to the voucher form, which is read from the worker
@@ -185,16 +190,16 @@ Partial Public Class VoucherForm
         _selfForm.m_ev문서상태수신.Reset()   '이벤트 신호없음으로 설정
 
         v_EB.EBSetServer(g_작업환경.트러스빌_서버IP, g_작업환경.트러스빌_서버_전송_PORT)
-        With _selfForm.spread전표리스트.ActiveSheet
+        With rows
 
-            For i = 0 To .RowCount - 1
+            For i = 0 To .Count - 1
                 ' The stop flag is checked once per row, so a row already being queried finishes
                 ' before the loop ends.
                 If _selfForm.m_bStop문서상태수신 Then Exit For
-                str계산서발행상태코드 = cls공통.checknull(.Cells(i, 29).Text, "S")
+                str계산서발행상태코드 = cls공통.checknull(.Item(i)(0), "S")
                 ' Status cells hold "name=code", the form written back in process계산서발행취소, so index
                 ' 1 takes the code part. For example, "Name=Code" gives "Code".
-                str발행코드 = cls공통.getSplitValue(.Cells(i, 3).Text, 1)
+                str발행코드 = cls공통.getSplitValue(.Item(i)(1), 1)
 
                 ' Rows are polled only when they have a pubcode in column 29. Rows whose status
                 ' code is "50" or "99" are skipped; the cancel logic treats "99" as already
@@ -247,12 +252,17 @@ Partial Public Class VoucherForm
                 End If
             Next
         End With
-        v_frm0092.Hide()
         ' Recorded once after the loop, even if individual rows failed or the pass was stopped
         ' early.
         v_result = cls작업상태.update작업상태(ScreenId, "EB상태점검")
-        m_bRunEBStatusCheckThread = False
-        _selfForm.m_ev문서상태수신.Set()   '이벤트 신호상태로 설정 - 일단의 처리가 완료되었음
+        Catch ex As Exception
+            Debug.WriteLine(ex.ToString())
+        Finally
+            v_frm0092.Close()
+            v_frm0092.Dispose()
+            m_bRunEBStatusCheckThread = False
+            _selfForm.m_ev문서상태수신.Set()   '이벤트 신호상태로 설정 - 일단의 처리가 완료되었음
+        End Try
 
     End Sub
 
@@ -261,8 +271,16 @@ Partial Public Class VoucherForm
         If m_threadCheckEBStatus IsNot Nothing Then
             ' Any pass still running is aborted before a new one starts, so only one thread polls
             ' at a time. The thread field is shared across instances of this form.
-            If m_threadCheckEBStatus.IsAlive Then m_threadCheckEBStatus.Abort()
+            If m_threadCheckEBStatus.IsAlive Then m_threadCheckEBStatus.Abort() : m_threadCheckEBStatus.Join()
         End If
+
+        Dim rows As New List(Of String())
+        With _selfForm.spread전표리스트.ActiveSheet
+            For r As Integer = 0 To .RowCount - 1
+                rows.Add(New String() {.Cells(r, 29).Text, .Cells(r, 3).Text})
+            Next
+        End With
+        m_arrEBStatusRows = rows
         ' Must be cleared before starting, or a stop request left over from earlier would end the
         ' new pass at its first row.
         m_bStop문서상태수신 = False
