@@ -475,6 +475,16 @@ Public Class TransferAndSummaryStepTests
     End Sub
 
     <Fact>
+    Public Sub TransferRowIsReadBackWithTheFractionOfItsAmounts()
+        Dim 행 As New cls대체전표("") With {.거래일자 = Today, .전표번호 = 45, .계정코드 = "101", .차대변구분 = cls차대변구분.차변, .금액 = 1500.5, .카드금액 = 2.25}
+        Assert.True(행.write레코드())
+        Dim 읽음 As New cls대체전표("") With {.거래일자 = Today, .전표번호 = 45, .자료순서 = 행.자료순서}
+        Assert.True(읽음.read레코드())
+        Assert.Equal(1500.5, 읽음.금액)
+        Assert.Equal(2.25, 읽음.카드금액)
+    End Sub
+
+    <Fact>
     Public Sub MarginRateIsAgainstTheCostAndBlankWithoutCost()
         For Each frm As Object In New Object() {New SalesMarginSummaryForm, New SalesProfitByVendorForm, New ItemSearchForm}
             Assert.Equal("25.00%", CStr(호출(frm, "get손익율", 1000.0, 4000.0)))
