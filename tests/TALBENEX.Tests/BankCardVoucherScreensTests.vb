@@ -326,6 +326,28 @@ Public Class BankCardVoucherScreensTests
         Dialog2330.Close()
         frm.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub DialogForm2330_ClosesTheDayWhenTheNextMonthHasTheSameDayNumber()
+        For Each 일자 As Date In New Date() {New Date(Today.Year - 1, 1, 5), New Date(Today.Year - 1, 2, 5)}
+            Dim 전표 As New cls전표("") With {.거래일자 = 일자, .전표종류 = cls전표종류.입금, .전표종류명 = cls전표종류명.입금, .전표보조종류 = "1",
+                .계정코드 = cls계정코드.현금, .합계금액 = 일자.Month * 1000, .현금금액 = 일자.Month * 1000, .적요 = "현금일보 일계", .폐기여부 = "N"}
+            Assert.True(전표.write전표레코드("", 전표, DatabaseManager.cls기록종류.추가))
+        Next
+        Dim frm As New frmMain
+        frm.launch화면("2330")
+        ctl(Of DateTimePicker)(Dialog2330, "dt시작일자").Value = New Date(Today.Year - 1, 1, 5)
+        ctl(Of DateTimePicker)(Dialog2330, "dt종료일자").Value = New Date(Today.Year - 1, 2, 5)
+        ctl(Of Button)(Dialog2330, "btn검색").PerformClick()
+        Dim s = sheet(Dialog2330, "spread현금일보")
+        Dim 일계 As New List(Of String)
+        For row As Integer = 0 To s.RowCount - 1
+            If s.Cells(row, 4).Text = "일계" Then 일계.Add(s.Cells(row, 7).Text)
+        Next
+        Assert.Equal("1,000|2,000", String.Join("|", 일계.ToArray()))
+        Dialog2330.Close()
+        frm.Dispose()
+    End Sub
     Private Shared Sub 필드설정(ByVal obj As Object, ByVal name As String, ByVal value As Object)
         obj.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).SetValue(obj, value)
     End Sub
