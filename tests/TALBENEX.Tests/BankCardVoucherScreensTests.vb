@@ -567,6 +567,23 @@ Public Class BankCardVoucherScreensTests
     End Sub
 
     <Fact>
+    Public Sub VoucherEntryForm_CopiesTheVouchersBankAndCardLinesUnderTheNewNumber()
+        ' As 2110 does when a saved voucher takes another number (VoucherEntryForm.2.vb): its lines go
+        ' to the temp tables under the new number, on MySQL too.
+        Dim 내역 As New cls은행계좌내역("") With {.거래일자 = Today, .자료종류 = "0", .전표번호 = 71, .전표종류 = cls전표종류.입금,
+                                                 .계좌번호 = "500-3", .적요 = "이체 입금", .입금액 = 3000, .비고 = ""}
+        Assert.True(내역.write계좌내역레코드(내역, DatabaseManager.cls기록종류.추가))
+        Dim 카드내역 As New cls카드내역("") With {.거래일자 = Today, .자료종류 = "0", .전표번호 = 71, .전표종류 = cls전표종류.출금, .거래처코드 = "",
+            .카드구분 = cls카드구분.판매, .카드번호 = "9410-0071", .카드거래종류 = "1", .적요 = "주유비", .거래금액 = 7000, .비고 = "", .폐기여부 = "N"}
+        Assert.True(카드내역.write카드내역레코드(카드내역, DatabaseManager.cls기록종류.추가))
+
+        Assert.True(cls은행계좌내역.copy계좌내역레코드(Today, 71, 72))
+        Assert.True(cls카드내역.copy카드내역레코드(Today, 71, 72))
+        Assert.Equal(3000.0, CDbl(StartDatabaseFixture.값("select sum(입금액) from " & cls은행계좌내역.TBLNAME_계좌내역임시 & " where 계좌번호='500-3' and 전표번호=72")))
+        Assert.Equal(7000.0, CDbl(StartDatabaseFixture.값("select sum(거래금액) from " & cls카드내역.TBLNAME_카드내역임시 & " where 카드번호='9410-0071' and 전표번호=72")))
+    End Sub
+
+    <Fact>
     Public Sub DiscardForm_GivesTheReasonOnlyWhenConfirmed()
         처리(Of DiscardForm)(Sub(f)
                                  ctl(Of TextBox)(f, "ed폐기사유").Text = "중복 입력"
