@@ -891,7 +891,8 @@ ERROR_EXIT:
             '2017.1.11 mysql
             If g_작업환경.DB종류 = "MYSQL" Then
                 sqlstr = "UPDATE " & TBLNAME_다나와상품정보 & " A"
-                sqlstr = sqlstr & ", " & cls상품마스터.TBLNAME_상품마스터 & " B"
+                sqlstr = sqlstr & " LEFT JOIN " & cls상품마스터.TBLNAME_상품마스터 & " B"
+                sqlstr = sqlstr & " ON A.만상_상품코드=B." & g_작업환경.m_cls상품마스터_필드정보.상품코드
             Else
                 sqlstr = "UPDATE " & TBLNAME_다나와상품정보
             End If
@@ -909,8 +910,9 @@ ERROR_EXIT:
             With g_작업환경.m_cls상품마스터_필드정보
 
                 Dim str As String = g_작업환경.DB종류
-                ' The non-MySQL path uses UPDATE … FROM with a LEFT JOIN. A stored code with no
-                ' master row gives NULL for B's code, and that row's match is cleared.
+                ' The non-MySQL path uses UPDATE … FROM with a LEFT JOIN, MySQL a LEFT JOIN in the
+                ' UPDATE clause. A stored code with no master row gives NULL for B's code, and that
+                ' row's match is cleared.
                 If str <> "MYSQL" Then
 
                     sqlstr = sqlstr & " FROM " & TBLNAME_다나와상품정보 & " A"
