@@ -435,10 +435,9 @@ restart_page:
                 data_step = mm2unit(FSIZE_자료 + 0.5)
 
                 ' Shrinks the data area to a whole number of row steps. For example, 1000 units of
-                ' space with a 45-unit step gives CInt(22.2) = 22 rows and end_y = start_y + 990.
-                ' CInt rounds to the nearest value, so the result can also land up to half a step
-                ' lower.
-                spaceOfRow = CInt((end_y - start_y) / data_step)
+                ' space with a 45-unit step gives 22 rows and end_y = start_y + 990. The division
+                ' truncates, so end_y never passes the bottom margin.
+                spaceOfRow = (end_y - start_y) \ data_step
 
                 end_y = start_y + (spaceOfRow * data_step)
 
