@@ -202,12 +202,10 @@ Partial Public Class ClientLedgerForm
                         start_y = str_height
                         end_y = base_y + mm2unit(h)
                         data_step = mm2unit(FSIZE_자료)
-                        ' Assigning a Double to an Integer rounds to the nearest integer, so b is
-                        ' a whole number of rows. end_y is then reset to exactly b rows below
-                        ' start_y. For example, a 100-unit area with a 12-unit step gives 8.33, so
-                        ' b = 8 and end_y = start_y + 96. A fraction of .5 or more rounds up,
-                        ' which moves end_y past base_y + h.
-                        b = (end_y - start_y) / data_step
+                        ' b is the whole number of rows that fit, rounded down. end_y is then reset
+                        ' to exactly b rows below start_y. For example, a 100-unit area with a
+                        ' 12-unit step gives 8.33, so b = 8 and end_y = start_y + 96.
+                        b = CInt(Math.Floor((end_y - start_y) / data_step))
                         end_y = start_y + b * data_step
                         str_width = base_x
                         str_height = end_y
