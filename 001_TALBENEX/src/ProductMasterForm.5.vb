@@ -307,9 +307,9 @@ Partial Public Class ProductMasterForm
             data_step = mm2unit(FSIZE_자료 + 0.5)
 
             ' Number of data lines that fit between the header and the body bottom. With FSIZE_자료
-            ' = 3.2, data_step is 3.7 mm; for example, 230 mm of space gives 62 lines. CType
-            ' rounds to the nearest whole number, not down.
-            n페이지내용수 = CType((end_y - start_y) / data_step, Integer)
+            ' = 3.2, data_step is 3.7 mm; for example, 230 mm of space gives 62 lines, rounded
+            ' down.
+            n페이지내용수 = (end_y - start_y) \ data_step
 
             ' Snaps the body bottom to a whole number of lines, so the closing rule sits exactly
             ' under the last possible line.
