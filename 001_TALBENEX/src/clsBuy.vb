@@ -708,7 +708,7 @@ Public Class clsBuy
             str_select = str_fields & _
                         " from " & clsBuyItem.TBLNAME_buy_item & " a" & _
                         " left join " & cls상품마스터.TBLNAME_상품마스터 & " b" & _
-                        " on a.item_code=b." & 상품마스터.상품코드 & _
+                        " on " & If(상품마스터.상품코드 <> "", "a.item_code=b." & 상품마스터.상품코드, "(1=0)") & _
                         " where a.buy_date='" & toSqlText(buy_date) & "'" & _
                         " and a.buy_no=" & buy_no & _
                         " and a.ser_no=1"
@@ -913,7 +913,7 @@ Public Class clsBuy
             Dim 상품마스터 As cls상품마스터_필드정보 = Common.g_작업환경.m_cls상품마스터_필드정보
             Dim str상품조인sql As String
             str상품조인sql = "  left join " & cls상품마스터.TBLNAME_상품마스터 & " 상품" &
-                " on item.item_code=상품." & 상품마스터.상품코드
+                " on " & If(상품마스터.상품코드 <> "", "item.item_code=상품." & 상품마스터.상품코드, "(1=0)")
             상품마스터 = Nothing
 
             ' The date condition is also pushed into a subquery over the buy table, so the joins
