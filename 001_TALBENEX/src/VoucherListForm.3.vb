@@ -256,7 +256,7 @@ Partial Public Class VoucherListForm
         Me.pm전표폐기.Enabled = True
         ' Discard follows the user's right, but a voucher already marked 폐기여부 "Y" disables it
         ' regardless.
-        If m_사용권한.have폐기권한 Then Me.ToolbarsManager.Tools("폐기").SharedProps.Enabled = True Else Me.ToolbarsManager.Tools("폐기").SharedProps.Enabled = False
+        If m_사용권한.have폐기권한 Or m_사용권한.have모든권한 Then Me.ToolbarsManager.Tools("폐기").SharedProps.Enabled = True Else Me.ToolbarsManager.Tools("폐기").SharedProps.Enabled = False
         Me.chk폐기여부.Checked = False
         If 전표.폐기여부 = "Y" Then
             Me.pm전표폐기.Enabled = False
