@@ -549,9 +549,12 @@ REDO:
 
 #Region "국세청 전자세금계산서 발행 상태 수신"
 
+    '발행상태 조회 - 목록 사본 (27열, 6열)
+    Private Shared m_arrEBStatusRows As List(Of String())
+
     ''' <summary>
-    ''' Runs on a background thread. It reads the grid through _instance, which must refer to the
-    ''' open form before this starts.
+    ''' Runs on a background thread. It reads the copy of the grid that createEBStatusCheckThread
+    ''' takes, and places its window through _instance, which must refer to the open form.
     ''' </summary>
     Public Shared Sub threadCheckEBStatus_Method()
         Dim frm As ProgressForm = New ProgressForm
@@ -579,7 +582,7 @@ REDO:
         Dim sErrMsg As String
         Dim bESResult As Boolean
         Dim bUpdateResult As Boolean
-
+        Dim rows As List(Of String()) = m_arrEBStatusRows
 
         ' Flag stays True while the check runs and is reset at the end.
         m_bRunEBStatusCheckThread = True
@@ -613,10 +616,10 @@ REDO:
         Call objEB.EBSetServer(g_작업환경.트러스빌_서버IP, CStr(g_작업환경.트러스빌_서버_전송_PORT))
 
         Dim X As Integer
-        With _instance.spread세금계산서.ActiveSheet
-            For X = 0 To .RowCount - 1
-                sPubCode = cls공통.checknull(.Cells(X, 27).Text, "S")
-                sStateCode = cls공통.checknull(.Cells(X, 6).Text, "S")
+        With rows
+            For X = 0 To .Count - 1
+                sPubCode = cls공통.checknull(.Item(X)(0), "S")
+                sStateCode = cls공통.checknull(.Item(X)(1), "S")
                 ' Rows without a PubCode, or whose state cell holds "50" or "99", are not queried.
                 If sPubCode <> "" And sStateCode <> "50" And sStateCode <> "99" Then
                     cls계산서.발행코드_PubCode = sPubCode
@@ -687,8 +690,17 @@ REDO:
         If Not m_threadCheckEBStatus Is Nothing Then
             If m_threadCheckEBStatus.IsAlive Then
                 m_threadCheckEBStatus.Abort()
+                m_threadCheckEBStatus.Join()
             End If
         End If
+
+        Dim rows As New List(Of String())
+        With _instance.spread세금계산서.ActiveSheet
+            For r As Integer = 0 To .RowCount - 1
+                rows.Add(New String() {.Cells(r, 27).Text, .Cells(r, 6).Text})
+            Next
+        End With
+        m_arrEBStatusRows = rows
 
         m_threadCheckEBStatus = New System.Threading.Thread(AddressOf threadCheckEBStatus_Method)
 
