@@ -326,6 +326,28 @@ Public Class BankCardVoucherScreensTests
         Dialog2330.Close()
         frm.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub DialogForm2330_ClosesTheDayWhenTheNextMonthHasTheSameDayNumber()
+        For Each 일자 As Date In New Date() {New Date(Today.Year - 1, 1, 5), New Date(Today.Year - 1, 2, 5)}
+            Dim 전표 As New cls전표("") With {.거래일자 = 일자, .전표종류 = cls전표종류.입금, .전표종류명 = cls전표종류명.입금, .전표보조종류 = "1",
+                .계정코드 = cls계정코드.현금, .합계금액 = 일자.Month * 1000, .현금금액 = 일자.Month * 1000, .적요 = "현금일보 일계", .폐기여부 = "N"}
+            Assert.True(전표.write전표레코드("", 전표, DatabaseManager.cls기록종류.추가))
+        Next
+        Dim frm As New frmMain
+        frm.launch화면("2330")
+        ctl(Of DateTimePicker)(Dialog2330, "dt시작일자").Value = New Date(Today.Year - 1, 1, 5)
+        ctl(Of DateTimePicker)(Dialog2330, "dt종료일자").Value = New Date(Today.Year - 1, 2, 5)
+        ctl(Of Button)(Dialog2330, "btn검색").PerformClick()
+        Dim s = sheet(Dialog2330, "spread현금일보")
+        Dim 일계 As New List(Of String)
+        For row As Integer = 0 To s.RowCount - 1
+            If s.Cells(row, 4).Text = "일계" Then 일계.Add(s.Cells(row, 7).Text)
+        Next
+        Assert.Equal("1,000|2,000", String.Join("|", 일계.ToArray()))
+        Dialog2330.Close()
+        frm.Dispose()
+    End Sub
     Private Shared Sub 필드설정(ByVal obj As Object, ByVal name As String, ByVal value As Object)
         obj.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).SetValue(obj, value)
     End Sub
@@ -415,6 +437,26 @@ Public Class BankCardVoucherScreensTests
     End Sub
 
     <Fact>
+    Public Sub ReceiptForm_PrintsTheCaseOfTheSelectedRowIn2200()
+        Dim 앞 = AS접수("C001", "전원 불량")
+        Dim 뒤 = AS접수("C001", "액정 파손")
+        Dim 앞ID As Long = 앞.ID
+        g_작업환경.AS접수증_b미리보기여부 = False
+        Dim ledger As New AfterSalesLedgerForm
+        ' The first case was loaded by an earlier action, then the user selected the second row.
+        필드설정(ledger, "m_대장", 앞)
+        Dim cases = sheet(ledger, "spread관리대장")
+        cases.RowCount = 2
+        cases.SetValue(0, clsAS관리대장.COL_LIST.ID, 앞ID)
+        cases.SetValue(1, clsAS관리대장.COL_LIST.ID, 뒤.ID)
+        cases.ActiveRowIndex = 1
+        호출(ledger, "process접수증")
+        Assert.Equal("Y", StartDatabaseFixture.값("select 접수증출력여부 from " & clsAS관리대장.TBLNAME_AS관리대장 & " where ID=" & 뒤.ID))
+        Assert.NotEqual("Y", StartDatabaseFixture.값("select 접수증출력여부 from " & clsAS관리대장.TBLNAME_AS관리대장 & " where ID=" & 앞ID))
+        ledger.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub Frm2201_ListsTheCasesOfTheClientOf2210()
         AS접수("C002", "소음 발생")
         AS접수("C003", "다른 고객")
@@ -484,6 +526,61 @@ Public Class BankCardVoucherScreensTests
         Assert.Equal(12000.0, CDbl(StartDatabaseFixture.값("select 입금액 from " & cls은행계좌내역.TBLNAME_계좌내역임시 & " where 계좌번호='500-1' and 전표번호=55")))
         Assert.StartsWith("500-1=", ctl(Of ComboBox)(editor, "cb계좌번호").Text)
         editor.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub CardAmountForm_KeepsTheStoredLinesWhenARowHasNoCard()
+        Dim 카드 As New cls신용카드("") With {.카드구분 = cls카드구분.판매, .카드번호 = "9410-0112", .카드명 = "법인카드", .카드소유자 = "", .거래은행코드 = "",
+                                             .거래개설번호 = "", .승인전화번호 = "", .가맹점번호 = "", .비고 = "", .폐기여부 = "N"}
+        Assert.True(카드.write신용카드레코드(카드, DatabaseManager.cls기록종류.추가))
+        Dim 내역 As New cls카드내역("") With {.거래일자 = Today, .전표번호 = 57, .전표종류 = cls전표종류.매출, .거래처코드 = "", .카드구분 = cls카드구분.판매,
+            .카드번호 = "9410-0112", .카드거래종류 = cls카드거래종류.거래, .적요 = "", .거래금액 = 12000, .비고 = "", .입출금여부 = "N", .폐기여부 = "N"}
+        Assert.True(내역.write카드내역임시레코드(내역, DatabaseManager.cls기록종류.추가))
+        ' Every message box is answered: No where it asks, else its only button.
+        Dim 답 As EventHandler = Sub(s As Object, e As EventArgs)
+                                    For Each mb As Form In Application.OpenForms
+                                        If mb.Visible AndAlso mb.GetType().Name = "MessageBoxForm" Then
+                                            Dim bs As List(Of Button) = 찾기(Of Button)(mb)
+                                            Dim no As Button = bs.Find(Function(x) x.Text.Replace("&", "").StartsWith("No") Or x.Text.StartsWith("아니"))
+                                            If no Is Nothing Then no = bs(0)
+                                            no.PerformClick()
+                                            Exit Sub
+                                        End If
+                                    Next
+                                End Sub
+        AddHandler Application.Idle, 답
+        Dim f As New CardAmountForm With {.m_str작업종류 = DatabaseManager.cls작업종류.수정, .m_거래일자 = Today, .m_전표번호 = 57,
+            .m_전표종류 = cls전표종류.매출, .m_전표종류명 = cls전표종류명.매출, .m_카드거래종류 = cls카드거래종류.거래, .m_d카드금액 = 12000}
+        처리(Of CardAmountForm)(Sub(dlg)
+                                    ' A blank row above the stored one: its card number is refused on writing.
+                                    sheet(dlg, "spread카드내역").Rows.Add(0, 1)
+                                    ctl(Of Button)(dlg, "btnWrite").PerformClick()
+                                    ctl(Of Button)(dlg, "btnCancel").PerformClick()
+                                End Sub)
+        Try
+            f.ShowDialog()
+        Finally
+            RemoveHandler Application.Idle, 답
+        End Try
+        Assert.Equal("1", StartDatabaseFixture.값("select count(*) from " & cls카드내역.TBLNAME_카드내역임시 & " where 전표번호=57 and 카드번호='9410-0112' and 거래금액=12000"))
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub VoucherEntryForm_CopiesTheVouchersBankAndCardLinesUnderTheNewNumber()
+        ' As 2110 does when a saved voucher takes another number (VoucherEntryForm.2.vb): its lines go
+        ' to the temp tables under the new number, on MySQL too.
+        Dim 내역 As New cls은행계좌내역("") With {.거래일자 = Today, .자료종류 = "0", .전표번호 = 71, .전표종류 = cls전표종류.입금,
+                                                 .계좌번호 = "500-3", .적요 = "이체 입금", .입금액 = 3000, .비고 = ""}
+        Assert.True(내역.write계좌내역레코드(내역, DatabaseManager.cls기록종류.추가))
+        Dim 카드내역 As New cls카드내역("") With {.거래일자 = Today, .자료종류 = "0", .전표번호 = 71, .전표종류 = cls전표종류.출금, .거래처코드 = "",
+            .카드구분 = cls카드구분.판매, .카드번호 = "9410-0071", .카드거래종류 = "1", .적요 = "주유비", .거래금액 = 7000, .비고 = "", .폐기여부 = "N"}
+        Assert.True(카드내역.write카드내역레코드(카드내역, DatabaseManager.cls기록종류.추가))
+
+        Assert.True(cls은행계좌내역.copy계좌내역레코드(Today, 71, 72))
+        Assert.True(cls카드내역.copy카드내역레코드(Today, 71, 72))
+        Assert.Equal(3000.0, CDbl(StartDatabaseFixture.값("select sum(입금액) from " & cls은행계좌내역.TBLNAME_계좌내역임시 & " where 계좌번호='500-3' and 전표번호=72")))
+        Assert.Equal(7000.0, CDbl(StartDatabaseFixture.값("select sum(거래금액) from " & cls카드내역.TBLNAME_카드내역임시 & " where 카드번호='9410-0071' and 전표번호=72")))
     End Sub
 
     <Fact>
