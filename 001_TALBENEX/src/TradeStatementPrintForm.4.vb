@@ -177,7 +177,7 @@ Partial Public Class TradeStatementPrintForm
 
     Private Function unit2mm(ByVal mm As Single) As Single
 
-        Return mm / cls작업환경.mm2punit(1.0F)
+        Return cls작업환경.punit2mm(mm)
     End Function
 
     Private Sub process닫기()
