@@ -163,13 +163,13 @@ Public Class clsStateObject
             Dim out As Byte
             Dim user, pass As Byte()
 
-            ReDim user(16)
-            ReDim pass(32)
+            ReDim user(31)
+            ReDim pass(63)
 
             ' Skips the command byte. The value is not checked.
             out = ms.ReadByte
-            ms.Read(user, 0, 16)
-            ms.Read(pass, 0, 32)
+            ms.Read(user, 0, 32)
+            ms.Read(pass, 0, 64)
 
             ' Trim strips the space padding. The other getters below do not trim, so their strings
             ' keep trailing spaces.
@@ -194,10 +194,10 @@ Public Class clsStateObject
 
         With m_rqLogin
 
-            Dim out(48) As Byte
+            Dim out(95) As Byte
 
             ' Reads from the stream's current position and does not skip a command byte itself.
-            ' Read may also return fewer than 49 bytes if the stream is shorter.
+            ' Read may also return fewer than 96 bytes if the stream is shorter.
             ms.Read(out, 0, out.Length)
 
             Dim tmp As String
@@ -251,7 +251,7 @@ Public Class clsStateObject
     Public Sub getRSLOGIN()
         With m_rsLogin
             ' Socket의 중간에 있는 RSLOGIN을 제대로 분석하여 접속정보를 설정하라.
-            .USERID = System.Text.Encoding.Unicode.GetString(buffer, 1, 16)
+            .USERID = System.Text.Encoding.Unicode.GetString(buffer, 1, 32)
             ' 1 command byte + 16 characters × 2 bytes = offset 33.
             .RESULT = buffer(33)
         End With
@@ -499,12 +499,12 @@ Public Class clsStateObject
     Public Sub getRSVERINFO()
         With m_rsVerInfo
 
-            .PNAME = System.Text.Encoding.Unicode.GetString(buffer, 1, 32)
-            .FNAME = System.Text.Encoding.Unicode.GetString(buffer, 33, 128)
-            .VERSION = System.Text.Encoding.Unicode.GetString(buffer, 161, 32)
+            .PNAME = System.Text.Encoding.Unicode.GetString(buffer, 1, 64)
+            .FNAME = System.Text.Encoding.Unicode.GetString(buffer, 65, 256)
+            .VERSION = System.Text.Encoding.Unicode.GetString(buffer, 321, 64)
             ' 1 + (32 + 128 + 32) × 2 = 385. CONTENTS starts right after it, at 386.
             .RESULT = buffer(385)
-            .CONTENTS = System.Text.Encoding.Unicode.GetString(buffer, 386, 2048)
+            .CONTENTS = System.Text.Encoding.Unicode.GetString(buffer, 386, 4096)
 
         End With
 
@@ -683,9 +683,9 @@ Public Class clsStateObject
 
         With m_rsGetFList
 
-            .PNAME = System.Text.Encoding.Unicode.GetString(buffer, 1, 32)
-            .VERSION = System.Text.Encoding.Unicode.GetString(buffer, 33, 32)
-            .FNAME = System.Text.Encoding.Unicode.GetString(buffer, 65, 128)
+            .PNAME = System.Text.Encoding.Unicode.GetString(buffer, 1, 64)
+            .VERSION = System.Text.Encoding.Unicode.GetString(buffer, 65, 64)
+            .FNAME = System.Text.Encoding.Unicode.GetString(buffer, 129, 256)
             ' 1 + (32 + 32 + 128) × 2 = 385, the same offset as RESULT in RSVERINFO and RSGETFILE.
             .RESULT = buffer(385)
 
@@ -748,9 +748,9 @@ Public Class clsStateObject
     Public Sub getRQGETFILE()
         With m_rqGetFile
 
-            .PNAME = System.Text.Encoding.Unicode.GetString(buffer, 1, 32)
-            .VERSION = System.Text.Encoding.Unicode.GetString(buffer, 33, 32)
-            .FNAME = System.Text.Encoding.Unicode.GetString(buffer, 65, 128)
+            .PNAME = System.Text.Encoding.Unicode.GetString(buffer, 1, 64)
+            .VERSION = System.Text.Encoding.Unicode.GetString(buffer, 65, 64)
+            .FNAME = System.Text.Encoding.Unicode.GetString(buffer, 129, 256)
 
         End With
 
