@@ -47,7 +47,7 @@ Public Class clsToolTip
     Public Shared MSG_내역_시작일자 As String = "검색할 기간의 시작일자입니다."
     Public Shared MSG_내역_종료일자 As String = "검색할 기간의 종료일자입니다."
     Public Shared MSG_집계_시작일자 As String = "집계할 기간의 시작일자입니다."
-    Public Shared MSG_집계_종료일자 As String = "집계할 기간의 종료일자입니다.'"
+    Public Shared MSG_집계_종료일자 As String = "집계할 기간의 종료일자입니다."
     Public Shared MSG_검색어 As String = "검색할 단어를 입력한 후 엔터키를 누르면 해당 단어가 포함된 자료를 검색합니다."
     Public Shared MSG_검색 As String = "검색작업을 실행합니다."
     ''' <summary>
