@@ -108,6 +108,27 @@ Public Class clsUpdate
             Return False
         End Try
     End Function
+    Friend Shared Function compareVersion(ByVal strA As String, ByVal strB As String) As Integer
+        Dim a() As String = If(strA, "").Split("."c)
+        Dim b() As String = If(strB, "").Split("."c)
+        Dim i As Integer
+        For i = 0 To Math.Max(a.Length, b.Length) - 1
+            Dim sA As String = If(i < a.Length, Trim(a(i)), "0")
+            Dim sB As String = If(i < b.Length, Trim(b(i)), "0")
+            Dim nA As Long
+            Dim nB As Long
+            Dim nCmp As Integer
+            If Long.TryParse(sA, nA) And Long.TryParse(sB, nB) Then
+                nCmp = nA.CompareTo(nB)
+            Else
+                nCmp = String.CompareOrdinal(sA, sB)
+            End If
+            If nCmp <> 0 Then
+                Return nCmp
+            End If
+        Next
+        Return 0
+    End Function
     Function needUpdateFile() As Boolean
         Dim bNeedUpdate As Boolean = False
         With Me.m_currFileInfo
@@ -130,7 +151,7 @@ Public Class clsUpdate
                 End If
                 Select Case .strFlag
                     Case "V"
-                        If vInfo.ProductVersion < .strVersion Or strFileDateTime < .strFDate Then
+                        If compareVersion(vInfo.ProductVersion, .strVersion) < 0 Or strFileDateTime < .strFDate Then
                             bNeedUpdate = True
                         End If
                     Case "D"
@@ -445,7 +466,7 @@ Public Class clsUpdate
                             If Not m_fsGetFile Is Nothing Then
                                 m_fsGetFile.Write(.DATA, 0, .SENTBYTES)
                                 m_nPositionGetFile += .SENTBYTES
-                                Dim nPercent As Integer = CType(m_nPositionGetFile / m_nSizeGetFile * 100, Integer)
+                                Dim nPercent As Integer = If(m_nSizeGetFile > 0, CType(m_nPositionGetFile / m_nSizeGetFile * 100, Integer), 100)
                                 If nPercent > 100 Then
                                     nPercent = 100
                                 End If
