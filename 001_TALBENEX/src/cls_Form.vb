@@ -129,7 +129,7 @@ Partial Public Class cls오픈마켓매출주문서
                     Case "상품앞문구" : EXCEL_COL_LIST_인터파크.상품앞문구 = i
                     Case "상품뒤문구" : EXCEL_COL_LIST_인터파크.상품뒤문구 = i
                     Case "판매자부여 포인트/S머니" : EXCEL_COL_LIST_인터파크.판매자부여포인트S머니 = i
-                    Case "판매자상품번호", "재휴사 상품코드" : EXCEL_COL_LIST_인터파크.판매자상품번호 = i
+                    Case "판매자상품번호", "제휴사 상품코드", "재휴사 상품코드" : EXCEL_COL_LIST_인터파크.판매자상품번호 = i
                     Case "판매자상품옵션번호", "제휴사 옵션코드" : EXCEL_COL_LIST_인터파크.판매자상품옵션번호 = i
                     Case "영문명" : EXCEL_COL_LIST_인터파크.영문명 = i
                     Case Else
