@@ -76,7 +76,7 @@ Partial Public Class cls전표
                 End If
                 If .긴급전화 <> "" Then
                     stemp = stemp & ", 거래처." & .긴급전화
-                    If .전화 <> "긴급전화" Then stemp = stemp & " as 긴급전화"
+                    If .긴급전화 <> "긴급전화" Then stemp = stemp & " as 긴급전화"
                 Else
                     stemp = stemp & ", '' as 긴급전화"
                 End If
@@ -119,7 +119,7 @@ Partial Public Class cls전표
 
                 ' Despite its name, sWhere holds a join clause. It is spliced in after the bank
                 ' joins, which works because it refers only to 전표.
-                sWhere = " left join " & cls거래처마스터.TBLNAME_거래처마스터 & " as 거래처 on 전표.거래처코드=거래처." & .거래처코드
+                sWhere = " left join " & If(Common.g_작업환경.DB분리여부_거래처마스터, "", DB명과소유자) & cls거래처마스터.TBLNAME_거래처마스터 & " as 거래처 on 전표.거래처코드=거래처." & .거래처코드
             End With
 
             strSQL = "select 전표.*, 종류.전표종류명,계정.계정명,상대계정.계정명 as 상대계정명"
