@@ -226,20 +226,20 @@ Partial Public Class cls전표
                         addStrParam(cmd, 전표.최종수정자)
                     End If
                     str쿼리문 = str쿼리문 & ",?"
-                    addStrParam(cmd, 내부전달사항)
+                    addStrParam(cmd, 전표.내부전달사항)
                     str쿼리문 = str쿼리문 & ",?"
-                    addStrParam(cmd, 고객담당자)
+                    addStrParam(cmd, 전표.고객담당자)
                     If g_작업환경.패치_전표_운반비부담 Then
                         str쿼리문 = str쿼리문 & ",?"
-                        addStrParam(cmd, 운반비부담)
+                        addStrParam(cmd, 전표.운반비부담)
                     End If
                     ' Both print flags are always written as 'N' on insert.
                     str쿼리문 = str쿼리문 & ",'N', 'N'"
-                    str쿼리문 = str쿼리문 & "," & 창고번호 & "," & 창고번호2
-                    str쿼리문 = str쿼리문 & "," & 타사업장전표번호
+                    str쿼리문 = str쿼리문 & "," & 전표.창고번호 & "," & 전표.창고번호2
+                    str쿼리문 = str쿼리문 & "," & 전표.타사업장전표번호
                     If g_작업환경.패치_전표_미처리여부 Then
                         str쿼리문 = str쿼리문 & ",?"
-                        addStrParam(cmd, 미처리여부)
+                        addStrParam(cmd, 전표.미처리여부)
                     End If
                     str쿼리문 = str쿼리문 & ")"
                     cmd.CommandText = str쿼리문
