@@ -120,6 +120,7 @@ Public Class cls은행
 
                     dr.Close()
                     cmd.Dispose()
+                    b = True
                 End With
             Catch ex As OdbcException
                 resetodbcCmd(cmd, dr)
@@ -195,6 +196,7 @@ retry:
                     End While
 
                     dr.Close()
+                    b = True
                 End With
             Catch ex As OdbcException
                 resetodbcCmd(cmd, dr)
