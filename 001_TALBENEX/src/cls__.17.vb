@@ -889,9 +889,11 @@ Public Class cls부서
             ' Level n rows are linked to level n-1 rows by matching the parent's 분류코드 to the
             ' child's 상위분류. Every level from 1 up to the highest one present needs at least one
             ' row, because a gap leaves that table as Nothing.
-            For int단계 = 2 To int최대단계
-                dset.Relations.Add(CStr(int단계), dtbls(int단계 - 2).Columns("분류코드"), dtbls(int단계 - 1).Columns("상위분류"))
-            Next
+            If n부서단계 = 0 Then
+                For int단계 = 2 To int최대단계
+                    dset.Relations.Add(CStr(int단계), dtbls(int단계 - 2).Columns("분류코드"), dtbls(int단계 - 1).Columns("상위분류"))
+                Next
+            End If
 
 
             With spread부서
