@@ -527,9 +527,9 @@ Public Class cls공통
                 End If
             End If
         Next
-        If blnReturn = True Then
-            ' nCnt is the index of "(" here, so Mid keeps exactly the characters before it.
-            strReturn = Mid(strMsg, 1, nCnt)
+        If blnReturn = True AndAlso nCnt >= 0 Then
+            ' nCnt is the index of "(" in the trimmed text here, so Mid keeps exactly the characters before it.
+            strReturn = Mid(Trim(strMsg), 1, nCnt)
         Else
             strReturn = strMsg
         End If
@@ -552,7 +552,7 @@ Public Class cls공통
             ' A match needs at least two characters before it, with a space directly before and no
             ' comma two places back.
             If n위치 > 1 AndAlso strREs.Substring(n위치 - 2, 1) <> "," And strREs.Substring(n위치 - 1, 1) = " " Then
-                strREs = strMsg.Replace(" 추가구매", ",추가구매")
+                strREs = strREs.Substring(0, n위치 - 1) & "," & strREs.Substring(n위치)
             End If
         Loop
 
@@ -1049,8 +1049,8 @@ Public Class cls공통
                         stremp = stremp & "십"
                     End If
                 Case 9
-                    ' 억 and 만 are appended at their positions whatever the digit is, because they
-                    ' mark the group boundary.
+                    ' 억 is appended at its position whatever the digit is, because it marks the
+                    ' group boundary. 만 is appended only when its group has a nonzero digit.
                     stremp = stremp & "억"
                 Case 8
                     If stremp = "" Then
@@ -1068,7 +1068,9 @@ Public Class cls공통
                         stremp = stremp & "십"
                     End If
                 Case 5
-                    stremp = stremp & "만"
+                    If CLng(strVal.Substring(Math.Max(0, nCnt - 3), Math.Min(nCnt, 3) + 1)) <> 0 Then
+                        stremp = stremp & "만"
+                    End If
                 Case 4
                     If stremp = "" Then
                     Else
