@@ -191,7 +191,7 @@ Partial Public Class cls카드내역
                     strSQL += " AND 자료종류 <= '" & "1" & "'"
                     strSQL += " AND 카드구분='" & str카드구분 & "'"
                 Else
-                    strSQL += " WHERE (거래일자 >=" & DatabaseManager.DATE_QT & dt조회시작.ToShortDateString & DatabaseManager.DATE_QT
+                    strSQL += " WHERE ((거래일자 >=" & DatabaseManager.DATE_QT & dt조회시작.ToShortDateString & DatabaseManager.DATE_QT
                     strSQL += "        AND 거래일자 " & strDateEqual & " " & DatabaseManager.DATE_QT & dt기준일자.ToShortDateString & DatabaseManager.DATE_QT
                     strSQL += "        AND 자료종류 = '" & "0" & "'"
                     strSQL += "        AND (카드구분='" & cls카드구분.판매 & "' AND 카드거래종류='" & cls카드거래종류.거래 & "')"
@@ -204,6 +204,7 @@ Partial Public Class cls카드내역
                         strSQL += "    AND 카드구분='" & cls카드구분.구매 & "'"
                         strSQL += ")"
                     End If
+                    strSQL += " )"
                 End If
                 strSQL += strWhere
                 strSQL += " AND 폐기여부='" & "N" & "'"
