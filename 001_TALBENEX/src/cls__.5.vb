@@ -192,7 +192,7 @@ Partial Public Class cls전표
             For i = 1 To nCount
                 clsTransfer.자료순서 = i
                 bRet = clsTransfer.read레코드()
-                If Not bRet Then Exit For
+                If Not bRet Then Exit Try
 
                 bRet = clsAuto.거래처관련자료삭제(scrid, clsTransfer)
                 If Not bRet Then Exit Try
@@ -439,7 +439,7 @@ Partial Public Class cls전표
             Else
                 strSQL = "SELECT SUM(이전단가*수량) AS 매출원가"
             End If
-            strSQL = strSQL & " FROM " & cls매입매출장.TBLNAME_매입매출장
+            strSQL = strSQL & " FROM " & strDB & cls매입매출장.TBLNAME_매입매출장
             strSQL = strSQL & " WHERE 거래일자=" & cls공통.getStrDate(dt거래일자, True)
             strSQL = strSQL & " AND 전표번호=" & n전표번호
             odbcCmd.CommandText = strSQL
