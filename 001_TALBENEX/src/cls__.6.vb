@@ -313,7 +313,7 @@ Partial Public Class cls전표
                                          cls전표종류.데모수탁, cls전표종류.데모위탁, cls전표종류.판매수탁, cls전표종류.판매위탁, cls전표종류.재고조정, cls전표종류.재고이동, cls전표종류.계좌이체, cls전표종류.자체소모, cls전표종류.정상품전환, cls전표종류.사업장입고, cls전표종류.사업장출고}
         Dim 기본전표종류명() As String = {cls전표종류명.입금, cls전표종류명.출금, _
                                            cls전표종류명.매입, cls전표종류명.매출, cls전표종류명.대체, cls전표종류명.AS입고, cls전표종류명.AS출고, cls전표종류명.AS교체, cls전표종류명.AS선출고, _
-                                           cls전표종류명.데모수탁, cls전표종류명.데모위탁, cls전표종류명.판매수탁, cls전표종류명.판매위탁, cls전표종류명.재고조정, cls전표종류명.재고이동, cls전표종류.계좌이체, cls전표종류.자체소모, cls전표종류.정상품전환, cls전표종류명.사업장입고, cls전표종류명.사업장출고}
+                                           cls전표종류명.데모수탁, cls전표종류명.데모위탁, cls전표종류명.판매수탁, cls전표종류명.판매위탁, cls전표종류명.재고조정, cls전표종류명.재고이동, cls전표종류명.계좌이체, cls전표종류명.자체소모, cls전표종류명.정상품전환, cls전표종류명.사업장입고, cls전표종류명.사업장출고}
         Dim bolSucceeded As Boolean
         bolSucceeded = True
 
