@@ -266,12 +266,13 @@ Partial Public Class cls전표
 			' "where" and "and".
 			strSQL_FROM = strbCondition
 
-			strbCondition = "select " & strOrderBy_fields '단가확인을 위해 추가
+			strbCondition = "select " '단가확인을 위해 추가
 			' Item and ledger joins can return several rows per voucher, so duplicates are
 			' removed.
 			If 검색조건.품목포함검색 Or 검색조건.b오류전표 Then
 				strbCondition &= " distinct "
 			End If
+			strbCondition &= strOrderBy_fields
 			strbCondition &= " 전표.*, 종류.전표종류명, 계정.계정명"
 			strbCondition &= str거래처_fields
 
