@@ -319,7 +319,11 @@ Partial Public Class cls전표
                 str검색어 &= "    on 수불.자료종류='0' and 전표.거래일자=수불.거래일자 and 전표.전표번호=수불.전표번호"
                 With Common.g_작업환경.m_cls상품마스터_필드정보
                     str검색어 &= " left join " & cls상품마스터.TBLNAME_상품마스터 & " 상품"
-                    str검색어 &= "    on 수불.상품코드=상품." & .상품코드
+                    If .상품코드 <> "" Then
+                        str검색어 &= "    on 수불.상품코드=상품." & .상품코드
+                    Else
+                        str검색어 &= "    on 1=0"
+                    End If
                 End With
             End If
             str검색어 &= str거래처join
@@ -410,8 +414,8 @@ Partial Public Class cls전표
                     Case 10 '전표종류명
                         strValue = cls공통.checknull(dr.Item("전표종류명"), "S") & "=" & cls공통.checknull(dr.Item(strFieldArray_견적서(j)), "S")
 
-                        str전표종류 = strValue
-                        ' When the composed text equals cls전표종류.견적서, the whole row's foreground is
+                        str전표종류 = cls공통.checknull(dr.Item("전표종류"), "S")
+                        ' When the slip type code equals cls전표종류.견적서, the whole row's foreground is
                         ' coloured, not just this cell.
                         Select Case str전표종류
                             Case cls전표종류.견적서
