@@ -247,10 +247,22 @@ Partial Public Class cls전표
 
                 nowCommand.CommandText = "select " & strTop & " 전표.*,종류.전표종류명,계정.계정명, 거래처.거래처명 " & _
                                         " from " & TBLNAME_전표 & " as 전표" & _
+                                        " left join (select A.거래일자, A.전표번호, sum(A.합계금액) as 전체합계금액" & _
+                                        "               from " & cls매입매출장.TBLNAME_매입매출장 & " A" & _
+                                        "               where " & _
+                                        "                   A.자료종류='0'" & _
+                                        "               and A.거래일자>=" & DATE_QT & 검색조건.거래일자.ToShortDateString & DATE_QT & _
+                                        "               and A.거래일자<=" & DATE_QT & 검색조건.종료일자.ToShortDateString & DATE_QT & _
+                                        "               and A.전표종류='" & cls전표종류.매입 & "'" & _
+                                        "               and A.폐기여부='N'" & _
+                                        "               group by A.거래일자,A.전표번호" & _
+                                        "           ) 입출합계" & _
+                                        "       on 전표.거래일자=입출합계.거래일자 and 전표.전표번호=입출합계.전표번호" & _
                                         " left join " & cls전표종류.TBLNAME_전표종류 & " as 종류 on 전표.전표종류=종류.전표종류 " & _
                                         " left join " & cls계정과목.TBLNAME_계정과목 & " as 계정 on 전표.계정코드=계정.계정코드 " & _
                                         " left join " & cls거래처마스터.TBLNAME_거래처마스터 & " as 거래처 on 전표.거래처코드=거래처.거래처코드" & _
                                         nowWhere & _
+                                        " and 전표.합계금액 <> 입출합계.전체합계금액" & _
                                         " order by 전표.거래일자, 전표.전표번호" & _
                                         strLimit
 
