@@ -139,6 +139,7 @@ Public Class cls화면정보
             Return False
         End If
 
+        Try
         DatabaseManager.setodbcCmd(mycmd, myReader)
 
         strSql = "SELECT * FROM " & TBLNAME_화면정보
@@ -163,7 +164,9 @@ Public Class cls화면정보
             k = k + 1
         End While
         myReader.Close()
+        Finally
         DatabaseManager.resetodbcCmd(mycmd, myReader)
+        End Try
 
         Return bOk
     End Function
