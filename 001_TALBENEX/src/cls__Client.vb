@@ -20,10 +20,11 @@ Public Class cls만상Client
         Dim serverAddr As SocketAddress
         ' The second argument is the buffer size in bytes, not a port.
         serverAddr = New SocketAddress(AddressFamily.InterNetwork, 1024)
-        Dim clientSock As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
+        Using clientSock As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
 
-        serverEP = serverEP.Create(serverAddr)
-        clientSock.Connect(serverEP)
+            serverEP = serverEP.Create(serverAddr)
+            clientSock.Connect(serverEP)
+        End Using
 
     End Sub
 End Class
