@@ -310,11 +310,12 @@ Public Class cls오픈마켓신용카드
 
             Dim strSQL As String
             strSQL = "SELECT * FROM " & TBLNAME_오픈마켓신용카드
-            ' The lookup uses 카드번호 only. If several card names share a number, the first row the
-            ' reader returns is used, and 카드명 is not overwritten.
-            strSQL = strSQL & " WHERE 카드번호=?"
+            ' The lookup uses 카드명 and 카드번호, and 카드명 is not overwritten.
+            strSQL = strSQL & " WHERE 카드명=?"
+            strSQL = strSQL & " AND 카드번호=?"
 
             tmpcmd.Parameters.Clear()
+            addParam(tmpcmd, 카드명)
             addParam(tmpcmd, 카드번호)
             tmpcmd.CommandText = strSQL : tmpReader = tmpcmd.ExecuteReader()
             If tmpReader.HasRows Then
