@@ -134,6 +134,7 @@ Public Class cls분개장
                 End With
             Else
                 s거래처코드 = "거래처코드"
+                s필드 = s필드 & ", 거래처.거래처명 as 거래처명"
                 If 검색어 <> "" Then
                     If s필터 <> "" Then
                         s필터 = s필터 & " or "
