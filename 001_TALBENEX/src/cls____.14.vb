@@ -62,6 +62,7 @@ Partial Public Class cls카드내역
                 spread기초카드미입금리스트.Enabled = False
                 spread기초카드미입금리스트.ActiveSheet.RowCount = 0
                 검색조건.initResult()
+                str자료종류 = "1"
 
                 ' In transaction mode, the end date is narrowed to the latest 자료종류 "1" transaction
                 ' date of this card. After that, the list itself reads 자료종류 "0" rows.
@@ -179,7 +180,7 @@ Partial Public Class cls카드내역
                         n관련전표번호 = CInt(checknull(odbcRd.Item("관련전표번호"), "N"))
                         str카드거래종류 = Trim(checknull(odbcRd.Item("카드거래종류"), "S"))
 
-                        검색조건.d미입금액 = 검색조건.d미입금액 + d_거래금액
+                        If Array.IndexOf(strFieldArray, "입금여부", 0, col_count) < 0 Then 검색조건.d미입금액 = 검색조건.d미입금액 + d_거래금액
                         ' strFieldArray needs at least col_count entries, and grid column i shows
                         ' field strFieldArray(i). An empty name leaves the cell blank.
                         For i = 0 To col_count - 1
