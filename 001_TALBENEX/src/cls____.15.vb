@@ -203,6 +203,7 @@ Public Class cls창고정보
         Try
             If g_canDoQuery(scrid) = False Then
                 MsgBox("잠시 후에 다시 시도하여주십시오.", MsgBoxStyle.Information)
+                ret = False
                 GoTo Exit_Function
             End If
 
@@ -349,6 +350,7 @@ Exit_Function:
 
             If g_canDoQuery(scrid) = False Then
                 MsgBox("잠시 후에 다시 시도하여주십시오.", MsgBoxStyle.Information)
+                ret = False
                 GoTo Exit_Function
             End If
 
@@ -394,6 +396,7 @@ Exit_Function:
 
             If g_canDoQuery(scrid) = False Then
                 MsgBox("잠시 후에 다시 시도하여주십시오.", MsgBoxStyle.Information)
+                ret = False
                 GoTo Exit_Function
             End If
 
