@@ -185,10 +185,8 @@ Public Class cls차기이월
                 ' still inserted with 수량 0.
                 strSQL = strSQL & "     (자료종류 ='1' OR 자료종류='3')"
                 strSQL = strSQL & " AND 거래일자 >= " & 전기시작일 '거래개시월
-                ' The cut-off is exclusive, so movements dated on 당기연도's own day are left out.
-                ' This date's text follows the current culture's short date pattern, unlike the
-                ' fixed yyyy-MM-dd text of the other dates.
-                strSQL = strSQL & " AND 거래일자 < " & 연말재고기준일
+                ' The range runs through 전기종료일 inclusive, the 전기 year's December 31.
+                strSQL = strSQL & " AND 거래일자 <= " & 전기종료일
                 strSQL = strSQL & " AND 폐기여부='N'"
                 strSQL = strSQL & " GROUP BY 상품코드, 창고번호"
             Else
@@ -673,6 +671,8 @@ Public Class cls차기이월
             strSQL = strSQL & "        AND 거래일자 >=" & 전기시작일       '거래개시월을 전기시작월로 변경
             strSQL = strSQL & "        AND 거래일자 <=" & 전기종료일
             strSQL = strSQL & " )"
+            strSQL = strSQL & " GROUP BY 거래처코드"
+            strSQL = strSQL & " ) A"
         Else
             ' Copies only clients whose source closing row has at least one nonzero column.
             strSQL = strSQL & " FROM " & m_원본DB & cls거래처원장.TBLNAME_거래처원장
@@ -1250,7 +1250,7 @@ Public Class cls차기이월
             '원천자료에서 거래처코드별로 카드외상판매금액을 집계하여 거래처원장에 카드외상금액 가산
 
             strSQL = " SELECT 거래처코드, SUM(거래금액) AS 거래금액합계"
-            strSQL = strSQL & " FROM " & m_원본DB & cls카드내역.TBLNAME_카드내역
+            strSQL = strSQL & " FROM " & m_대상DB & cls카드내역.TBLNAME_카드내역
             strSQL = strSQL & " WHERE 거래일자 =" & 당기시작일
             strSQL = strSQL & " AND 자료종류 = '1'"
             strSQL = strSQL & " AND 카드구분 ='" & cls카드구분.판매 & "'"
