@@ -372,7 +372,7 @@ Public Class cls장돌전표
                         .반품손익 = 0.0#
                     End If
                     .삭제여부 = False
-                    If (m_환경.m_str버전종류 = "D") Then .삭제여부 = dr(fld삭제여부)
+                    If (m_환경.m_str버전종류 = "D") AndAlso Not IsDBNull(dr(fld삭제여부)) Then .삭제여부 = dr(fld삭제여부)
                 End With
             End If
             dr.Close()
