@@ -143,9 +143,11 @@ Public Class cls장돌통합계정
 
             Dim strSQL As String = "SELECT A.* FROM " + TBLNAME_통합계정 + " A"
 
-            ' "품목" is written as two literals with no parameter. Any other value is bound, and
-            ' Nothing is sent as "".
+            ' "품목" is written as two literals with no parameter. Empty, Nothing or "전체" adds no
+            ' filter. Any other value is bound.
             Select Case 조건_계정분류
+                Case "", "전체"
+                    strSQL += " WHERE 1=1"
                 Case "품목"
                     strSQL += " WHERE (A." + fld계정분류 + "='단일상품' OR A." + fld계정분류 + "='조립상품')"
                 Case Else
