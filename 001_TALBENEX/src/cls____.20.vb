@@ -1621,7 +1621,7 @@ Public Class cls작업환경
         ' seen. An unknown screen number gives an empty title.
         If m_bLoaded화면리스트 = False Then
             If Not cls화면정보.load리스트("cls작업환경", m_array화면번호, m_array화면제목) Then
-                Return False
+                Return ""
             End If
 
             m_bLoaded화면리스트 = True
