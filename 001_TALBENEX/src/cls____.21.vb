@@ -240,7 +240,10 @@ Public Class cls작업상태
                 ' A failing beginTrans is taken to mean the logging connection is not open, so it
                 ' is opened and the transaction begun again.
                 bRet = DatabaseManager.openDB도소매관리(DatabaseManager.g_odbcConn_작업상태, Common.g_작업환경.작업일자, False)
-                If Not bRet Then Exit Try
+                If Not bRet Then
+                    m_bRunUpdate작업상태 = False
+                    Return False
+                End If
 
                 DatabaseManager.beginTrans(DatabaseManager.g_odbcConn_작업상태, DatabaseManager.g_odbcTrans_작업상태)
             End Try
