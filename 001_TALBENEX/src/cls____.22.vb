@@ -73,7 +73,7 @@ Public Class cls자료관리
                 GoTo TRANS_END
             End If
 
-            ls_DB명 = "ManSang2"
+            ls_DB명 = ls_DB명_Old
 
             '-----------------------------------------------------------------------------
             setodbcCmd(dbCommand, dbReader)
@@ -81,7 +81,7 @@ Public Class cls자료관리
             ' 폴더 만들기
             IO.Directory.CreateDirectory(cls작업환경.백업저장폴더)
 
-            ls_파일D = cls작업환경.백업저장폴더 + "\" + g_작업환경.DB명
+            ls_파일D = cls작업환경.백업저장폴더 + "\" + ls_DB명
             ls_파일D &= "_" & Format(Now.Year, "0000") & Format(Now.Month, "00")
             ls_파일D &= Format(Now.Day, "00")
 
@@ -423,6 +423,7 @@ TRANS_END:
 
             dbCommand.CommandText = sqlString
             dbCommand.ExecuteNonQuery()
+            return_value = True
 
         Catch e As Exception
             resetodbcCmd(dbCommand, dbReader)
@@ -520,6 +521,7 @@ TRANS_END:
 
         Catch e As Exception
             bCan = False
+            return_value = e.Message
             MsgBox(e.ToString, MsgBoxStyle.Critical)
         End Try
 TRANS_END:
@@ -613,6 +615,7 @@ TRANS_END:
                 MsgBox(cls작업환경.프로그램명 & "DB를 사용중이기 때문에 지금은 DB복원작업을 할 수 없습니다." & vbCrLf & str사용자,
                     MsgBoxStyle.Exclamation)
 
+                lb_canDoEvent = True
                 GoTo TRANS_END
             End If
 
@@ -695,6 +698,9 @@ TRANS_END:
 
                 return_value = True
                 lb_canDoEvent = False
+            Else
+                ' 취소 시 분리한 DB를 다시 연결
+                attach만상DB파일(g_작업환경.DB명)
             End If
 
         Catch e As Exception
@@ -750,18 +756,20 @@ TRANS_END:
 
         g_작업환경.DB명 = ls_DB명
 
-        ' Reconnects the program after a successful restore, or after a cancel once the detach was
-        ' done. 작업상태 updates resume only when both the reconnect and g_canDoQuery2 succeed.
+        ' Reconnects the program after a successful restore, after a cancel once the detach was
+        ' done, or when another user blocks the restore. 작업상태 updates resume only when both the
+        ' reconnect and g_canDoQuery2 succeed.
         If return_value Or lb_canDoEvent Then
             ' CheckForIllegalCrossThreadCalls = False 작업에 따른 처리 추가 - Timer시 sqlerror 발생 대비원본 자료 유지
             ' Timer 사용 변수 조정을 위함
 
-            return_value = openDB도소매관리(g_odbcConnection, g_작업환경.작업일자, False)
+            bCanReconnect = openDB도소매관리(g_odbcConnection, g_작업환경.작업일자, False)
 
-            If return_value Then return_value = g_canDoQuery2(scrid)
+            If bCanReconnect Then bCanReconnect = g_canDoQuery2(scrid)
 
-            If return_value Then cls작업상태.m_bCanUpdate작업상태 = True
+            If bCanReconnect Then cls작업상태.m_bCanUpdate작업상태 = True
 
+            return_value = return_value And bCanReconnect
         End If
 
         If return_value Then
@@ -769,8 +777,8 @@ TRANS_END:
             MsgBox("자료 복원작업이 정상적으로 수행되었습니다.", MsgBoxStyle.Information)
         End If
 
-        If return_value Then
-            fMsg.Visible = False
+        If return_value OrElse Not fMsg.Visible Then
+            fMsg.Close()
         End If
 
         If Not (dlgMain Is Nothing) Then dlgMain.m_bDoEvents = lb_prevDoEvents
@@ -970,6 +978,7 @@ TRANS_END:
             If existDB("", dbConnection, strDBName) Then
                 ' 만상DB가 있으면 연결할 수 없음
                 MsgBox("연결하려는 DB명이 이미 존재합니다.", MsgBoxStyle.Exclamation)
+                return_value = False
                 GoTo TRANS_END
             End If
 
@@ -1107,7 +1116,7 @@ TRANS_END:
 
             '-----------------------------------------------------------------------------
             ' 만상DB명이 있는지 검사
-            If existDB("", dbConnection, g_작업환경.DB명) Then
+            If existDB("", dbConnection, strDBName) Then
                 '-----------------------------------------------------------------------------
                 setSqlCmd(dbConnection, dbTrans, dbCommand, dbReader)
 
@@ -1386,9 +1395,12 @@ TRANS_END:
         strMSDEDataFolder = cls시스템환경.getMSDEDataRoot_ManSang
         str원본파일 = strMSDEDataFolder & "\DATA\" & str대상DB & "*.*"
 
+        str복사파일 = str대상폴더
         IO.Directory.CreateDirectory(str복사파일)
-        str복사파일 = str복사파일 & "\" & str대상DB & "*.*"
-        IO.File.Copy(str원본파일, str복사파일)
+        For Each str파일 As String In IO.Directory.GetFiles(strMSDEDataFolder & "\DATA", str대상DB & "*.*")
+            IO.File.Copy(str파일, str복사파일 & "\" & IO.Path.GetFileName(str파일))
+        Next
+        return_value = True
 
         Return return_value
     End Function
@@ -1422,7 +1434,7 @@ TRANS_END:
 
             '------------------------
             '   2. 년도별 기본 자료복사
-            str임시DB = g_작업환경.DB명 & Format(dt작업연도, "0000")
+            str임시DB = g_작업환경.DB명 & Format(dt작업연도.Year, "0000")
 
             ' 만상
             return_value = 만상자료복사(str임시DB, dt작업연도)
@@ -1461,7 +1473,7 @@ TRANS_END:
             return_value = 만상DB파일복사(str임시DB, str폴더)
 
             ' 종료
-            MsgBox(Format(dt작업연도, "0000") & "년도 장부분리작업이 정상적으로 처리되었습니다." & vbCrLf & vbCrLf &
+            MsgBox(Format(dt작업연도.Year, "0000") & "년도 장부분리작업이 정상적으로 처리되었습니다." & vbCrLf & vbCrLf &
                     "분리된 장부는 디렉터리 [" & str폴더 & "]에 보관되었으며 파일명은" & vbCrLf &
                     "[" & str임시DB & ".mdf] 및 [" & str임시DB & "_log.ldf]입니다. 이 파일을" & vbCrLf &
                     "복사하여 안전한 곳에 보관하십시오.", MsgBoxStyle.Information)
@@ -1508,6 +1520,7 @@ TRANS_END:
             If Not return_value Then
                 GoTo TRANS_END
             End If
+            return_value = False
 
             ' DB사용중인 연결이 있는지 검사
             str사용자 = check만상DB사용자()
@@ -1581,9 +1594,11 @@ SKIP_DBMAKE:
 
         Catch ex As Exception
             ' Only the message is rethrown; the original type and stack trace are lost.
+            closeSql(dbConnection)
             Throw New Exception(ex.Message)
         End Try
 TRANS_END:
+        closeSql(dbConnection)
         Return return_value
     End Function
 
