@@ -189,6 +189,13 @@ Partial Public Class cls자동분개
         Dim b성공여부 As Boolean = False
         Dim str작업 As String
         Dim str전표상세 As String = ""
+        Dim str스키마 As String = ""
+
+        If DB명 <> "" Then
+            str스키마 = DB명
+            If DB소유자 <> "" Then str스키마 = str스키마 & "." & DB소유자
+            str스키마 = str스키마 & "."
+        End If
 
         Try
             '로그기록
@@ -213,7 +220,7 @@ Partial Public Class cls자동분개
             Else
                 str전표상세 = str전표상세 & " 실패."
             End If
-            cls작업이벤트.write레코드(scrid, g_작업환경.작업자아이디, str전표상세, str작업, "1", "", 0)
+            cls작업이벤트.write레코드(scrid, g_작업환경.작업자아이디, str전표상세, str작업, "1", str스키마, 0)
         End If
         Return b성공여부
     End Function
@@ -385,6 +392,7 @@ Partial Public Class cls자동분개
         Dim b성공여부 As Boolean = True
 
         Dim d지급수수료 As Double = 0
+        Dim b운반비반영 As Boolean = False
 
         m_계정원장.거래처코드 = 전표.거래처코드
         m_계정원장.차변금액 = 0
@@ -466,9 +474,10 @@ Partial Public Class cls자동분개
         m_계정원장.대변금액 = 0
         If (전표.상대계정코드 <> "") And (전표.상대계정금액 <> 0) Then
             m_계정원장.거래처코드 = 전표.거래처코드
-            ' Every debit line adds 운반비 on top of its own amount. For example, a cash amount of
+            ' The first debit line written adds 운반비 on top of its own amount. For example, a cash amount of
             ' 10000 with freight of 2500 gives a debit of 12500.
-            m_계정원장.차변금액 = 전표.상대계정금액 + 전표.운반비
+            m_계정원장.차변금액 = 전표.상대계정금액
+            If b운반비반영 = False Then m_계정원장.차변금액 += 전표.운반비 : b운반비반영 = True
             m_계정원장.계정코드 = 전표.상대계정코드
             m_계정원장.상대계정코드 = 전표.계정명
             m_계정원장.표시전표종류 = cls전표종류명.대체
@@ -477,7 +486,8 @@ Partial Public Class cls자동분개
 
         If 전표.현금금액 <> 0 Then
             m_계정원장.거래처코드 = cls작업환경.자사_거래처코드
-            m_계정원장.차변금액 = 전표.현금금액 + 전표.운반비
+            m_계정원장.차변금액 = 전표.현금금액
+            If b운반비반영 = False Then m_계정원장.차변금액 += 전표.운반비 : b운반비반영 = True
             m_계정원장.계정코드 = cls계정코드.현금
             m_계정원장.상대계정코드 = 전표.계정명
             m_계정원장.표시전표종류 = cls전표종류명.입금
@@ -487,7 +497,8 @@ Partial Public Class cls자동분개
         '은행금액-계좌계정(입금)
         If 전표.은행금액 <> 0 Then
             m_계정원장.거래처코드 = cls작업환경.자사_거래처코드
-            m_계정원장.차변금액 = 전표.은행금액 + 전표.운반비
+            m_계정원장.차변금액 = 전표.은행금액
+            If b운반비반영 = False Then m_계정원장.차변금액 += 전표.운반비 : b운반비반영 = True
             m_계정원장.계정코드 = 전표.계좌계정코드
             m_계정원장.상대계정코드 = 전표.계정명
             m_계정원장.표시전표종류 = cls전표종류명.입금
@@ -500,7 +511,8 @@ Partial Public Class cls자동분개
                 Case cls카드거래종류.거래
                     If (전표.카드금액 <> 0) Then
                         m_계정원장.거래처코드 = 전표.카드사코드
-                        m_계정원장.차변금액 = 전표.카드금액 + 전표.운반비
+                        m_계정원장.차변금액 = 전표.카드금액
+                        If b운반비반영 = False Then m_계정원장.차변금액 += 전표.운반비 : b운반비반영 = True
                         m_계정원장.계정코드 = cls계정코드.미수금
                         m_계정원장.상대계정코드 = 전표.계정명
                         m_계정원장.표시전표종류 = cls전표종류명.대체
@@ -515,7 +527,8 @@ Partial Public Class cls자동분개
         End If
         If (전표.어음금액 <> 0) Then
             m_계정원장.거래처코드 = 전표.거래처코드
-            m_계정원장.차변금액 = 전표.어음금액 + 전표.운반비
+            m_계정원장.차변금액 = 전표.어음금액
+            If b운반비반영 = False Then m_계정원장.차변금액 += 전표.운반비 : b운반비반영 = True
             m_계정원장.계정코드 = cls계정코드.받을어음
             m_계정원장.상대계정코드 = 전표.계정명
             m_계정원장.표시전표종류 = cls전표종류명.대체
