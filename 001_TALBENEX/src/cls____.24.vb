@@ -238,15 +238,17 @@ Partial Public Class cls자동분개
         If Not m_계정원장.write계정원장레코드(m_계정원장, DatabaseManager.cls기록종류.추가) Then
             Return False
         End If
-        ' This credit record is written even when 카드수수료 is 0, in which case both amounts are zero.
-        m_계정원장.거래처코드 = 전표.거래처코드
-        m_계정원장.계정코드 = 전표.계정코드
-        m_계정원장.상대계정코드 = cls계정코드.송금수수료명
-        m_계정원장.표시전표종류 = cls전표종류명.출금
-        m_계정원장.차변금액 = 0
-        m_계정원장.대변금액 = 전표.카드수수료
-        If Not m_계정원장.write계정원장레코드(m_계정원장, DatabaseManager.cls기록종류.추가) Then
-            Return False
+        ' This credit record is written only when 카드수수료 is nonzero, matching the fee debit.
+        If Not 전표.카드수수료 = 0 Then
+            m_계정원장.거래처코드 = 전표.거래처코드
+            m_계정원장.계정코드 = 전표.계정코드
+            m_계정원장.상대계정코드 = cls계정코드.송금수수료명
+            m_계정원장.표시전표종류 = cls전표종류명.출금
+            m_계정원장.차변금액 = 0
+            m_계정원장.대변금액 = 전표.카드수수료
+            If Not m_계정원장.write계정원장레코드(m_계정원장, DatabaseManager.cls기록종류.추가) Then
+                Return False
+            End If
         End If
 
     End Function
