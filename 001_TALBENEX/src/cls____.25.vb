@@ -186,8 +186,8 @@ Partial Public Class cls자동분개
             If .write계정원장레코드(m_계정원장, cls기록종류.추가) = False Then Return False
         End With
 
-        ' Any 운반비부담 other than "3" takes the 미지급금 branch here.
-        If (전표.운반비 <> 0) Then
+        ' Only "3" and "4" are booked here, and "4" takes the 미지급금 branch.
+        If (전표.운반비 <> 0) And ((전표.운반비부담 = "3") Or (전표.운반비부담 = "4")) Then
             With m_계정원장
                 .거래처코드 = cls작업환경.택배사_거래처코드
                 .차변금액 = 전표.운반비
@@ -246,8 +246,8 @@ Partial Public Class cls자동분개
 
         ' Reached only when at least one of 공급가액, 평가이익 or 평가손실 is nonzero. A positive 공급가액 is a
         ' count gain, and a negative one is a count loss booked as its absolute value. For
-        ' example, 공급가액 = -5,000 credits 상품 5,000 and debits 재고재산평가손실 5,000. A zero 공급가액 takes the
-        ' Else branch and writes a 상품 row with both amounts zero.
+        ' example, 공급가액 = -5,000 credits 상품 5,000 and debits 재고재산평가손실 5,000. A zero 공급가액 writes
+        ' no count rows.
         With m_계정원장
             .계정코드 = cls계정코드.상품
             .차변금액 = 0
@@ -264,7 +264,7 @@ Partial Public Class cls자동분개
             .상대계정코드 = 상대계정
             .비고 = "수량조정/" & 전표.비고
             '1)수량조정
-            If .write계정원장레코드(m_계정원장, cls기록종류.추가) = False Then Return False
+            If 전표.공급가액 <> 0 AndAlso .write계정원장레코드(m_계정원장, cls기록종류.추가) = False Then Return False
             ' Opposite leg of the count adjustment, so the count pair nets to zero across 상품 and
             ' the gain or loss account.
             If 전표.공급가액 > 0 Then
