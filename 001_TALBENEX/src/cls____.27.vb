@@ -331,6 +331,7 @@ Partial Public Class cls자동분개
 
                                 d거래처원장.자료종류 = "7"
 
+                                Dim s거래처코드 As String = d거래처원장.거래처코드
                                 d거래처원장.거래처코드 = 전표.카드사코드
                                 d거래처원장.계정코드 = cls계정코드.미수금
                                 d거래처원장.전표종류 = cls전표종류.대체
@@ -346,6 +347,7 @@ Partial Public Class cls자동분개
                                 If Not 거래처원장기록 Then Exit Function
                                 거래처원장기록 = d거래처원장.write일반현잔액(scrid, "+")
                                 If Not 거래처원장기록 Then Exit Function
+                                d거래처원장.거래처코드 = s거래처코드
                             Else
                             End If
                         Case Else
@@ -417,7 +419,7 @@ Partial Public Class cls자동분개
                                 If 전표.전표종류 = cls전표종류.입금 Then
                                     d거래처원장.외상매출대변 = 전표.운반비
                                 Else
-                                    d거래처원장.외상매입차변 = 전표.운반비
+                                    d거래처원장.외상매출차변 = 전표.운반비
                                 End If
 
                                 d거래처원장.ID = 0
