@@ -172,9 +172,9 @@ Partial Public Class cls자동분개
     Private Function 계좌내역기록(ByRef 전표 As cls전표) As Boolean
         Try
             Dim b차대구분 As Integer
-            ' In single-account mode with no bank amount, this returns True before the freight
-            ' record below can be written.
-            If g_작업환경.b단일계좌사용 = True And 전표.은행금액 = 0 Then
+            ' In single-account mode with no bank amount and no freight charged to the account,
+            ' there is nothing to write, so this returns True.
+            If g_작업환경.b단일계좌사용 = True And 전표.은행금액 = 0 And Not (전표.운반비 <> 0 And 전표.운반비부담 = "8") Then
                 계좌내역기록 = True
                 Exit Function
             End If
