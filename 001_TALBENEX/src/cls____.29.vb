@@ -342,9 +342,8 @@ Partial Public Class cls자동분개
     Private Function 매입매출장현재고대입(ByRef 상품현재고 As cls상품현재고, ByRef 매입매출장 As cls매입매출장) As Boolean
         If 상품현재고.get현재고() = False Then Return False
 
-        ' Stock transfer is not listed, so it falls to Case Else and gets 0.
         Select Case 매입매출장.전표종류
-            Case cls전표종류.매입, cls전표종류.매출, cls전표종류.AS선출고, cls전표종류.재고조정, cls전표종류.사업장입고, cls전표종류.사업장출고
+            Case cls전표종류.매입, cls전표종류.매출, cls전표종류.AS선출고, cls전표종류.재고조정, cls전표종류.재고이동, cls전표종류.사업장입고, cls전표종류.사업장출고
                 매입매출장.현재고 = 상품현재고.상품현재고
             Case cls전표종류.데모수탁
                 매입매출장.현재고 = 상품현재고.상품데모현재고
