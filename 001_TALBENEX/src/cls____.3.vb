@@ -735,6 +735,7 @@ Partial Public Class cls환경설정
             End Select
         Catch ex As Exception
             변수값복사 = False
+            DatabaseManager.resetOleCmd(comm, rd)
             Throw New Exception(ex.ToString)
         End Try
 
