@@ -741,7 +741,9 @@ Partial Public Class cls상품현재고
                     If b보고서출력 = True And nRows Mod nREFRESH_ROW = nREFRESH_ROW - 1 Then
                         '푸터작성(페이지마다)
                         Call drawFooter상품재고장(spread상품재고장, nRows)
-                    Else
+                        spread상품재고장.ActiveSheet.AddRows(nRows, nREFRESH_ROW)
+                        Call drawHeader상품재고장(spread상품재고장, nRows, nREFRESH_ROW)
+                    End If
                         'strFieldsArray
                         For nCnt = 0 To COL_COUNT - 1
                             strFieldValue = ""
@@ -921,7 +923,6 @@ Partial Public Class cls상품현재고
 
                         결과_n자료개수 = 결과_n자료개수 + 1
                         nRows = nRows + 1
-                    End If
                 Loop
                 ' After the loop, the subtotal for the last category is written.
                 If nRows > 0 And 조건_b소계표시 = True Then
