@@ -266,6 +266,7 @@ KeyCheck:
 
         Catch ex As Exception
             i분류코드길이 = 0
+            str임시코드 = ""
             Call resetodbcCmd(cmd, rs)
             Call disErrMsg(scrid, "오류가 발생되었습니다.", ex, 0)
         End Try
