@@ -887,6 +887,7 @@ died:
             bSuccess = True
         Catch ex As Exception
             bSuccess = False
+            Call resetodbcCmd(cmd사용권한, rs사용권한)
             Throw New Exception(ex.ToString)
         End Try
         Call resetodbcCmd(cmd사용권한, rs사용권한)
