@@ -27,7 +27,7 @@ Public Class cls부서단계
         With Me
             .ID = 0
             .사업장코드 = ""
-            .부서단계명 = 0
+            .부서단계 = 0
         End With
     End Sub
 
@@ -224,6 +224,7 @@ Public Class cls부서단계
         Catch ex As Exception
             write부서단계레코드 = False
             ' Errors are rethrown with the full text, so callers must catch them.
+            resetodbcCmd(cmd, dr)
             Throw New Exception(ex.ToString)
         End Try
 Function_Exit:
@@ -412,6 +413,7 @@ Function_Exit:
         Catch ex As Exception
             get최종부서단계 = False
             ' Errors are rethrown instead of being shown, so callers must catch them.
+            resetodbcCmd(cmd, dr)
             Throw New Exception(ex.ToString)
         End Try
 
