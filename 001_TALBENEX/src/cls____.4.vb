@@ -221,6 +221,7 @@ Partial Public Class cls환경설정
                         .Rows(row_no).BackColor = Color.FromArgb(240, 240, 240)
                     Else
                         .Cells(row_no, 1).Locked = False
+                        .Rows(row_no).BackColor = Color.Empty
                     End If
 
                     varname = Trim(cls공통.checknull(dr.Item("var_name"), "S"))
@@ -410,6 +411,7 @@ Partial Public Class cls환경설정
                 End With
                 row_no += 1
             Loop
+            spread환경변수.ActiveSheet.RowCount = row_no
             ' The reader is closed here only when every record loaded. On failure, cleanup is left
             ' to the reset after the Try.
             dr.Close()
