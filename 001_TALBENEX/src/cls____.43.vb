@@ -77,17 +77,25 @@ Partial Public Class cls계정원장
             odbcRd = odbcCmd.ExecuteReader
 
             d차변금액 = 0 : d대변금액 = 0
-            ' Only the first grouped row is read, so the totals and the side come from a single
-            ' 차대변구분 group.
+            ' Every grouped row is added to the totals. The side is kept only when all
+            ' 차대변구분 groups share it.
             If odbcRd.HasRows Then
-                odbcRd.Read()
-                str계정분류 = cls공통.checknull(odbcRd("차대변구분"), "S")
-                d차변금액 = cls공통.checknull(odbcRd.GetValue(odbcRd.GetOrdinal("차변금액")), "D")
-                d대변금액 = cls공통.checknull(odbcRd.GetValue(odbcRd.GetOrdinal("대변금액")), "D")
+                Dim str행구분 As String
+                Dim b첫행 As Boolean = True
+                While odbcRd.Read()
+                    str행구분 = cls공통.checknull(odbcRd("차대변구분"), "S")
+                    If b첫행 Then
+                        str계정분류 = str행구분 : b첫행 = False
+                    ElseIf str계정분류 <> str행구분 Then
+                        str계정분류 = ""
+                    End If
+                    d차변금액 = d차변금액 + CDbl(cls공통.checknull(odbcRd.GetValue(odbcRd.GetOrdinal("차변금액")), "D"))
+                    d대변금액 = d대변금액 + CDbl(cls공통.checknull(odbcRd.GetValue(odbcRd.GetOrdinal("대변금액")), "D"))
+                End While
             End If
             odbcRd.Close()
 
-            ' The balance is signed by the account's side; an unknown or missing side is treated
+            ' The balance is signed by the account's side; an unknown, missing or mixed side is treated
             ' as debit. For example, debit 500 and credit 200 give 300 for 차 and -300 for 대.
             Select Case str계정분류
                 Case "차"
