@@ -124,7 +124,7 @@ Partial Public Class cls계정원장
             ' appended directly. It is compared with the AllDB entries, which are built the same
             ' way.
             If 조건_사업장코드 <> "" Then
-                If dic사업장정보.read레코드(조건_사업장코드) = False Then GoTo EXIT_EXT
+                If dic사업장정보.read레코드(조건_사업장코드) = False Then b확인 = False : GoTo EXIT_EXT
                 strDB = dic사업장정보.DB명
                 If dic사업장정보.DB소유자명 <> "" Then
                     strDB = strDB & "." & dic사업장정보.DB소유자명
@@ -525,7 +525,7 @@ NEXT_DB:
                                 ' The recorded stock is the stock after this receipt.
                                 .재고수량 = dbl재고수량 + dblQty
 
-                                If .write매입가격레코드("") = False Then GoTo EXIT_EXT
+                                If .write매입가격레코드("") = False Then b확인 = False : GoTo EXIT_EXT
                             End With
 
                     End Select
@@ -566,7 +566,7 @@ NEXT_DB:
                                     With cls매입매출장
                                         ' This loads the queued sale row's price and its 단가세액포함여부
                                         ' flag into cls매입매출장 for the branch below.
-                                        If Not .get단가(CDate(col기초일자(ix)), CInt(col전표번호(ix)), CStr(col상품코드(j))) Then GoTo EXIT_EXT
+                                        If Not .get단가(CDate(col기초일자(ix)), CInt(col전표번호(ix)), CStr(col상품코드(j))) Then b확인 = False : GoTo EXIT_EXT
                                     End With
 
                                     With dic상품물량입고
@@ -606,7 +606,7 @@ NEXT_DB:
                                         .수량 = CDbl(col수량(ix))
                                         .재고수량 = CDbl(col재고수량(ix))
 
-                                        If .write매입가격레코드("") = False Then GoTo EXIT_EXT
+                                        If .write매입가격레코드("") = False Then b확인 = False : GoTo EXIT_EXT
                                     End With
 
                                 Next
@@ -624,9 +624,9 @@ NEXT_DB:
 
 
                             If Common.g_작업환경.b부가세포함매입단가 Then
-                                If cls매입매출장.update이전매입단가(dt거래일자, iID, dic상품물량입고.상품코드, dblBuyAmt) = False Then GoTo EXIT_EXT
+                                If cls매입매출장.update이전매입단가(dt거래일자, iID, dic상품물량입고.상품코드, dblBuyAmt) = False Then b확인 = False : GoTo EXIT_EXT
                             Else
-                                If cls매입매출장.update이전매입단가(dt거래일자, iID, dic상품물량입고.상품코드, dblActualBuyPrice) = False Then GoTo EXIT_EXT
+                                If cls매입매출장.update이전매입단가(dt거래일자, iID, dic상품물량입고.상품코드, dblActualBuyPrice) = False Then b확인 = False : GoTo EXIT_EXT
                             End If
 
                         Case cls전표종류.정상품전환
@@ -715,7 +715,7 @@ NEXT_DB:
                                 ' The recorded stock is the stock after this issue, which may be
                                 ' negative.
                                 .재고수량 = dbl재고수량
-                                If .write매입가격레코드("") = False Then GoTo EXIT_EXT
+                                If .write매입가격레코드("") = False Then b확인 = False : GoTo EXIT_EXT
                             End With
 
                     End Select
@@ -725,6 +725,7 @@ NEXT_DB:
                 Dim b을지로 As Boolean = False
                 If cls매입매출장.전표번호 <> 0 Then
                     If cls매입매출장.isLastBuySlip(b을지로) = False Then
+                        b확인 = False
                         GoTo EXIT_EXT
                     End If
                 End If
@@ -739,8 +740,8 @@ NEXT_DB:
                             .매입가격세액포함 = "N"
                             .매입가격 = dblBaseBuyPrice
                         End If
-                        .누적수량 = dblQty
-                        .누적매입금액 = dblQty * dblSalePrice
+                        .누적수량 = dblBuyQty
+                        .누적매입금액 = dblBuyQty * dblBuyPrice
                         .폐기여부 = "N"
                         .최종거래일자 = dt거래일자
                         .최종전표번호 = iID
@@ -748,9 +749,9 @@ NEXT_DB:
                         ' An iID of 0 means no receipt slip number was captured, so only the price
                         ' is updated. Otherwise the whole product price record is written.
                         If iID <> 0 Then
-                            If .write레코드() = False Then GoTo EXIT_EXT
+                            If .write레코드() = False Then b확인 = False : GoTo EXIT_EXT
                         Else
-                            If .update매입가격() = False Then GoTo EXIT_EXT
+                            If .update매입가격() = False Then b확인 = False : GoTo EXIT_EXT
                         End If
                     End With
                 End If
@@ -1007,7 +1008,10 @@ LOOP_END:
             If True Then GoTo NEXT_DB
 
         Catch excpt As Exception
+            If Not pb Is Nothing Then pb.Visible = False
+            If Not stb Is Nothing Then stb.Refresh()
             frm.Visible = False
+            frm.Dispose()
             b확인 = False
             DatabaseManager.resetodbcCmd(odbcC, RS)
 
