@@ -105,7 +105,7 @@ Partial Public Class cls계정원장
             ' directly. It is built the same way as the entries in arrDB명 so the match below
             ' works.
             If 조건_사업장코드 <> "" Then
-                If Not class사업장정보.read레코드(조건_사업장코드) Then GoTo EndRoutine
+                If Not class사업장정보.read레코드(조건_사업장코드) Then okUpdate = False : GoTo EndRoutine
                 sDB명 = class사업장정보.DB명
                 If class사업장정보.DB소유자명 <> "" Then sDB명 &= "." & class사업장정보.DB소유자명
             Else
@@ -437,7 +437,7 @@ Partial Public Class cls계정원장
                                     ' Written before d재고수량 is increased further down, so the
                                     ' stored stock is the value after this receipt.
                                     .재고수량 = d재고수량 + d수량
-                                    If Not .write매입가격레코드("") Then GoTo EndRoutine
+                                    If Not .write매입가격레코드("") Then okUpdate = False : GoTo EndRoutine
                                 End With
                         End Select
 
@@ -477,6 +477,7 @@ Partial Public Class cls계정원장
                                     For n부족 = 0 To arr부족거래일자.Count - 1
                                         '출고전표의 단가를 구한다.
                                         If Not class매입매출.get단가(arr부족거래일자.Item(n부족), arr부족전표번호.Item(n부족), arr상품코드.Item(n상품)) Then
+                                            okUpdate = False
                                             GoTo EndRoutine
                                         End If
                                         '입출내역 단가 업데이트
@@ -506,7 +507,7 @@ Partial Public Class cls계정원장
                                             End If
                                             .수량 = arr부족수량.Item(n부족)
                                             .재고수량 = arr부족재고수량.Item(n부족)
-                                            If Not .write매입가격레코드("") Then GoTo EndRoutine
+                                            If Not .write매입가격레코드("") Then okUpdate = False : GoTo EndRoutine
                                         End With
                                     Next
                                     '부족수량 클리어
@@ -521,10 +522,12 @@ Partial Public Class cls계정원장
                                 '다음전표의 이전단가 업데이트
                                 If g_작업환경.b부가세포함매입단가 Then
                                     If Not class매입매출.update이전매입단가(d거래일자, n전표번호, arr_ThisMonth.상품코드, save매입가격세액미분리) Then
+                                        okUpdate = False
                                         GoTo EndRoutine
                                     End If
                                 Else
                                     If Not class매입매출.update이전매입단가(d거래일자, n전표번호, arr_ThisMonth.상품코드, save매입가격) Then
+                                        okUpdate = False
                                         GoTo EndRoutine
                                     End If
                                 End If
@@ -597,7 +600,7 @@ Partial Public Class cls계정원장
                                     End If
                                     .수량 = cls공통.checknull(drow("수량"), "D")
                                     .재고수량 = d재고수량
-                                    If Not .write매입가격레코드("") Then GoTo EndRoutine
+                                    If Not .write매입가격레코드("") Then okUpdate = False : GoTo EndRoutine
                                 End With
                         End Select
                     Next
@@ -606,7 +609,7 @@ Partial Public Class cls계정원장
 
                     okLastBuy = False
                     If class매입매출.전표번호 <> 0 Then
-                        If Not class매입매출.isLastBuySlip(okLastBuy) Then GoTo EndRoutine
+                        If Not class매입매출.isLastBuySlip(okLastBuy) Then okUpdate = False : GoTo EndRoutine
                     End If
                     ' The master price is updated only when the product's latest inbound row is
                     ' its last purchase slip. In tax-inclusive mode the tax-inclusive price is
@@ -621,15 +624,15 @@ Partial Public Class cls계정원장
                                 .매입가격세액포함 = "N"
                                 .매입가격 = d매입가격
                             End If
-                            .누적수량 = d수량
-                            .누적매입금액 = d수량 * d단가
+                            .누적수량 = d매출수량
+                            .누적매입금액 = d매출수량 * d매출단가
                             .폐기여부 = "N"
                             .최종거래일자 = d거래일자
                             .최종전표번호 = n전표번호
                             If n전표번호 <> 0 Then
-                                If Not .write레코드() Then GoTo EndRoutine
+                                If Not .write레코드() Then okUpdate = False : GoTo EndRoutine
                             Else
-                                If Not .update매입가격() Then GoTo EndRoutine
+                                If Not .update매입가격() Then okUpdate = False : GoTo EndRoutine
                             End If
                         End With
                     End If
@@ -655,7 +658,7 @@ Partial Public Class cls계정원장
                             s쿼리 = "UPDATE " & sDB명 & cls상품일자별매입가격.TBLNAME_상품일자별매입가격 & " A"
                             s쿼리 &= " SET A.매입가격재계산가능='Y'"
                             s쿼리 &= ", A.매입가격=ROUND(A.매출가격/" & d매입단가요율 & "," & i전표번호 & ")"
-                            s쿼리 &= ", A.매입가격세액미분리=ROUND(A.매출가격/" & d매입단가요율 & "," & i전표번호 & ")"
+                            s쿼리 &= ", A.매입가격세액미분리=ROUND(A.매출가격세액미분리/" & d매입단가요율 & "," & i전표번호 & ")"
                             s쿼리 &= ", A.매입최저가격=ROUND(A.매출가격/" & d매입단가요율 & "," & i전표번호 & ")"
                             s쿼리 &= ", A.매입최고가격=ROUND(A.매출가격/" & d매입단가요율 & "," & i전표번호 & ")"
                             If dt시작일자 = dt종료일자 Then
@@ -669,7 +672,7 @@ Partial Public Class cls계정원장
                             s쿼리 = "UPDATE " & sDB명 & cls상품일자별매입가격.TBLNAME_상품일자별매입가격
                             s쿼리 &= " SET 매입가격재계산가능='Y'"
                             s쿼리 &= ", 매입가격=ROUND(A.매출가격/" & d매입단가요율 & "," & i전표번호 & ")"
-                            s쿼리 &= ", 매입가격세액미분리=ROUND(A.매출가격/" & d매입단가요율 & "," & i전표번호 & ")"
+                            s쿼리 &= ", 매입가격세액미분리=ROUND(A.매출가격세액미분리/" & d매입단가요율 & "," & i전표번호 & ")"
                             s쿼리 &= ", 매입최저가격=ROUND(A.매출가격/" & d매입단가요율 & "," & i전표번호 & ")"
                             s쿼리 &= ", 매입최고가격=ROUND(A.매출가격/" & d매입단가요율 & "," & i전표번호 & ")"
                             s쿼리 &= " FROM " & sDB명 & cls상품일자별매입가격.TBLNAME_상품일자별매입가격 & " A"
@@ -693,7 +696,7 @@ Partial Public Class cls계정원장
                         Case "MYSQL"
                             s쿼리 = "UPDATE " & sDB명 & cls상품일자별매입가격.TBLNAME_상품일자별매입가격 & " A"
                             s쿼리 &= " SET A.매입가격재계산가능='Y'"
-                            s쿼리 &= ", A.매입가격세액미분리=ROUND(A.매출가격/" & d매입단가요율 & "," & i전표번호 & ")"
+                            s쿼리 &= ", A.매입가격세액미분리=ROUND(A.매출가격세액미분리/" & d매입단가요율 & "," & i전표번호 & ")"
                             If dt시작일자 = dt종료일자 Then
                                 s쿼리 &= " WHERE A.거래일자 =" & DatabaseManager.DATE_QT & dt시작일자.ToShortDateString & DatabaseManager.DATE_QT
                             Else
@@ -704,7 +707,7 @@ Partial Public Class cls계정원장
                         Case Else
                             s쿼리 = "UPDATE " & sDB명 & cls상품일자별매입가격.TBLNAME_상품일자별매입가격
                             s쿼리 &= " SET 매입가격재계산가능='Y'"
-                            s쿼리 &= ", 매입가격세액미분리=ROUND(A.매출가격/" & d매입단가요율 & "," & i전표번호 & ")"
+                            s쿼리 &= ", 매입가격세액미분리=ROUND(A.매출가격세액미분리/" & d매입단가요율 & "," & i전표번호 & ")"
                             s쿼리 &= " FROM " & sDB명 & cls상품일자별매입가격.TBLNAME_상품일자별매입가격 & " A"
                             If dt시작일자 = dt종료일자 Then
                                 s쿼리 &= " WHERE A.거래일자 =" & DatabaseManager.DATE_QT & dt시작일자.ToShortDateString & DatabaseManager.DATE_QT
@@ -949,6 +952,8 @@ Partial Public Class cls계정원장
             Loop
         Catch ex As Exception
             frm.Visible = False
+            If Not (pb Is Nothing) Then pb.Visible = False
+            frm.Dispose()
             okUpdate = False
             DatabaseManager.resetodbcCmd(cmd, dr)
             '롤백 
