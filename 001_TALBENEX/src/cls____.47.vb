@@ -1407,13 +1407,13 @@ ext:
             odbcRd = odbcCmd.ExecuteReader()
 
 
-            ' The seed is the category times 1000, so "3" gives 3000. It is replaced by whatever
-            ' the MAX query yields whenever the reader has a row. checknull with "N" must return
+            ' The seed is the category times 1000, so "3" gives 3000. It is replaced by the MAX
+            ' query result when that result is not NULL. checknull with "N" must return
             ' something an Integer can take, because CInt is not applied to the MAX result.
             Dim nMax계정코드 As Integer = CInt(cls공통.checknull(str계정분류, "N")) * 1000
             If odbcRd.HasRows Then
                 odbcRd.Read()
-                nMax계정코드 = cls공통.checknull(odbcRd("MAX_ACCOUNT_CODE"), "N")
+                If Not IsDBNull(odbcRd("MAX_ACCOUNT_CODE")) Then nMax계정코드 = cls공통.checknull(odbcRd("MAX_ACCOUNT_CODE"), "N")
             End If
             odbcRd.Close()
 
