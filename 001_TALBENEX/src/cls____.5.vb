@@ -220,6 +220,7 @@ Partial Public Class cls환경설정
 
             If checkDB기본자료() = False Then
                 writeSpread환경변수2Server = False
+                DatabaseManager.resetodbcCmd(odbcCmd, odbcReader)
                 Exit Function
             End If
 
