@@ -241,7 +241,7 @@ Partial Public Class cls환경설정
         ' CreateText overwrites an existing file. Errors are not caught here and reach the caller.
         Dim fs As IO.StreamWriter = IO.File.CreateText(strFile)
 
-        writeToFile = False
+        writeToFile = True
         fs.Write(strMsg)
         fs.Close()
     End Function
