@@ -430,12 +430,12 @@ Partial Public Class cls카드내역
             ' number gets False and nothing is updated.
             If Me.전표번호 <> 0 Then
                 update기초잔액전표번호 = False
-                Exit Function
+                Exit Try
             Else
                 Me.전표번호 = cls전표.get신규전표번호(scrid, Me.거래일자, "")
                 If Me.전표번호 = 0 Then
                     update기초잔액전표번호 = False
-                    Exit Function
+                    Exit Try
                 End If
             End If
 
