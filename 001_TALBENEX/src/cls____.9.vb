@@ -269,7 +269,7 @@ Partial Public Class cls카드내역
 
                 strSQL = "INSERT INTO " + cls계정일계.TBLNAME_계정일계 & _
                         " (계정코드, 거래일자, 자료종류, 차변금액, 대변금액, 잔액)" & _
-                        " SELECT 계정코드='" & cls계정코드.미수금 & "',거래일자=" & str날짜 & ",자료종류='" & "1" & "'" & _
+                        " SELECT '" & cls계정코드.미수금 & "' AS 계정코드," & str날짜 & " AS 거래일자,'" & "1" & "' AS 자료종류" & _
                         ", SUM(차변금액) AS 차변금액, SUM(대변금액) AS 대변금액, SUM(차변금액-대변금액) AS 잔액" & _
                         " FROM " & cls계정원장.TBLNAME_계정원장 & _
                         " WHERE 거래일자=" & str날짜 & _
