@@ -185,6 +185,7 @@ Public Class cls세금계산서
             전표번호 = .전표번호
             이전거래일자 = .이전거래일자
             이전전표번호 = .이전전표번호
+            b세액포함 = .b세액포함
 
             ' The arrays are copied element by element, so this object keeps its own arrays and
             ' never shares them with the source.
@@ -243,6 +244,8 @@ Public Class cls세금계산서
                 b비과세(i) = .b비과세(i)
                 상품비고(i) = .상품비고(i)
             Next
+
+            재발행사유 = .재발행사유
         End With
     End Sub
 
