@@ -192,7 +192,7 @@ Partial Public Class cls상품현재고
                 With g_작업환경.m_cls상품마스터_필드정보
                     strQuery = strQuery & "SELECT " & strSQLTOP1 & " 재고.상품코드, 재고.창고번호, 재고.상품현재고"
 
-                    strQuery = strQuery & ", '" & strDB소유자명(i) & "' as 사업장"
+                    strQuery = strQuery & ", '" & Replace(strDB소유자명(i), "'", "''") & "' as 사업장"
 
                     If 조건_기타재고포함 Then
                         strQuery = strQuery & ", 재고.상품AS현재고, 재고.상품데모현재고, 재고.상품수탁현재고, 재고.상품데모출고수량, 재고.상품위탁출고수량"
@@ -648,7 +648,9 @@ Partial Public Class cls상품현재고
                     ' The last row of each page, where iCnt mod 53 equals 52, holds the footer.
                     If b보고서출력 And iCnt Mod dRowStart = dRowStart - 1 Then
                         drawFooter상품재고장(spread상품재고장, iCnt)
-                    Else
+                        spread상품재고장.ActiveSheet.AddRows(iCnt, dRowStart)
+                        drawHeader상품재고장(spread상품재고장, iCnt, dRowStart)
+                    End If
                         For i = 0 To 18
                             strTemp = ""
                             strType = "C"
@@ -772,7 +774,6 @@ Partial Public Class cls상품현재고
                         결과_n자료개수 = 결과_n자료개수 + 1
                         iCnt = iCnt + 1
 
-                    End If
                 Loop
 
                 ' The loop emits a subtotal only when the category changes, so the last category's
