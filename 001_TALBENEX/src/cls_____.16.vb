@@ -549,10 +549,14 @@ Partial Public Class cls상품현재고
 
             '2
             If (m_상품마스터.상품분류코드 <> "") And 조건_정렬1 = "분류명" Then
-                If (strORDERBY <> "") Then
-                    strORDERBY = strORDERBY & ","
+                Dim m상품분류_필드정보 As cls상품분류_필드정보 = Common.g_작업환경.m_cls상품분류_필드정보
+                If (m상품분류_필드정보.분류코드 <> "") And (m상품분류_필드정보.분류명 <> "") Then
+                    If (strORDERBY <> "") Then
+                        strORDERBY = strORDERBY & ","
+                    End If
+                    strORDERBY = strORDERBY & " 분류." & m상품분류_필드정보.분류명
                 End If
-                strORDERBY = strORDERBY & " 분류.상품분류명"
+                m상품분류_필드정보 = Nothing
             End If
             '3
             If (m_상품마스터.상품제조사 <> "") And 조건_정렬2 = "제조사" Then
@@ -675,7 +679,9 @@ Partial Public Class cls상품현재고
 
                     If (b보고서출력 = True And row Mod PAGE_MAX = PAGE_MAX - 1) Then
                         drawFooter상품재고장(spread상품재고장, row)
-                    Else
+                        spread상품재고장.ActiveSheet.AddRows(row, PAGE_MAX)
+                        Call drawHeader상품재고장(spread상품재고장, row, PAGE_MAX)
+                    End If
                         '/-- PAGE_MAX
                         For COL = 0 To COL_COUNT - 1
                             strVAL = ""
@@ -871,7 +877,6 @@ Partial Public Class cls상품현재고
                         결과_n합계수량 = 결과_n합계수량 + curr수량
                         결과_n자료개수 = 결과_n자료개수 + 1
                         row = row + 1
-                    End If
                 Loop
                 '************************************************************
                 If row > 0 And 조건_b소계표시 = True Then
