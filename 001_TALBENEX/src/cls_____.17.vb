@@ -296,11 +296,11 @@ Partial Public Class cls상품현재고
                     '순수하게 정렬순서만 만들...정렬순서에 따른 항목은 size변경보기 순에 따른다.......
                     str정렬컬럼 = ""
                     '재고장의 경우 다음의 정렬순서로...
-                    If .상품분류코드 <> "" Then
+                    If .상품분류코드 <> "" AndAlso g_작업환경.m_cls상품분류_필드정보.분류코드 <> "" AndAlso g_작업환경.m_cls상품분류_필드정보.분류명 <> "" Then
                         If str정렬컬럼 <> "" Then str정렬컬럼 &= ","
                         ' Sort is category name, maker, then product name, each only when mapped.
                         ' The comma is added only between entries.
-                        str정렬컬럼 &= " 분류." & "상품분류명"
+                        str정렬컬럼 &= " 분류." & g_작업환경.m_cls상품분류_필드정보.분류명
                     End If
                     If .상품제조사 <> "" Then
                         If str정렬컬럼 <> "" Then str정렬컬럼 &= ","
@@ -451,6 +451,9 @@ Partial Public Class cls상품현재고
 
                         n개수 += 1
                         n행 += 1
+                        If b보고서출력 And n행 Mod n페이지당_줄수 = n페이지당_줄수 - 1 Then
+                            drawFooter상품재고장(spread상품재고장, n행)
+                        End If
                     End If
                 Loop
             End If
