@@ -53,7 +53,7 @@ Partial Public Class cls상품현재고
         ' and the reference date, so a reference date in May covers January through that day.
         n기간1start_불용기준일 = DatabaseManager.DATE_QT & Format(dt기준일자.Year, "0000") & "-01-01" & DatabaseManager.DATE_QT
         n기간1end_불용기준일 = DatabaseManager.DATE_QT & Format(dt기준일자.Year, "0000") & "-12-31" & DatabaseManager.DATE_QT
-        n기준일 = DatabaseManager.DATE_QT & dt기준일자.ToShortDateString & DatabaseManager.DATE_QT
+        n기준일 = DatabaseManager.DATE_QT & dt기준일자.ToString("yyyy-MM-dd", System.Globalization.CultureInfo.InvariantCulture) & DatabaseManager.DATE_QT
 
         ' With a VAT rate of 10 this gives 1.1. It is 0 only for a rate of -100, which would
         ' otherwise divide by zero in the SQL.
