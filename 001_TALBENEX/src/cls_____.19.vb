@@ -317,6 +317,9 @@ Public Class cls상품월마감
                 strSQL = strSQL & ", AS선출고건수, AS선출고수량"
                 strSQL = strSQL & ", 데모위탁수량, 판매위탁수량"
                 strSQL = strSQL & ", 데모수탁수량, 판매수탁수량"
+                strSQL = strSQL & ", 자체소모건수, 자체소모수량, 정상품전환건수, 정상품전환수량"
+                strSQL = strSQL & ", 사업장입고건수, 사업장입고수량, 사업장입고합계금액, 사업장입고합계부가세"
+                strSQL = strSQL & ", 사업장출고건수, 사업장출고수량, 사업장출고합계금액, 사업장출고합계부가세"
                 strSQL = strSQL & ", 마감여부"
                 strSQL = strSQL & ")"
                 strSQL = strSQL & "VALUES("
@@ -359,6 +362,18 @@ Public Class cls상품월마감
                 strSQL = strSQL & "," & Me.판매위탁수량
                 strSQL = strSQL & "," & Me.데모수탁수량
                 strSQL = strSQL & "," & Me.판매수탁수량
+                strSQL = strSQL & "," & Me.자체소모건수
+                strSQL = strSQL & "," & Me.자체소모수량
+                strSQL = strSQL & "," & Me.정상품전환건수
+                strSQL = strSQL & "," & Me.정상품전환수량
+                strSQL = strSQL & "," & Me.사업장입고건수
+                strSQL = strSQL & "," & Me.사업장입고수량
+                strSQL = strSQL & "," & Me.사업장입고합계금액
+                strSQL = strSQL & "," & Me.사업장입고합계부가세
+                strSQL = strSQL & "," & Me.사업장출고건수
+                strSQL = strSQL & "," & Me.사업장출고수량
+                strSQL = strSQL & "," & Me.사업장출고합계금액
+                strSQL = strSQL & "," & Me.사업장출고합계부가세
 
                 ' This last ? is 마감여부. It is added fourth below, after the three key values, to
                 ' match its place in the VALUES list.
@@ -404,6 +419,18 @@ Public Class cls상품월마감
                 strSQL = strSQL & ",판매위탁수량=" & Me.판매위탁수량
                 strSQL = strSQL & ",데모수탁수량=" & Me.데모수탁수량
                 strSQL = strSQL & ",판매수탁수량=" & Me.판매수탁수량
+                strSQL = strSQL & ",자체소모건수=" & Me.자체소모건수
+                strSQL = strSQL & ",자체소모수량=" & Me.자체소모수량
+                strSQL = strSQL & ",정상품전환건수=" & Me.정상품전환건수
+                strSQL = strSQL & ",정상품전환수량=" & Me.정상품전환수량
+                strSQL = strSQL & ",사업장입고건수=" & Me.사업장입고건수
+                strSQL = strSQL & ",사업장입고수량=" & Me.사업장입고수량
+                strSQL = strSQL & ",사업장입고합계금액=" & Me.사업장입고합계금액
+                strSQL = strSQL & ",사업장입고합계부가세=" & Me.사업장입고합계부가세
+                strSQL = strSQL & ",사업장출고건수=" & Me.사업장출고건수
+                strSQL = strSQL & ",사업장출고수량=" & Me.사업장출고수량
+                strSQL = strSQL & ",사업장출고합계금액=" & Me.사업장출고합계금액
+                strSQL = strSQL & ",사업장출고합계부가세=" & Me.사업장출고합계부가세
                 ' Here 마감여부 is the first ? in the statement, ahead of the three in WHERE. So it is
                 ' added first below, and the order after it is site, 자료종류, product.
                 strSQL = strSQL & ",마감여부=?"
@@ -475,13 +502,15 @@ Public Class cls상품월마감
 
             Dim strSQL, strColumn As String
 
-            ' This statement is replaced by the SELECT below before any command runs. Existing
-            ' rows are overwritten by the update branch of write레코드 instead.
+            ' This statement removes this site's month-close rows for the month before the
+            ' totals are written again by write레코드.
             strSQL = "DELETE FROM " & TBLNAME_상품월마감
             strSQL = strSQL & " WHERE 사업장코드='" & g_작업환경.사업장코드 & "'"
             strSQL = strSQL & " AND 거래일자 >= " & DATE_QT & dt1일.ToShortDateString & DATE_QT
             strSQL = strSQL & " AND 거래일자 <= " & DATE_QT & dt종료.ToShortDateString & DATE_QT
             strSQL = strSQL & " AND 자료종류 = '" & "3" & "'"
+            odbcCmd.CommandText = strSQL
+            odbcCmd.ExecuteNonQuery()
 
             strColumn = "상품코드"
 
@@ -975,9 +1004,11 @@ Public Class cls상품월마감
         End Try
 
         Call resetodbcCmd(odbcCmd, odbcDr)
-        ' Hides the bar again and repaints the status bar so no stale progress stays visible.
+        ' Removes the bar from the status bar and repaints it so no stale progress stays visible.
         If Not sb1 Is Nothing Then
             pb.Visible = False
+            pb.Parent = Nothing
+            pb.Dispose()
             sb1.Refresh()
         End If
 
