@@ -384,11 +384,11 @@ Partial Public Class cls상품마스터
                     ' A code of Nothing is bound as "", which matches only rows with an empty
                     ' code, never NULL ones.
                     odbcCmd.Parameters.AddWithValue("@상품코드", If(Me.상품코드, ""))
+
+                    odbcCmd.CommandText = strSql
+                    odbcCmd.ExecuteNonQuery()
                 End If
             End With
-
-            odbcCmd.CommandText = strSql
-            odbcCmd.ExecuteNonQuery()
 
         Catch ex As Exception
             bOK = False
@@ -418,11 +418,11 @@ Partial Public Class cls상품마스터
                         & " WHERE " & .상품코드 & "=?"
                     odbcCmd.Parameters.Clear()
                     odbcCmd.Parameters.AddWithValue("@상품코드", If(Me.상품코드, ""))
+
+                    odbcCmd.CommandText = strSql
+                    odbcCmd.ExecuteNonQuery()
                 End If
             End With
-
-            odbcCmd.CommandText = strSql
-            odbcCmd.ExecuteNonQuery()
 
             bOK = True
         Catch ex As Exception
