@@ -198,7 +198,7 @@ Partial Public Class cls상품마스터
                                             If strWhere <> "" Then
                                                 strWhere = strWhere & " OR "
                                             End If
-                                            strWhere = strWhere & " 분류.상품분류명 LIKE ?"
+                                            strWhere = strWhere & " 분류." & g_작업환경.m_cls상품분류_필드정보.분류명 & " LIKE ?"
                                             likeParams.Add("%" & strValue & "%")
 
                                             strField = g_작업환경.m_cls상품마스터_필드정보.상품분류코드
@@ -370,7 +370,7 @@ Partial Public Class cls상품마스터
                                         If strField <> "" Then
                                             strField = strField & ","
                                         End If
-                                        strField = strField & " 분류.상품분류명"
+                                        strField = strField & " 분류." & .분류명
                                     End If
                                 End With
                             End If
