@@ -126,8 +126,7 @@ Partial Public Class cls상품마스터
             End If
 
             If Not .상품등록일자 = "" Then
-                ' A blank date value leaves the field unchanged, so it may still hold a date from
-                ' an earlier read.
+                ' A blank date value clears the field, so no date from an earlier read remains.
                 Dim s상품등록일자 As String = Trim(cls공통.checknull(odbcRd.GetValue(odbcRd.GetOrdinal(.상품등록일자)), "S"))
                 If Not s상품등록일자 = "" Then
                     ' Slashes become dashes before parsing, so both separators read the same way.
@@ -139,6 +138,8 @@ Partial Public Class cls상품마스터
                     Catch ex As Exception
                         상품등록일자 = Date.Parse(Mid(s상품등록일자, 1, 10))
                     End Try
+                Else
+                    상품등록일자 = Nothing
                 End If
             Else
                 상품등록일자 = Nothing
@@ -160,6 +161,8 @@ Partial Public Class cls상품마스터
                     Catch ex As Exception
                         상품최종수정일자 = Date.Parse(Mid(s상품최종수정일자, 1, 10))
                     End Try
+                Else
+                    상품최종수정일자 = Nothing
                 End If
             Else
                 상품최종수정일자 = Nothing
@@ -178,8 +181,7 @@ Partial Public Class cls상품마스터
                 상품단종자 = ""
             End If
 
-            ' This field has no Else branch, so an unconfigured column or a blank value keeps
-            ' whatever date the field already held.
+            ' An unconfigured column or a blank value clears whatever date the field already held.
             If Not .상품단종일자 = "" Then
                 Dim s상품단종일자 As String = Trim(cls공통.checknull(odbcRd.GetValue(odbcRd.GetOrdinal(.상품단종일자)), "S"))
                 If Not s상품단종일자 = "" Then
@@ -189,7 +191,11 @@ Partial Public Class cls상품마스터
                     Catch ex As Exception
                         상품단종일자 = Date.Parse(Mid(s상품단종일자, 1, 10))
                     End Try
+                Else
+                    상품단종일자 = Nothing
                 End If
+            Else
+                상품단종일자 = Nothing
             End If
 
 
