@@ -259,6 +259,8 @@ Partial Public Class cls상품마스터
         Try
 
             DatabaseManager.setodbcCmd(g_odbcCommand, g_odbcDataReader)
+            g_odbcCommand.Connection = g_odbcConnection
+            g_odbcCommand.Transaction = g_odbcTrans
             g_odbcCommand.CommandText = getSQL(창고번호, only상품마스터, False)
             g_odbcDataReader = g_odbcCommand.ExecuteReader
 
@@ -351,7 +353,7 @@ Partial Public Class cls상품마스터
                 Exit Try
             End If
 
-            g_odbcCommand.CommandText = getSQL(CInt(only상품마스터), True, False)
+            g_odbcCommand.CommandText = getSQL(창고번호, only상품마스터, True)
             g_c상품마스터 = Nothing
 
             g_odbcDataReader = g_odbcCommand.ExecuteReader
