@@ -642,10 +642,8 @@ Public Class cls사업장정보
 			Call DatabaseManager.setodbcCmd(cmd, dr)
 
 			' MAX compares the codes as strings, so it finds the highest number only while every
-			' code has the same length. Only active sites count toward the maximum.
+			' code has the same length. Active and inactive sites both count toward the maximum.
 			strSQL = "SELECT MAX(사업장코드) AS 최종사업장코드 FROM " & TBLNAME_사업장정보
-			' Only active sites are considered.
-			strSQL = strSQL & " where 사용여부='" & cls사용여부.사용 & "'"
 			cmd.CommandText = strSQL
 			dr = cmd.ExecuteReader()
 			If dr.HasRows = True Then
@@ -749,27 +747,27 @@ Public Class cls사업장정보
 				' A search field not listed here adds no condition.
 				If 조건_검색필드 = "사업장명" Then
 					strWhere = strWhere & "   A.사업장명 like ?"
-					' With only a leading "%", the pattern matches values that end with the search
-					' word. For example, "산" matches "부산" but not "산업".
-					lstParam.Add("%" & 조건_검색어)
+					' With "%" on both sides, the pattern matches values that contain the search
+					' word anywhere. For example, "산" matches "부산" and "산업".
+					lstParam.Add("%" & 조건_검색어 & "%")
 				ElseIf 조건_검색필드 = "사업자번호" Then
 					strWhere = strWhere & "       A.사업자번호 like ?"
-					lstParam.Add("%" & 조건_검색어)
+					lstParam.Add("%" & 조건_검색어 & "%")
 				ElseIf 조건_검색필드 = "대표자명" Then
 					strWhere = strWhere & "       A.대표자명 like ?"
-					lstParam.Add("%" & 조건_검색어)
+					lstParam.Add("%" & 조건_검색어 & "%")
 				ElseIf 조건_검색필드 = "전화번호" Then
 					strWhere = strWhere & "       A.전화번호 like ?"
-					lstParam.Add("%" & 조건_검색어)
+					lstParam.Add("%" & 조건_검색어 & "%")
 				ElseIf 조건_검색필드 = "휴대전화" Then
 					strWhere = strWhere & "       A.휴대전화 like ?"
-					lstParam.Add("%" & 조건_검색어)
+					lstParam.Add("%" & 조건_검색어 & "%")
 				ElseIf 조건_검색필드 = "이메일" Then
 					strWhere = strWhere & "       A.이메일 like ?"
-					lstParam.Add("%" & 조건_검색어)
+					lstParam.Add("%" & 조건_검색어 & "%")
 				ElseIf 조건_검색필드 = "주소" Then
 					strWhere = strWhere & "       A.주소 like ?"
-					lstParam.Add("%" & 조건_검색어)
+					lstParam.Add("%" & 조건_검색어 & "%")
 				End If
 			End If
 
