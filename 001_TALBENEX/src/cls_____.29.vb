@@ -740,11 +740,11 @@ Public Class cls사내게시판
                     strSelect = strSelect & ", 완료일시=" & DATE_QT & Me.완료일시.ToString("u").Replace("Z", "") & DATE_QT
                 End If
                 strSelect = strSelect & " WHERE ID=" & Me.ID
-            End If
-            odbcCmd.CommandText = strSelect
-            odbcCmd.ExecuteNonQuery()
+                odbcCmd.CommandText = strSelect
+                odbcCmd.ExecuteNonQuery()
 
-            update완료 = True
+                update완료 = True
+            End If
         Catch ex As Exception
             update완료 = False
             Call resetodbcCmd(odbcCmd, odbcReader)
