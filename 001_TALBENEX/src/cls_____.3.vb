@@ -240,7 +240,7 @@ Partial Public Class cls카드내역
 
                     End If
 
-                    decNum = decNum = d거래금액
+                    decNum = decNum + CDec(d거래금액)
                     bf_카드수수료율 = CDbl(cls공통.checknull(dr.GetValue(dr.GetOrdinal("카드수수료율")), "D"))
                     seq_cnt = CInt(cls공통.checknull(dr.GetValue(dr.GetOrdinal("관련전표번호")), "N"))
 
