@@ -285,8 +285,8 @@ Partial Public Class cls매입매출장
                     strSQL = strSQL & " WHERE "
                     strSQL = strSQL & "     자료종류=?"
                     strSQL = strSQL & " AND 거래일자 >=" & date_거래일자
-                    ' Leaves out every row carrying this voucher number, whatever its date.
-                    strSQL = strSQL & " AND 전표번호 <> " & CStr(전표번호)
+                    ' Leaves out the rows of this voucher, the ones with its date and number.
+                    strSQL = strSQL & " AND NOT (거래일자=" & date_거래일자 & " AND 전표번호=" & CStr(전표번호) & ")"
                     strSQL = strSQL & " AND 상품코드=?"
 
                     strSQL = strSQL & " AND (전표종류='" & cls전표종류.매입 & "' OR 전표종류='" & cls전표종류.재고조정 & "')"
