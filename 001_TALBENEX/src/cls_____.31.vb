@@ -99,6 +99,7 @@ Partial Public Class cls매입매출장
                 If 거래일자.Month = 1 And 거래일자.Day = 1 Then
                     sSQL += "    AND 자료종류 = '1'"
                     sSQL += "    AND 거래일자 = " + s전표일자
+                    sSQL += "    AND 전표번호 < " + CStr(전표번호)
                 Else
                     sSQL += "    AND 자료종류 <= '1'"
                     sSQL += "    AND 거래일자 >= " + s기초일자
@@ -113,7 +114,6 @@ Partial Public Class cls매입매출장
                 sSQL = sSQL + "                , '" & cls전표종류.자체소모 & "'"
                 sSQL = sSQL + "                , '" & cls전표종류.사업장출고 & "'"
                 sSQL += "                )"
-                sSQL = sSQL + "    AND 전표번호 < " + CStr(전표번호)
                 sSQL += "    AND 폐기여부='N'"
                 sSQL += " GROUP BY 상품코드) A"
                 ' Subquery B takes the daily price record with the highest ID dated before this
