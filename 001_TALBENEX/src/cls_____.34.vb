@@ -252,7 +252,7 @@ Partial Public Class cls매입매출장
 
             If 검색조건.검색어 <> "" Then
 
-                If sWhereString <> "" Then
+                If sWhereString <> "" And (g_작업환경.DB분리여부_거래처마스터 = False OrElse g_작업환경.m_cls거래처마스터_필드정보.거래처명 <> "") Then
                     sWhereString = sWhereString & " and "
                 End If
 
@@ -414,6 +414,8 @@ Partial Public Class cls매입매출장
                     spread상품별재고장.ActiveSheet.Cells(iRow, 16).Text = format_internal_qty(이월재고rec.재고조정합계)
                     spread상품별재고장.ActiveSheet.Cells(iRow, 17).Text = format_internal_qty(이월재고rec.재고이동합계)
                     spread상품별재고장.ActiveSheet.Cells(iRow, 18).Text = format_internal_qty(이월재고rec.정상품전환합계)
+                    spread상품별재고장.ActiveSheet.Cells(iRow, 19).Text = format_internal_qty(이월재고rec.사업장입고수량합계)
+                    spread상품별재고장.ActiveSheet.Cells(iRow, 20).Text = format_internal_qty(이월재고rec.사업장출고수량합계)
 
                     spread상품별재고장.ActiveSheet.Cells(iRow, 21).Text = format_internal_qty(이월재고rec.재고)
 
@@ -1003,7 +1005,9 @@ Partial Public Class cls매입매출장
                         spread상품별재고장.ActiveSheet.SetValue(iRow, 4, "월계")
 
                         spread상품별재고장.ActiveSheet.Cells(iRow, 7).Text = format_internal_qty(d월매입수량합계)
+                        spread상품별재고장.ActiveSheet.Cells(iRow, 9).Text = format_internal_qty(d월매입금액합계)
                         spread상품별재고장.ActiveSheet.Cells(iRow, 10).Text = format_internal_qty(d월매출수량합계)
+                        spread상품별재고장.ActiveSheet.Cells(iRow, 12).Text = format_internal_qty(d월매출금액합계)
                         spread상품별재고장.ActiveSheet.Cells(iRow, 13).Text = format_internal_qty(d월AS입고합계)
                         spread상품별재고장.ActiveSheet.Cells(iRow, 14).Text = format_internal_qty(d월교체수량합계)
                         spread상품별재고장.ActiveSheet.Cells(iRow, 15).Text = format_internal_qty(d월소모수량합계)
