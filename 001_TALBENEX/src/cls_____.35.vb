@@ -149,7 +149,7 @@ Partial Public Class cls매입매출장
             ' markers appear in the SQL. Here that is the search word first and the product code
             ' second; reordering the where clauses without reordering these Adds swaps the values.
             If 검색조건.검색어 <> "" Then
-                If whereStr <> "" Then whereStr = whereStr & " and "
+                If whereStr <> "" AndAlso (Not Common.g_작업환경.DB분리여부_거래처마스터 OrElse Common.g_작업환경.m_cls거래처마스터_필드정보.거래처명 <> "") Then whereStr = whereStr & " and "
                 If Common.g_작업환경.DB분리여부_거래처마스터 Then
                     With Common.g_작업환경.m_cls거래처마스터_필드정보
                         If .거래처명 <> "" Then
@@ -246,7 +246,8 @@ Partial Public Class cls매입매출장
 
                     ' The date is read as text and reparsed with DateTime.Parse, so it depends on
                     ' the current culture's date format.
-                    month = DateTime.Parse(cls공통.checknull(reader.GetValue(reader.GetOrdinal("거래일자")), "S")).Month
+                    Dim d첫일자 As DateTime = DateTime.Parse(cls공통.checknull(reader.GetValue(reader.GetOrdinal("거래일자")), "S"))
+                    month = d첫일자.Year * 100 + d첫일자.Month
 
                 End If
 
@@ -316,7 +317,8 @@ Partial Public Class cls매입매출장
                 End Select
 
 
-                month_f = DateTime.Parse(cls공통.checknull(reader.GetValue(reader.GetOrdinal("거래일자")), "S")).Month
+                Dim d거래일자 As DateTime = DateTime.Parse(cls공통.checknull(reader.GetValue(reader.GetOrdinal("거래일자")), "S"))
+                month_f = d거래일자.Year * 100 + d거래일자.Month
                 '한달의 N 번째 자료......
                 If month <> month_f Then
 
