@@ -152,15 +152,16 @@ Partial Public Class cls매입매출장
             ' same order as their markers in the final SQL, so the partner condition has to stay
             ' before the product condition.
             If 검색조건.검색어 <> "" Then
-                If strWhere <> "" Then strWhere = strWhere & " AND "
                 If Common.g_작업환경.DB분리여부_거래처마스터 Then
                     With Common.g_작업환경.m_cls거래처마스터_필드정보
                         If .거래처명 <> "" Then
+                            If strWhere <> "" Then strWhere = strWhere & " AND "
                             strWhere = strWhere & " 거래처." & .거래처명 & " LIKE ?"
                             dbCmd.Parameters.AddWithValue("검색어", "%" & 검색조건.검색어 & "%")
                         End If
                     End With
                 Else
+                    If strWhere <> "" Then strWhere = strWhere & " AND "
                     strWhere = strWhere & " 거래처.거래처명 LIKE ?"
                     dbCmd.Parameters.AddWithValue("검색어", "%" & 검색조건.검색어 & "%")
                 End If
