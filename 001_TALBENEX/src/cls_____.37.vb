@@ -140,6 +140,16 @@ Partial Public Class cls매입매출장
                     strSQL &= " LEFT JOIN " & cls창고정보.TBLNAME_창고정보 & " 창고 ON 입출.창고번호=창고.창고번호"
 
                 End With
+            Else
+                strSQL = "SELECT 입출.*, 창고.창고명, 분류.상품분류명, 상품.상품제조사, 상품.상품모델명, 상품.상품명, 상품.상품규격, 상품.상품단위"
+                strSQL &= " FROM " & cls매입매출장.TBLNAME_매입매출장 & " as 입출"
+                strSQL &= " LEFT JOIN " & cls상품마스터.TBLNAME_상품마스터 & " 상품 ON (입출.상품코드=상품.상품코드)"
+                strSQL &= " LEFT JOIN " & cls상품분류.TBLNAME_상품분류 & " 분류 ON 상품.상품분류코드=분류.상품분류코드"
+                strSQL &= " LEFT JOIN " & cls창고정보.TBLNAME_창고정보 & " 창고 ON 입출.창고번호=창고.창고번호"
+                strSQL &= " WHERE 입출.자료종류='0'"
+                strSQL &= " AND 입출.거래일자=" & DatabaseManager.DATE_QT & 거래일자.ToShortDateString & DatabaseManager.DATE_QT
+                strSQL &= " AND 입출.전표번호=" & 전표번호
+                strSQL &= " AND 입출.폐기여부='" & 폐기여부 & "'"
             End If
             ' ID order keeps the grid in the order the lines were stored.
             strSQL &= " ORDER BY 입출.ID"
@@ -408,6 +418,17 @@ Partial Public Class cls매입매출장
                     End With
                 End If
 
+            Else
+                strSQL = "SELECT 입출.*, 분류.상품분류명, 상품.상품제조사, 상품.상품모델명, 상품.상품명, 상품.상품규격, 상품.상품단위"
+                strSQL &= " FROM " & cls매입매출장.TBLNAME_매입매출장 & " as 입출"
+                strSQL &= " left join " & cls상품마스터.TBLNAME_상품마스터 & " as 상품 on (입출.상품코드=상품.상품코드)"
+                strSQL &= " left join " & cls상품분류.TBLNAME_상품분류 & " 분류 ON 상품.상품분류코드=분류.상품분류코드"
+                strSQL &= " where 입출.자료종류='0'"
+                strSQL &= " and 입출.거래일자=" & DatabaseManager.DATE_QT & dt거래일자.ToShortDateString & DatabaseManager.DATE_QT
+                strSQL &= " and 입출.전표번호=" & n전표번호
+                If n창고번호 <> 0 Then
+                    strSQL &= " and 입출.창고번호=" & n창고번호
+                End If
             End If
 
             strSQL &= " ORDER BY 입출.ID"
