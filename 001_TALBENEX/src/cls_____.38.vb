@@ -278,12 +278,12 @@ Partial Public Class cls매입매출장
                     strOrderBy = strOrderBy & " 상품." & .상품제조사
                 End If
 
-                If strOrderBy <> "" Then
+                If strOrderBy <> "" And .상품명 <> "" Then
                     strOrderBy = strOrderBy & ","
                 End If
                 ' The order is classification, then maker, then product name. Name is always the
                 ' last key.
-                strOrderBy = strOrderBy & " 상품." & .상품명
+                If .상품명 <> "" Then strOrderBy = strOrderBy & " 상품." & .상품명
 
                 If strOrderBy <> "" Then strSQL = strSQL & " ORDER BY " & strOrderBy
             End With
@@ -521,6 +521,10 @@ Partial Public Class cls매입매출장
             ' Callers receive a new Exception holding the full text and stack of the original. The
             ' original exception type is not preserved.
             Throw New Exception(e.ToString)
+        Finally
+            If progress IsNot Nothing Then
+                progress.Dispose()
+            End If
         End Try
 
         DatabaseManager.resetodbcCmd(cmd, reader)
