@@ -261,7 +261,7 @@ Partial Public Class cls매입매출장
 
                 '<<2008.11.10
                 strSQL = strSQL + " LEFT JOIN"
-                strSQL = strSQL + "   (SELECT 상품코드, 창고번호"
+                strSQL = strSQL + "   (SELECT 상품코드"
                 ' Slip kinds that add stock are totalled as 매입수량. The kinds at 253 that remove
                 ' stock are totalled as 매출수량.
                 strSQL = strSQL + "       ,SUM(CASE WHEN 전표종류='" & cls전표종류.매입 & "' OR 전표종류='" & cls전표종류.재고조정 & "'"
@@ -273,7 +273,7 @@ Partial Public Class cls매입매출장
                 strSQL = strSQL + "                OR 전표종류='" & cls전표종류.사업장출고 & "'"
                 strSQL = strSQL + "            THEN 수량 ELSE 0 END) AS 매출수량"
                 strSQL = strSQL + "   FROM " & TBLNAME_매입매출장
-                strSQL = strSQL + "   WHERE "
+                strSQL = strSQL + "   WHERE ("
                 ' The opening stock ('기초재고') is built from three sets of rows. The first is type
                 ' '1' rows on the basic date with nonzero quantity. The second is type '3' rows
                 ' from the basic date up to the day before the start date. The third is type '0'
@@ -288,6 +288,7 @@ Partial Public Class cls매입매출장
                 strSQL = strSQL + "    )"
                 strSQL = strSQL + "    OR (자료종류 ='3'"
                 strSQL = strSQL + "       AND 거래일자 >= " & strStartDate
+                strSQL = strSQL + "       AND 폐기여부='N'"
                 strSQL = strSQL + "       AND 거래일자 < " & DatabaseManager.DATE_QT & 검색조건.시작일자.ToShortDateString & DatabaseManager.DATE_QT
                 strSQL = strSQL + "    )"
                 Dim firstYearDate As Date = cls공통.setFirstDayInMonth(검색조건.시작일자)
@@ -296,7 +297,11 @@ Partial Public Class cls매입매출장
                 strSQL = strSQL + "       AND 거래일자 < " & DatabaseManager.DATE_QT & 검색조건.시작일자.ToShortDateString & DatabaseManager.DATE_QT
                 strSQL = strSQL + "       AND 폐기여부='N'"
                 strSQL = strSQL + "    )"
-                strSQL = strSQL + "   GROUP BY 상품코드, 창고번호"
+                strSQL = strSQL + "   )"
+                If 검색조건.창고번호 <> 0 Then
+                    strSQL = strSQL & "   AND 창고번호=" & 검색조건.창고번호
+                End If
+                strSQL = strSQL + "   GROUP BY 상품코드"
                 strSQL = strSQL + ") 이월 ON 집계.상품코드=이월.상품코드"
                 '>>2008.11.10
 
@@ -503,6 +508,8 @@ Partial Public Class cls매입매출장
             End If
             biz = False
             Throw New Exception(exExcept.ToString)
+        Finally
+            If Not pb Is Nothing Then pb.Dispose()
         End Try
 
         ' The normal path releases the command the same way as the error path.
