@@ -330,6 +330,7 @@ Public Class cls직원마스터
 
         Dim cmd As OdbcCommand
         Dim dr As OdbcDataReader
+        Try
         setodbcCmd(cmd, dr)
 
         cmd.CommandText = "select * from " + TBLNAME_직원마스터 + " where 직원번호=?"
@@ -353,6 +354,7 @@ Public Class cls직원마스터
             If bInsert Then
                 직원.등록자 = g_str직원아이디
                 직원.등록일자 = DateTime.Now
+                If 직원.최종수정일자.Year = 1 Then 직원.최종수정일자 = 직원.등록일자
                 query = "insert into " + TBLNAME_직원마스터
                 query = query + " ("
                 query = query + "사업장코드,사용자아이디,사용자암호,직원번호,직원명,직원직급,직원직책,직원부서"
@@ -473,6 +475,10 @@ Public Class cls직원마스터
                 dr.Close()
             End If
         End If
+        Catch ex As Exception
+            resetodbcCmd(cmd, dr)
+            Throw
+        End Try
 
         resetodbcCmd(cmd, dr)
         Return bReturn
