@@ -282,8 +282,10 @@ Partial Public Class cls매입매출장
                     conn_join = conn_join & " 상품." & cls상품마스터_필드정보.상품제조사
                 End If
 
-                If conn_join <> "" Then conn_join = conn_join & ","
-                conn_join = conn_join & " 상품." & cls상품마스터_필드정보.상품명
+                If cls상품마스터_필드정보.상품명 <> "" Then
+                    If conn_join <> "" Then conn_join = conn_join & ","
+                    conn_join = conn_join & " 상품." & cls상품마스터_필드정보.상품명
+                End If
             End If
 
             If conn_join <> "" Then query = query & " ORDER BY " & conn_join
@@ -502,6 +504,10 @@ Partial Public Class cls매입매출장
             loadSpread거래처별월별집계표 = False
 
             Throw New Exception(ex.ToString)
+        Finally
+            If Not pgb Is Nothing Then
+                pgb.Dispose()
+            End If
         End Try
 
         resetodbcCmd(cmd, dr)
