@@ -168,12 +168,15 @@ Partial Public Class cls매입매출장
                 If .거래처명 <> "" Then
                     s_거래처마스터_거래처명 = ",거래처." & .거래처명 & " as 거래처명"
                     ' The customer table's column names come from configuration. When no name
-                    ' column is set, the join is left out and an empty 거래처명 is selected so the
-                    ' column still exists in the reader.
+                    ' column is set, an empty 거래처명 is selected so the column still exists in the
+                    ' reader, and the join is kept only when the representative column is set.
                     s_거래처마스터_JOIN = " left join " & cls거래처마스터.TBLNAME_거래처마스터 & " as 거래처" & " on 입출.거래처코드=거래처." & .거래처코드
                 Else
                     s_거래처마스터_거래처명 = ",'' as 거래처명"
                     s_거래처마스터_JOIN = ""
+                    If .대표자명 <> "" Then
+                        s_거래처마스터_JOIN = " left join " & cls거래처마스터.TBLNAME_거래처마스터 & " as 거래처" & " on 입출.거래처코드=거래처." & .거래처코드
+                    End If
                 End If
             End With
 
@@ -256,7 +259,7 @@ Partial Public Class cls매입매출장
                         cls누계수량_월계.init()
 
                         ' The first row's month is the starting point for month-break detection.
-                        n_월Bk = Date.Parse(cls공통.checknull(oReader.GetValue(oReader.GetOrdinal("거래일자")), "S")).Month
+                        n_월Bk = CInt(Date.Parse(cls공통.checknull(oReader.GetValue(oReader.GetOrdinal("거래일자")), "S")).ToString("yyyyMM", System.Globalization.CultureInfo.InvariantCulture))
                     End If
 
                     '-- 당일누계 --------------------------------------------------------------------------------------------------------------------
@@ -269,6 +272,7 @@ Partial Public Class cls매입매출장
                                 .AS입고 = cls공통.checknull(oReader.GetValue(oReader.GetOrdinal("입고")), "D")
                             Case cls전표종류.AS출고
                                 .AS출고 = cls공통.checknull(oReader.GetValue(oReader.GetOrdinal("출고")), "D")
+                                .AS매출 = cls공통.checknull(oReader.GetValue(oReader.GetOrdinal("매출")), "D")
                             Case cls전표종류.정상품전환
                                 .정상품전환 = cls공통.checknull(oReader.GetValue(oReader.GetOrdinal("정상품전환")), "D")
                             Case cls전표종류.AS교체
@@ -285,8 +289,8 @@ Partial Public Class cls매입매출장
                         .AS입출 = .AS입고 - .AS출고 - .정상품전환
 
 
-                        n_월 = Date.Parse(cls공통.checknull(oReader.GetValue(oReader.GetOrdinal("거래일자")), "S")).Month
-                        ' A break happens when the month number differs from the previous row's.
+                        n_월 = CInt(Date.Parse(cls공통.checknull(oReader.GetValue(oReader.GetOrdinal("거래일자")), "S")).ToString("yyyyMM", System.Globalization.CultureInfo.InvariantCulture))
+                        ' A break happens when the year and month differ from the previous row's.
                         ' The subtotal row is written at the current position, so it lands above
                         ' the first row of the new month. The reset below must stay ahead of the
                         ' accumulation so the new month starts from this row.
@@ -312,9 +316,9 @@ Partial Public Class cls매입매출장
 
                             '-- 이월
                             spread상품별입출고현황.ActiveSheet.Rows(r).ForeColor = myCOLOR.FCOLOR_이월
-                            ' cls누계수량_이월 is set only once, before the query, so every 이월 row shows
-                            ' the opening balance.
-                            With cls누계수량_이월
+                            ' The running total covers every row before the new month, so the 이월
+                            ' row shows the balance at the month change.
+                            With cls누계수량_전체合
                                 spread상품별입출고현황.ActiveSheet.SetValue(r, 0, "")
                                 spread상품별입출고현황.ActiveSheet.SetValue(r, 4, "이월")
                                 spread상품별입출고현황.ActiveSheet.Cells(r, 8).Text = cls작업환경.format_internal_qty(.AS입고)
