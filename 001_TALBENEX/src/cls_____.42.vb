@@ -259,8 +259,10 @@ Partial Public Class cls매입매출장
                 End If
                 If g_작업환경.m_cls상품마스터_필드정보.상품분류코드 <> "" Then
                     With g_작업환경.m_cls상품분류_필드정보
-                        SQL = SQL & " OR 분류." & .분류명 & " like ?"
-                        odbcCmd.Parameters.AddWithValue("검색어", "%" & 검색조건.검색어 & "%")
+                        If (.분류코드 <> "" And .분류명 <> "") Then
+                            SQL = SQL & " OR 분류." & .분류명 & " like ?"
+                            odbcCmd.Parameters.AddWithValue("검색어", "%" & 검색조건.검색어 & "%")
+                        End If
                     End With
                 End If
             End If
@@ -275,9 +277,11 @@ Partial Public Class cls매입매출장
                     If order_str <> "" Then order_str = order_str & ","
                     order_str = order_str & " " & "상품" & "." & .상품제조사
                 End If
-                If order_str <> "" Then order_str = order_str & ","
-                order_str = order_str & " " & "상품" & "." & .상품명
-                ' 상품명 is always appended, so ORDER BY is always emitted.
+                If .상품명 <> "" Then
+                    If order_str <> "" Then order_str = order_str & ","
+                    order_str = order_str & " " & "상품" & "." & .상품명
+                End If
+                ' ORDER BY is emitted only when at least one sort field is mapped.
                 If order_str <> "" Then SQL = SQL & " ORDER BY " & order_str
             End With
 
@@ -379,6 +383,8 @@ Partial Public Class cls매입매출장
             Loadsucceed = False
             ' The exception is rethrown, so on failure the caller gets an exception, not False.
             Throw New Exception(excep.ToString)
+        Finally
+            If sb1 IsNot Nothing Then bar.Dispose()
         End Try
 		
 		resetodbcCmd(odbcCmd, odbcReader)
