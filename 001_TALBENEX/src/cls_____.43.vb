@@ -387,10 +387,12 @@ Partial Public Class cls매입매출장
                     End If
                     vstrFld명_단가마스터_모델명명 = vstrFld명_단가마스터_모델명명 & " 상품." & .상품제조사
                 End If
-                If vstrFld명_단가마스터_모델명명 <> "" Then
-                    vstrFld명_단가마스터_모델명명 = vstrFld명_단가마스터_모델명명 & ","
+                If .상품명 <> "" Then
+                    If vstrFld명_단가마스터_모델명명 <> "" Then
+                        vstrFld명_단가마스터_모델명명 = vstrFld명_단가마스터_모델명명 & ","
+                    End If
+                    vstrFld명_단가마스터_모델명명 = vstrFld명_단가마스터_모델명명 & " 상품." & .상품명
                 End If
-                vstrFld명_단가마스터_모델명명 = vstrFld명_단가마스터_모델명명 & " 상품." & .상품명
             End With
             If vstrFld명_단가마스터_모델명명 <> "" Then
                 ' Rows must arrive grouped by category code, because the subtotal loop closes a
@@ -472,16 +474,24 @@ Partial Public Class cls매입매출장
                                 .Cells(int데이터건수_한페이지, 15).Text = format_internal(dbl매출손익합계_세액미포함_분류)
                                 ' Margin is profit over the absolute cost, times 100. Profit 2000
                                 ' on cost 10000 gives 20.00, and a negative cost keeps the sign of
-                                ' the profit. This has no zero check, so zero cost gives Infinity
-                                ' or NaN from Double division rather than an exception.
-                                f = dbl매출손익합계_분류 / (Math.Abs(dbl매출원가합계_분류))
-                                f = f * 100
-                                f = round_internal(f, 2)
+                                ' the profit. With zero cost, the margin is shown as 100, as in
+                                ' the product rows.
+                                If dbl매출원가합계_분류 <> 0 Then
+                                    f = dbl매출손익합계_분류 / (Math.Abs(dbl매출원가합계_분류))
+                                    f = f * 100
+                                    f = round_internal(f, 2)
+                                Else
+                                    f = 100
+                                End If
                                 .Cells(int데이터건수_한페이지, 14).Text = f
                                 '2002.01.28->
-                                f = dbl매출손익합계_세액미포함_분류 / (Math.Abs(dbl매출원가합계_세액미포함_분류))
-                                f = f * 100
-                                f = round_internal(f, 2)
+                                If dbl매출원가합계_세액미포함_분류 <> 0 Then
+                                    f = dbl매출손익합계_세액미포함_분류 / (Math.Abs(dbl매출원가합계_세액미포함_분류))
+                                    f = f * 100
+                                    f = round_internal(f, 2)
+                                Else
+                                    f = 100
+                                End If
                                 .Cells(int데이터건수_한페이지, 16).Text = f
                                 '<-2002.01.28
                                 int데이터건수_한페이지 = int데이터건수_한페이지 + 1
@@ -649,14 +659,22 @@ Partial Public Class cls매입매출장
                     .Cells(int데이터건수_한페이지, 12).Text = format_internal(dbl매출원가합계_분류)
                     .Cells(int데이터건수_한페이지, 13).Text = format_internal(dbl매출손익합계_분류)
                     .Cells(int데이터건수_한페이지, 15).Text = format_internal(dbl매출손익합계_세액미포함_분류)
-                    f = dbl매출손익합계_분류 / (Math.Abs(dbl매출원가합계_분류))
-                    f = f * 100
-                    f = round_internal(f, 2)
+                    If dbl매출원가합계_분류 <> 0 Then
+                        f = dbl매출손익합계_분류 / (Math.Abs(dbl매출원가합계_분류))
+                        f = f * 100
+                        f = round_internal(f, 2)
+                    Else
+                        f = 100
+                    End If
                     .Cells(int데이터건수_한페이지, 14).Text = f
                     '2002.01.28->
-                    f = dbl매출손익합계_세액미포함_분류 / (Math.Abs(dbl매출원가합계_세액미포함_분류))
-                    f = f * 100
-                    f = round_internal(f, 2)
+                    If dbl매출원가합계_세액미포함_분류 <> 0 Then
+                        f = dbl매출손익합계_세액미포함_분류 / (Math.Abs(dbl매출원가합계_세액미포함_분류))
+                        f = f * 100
+                        f = round_internal(f, 2)
+                    Else
+                        f = 100
+                    End If
                     .Cells(int데이터건수_한페이지, 16).Text = f
                     '<-2002.01.28
                     int데이터건수_한페이지 = int데이터건수_한페이지 + 1
