@@ -227,7 +227,7 @@ Partial Public Class cls매입매출장
                     strSQL = strSQL & " SELECT 입출.상품코드"
                     strSQL = strSQL & ",sum(case when 입출.전표종류='" & cls전표종류.매입 & "' then 입출.수량 else 0 end) as 매입수량"
                     strSQL = strSQL & ",sum(case when 입출.전표종류='" & cls전표종류.매입 & "' then 입출.합계금액 else 0 end) as 매입금액"
-                    strSQL = strSQL & ",sum(case when 입출.전표종류='" & cls전표종류.매입 & "' then 입출.합계금액 else 0 end) as 매입금액세액미포함"
+                    strSQL = strSQL & ",sum(case when 입출.전표종류='" & cls전표종류.매입 & "' then 입출.공급가 else 0 end) as 매입금액세액미포함"
                     ' Sales quantities and amounts include AS pre-shipments as well as ordinary
                     ' sales.
                     strSQL = strSQL & ",sum(case when 입출.전표종류='" & cls전표종류.매출 & "' or 입출.전표종류='" & cls전표종류.AS선출고 & "' then 입출.수량 else 0 end) as 매출수량"
@@ -473,14 +473,22 @@ Partial Public Class cls매입매출장
 
                                 ' Subtotal rates divide by the absolute group cost, in the same
                                 ' way as the row rates.
-                                d매출원가율D = d2매출손익합계 / Math.Abs(d2매출원가합계)
-                                d매출원가율D = 100 * d매출원가율D
+                                If d2매출원가합계 <> 0 Then
+                                    d매출원가율D = d2매출손익합계 / Math.Abs(d2매출원가합계)
+                                    d매출원가율D = 100 * d매출원가율D
+                                Else
+                                    d매출원가율D = 100
+                                End If
                                 d매출원가율D = cls작업환경.round_internal(d매출원가율D, 2)
                                 .Cells(nRowPos, 14).Text = d매출원가율D
 
                                 'Ver 2.2.1.3 , 세액미포합 로직 반영
-                                d매출원가율D = d2매출손익합계2 / Math.Abs(d2매출원가합계2)
-                                d매출원가율D = 100 * d매출원가율D
+                                If d2매출원가합계2 <> 0 Then
+                                    d매출원가율D = d2매출손익합계2 / Math.Abs(d2매출원가합계2)
+                                    d매출원가율D = 100 * d매출원가율D
+                                Else
+                                    d매출원가율D = 100
+                                End If
                                 d매출원가율D = cls작업환경.round_internal(d매출원가율D, 2)
                                 .Cells(nRowPos, 16).Text = d매출원가율D
 
@@ -686,14 +694,22 @@ Partial Public Class cls매입매출장
                     .Cells(nRowPos, 15).Text = cls작업환경.format_internal(d2매출손익합계2)  'Ver 2.2.1.3
 
 
-                    d매출원가율D = d2매출손익합계 / Math.Abs(d2매출원가합계)
-                    d매출원가율D = 100 * d매출원가율D
+                    If d2매출원가합계 <> 0 Then
+                        d매출원가율D = d2매출손익합계 / Math.Abs(d2매출원가합계)
+                        d매출원가율D = 100 * d매출원가율D
+                    Else
+                        d매출원가율D = 100
+                    End If
                     d매출원가율D = cls작업환경.round_internal(d매출원가율D, 2)
                     .Cells(nRowPos, 14).Text = d매출원가율D
 
 
-                    d매출원가율D = d2매출손익합계2 / Math.Abs(d2매출원가합계2)
-                    d매출원가율D = 100 * d매출원가율D
+                    If d2매출원가합계2 <> 0 Then
+                        d매출원가율D = d2매출손익합계2 / Math.Abs(d2매출원가합계2)
+                        d매출원가율D = 100 * d매출원가율D
+                    Else
+                        d매출원가율D = 100
+                    End If
                     d매출원가율D = cls작업환경.round_internal(d매출원가율D, 2)
                     .Cells(nRowPos, 16).Text = d매출원가율D
 
