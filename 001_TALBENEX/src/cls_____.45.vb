@@ -73,6 +73,7 @@ Partial Public Class cls매입매출장
         Try
             If Not DatabaseManager.g_canDoQuery(scrid) Then
                 MsgBox("잠시 후에 다시 시도하여주십시오.", MsgBoxStyle.Information)
+                If Not sb1 Is Nothing Then myProgressBar1.Dispose()
                 Return False
             End If
 
@@ -211,7 +212,7 @@ Partial Public Class cls매입매출장
                 sql = sql + ",sum(case when 입출.전표종류='" & cls전표종류.매입 & "' then 입출.수량 else 0 end) as 매입수량"
                 sql = sql + ",avg(case when 입출.전표종류='" & cls전표종류.매입 & "' then 입출.단가 else 0 end) as 평균매입단가"
                 sql = sql + ",sum(case when 입출.전표종류='" & cls전표종류.매입 & "' then 입출.합계금액 else 0 end) as 매입금액"
-                sql = sql + ",sum(case when 입출.전표종류='" & cls전표종류.매입 & "' then 입출.합계금액 else 0 end) as 매입금액세액미포함"
+                sql = sql + ",sum(case when 입출.전표종류='" & cls전표종류.매입 & "' then 입출.공급가 else 0 end) as 매입금액세액미포함"
 
                 ' AS선출고 slips count as sales in every sales column.
                 sql = sql + ",sum(case when 입출.전표종류='" & cls전표종류.매출 & _
@@ -546,9 +547,11 @@ Partial Public Class cls매입매출장
                         ' Unit price comes from the amount and quantity totals, not from 평균매입단가.
                         ' For example, 11000 / 2 gives 5500.
                         Case 8 '매입단가
-                            strNew분류명 = cls작업환경.format_internal_price( _
-                                            CDbl(cls공통.checknull(MyDataRow("매입금액"), "D")) _
-                                            / CDbl(cls공통.checknull(MyDataRow("매입수량"), "D")))
+                            If CDbl(cls공통.checknull(MyDataRow("매입수량"), "D")) <> 0 Then
+                                strNew분류명 = cls작업환경.format_internal_price( _
+                                                CDbl(cls공통.checknull(MyDataRow("매입금액"), "D")) _
+                                                / CDbl(cls공통.checknull(MyDataRow("매입수량"), "D")))
+                            End If
 
 
                         Case 9 '매입금액
@@ -573,9 +576,11 @@ Partial Public Class cls매입매출장
                             strNew분류명 = cls작업환경.format_internal_qty(d금액)
 
                         Case 11 '매출단가
-                            strNew분류명 = cls작업환경.format_internal_price( _
-                                            CDbl(cls공통.checknull(MyDataRow("매출금액"), "D")) _
-                                            / CDbl(cls공통.checknull(MyDataRow("매출수량"), "D")))
+                            If CDbl(cls공통.checknull(MyDataRow("매출수량"), "D")) <> 0 Then
+                                strNew분류명 = cls작업환경.format_internal_price( _
+                                                CDbl(cls공통.checknull(MyDataRow("매출금액"), "D")) _
+                                                / CDbl(cls공통.checknull(MyDataRow("매출수량"), "D")))
+                            End If
 
                         Case 12 '매출금액
                             d금액 = CDbl(cls공통.checknull(MyDataRow(strFieldArray(i)), "D"))
@@ -788,6 +793,7 @@ Partial Public Class cls매입매출장
 
             If Not sb1 Is Nothing Then
                 myProgressBar1.Visible = False
+                myProgressBar1.Dispose()
             End If
 
             If Not sb1 Is Nothing Then
@@ -802,6 +808,7 @@ Partial Public Class cls매입매출장
 
         If Not sb1 Is Nothing Then
             myProgressBar1.Visible = False
+            myProgressBar1.Dispose()
         End If
 
         If Not sb1 Is Nothing Then
