@@ -461,7 +461,7 @@ Partial Public Class cls매입매출장
                             If Not b담당자별합계 Then
                                 str순서 += strOldOrderBy거래처
                             Else
-                                str순서 += "a.고객담당자, " & strOldOrderBy거래처
+                                str순서 += "a.고객담당자" & strOldOrderBy거래처
                             End If
                         End If
                     End If
@@ -561,12 +561,12 @@ Partial Public Class cls매입매출장
                                 .Cells(nSpread행, 15).Text = g_작업환경.format_internal(v소계매출원가)
                                 .Cells(nSpread행, 16).Text = g_작업환경.format_internal(v소계매출손익)
                                 .Cells(nSpread행, 18).Text = g_작업환경.format_internal(v소계매출손익2)
-                                v1 = v소계매출손익 / System.Math.Abs(v소계매출원가)
+                                v1 = If(v소계매출원가 <> 0, v소계매출손익 / System.Math.Abs(v소계매출원가), 1)
                                 v1 *= 100
                                 v1 = g_작업환경.round_internal(v1, 2)
                                 .Cells(nSpread행, 17).Text = CType(v1, String)
 
-                                v1 = v소계매출손익2 / System.Math.Abs(v소계매출원가2)
+                                v1 = If(v소계매출원가2 <> 0, v소계매출손익2 / System.Math.Abs(v소계매출원가2), 1)
                                 v1 *= 100
                                 v1 = g_작업환경.round_internal(v1, 2)
                                 .Cells(nSpread행, 19).Text = CType(v1, String)
@@ -605,7 +605,7 @@ Partial Public Class cls매입매출장
                         Case 10
                             ' The unit price is recomputed as amount ÷ quantity instead of using
                             ' the SQL average.
-                            strFields = g_작업환경.format_internal_price(CType(checknull(dr사업장("매입금액"), "D"), Double) / CType(checknull(dr사업장("매입수량"), "D"), Double))
+                            strFields = g_작업환경.format_internal_price(If(CType(checknull(dr사업장("매입수량"), "D"), Double) <> 0, CType(checknull(dr사업장("매입금액"), "D"), Double) / CType(checknull(dr사업장("매입수량"), "D"), Double), 0.0))
                         Case 11
                             v1 = CType(checknull(dr사업장(strFieldsArray(i)), "D"), Double)
                             If 검색조건.b분류별집계 Then
@@ -622,7 +622,7 @@ Partial Public Class cls매입매출장
                             End If
                             strFields = g_작업환경.format_internal_qty(v1)
                         Case 13
-                            strFields = g_작업환경.format_internal_price(CType(checknull(dr사업장("매출금액"), "D"), Double) / CType(checknull(dr사업장("매출수량"), "D"), Double))
+                            strFields = g_작업환경.format_internal_price(If(CType(checknull(dr사업장("매출수량"), "D"), Double) <> 0, CType(checknull(dr사업장("매출금액"), "D"), Double) / CType(checknull(dr사업장("매출수량"), "D"), Double), 0.0))
                         Case 14
                             v1 = CType(checknull(dr사업장(strFieldsArray(i)), "D"), Double)
                             If 검색조건.b분류별집계 Then
@@ -778,12 +778,12 @@ Partial Public Class cls매입매출장
                     .Cells(nSpread행, 15).Text = g_작업환경.format_internal(v소계매출원가)
                     .Cells(nSpread행, 16).Text = g_작업환경.format_internal(v소계매출손익)
                     .Cells(nSpread행, 18).Text = g_작업환경.format_internal(v소계매출손익2)
-                    v1 = v소계매출손익 / System.Math.Abs(v소계매출원가)
+                    v1 = If(v소계매출원가 <> 0, v소계매출손익 / System.Math.Abs(v소계매출원가), 1)
                     v1 *= 100
                     v1 = g_작업환경.round_internal(v1, 2)
                     .Cells(nSpread행, 17).Text = CType(v1, String)
 
-                    v1 = v소계매출손익2 / System.Math.Abs(v소계매출원가2)
+                    v1 = If(v소계매출원가2 <> 0, v소계매출손익2 / System.Math.Abs(v소계매출원가2), 1)
                     v1 *= 100
                     v1 = g_작업환경.round_internal(v1, 2)
                     .Cells(nSpread행, 19).Text = CType(v1, String)
