@@ -801,6 +801,7 @@ Exiting:
         Dim strQry As String
         Try
             strList.Clear()
+            str수량List.Clear()
             DatabaseManager.setodbcCmd(cmd, dr)
 
             Dim fldinfo_상품 As cls상품마스터_필드정보 = Common.g_작업환경.m_cls상품마스터_필드정보
