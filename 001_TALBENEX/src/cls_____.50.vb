@@ -283,7 +283,7 @@ Partial Public Class cls매입매출장
                     End If
                     StrSql = StrSql & "        FROM " & TBLNAME_매입매출장 & " 입출"
                     StrSql = StrSql & "        WHERE 입출.자료종류='0'"
-                    StrSql = StrSql & "            AND 입출.거래일자 =" & cls공통.checknull(dt거래일자, "S")
+                    StrSql = StrSql & "            AND 입출.거래일자 =" & cls공통.getStrDate(dt거래일자, True)
                     StrSql = StrSql & "            AND 입출.전표종류 IN ('" & cls전표종류.매출 & "','" & cls전표종류.AS선출고 & "','" & cls전표종류.견적서 & "')"
                     StrSql = StrSql & "        GROUP BY 입출.거래일자, 입출.전표번호"
                     StrSql = StrSql & "    ) B"
