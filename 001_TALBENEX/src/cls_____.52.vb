@@ -394,6 +394,8 @@ Do즉시리턴:
             MsgBox(ex.ToString, vbCritical)
         End Try
 
+        If Not odbcCnt Is Nothing Then odbcCnt.Dispose()
+
     End Function
 
 
@@ -461,6 +463,7 @@ Do즉시리턴:
 
         Try
             Call setodbcCmd(odbcCnt, dbReader)
+            cb.Items.Clear()
 
             Dim str계정대분류명, str계정대분류 As String
             Dim strSql As String
