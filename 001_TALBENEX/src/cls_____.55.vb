@@ -462,7 +462,7 @@ Partial Public Class cls거래처원장
                 odbcCmd.Parameters.AddWithValue("고객담당자", If(거래처원장.고객담당자, ""))
                 odbcCmd.Parameters.AddWithValue("계정코드", If(거래처원장.계정코드, ""))
             Else
-                ' The update leaves 거래일자, 전표번호, 자료종류 and both card columns as they are.
+                ' The update leaves 거래일자, 전표번호 and 자료종류 as they are.
                 str쿼리문 = "update " & target테이블 & TBLNAME_거래처원장
                 str쿼리문 = str쿼리문 & " set 전표종류=?"
                 str쿼리문 = str쿼리문 & ",거래처코드=?"
@@ -474,6 +474,8 @@ Partial Public Class cls거래처원장
 
                 str쿼리문 = str쿼리문 & ",외상매출차변=" & 거래처원장.외상매출차변
                 str쿼리문 = str쿼리문 & ",외상매출대변=" & 거래처원장.외상매출대변
+                str쿼리문 = str쿼리문 & ",카드외상매출차변=" & 거래처원장.카드외상매출차변
+                str쿼리문 = str쿼리문 & ",카드외상매출대변=" & 거래처원장.카드외상매출대변
 
                 str쿼리문 = str쿼리문 & ",폐기여부=?"
                 str쿼리문 = str쿼리문 & ",고객담당자=?"
@@ -494,14 +496,16 @@ Partial Public Class cls거래처원장
             odbcCmd.ExecuteNonQuery()
             If b추가 Then
                 odbcCmd.Parameters.Clear()
-                ' The new ID is looked up by 자료종류 '0', 거래일자 and 전표번호, and the first row returned
+                ' The new ID is looked up by 자료종류 '0', 거래일자, 전표번호 and 거래처코드, and the first row returned
                 ' is taken. This finds the new row because the insert leaves 자료종류 to its column
                 ' default of '0'. The ID goes to 거래처원장.ID, not Me.ID.
                 odbcCmd.CommandText = "select ID from " & target테이블 & TBLNAME_거래처원장 & _
                                             " where " & _
                                             "   자료종류='" & "0" & "'" & _
                                             " and 거래일자=" & str날짜 & _
-                                            " and 전표번호=" & 거래처원장.전표번호
+                                            " and 전표번호=" & 거래처원장.전표번호 & _
+                                            " and 거래처코드=?"
+                odbcCmd.Parameters.AddWithValue("거래처코드", If(거래처원장.거래처코드, ""))
                 odbcDr = odbcCmd.ExecuteReader()
                 If odbcDr.HasRows Then
                     odbcDr.Read()
