@@ -53,8 +53,7 @@ Partial Public Class cls거래처원장
                 cmd.Parameters.AddWithValue("@고객담당자", If(거래처원장.고객담당자, ""))
                 cmd.Parameters.AddWithValue("@계정코드", If(거래처원장.계정코드, ""))
             Else '동일자료 존재: 갱신
-                ' Only six amount columns change here. The card receivable columns keep the values
-                ' written when the row was inserted.
+                ' All eight amount columns change here, including the card receivable columns.
                 cmd.CommandText = "update " & TBLNAME_거래처원장 & " set " & _
                     "매입금액=매입금액" & str연산자 & 거래처원장.매입금액 & _
                     ",매출금액=매출금액" & str연산자 & 거래처원장.매출금액 & _
@@ -62,6 +61,8 @@ Partial Public Class cls거래처원장
                     ",외상매입대변=외상매입대변" & str연산자 & 거래처원장.외상매입대변 & _
                     ",외상매출차변=외상매출차변" & str연산자 & 거래처원장.외상매출차변 & _
                     ",외상매출대변=외상매출대변" & str연산자 & 거래처원장.외상매출대변 & _
+                    ",카드외상매출차변=카드외상매출차변" & str연산자 & 거래처원장.카드외상매출차변 & _
+                    ",카드외상매출대변=카드외상매출대변" & str연산자 & 거래처원장.카드외상매출대변 & _
                     " where " & _
                     "   자료종류='4'" & _
                     " and 거래일자=" & str기준일자 & _
@@ -179,6 +180,7 @@ Partial Public Class cls거래처원장
         Catch e As Exception
             Call DatabaseManager.resetodbcCmd(cmd, dr)
             Call Common.disErrMsg(scrid, "오류가 발생되었습니다.", e, 0)
+            delete중복자료_카드미수금 = False
         End Try
         Call DatabaseManager.resetodbcCmd(cmd, dr)
     End Function
