@@ -707,7 +707,7 @@ Public Class cls조립품구성
                 End With
                 strQuery = strQuery & " FROM " & TBLNAME_조립품구성 & " A"
                 With g_작업환경.m_cls상품분류_필드정보
-                    If .분류코드 <> "" And .분류명 <> "" Then
+                    If .분류코드 <> "" Then
                         strQuery = strQuery & " LEFT JOIN " & cls상품분류.TBLNAME_상품분류 & " B ON A.부품분류코드=B." & .분류코드
                     End If
                 End With
