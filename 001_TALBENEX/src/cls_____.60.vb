@@ -524,6 +524,10 @@ Partial Public Class cls거래처원장
                         End If
                     Else
                         strSQL = strSQL & " FROM "
+                        ' A search item with no mapped column for this site matches no partner.
+                        If str거래처조건 = "" Then
+                            str거래처조건 = "1=0"
+                        End If
                         If 검색조건_b사업장포함 = False Then
                             str거래처조건 = str거래처조건 & " AND SUBSTRING(거래처코드, 1, 3) <> '$BP'"
                         End If
@@ -773,6 +777,9 @@ Partial Public Class cls거래처원장
                     Else
                         strSQL = strSQL & " FROM "
                         '--------------------------------------------------------------------------------------------------------------------------<
+                        If str거래처조건 = "" Then
+                            str거래처조건 = "1=0"
+                        End If
 
                         strSQL = strSQL & " (select * from " & clsH.str테이블명 & " 거래처 where " & str거래처조건 & ") as 거래처"
                         ' A left join from the partner table lets partners that match the search
