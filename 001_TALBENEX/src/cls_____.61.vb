@@ -415,6 +415,7 @@ Partial Public Class cls거래처원장
                     If Not (검색조건_b사업장포함) Then
                         sql &= " AND SUBSTRING(거래처코드, 1, 3) <> '$BP'"
                     End If
+                    sql &= "   AND 폐기여부='N'"
                     sql &= " ) AS 원장집계"
                     sql &= " LEFT JOIN " & cls거래처마스터.TBLNAME_거래처마스터 & " as 거래처 ON 원장집계.거래처코드=거래처." & col
                 End If
@@ -581,7 +582,7 @@ Partial Public Class cls거래처원장
             With spread거래처외상잔액
                 .Visible = True
             End With
-            If Not (pgb Is Nothing) Then pgb.Visible = False
+            If Not (pgb Is Nothing) Then pgb.Dispose()
             Throw New Exception(ex.ToString)
         End Try
 
@@ -590,6 +591,6 @@ Partial Public Class cls거래처원장
             .Visible = True
         End With
 
-        If Not (pgb Is Nothing) Then pgb.Visible = False
+        If Not (pgb Is Nothing) Then pgb.Dispose()
     End Function
 End Class
