@@ -348,8 +348,8 @@ Partial Public Class cls거래처원장
 
                     ' Subtotals are written before the current row's amounts are added, so the day
                     ' total covers only the previous day's rows. The break compares day-of-month
-                    ' numbers only.
-                    If 검색조건.b일계표시 And 일 <> 이전행일 Then
+                    ' and month numbers.
+                    If 검색조건.b일계표시 And (일 <> 이전행일 Or 월 <> 이전행월) Then
 
                         spread거래처원장.ActiveSheet.Rows(t).BackColor = myCOLOR.COLOR_일계
 
@@ -1091,7 +1091,7 @@ Partial Public Class cls거래처원장
                 .SetValue(t, 27, "7")
                 t = t + 1
 
-                표시금액 = 누계금액.합계매출금액 + 누계금액.합계AS선출고금액 + 누계금액.합계용역매출금액 + 누계금액.합계운반비
+                표시금액 = 누계금액.합계매출금액 + 누계금액.합계용역매출금액 + 누계금액.합계운반비
 
                 .AddRows(t, 1)
                 .Rows(t).ForeColor = Color.Green
