@@ -141,6 +141,7 @@ Partial Public Class cls거래처원장
             ' Only receipt and payment vouchers of 자료종류 '0' count.
             strSQL = strSQL & " and a.자료종류='0'"
             strSQL = strSQL & " and a.거래일자 > " & str여신시점일자
+            strSQL = strSQL & " and a.거래일자 <= " & strDelimit & dt기준일자.ToShortDateString & strDelimit
             strSQL = strSQL & " and (a.전표종류='" & cls전표종류.입금 & "'" _
                           & " or a.전표종류='" & cls전표종류.출금 & "')"
             strSQL = strSQL & " and a.폐기여부='N'"
