@@ -232,8 +232,8 @@ Public Class cls장돌거래처정보
         Dim cmd As OdbcCommand, dr As OdbcDataReader
         Dim str쿼리 As String, str테이블 As String
 
-        str테이블 = TBLNAME_거래처정보
         check버전종류()
+        str테이블 = TBLNAME_거래처정보
         If 조건_거래처구분 = ENUM_테이블종류.고객 Then
             str테이블 = TBLNAME_고객정보
         End If
