@@ -351,8 +351,9 @@ Partial Public Class cls데이터테이블
 
             If IsTran Then
                 succeed = DatabaseManager.commitTrans()
+            Else
+                succeed = True
             End If
-            succeed = True
 
         Catch ex As Exception
             If IsTran Then
@@ -478,8 +479,9 @@ Partial Public Class cls데이터테이블
 
             If IsTran Then
                 succeed = DatabaseManager.commitTrans()
+            Else
+                succeed = True
             End If
-            succeed = True
 
         Catch ex As Exception
             If IsTran Then
@@ -586,12 +588,19 @@ Partial Public Class cls데이터테이블
                 dc = dt1.Columns(cls공통.checknull(al(0), "S"))
 
                 ' Only the length of cust_code decides whether a table is altered. When it is
-                ' shorter than 32, all three columns are altered together.
+                ' shorter than 32, each column still shorter than its new width is altered.
                 If dc.MaxLength < 32 Then
-                    ' The nullability of cust_code is applied to emp_no and ref_no as well.
+                    ' Each column found in the schema keeps its own nullability.
                     Nullable = dc.AllowDBNull
                     dset1.Clear()
                     For i = 0 To al.Count - 1
+                        dc = dt1.Columns(cls공통.checknull(al(i), "S"))
+                        If Not dc Is Nothing Then
+                            If dc.MaxLength >= Val(Mid(cls공통.checknull(alv(i), "S"), 9)) Then
+                                Continue For
+                            End If
+                            Nullable = dc.AllowDBNull
+                        End If
                         Select Case g_작업환경.DB종류
                             Case "MYSQL"
                                 strCmd = "ALTER TABLE " & strTbl & " MODIFY COLUMN " & cls공통.checknull(al(i), "S")
@@ -620,8 +629,9 @@ Partial Public Class cls데이터테이블
 
             If IsTran Then
                 succeed = DatabaseManager.commitTrans()
+            Else
+                succeed = True
             End If
-            succeed = True
 
         Catch ex As Exception
             If IsTran Then
