@@ -179,9 +179,9 @@ Partial Public Class cls데이터테이블
             arrColNames.Clear()
             arrColNames.Add("부가세포함여부")
             arrColTypes.Clear()
-            ' The type text already carries NULL DEFAULT 'N', so the SQL Server statement needs no
-            ' separate null clause.
-            arrColTypes.Add("CHAR(1) NULL DEFAULT 'N'")
+            ' The NULL DEFAULT 'N' clause is appended after the type (and, on MySQL, after the
+            ' character set clause).
+            arrColTypes.Add("CHAR(1)")
 
             '트랜잭션
             DatabaseManager.beginTrans()
@@ -229,9 +229,11 @@ Partial Public Class cls데이터테이블
                                 strSQL = "ALTER TABLE " & strTblName & " ADD COLUMN " & cls공통.checknull(arrColNames.Item(j2), "S")
                                 strSQL = strSQL & " " & cls공통.checknull(arrColTypes.Item(j2), "S")
                                 strSQL = strSQL & " CHARACTER SET " & "euckr" & " COLLATE " & "euckr_korean_ci"
+                                strSQL = strSQL & " NULL DEFAULT 'N'"
                             Case Else  '"MSSQL"
                                 strSQL = "ALTER TABLE " & strTblName & " ADD " & cls공통.checknull(arrColNames.Item(j2), "S")
                                 strSQL = strSQL & " " & cls공통.checknull(arrColTypes.Item(j2), "S")
+                                strSQL = strSQL & " NULL DEFAULT 'N'"
                         End Select
                         mycmd.CommandText = strSQL
                         mycmd.ExecuteNonQuery()
@@ -537,6 +539,7 @@ Partial Public Class cls데이터테이블
             End If
             bmycmd = False
             DatabaseManager.resetodbcCmd(mycmd, mDr)
+            Common.disErrMsg(scrid, "오류가 발생되었습니다.", ex, 0)
         End Try
 
         DatabaseManager.resetodbcCmd(mycmd, mDr)
