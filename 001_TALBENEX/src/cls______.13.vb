@@ -143,9 +143,9 @@ Partial Public Class cls데이터테이블
 
             If bTrans = True Then
                 bOK = DatabaseManager.commitTrans()
+            Else
+                bOK = True
             End If
-
-            bOK = True
         Catch ex As Exception
             If bTrans = True Then
                 Call DatabaseManager.rollbackTrans()
@@ -419,6 +419,7 @@ Partial Public Class cls데이터테이블
                             ' Captured before any ALTER so the original nullability can be
                             ' restated for non-numeric types.
                             nullable = dc.AllowDBNull
+                            Dim strDefault As String = ""
 
                             Select Case Common.g_작업환경.DB종류
                                 Case "MYSQL"
@@ -444,14 +445,16 @@ Partial Public Class cls데이터테이블
                                             ' dropped first. Non-numeric types skip this step.
                                             Case "double", "float", "int", "smallint", "money", "decimal"
                                                 strSQL = "SELECT name FROM sysobjects"
-                                                ' The first pattern matches names SQL Server
-                                                ' generates itself, DF__table__column__suffix. The
-                                                ' fallback matches names of the form
-                                                ' DF_table_column. Only the first row found is
-                                                ' dropped.
-                                                strSQL &= " WHERE name like 'DF__" & strTable & "__" & strNull & "__%'"
+                                                ' The first query finds the default bound to the
+                                                ' column through syscolumns. The fallback matches
+                                                ' names of the form DF_table_column. Only the first
+                                                ' row found is dropped.
+                                                strSQL &= " WHERE id = (SELECT cdefault FROM syscolumns WHERE id = OBJECT_ID(?) AND name = ?)"
                                                 strSQL &= " AND xtype='D'"
                                                 cmd.CommandText = strSQL
+                                                cmd.Parameters.Clear()
+                                                cmd.Parameters.AddWithValue("@table", strTable)
+                                                cmd.Parameters.AddWithValue("@name", strNull)
                                                 rd = cmd.ExecuteReader
                                                 ' Left empty when no constraint is found, so no DROP
                                                 ' runs.
@@ -460,6 +463,7 @@ Partial Public Class cls데이터테이블
                                                     ' The reader must be closed before the same command
                                                     ' runs the fallback query.
                                                     rd.Close()
+                                                    cmd.Parameters.Clear()
                                                     strSQL = "SELECT name FROM sysobjects"
                                                     strSQL &= " WHERE name like 'DF_" & strTable & "_" & strNull & "%'"
                                                     strSQL &= " AND xtype='D'"
@@ -469,8 +473,16 @@ Partial Public Class cls데이터테이블
                                                 If rd.HasRows Then
                                                     rd.Read()
                                                     strSQL = "ALTER TABLE " & strTable & " DROP CONSTRAINT " & cls공통.checknull(rd("name"), "S")
+                                                    strDefault = cls공통.checknull(rd("name"), "S")
                                                 End If
                                                 rd.Close()
+                                                cmd.Parameters.Clear()
+                                                If strDefault <> "" Then
+                                                    cmd.CommandText = "SELECT text FROM syscomments WHERE id = (SELECT id FROM sysobjects WHERE name = ? AND xtype='D')"
+                                                    cmd.Parameters.AddWithValue("@name", strDefault)
+                                                    strDefault = Convert.ToString(cmd.ExecuteScalar())
+                                                    cmd.Parameters.Clear()
+                                                End If
                                                 If strSQL <> "" Then
                                                     cmd.CommandText = strSQL
                                                     cmd.ExecuteNonQuery()
@@ -486,9 +498,14 @@ Partial Public Class cls데이터테이블
                             If strFDT = "" Then
                                 Select Case strMFT.ToLower
                                     Case "double", "float", "int", "smallint", "money", "decimal"
+                                        ' The null clause is restated here. On MSSQL a default
+                                        ' dropped above is put back after the ALTER.
+                                        If nullable = True Then
+                                            strSQL &= " NULL"
+                                        Else
+                                            strSQL &= " NOT NULL"
+                                        End If
                                         If Common.g_작업환경.DB종류 = "MYSQL" Then
-                                            ' On MSSQL nothing is appended here, so a default
-                                            ' dropped above is not put back.
                                             strSQL &= " default " & cls공통.checknull(dc.DefaultValue, "D")
                                         End If
                                     Case Else
@@ -496,6 +513,11 @@ Partial Public Class cls데이터테이블
                                         ' the exact-match list above misses. This branch catches
                                         ' it so the default is still restated.
                                         If InStr(strMFT.ToLower, "decimal") Then
+                                            If nullable = True Then
+                                                strSQL &= " NULL"
+                                            Else
+                                                strSQL &= " NOT NULL"
+                                            End If
                                             If Common.g_작업환경.DB종류 = "MYSQL" Then
                                                 strSQL &= " default " & cls공통.checknull(dc.DefaultValue, "D")
                                             End If
@@ -519,6 +541,10 @@ Partial Public Class cls데이터테이블
                             End If
                             cmd.CommandText = strSQL
                             cmd.ExecuteNonQuery()
+                            If strDefault <> "" Then
+                                cmd.CommandText = "ALTER TABLE " & strTable & " ADD DEFAULT " & strDefault & " FOR " & strNull
+                                cmd.ExecuteNonQuery()
+                            End If
                         End If
                 End Select
                 g_ds.Clear()
@@ -527,9 +553,9 @@ Partial Public Class cls데이터테이블
 
             If bTrans = True Then
                 bOK = DatabaseManager.commitTrans()
+            Else
+                bOK = True
             End If
-
-            bOK = True
         Catch ex As Exception
             If bTrans = True Then
                 Call DatabaseManager.rollbackTrans()
@@ -613,11 +639,12 @@ Partial Public Class cls데이터테이블
         '디폴트 이름 찾아내기
         '=============================
         strSQL = "SELECT name FROM sysobjects"
-        strSQL &= " WHERE name like ?"
+        strSQL &= " WHERE id = (SELECT cdefault FROM syscolumns WHERE id = OBJECT_ID(?) AND name = ?)"
         strSQL &= " AND xtype='D'"
         cmd.CommandText = strSQL
         cmd.Parameters.Clear()
-        cmd.Parameters.AddWithValue("@name", "DF__" & strTable & "__" & strFieldName & "__%")
+        cmd.Parameters.AddWithValue("@table", strTable)
+        cmd.Parameters.AddWithValue("@name", strFieldName)
         rd = cmd.ExecuteReader
         strSQL = ""
         If Not rd.HasRows Then
@@ -627,7 +654,7 @@ Partial Public Class cls데이터테이블
             strSQL &= " AND xtype='D'"
             cmd.CommandText = strSQL
             cmd.Parameters.Clear()
-            ' Tried only when no generated DF__ name matched.
+            ' Tried only when no default bound to the column was found.
             cmd.Parameters.AddWithValue("@name", "DF_" & strTable & "_" & strFieldName & "%")
             rd = cmd.ExecuteReader
             strSQL = ""
