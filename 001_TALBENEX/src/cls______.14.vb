@@ -159,12 +159,22 @@ Partial Public Class cls데이터테이블
                                     ' to "decimal(19,4)" above. The InStr test below catches it
                                     ' instead.
                                     Case "double", "float", "int", "smallint", "money", "decimal"
+                                        If nowNull = True Then
+                                            qry = qry & " NULL"
+                                        Else
+                                            qry = qry & " NOT NULL"
+                                        End If
                                         If Common.g_작업환경.DB종류 = "MYSQL" Then
                                             qry = qry & " default " & cls공통.checknull(dc.DefaultValue, "D")
                                         End If
 
                                     Case Else
                                         If InStr(tpe.ToLower, "decimal") <> 0 Then
+                                            If nowNull = True Then
+                                                qry = qry & " NULL"
+                                            Else
+                                                qry = qry & " NOT NULL"
+                                            End If
                                             If Common.g_작업환경.DB종류 = "MYSQL" Then
                                                 qry = qry & " default " & cls공통.checknull(dc.DefaultValue, "D")
                                             End If
@@ -205,9 +215,9 @@ Partial Public Class cls데이터테이블
             Next
             If bath Then
                 do_it = DatabaseManager.commitTrans()
+            Else
+                do_it = True
             End If
-
-            do_it = True
         Catch ex As Exception
             ' MySQL commits each ALTER TABLE on its own, so this rollback does not undo entries
             ' already applied on that server.
