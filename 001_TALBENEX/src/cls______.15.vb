@@ -359,8 +359,8 @@ Partial Public Class cls데이터테이블
 
             Select Case g_작업환경.DB종류
                 Case "MYSQL"
-                    ' Drop and add run as one statement per table. Any failure here is discarded,
-                    ' and the routine still commits and returns True.
+                    ' Drop and add run as one statement per table. Any failure here is passed on,
+                    ' so the routine rolls back and throws.
                     Try
                         strSql = "ALTER TABLE " & cls상품현재고.TBLNAME_상품현재고
                         strSql = strSql & " DROP PRIMARY KEY"
@@ -374,7 +374,7 @@ Partial Public Class cls데이터테이블
                         cmd.CommandText = strSql
                         cmd.ExecuteNonQuery()
                     Catch ex As Exception
-
+                        Throw
                     End Try
 
                 Case Else
@@ -514,8 +514,8 @@ Partial Public Class cls데이터테이블
         Dim bln As Boolean = True
         Dim rs As Boolean = True
 
-        ' Any error ends the loop without a message and bln stays True. Rows written before the
-        ' error remain in the caller's transaction and are committed.
+        ' Any error ends the loop without a message and bln becomes False. Rows written before the
+        ' error remain in the caller's transaction, which the caller then rolls back.
         Try
             setcmd()
             DatabaseManager.setodbcCmd(cmd, _odbcReader)
@@ -589,7 +589,7 @@ Partial Public Class cls데이터테이블
 
 
         Catch ex As Exception
-
+            bln = False
         End Try
 
         If cmd IsNot Nothing Then cmd.Parameters.Clear()
