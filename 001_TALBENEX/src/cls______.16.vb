@@ -3,7 +3,7 @@ Partial Public Class cls데이터테이블
     ''' <summary>
     ''' Adds four 직원마스터 columns, then creates the department, department-level and rank tables. Each
     ''' writeDefault call follows its create call so the table exists before default rows go in. The
-    ''' do_alterTable result is not checked, so this returns True whenever nothing throws.
+    ''' do_alterTable result is returned after the tables are created.
     ''' </summary>
     Public Function 패치_부서_테이블(ByVal scrid As String) As Boolean
         ' 1.1.1.2052 이후
@@ -19,7 +19,7 @@ Partial Public Class cls데이터테이블
         alstr_command.Add(cls직원마스터.TBLNAME_직원마스터 & ",A,직원은행코드, CHAR(02),C,NULL")
         alstr_command.Add(cls직원마스터.TBLNAME_직원마스터 & ",A,권한그룹코드, VARCHAR(20),C,NULL")
 
-        Call do_alterTable(scrid, alstr_command)
+        Dim fg_alter As Boolean = do_alterTable(scrid, alstr_command)
 
         ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
         '회사마스터 관련 기본테이블 생성..
@@ -29,7 +29,7 @@ Partial Public Class cls데이터테이블
         Call cls직급정보.create직급정보(scrid)
         Call cls직급정보.writeDefault직급정보(scrid, True)
         ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-        Return True
+        Return fg_alter
     End Function
 
     ''' <summary>
@@ -78,10 +78,11 @@ Partial Public Class cls데이터테이블
 
                 Catch ex As Exception
                     '실패..
+                    Throw
                 End Try
 
-                ' A failed ALTER is swallowed just above, so this branch still commits, and the
-                ' method returns True whether or not the key changed.
+                ' A failed ALTER is rethrown just above, so this commit runs only after the key
+                ' has changed.
                 If fg_tran Then
                     Call DatabaseManager.commitTransMySql()
                 End If
@@ -562,10 +563,11 @@ Partial Public Class cls데이터테이블
             odbccmd.ExecuteNonQuery()
 
         Catch ex As Exception
+            fg_result = False
         End Try
 
-' Errors in the Try are swallowed, so fg_result stays True even if an insert fails, and rows
-' already inserted are not removed here. Both the normal path and the early GoTo reach this
+' Errors in the Try set fg_result to False, but rows already inserted are not removed here.
+' Both the normal path and the early GoTo reach this
 ' cleanup.
 end_proc:
 
