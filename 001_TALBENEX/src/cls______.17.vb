@@ -197,6 +197,7 @@ Partial Public Class cls데이터테이블
             End If
             _oleDbReader.Close()
         Catch ex As Exception
+            rtn = False
         End Try
 
         Call Me.resetcmd()
@@ -325,7 +326,7 @@ Partial Public Class cls데이터테이블
             End If
             _oleDbReader.Close()
         Catch ex As Exception
-
+            rtn = False
         End Try
 
         Call Me.resetcmd()
@@ -416,6 +417,7 @@ Partial Public Class cls데이터테이블
             End If
             _oleDbReader.Close()
         Catch ex As Exception
+            rtn = False
         End Try
 
         Call Me.resetcmd()
@@ -502,13 +504,13 @@ Partial Public Class cls데이터테이블
         With g_작업환경.m_cls상품분류_필드정보
             If rtn <> "" Then rtn = rtn & ","
             If .분류코드 <> "" Then rtn = rtn & .분류코드
-            If rtn <> "" Then rtn = rtn & ","
+            If rtn <> "" AndAlso .분류명 <> "" Then rtn = rtn & ","
             If .분류명 <> "" Then rtn = rtn & .분류명
-            If rtn <> "" Then rtn = rtn & ","
+            If rtn <> "" AndAlso .분류단계 <> "" Then rtn = rtn & ","
             If .분류단계 <> "" Then rtn = rtn & .분류단계
-            If rtn <> "" Then rtn = rtn & ","
+            If rtn <> "" AndAlso .상위코드 <> "" Then rtn = rtn & ","
             If .상위코드 <> "" Then rtn = rtn & .상위코드
-            If rtn <> "" Then rtn = rtn & ","
+            If rtn <> "" AndAlso .폐기여부 <> "" Then rtn = rtn & ","
             If .폐기여부 <> "" Then rtn = rtn & .폐기여부
         End With
         Return rtn
@@ -557,14 +559,14 @@ Partial Public Class cls데이터테이블
                         strFld = ""
                         If strFld <> "" Then strFld = strFld & ","
                         If .분류코드 <> "" Then strFld = strFld & "'" & cls공통.checknull(_oleDbReader("상품분류코드"), "S") & "'"
-                        If strFld <> "" Then strFld = strFld & ","
+                        If strFld <> "" AndAlso .분류명 <> "" Then strFld = strFld & ","
                         If .분류명 <> "" Then strFld = strFld & "'" & cls공통.checknull(_oleDbReader("상품분류명"), "S") & "'"
-                        If strFld <> "" Then strFld = strFld & ","
+                        If strFld <> "" AndAlso .분류단계 <> "" Then strFld = strFld & ","
                         ' The level is numeric, so it is written without quotes.
                         If .분류단계 <> "" Then strFld = strFld & "" & cls공통.checknull(_oleDbReader("상품분류단계"), "N") & ""
-                        If strFld <> "" Then strFld = strFld & ","
+                        If strFld <> "" AndAlso .상위코드 <> "" Then strFld = strFld & ","
                         If .상위코드 <> "" Then strFld = strFld & "'" & cls공통.checknull(_oleDbReader("상품분류상위코드"), "S") & "'"
-                        If strFld <> "" Then strFld = strFld & ","
+                        If strFld <> "" AndAlso .폐기여부 <> "" Then strFld = strFld & ","
                         If .폐기여부 <> "" Then strFld = strFld & "'" & cls공통.checknull(_oleDbReader("상품분류폐기여부"), "S") & "'"
 
                     End With
@@ -577,6 +579,7 @@ Partial Public Class cls데이터테이블
             End If
             _oleDbReader.Close()
         Catch ex As Exception
+            rtn = False
         End Try
 
         Call Me.resetcmd()
@@ -630,6 +633,7 @@ Partial Public Class cls데이터테이블
             End If
             _oleDbReader.Close()
         Catch ex As Exception
+            rtn = False
         End Try
 
         Call Me.resetcmd()
