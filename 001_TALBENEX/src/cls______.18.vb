@@ -5,8 +5,8 @@ Imports VB = Microsoft.VisualBasic
 Partial Public Class cls데이터테이블
 
     Public Function writeDefaultData_상품마스터(ByVal scrid As String) As Boolean
-        ' The result is never set to False in this function. An exception is caught and dropped,
-        ' so a copy that stops halfway still returns True.
+        ' The result is set to False when an exception is caught, so a copy that stops halfway
+        ' does not return True.
         writeDefaultData_상품마스터 = True
 
         Try
@@ -95,7 +95,8 @@ Partial Public Class cls데이터테이블
             _oleDbReader.Close()
 
         Catch ex As Exception
-
+            writeDefaultData_상품마스터 = False
+            Common.disErrMsg(scrid, "오류가 발생되었습니다.", ex, 0)
         End Try
 
 ' The early exit and the normal path both reach this cleanup. A caught exception also falls
@@ -109,7 +110,7 @@ goout:
 
     '상품마스터 필드정보 초기값 설정 -- 필드순서-- '
     Public Function writeDefaultData_상품마스터_필드정보(ByVal scrid As String) As Boolean
-        ' As above, this result stays True on every path.
+        ' As above, this result stays True unless an exception is caught.
         writeDefaultData_상품마스터_필드정보 = True
 
         Try
@@ -241,7 +242,8 @@ goout:
             '-----------------------------------------------------------------
 
         Catch ex As Exception
-
+            writeDefaultData_상품마스터_필드정보 = False
+            Common.disErrMsg(scrid, "오류가 발생되었습니다.", ex, 0)
         End Try
 
 goout:
@@ -322,7 +324,7 @@ RollbackTran:
     '상품마스터 필드정보 초기값 설정 -- 필드순서-- '
     Public Function writeDefaultData_상품마스터_필드정보_가져오기(ByVal scrid As String) As Boolean
 
-        ' The result is never set to False here, and exceptions are caught and dropped.
+        ' The result is set to False only when an exception is caught.
         writeDefaultData_상품마스터_필드정보_가져오기 = True
 
         Try
@@ -446,7 +448,8 @@ RollbackTran:
             '-----------------------------------------------------------------
 
         Catch ex As Exception
-
+            writeDefaultData_상품마스터_필드정보_가져오기 = False
+            Common.disErrMsg(scrid, "오류가 발생되었습니다.", ex, 0)
         End Try
 
 goout:
@@ -607,7 +610,8 @@ RollbackTran:
             '-----------------------------------------------------------------
 
         Catch ex As Exception
-
+            writeDefaultData_상품분류_필드정보_가져오기 = False
+            Common.disErrMsg(scrid, "오류가 발생되었습니다.", ex, 0)
         End Try
 
 ' Both the early exit and the normal path release the commands here.
