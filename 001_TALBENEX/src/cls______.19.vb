@@ -117,7 +117,8 @@ Partial Public Class cls데이터테이블
             cmd.ExecuteNonQuery()
 
         Catch ex As Exception
-
+            writeDefaultData_상품분류_필드정보 = False
+            disErrMsg(scrid, "오류가 발생되었습니다.", ex, 0)
         End Try
 
 ' Reached both when the table already had rows and after a normal copy. In both cases the command
@@ -578,7 +579,8 @@ endproc:
 
             _oleDbReader.Close()
         Catch ex As Exception
-
+            writeDefaultData_예금종류 = False
+            disErrMsg(scrid, "오류가 발생되었습니다.", ex, 0)
         End Try
 
 endproc:
@@ -765,7 +767,8 @@ endproc:
 
             _oleDbReader.Close()
         Catch ex As Exception
-
+            writeDefaultData_은행 = False
+            disErrMsg(scrid, "오류가 발생되었습니다.", ex, 0)
         End Try
 
 endproc:
