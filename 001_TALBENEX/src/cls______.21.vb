@@ -163,7 +163,7 @@ ExitTrans:
             Dim 테이블이름, 전표, sql1 As String
 
             테이블이름 = "테스트"
-            전표 = "CREATE TABLE " & 테이블이름 & "(" & _
+            전표 = "CREATE TABLE IF NOT EXISTS " & 테이블이름 & "(" & _
                 "이름     VARCHAR(32) NOT NULL," & _
                 "전화     VARCHAR(32) NULL," & _
                 "주소     VARCHAR(128) NULL," & _
