@@ -490,6 +490,7 @@ Partial Public Class cls거래처마스터
         Dim strQuery As String
         Dim PrevRd As Odbc.OdbcDataReader
         Call setodbcCmd(odbcCmd, PrevRd)
+        Try
         ' The loop ends only when the SELECT finds no row with the generated code. It retries
         ' because 거래처코드 is the primary key, so a duplicate would be rejected on insert.
         Do
@@ -515,7 +516,9 @@ Partial Public Class cls거래처마스터
             End If
             PrevRd.Close()
         Loop
+        Finally
         Call resetodbcCmd(odbcCmd, PrevRd)
+        End Try
         Return new_거래처코드
     End Function
     Public Function read레코드() As Boolean
