@@ -378,6 +378,9 @@ Partial Public Class cls거래처마스터
                 End If
                 ' The filters on 여신 come after the master-table WHERE clause, so their markers
                 ' come last in the parameter order.
+                If strSubquery = "" And ((.고객담당자 = "" And str고객담당자 <> "") Or str운반비부담 <> "") Then
+                    strSubquery = " where 1=1"
+                End If
                 strSearchTarget = strSearchTarget & strSubquery
 
                 If (.고객담당자 = "" And str고객담당자 <> "") Then
