@@ -412,7 +412,7 @@ Partial Public Class cls거래처마스터
                 rd.Close()
                 ' A number stored without hyphens is found on the second try, for example
                 ' "123-45-67890" becomes "1234567890".
-                Dim str사업자번호_하이픈없음 = str사업자번호.Replace("-", "")
+                Dim str사업자번호_하이픈없음 = If(str사업자번호, "").Replace("-", "")
 
                 With g_작업환경.m_cls거래처마스터_필드정보
                     strSQL = "SELECT " & .거래처코드
