@@ -1080,6 +1080,14 @@ Public Class cls오픈마켓종류
                 str종류명 = 중고부품가상계좌_명칭
             Case 중고부품카드
                 str종류명 = 중고부품카드_명칭
+            Case 데이콤
+                str종류명 = 데이콤_명칭
+            Case 이니시스
+                str종류명 = 이니시스_명칭
+            Case 올더게이트
+                str종류명 = 올더게이트_명칭
+            Case KG모빌리언스
+                str종류명 = KG모빌리언스_명칭
             ' Placed after the PC-shop codes. The order does not change the result, because no
             ' other field holds "11".
             Case 오픈마켓사용자
