@@ -70,12 +70,12 @@ Public Class cls업데이트이력
         Do
             Try
                 If g_odbcConnection Is Nothing Then
-                    canUpdate = False
+                    canUpdate = ""
                     Exit Function
                 End If
                 Select Case g_odbcConnection.State
                     Case ConnectionState.Broken, ConnectionState.Closed
-                        canUpdate = False
+                        canUpdate = ""
                         Exit Function
                 End Select
 
