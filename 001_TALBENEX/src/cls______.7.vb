@@ -381,8 +381,9 @@ write상품분류단계레코드Err:
         Catch ex As System.Exception
             get최종분류단계 = False
             Throw New System.Exception(ex.ToString)
+        Finally
+            DatabaseManager.resetodbcCmd(odbcCmd, rd)
         End Try
-        DatabaseManager.resetodbcCmd(odbcCmd, rd)
     End Function
 
 End Class
