@@ -223,11 +223,11 @@ Public Class cls상품바코드
                 ' The UPDATE path is used only when this lookup finds a row. A 자료순서 of 0, or an
                 ' empty 품번, always leads to an insert.
                 strSql = "SELECT ID FROM " & TBLNAME_상품바코드
-                strSql = strSql & " WHERE 품번=?"
+                strSql = strSql & " WHERE " & If(사업장코드 = "", "(사업장코드='' OR 사업장코드 IS NULL)", "사업장코드=?") & " AND 품번=?"
                 strSql = strSql & " AND 자료순서=" & CStr(자료순서)
 
                 odbcCmd.Parameters.Clear()
-                addParam(odbcCmd, 품번)
+                addKeyParams(odbcCmd, 사업장코드, 품번)
                 With odbcCmd
                     .CommandText = strSql
                     odbcReader = .ExecuteReader()
@@ -336,10 +336,11 @@ Public Class cls상품바코드
                 '// ID 얻기
                 strSql = "SELECT ID, 자료순서 FROM " & TBLNAME_상품바코드
                 ' The new row is found again by its key plus 등록일시 and 등록자, because the INSERT does
-                ' not return the generated ID. If several rows match, the first row read is used.
+                ' not return the generated ID. If several rows match, the one with the highest ID is used.
                 strSql = strSql & " WHERE " & strWhere
                 strSql = strSql & " AND 등록일시=" & cls공통.getStrDateFull(등록일시, True)
                 strSql = strSql & " AND 등록자=?"
+                strSql = strSql & " ORDER BY ID DESC"
 
                 odbcCmd.Parameters.Clear()
                 addKeyParams(odbcCmd, 사업장코드, 품번)
@@ -781,6 +782,7 @@ Public Class cls상품바코드
         Try
 
             With spread.ActiveSheet
+                .RowCount = 0
                 .RowCount = 10
             End With
             If g_canDoQuery(scrid) = False Then Exit Try
