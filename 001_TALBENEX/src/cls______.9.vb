@@ -548,9 +548,10 @@ Public Class cls상품매출가격
         Dim j As Integer
         Dim cellType As String = ""
         Try
-            ' Unlike loadSpread, the sheet is not emptied first and 결과_자료개수 is not set. Rows left
-            ' over from a longer earlier load keep their old cells.
+            ' Unlike loadSpread, 결과_자료개수 is not set. The sheet is emptied first, so rows from a
+            ' longer earlier load do not keep their old cells.
             With spread.ActiveSheet
+                .RowCount = 0
                 .RowCount = 10
             End With
 
