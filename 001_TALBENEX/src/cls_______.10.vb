@@ -10,7 +10,7 @@ Public Class cls디어몰상품정보
     ''' Lengths handed to EStr in validate레코드 and spliced into the CREATE TABLE column sizes.
     ''' </summary>
     Public Enum FLD_LEN
-        상점명 = 64
+        상점명 = 32
         만상_상품코드 = 128
         만상_상품명 = 255
         만상_규격 = 255
@@ -19,7 +19,7 @@ Public Class cls디어몰상품정보
         분류명 = 128
         상품코드 = 64
         상품명 = 255
-        규격 = 255
+        규격 = 128
         단위 = 32
         매입부가세포함여부 = 1
         매출부가세포함여부 = 1
@@ -433,6 +433,7 @@ Public Class cls디어몰상품정보
 
         If bProgShow Then
             prg.Visible = False
+            prg.Dispose()
             sb1.Refresh()
         End If
 
@@ -560,6 +561,7 @@ Public Class cls디어몰상품정보
 
         If bProgShow Then
             prg.Visible = False
+            prg.Dispose()
             sb1.Refresh()
         End If
 
@@ -1017,6 +1019,7 @@ Public Class cls디어몰상품정보
 
             If b추가필요 Then
                 initData()
+                상품코드 = 운반비_명칭
                 상품명 = 운반비_명칭
                 소매가격 = d운반비_단가
                 bReturn = write레코드(cls기록종류.추가, False)
