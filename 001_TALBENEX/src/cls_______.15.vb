@@ -383,10 +383,10 @@ Public Class cls계정그룹식별자
             End With
         Catch ex As Exception
             boolReturn = False
-            Call DatabaseManager.setodbcCmd(odbccmdGeneral, odbcreadGeneral)
+            Call DatabaseManager.resetodbcCmd(odbccmdGeneral, odbcreadGeneral)
             Common.disErrMsg(scrid, "오류가 발생되었습니다.", ex, 0)
         End Try
-        Call DatabaseManager.setodbcCmd(odbccmdGeneral, odbcreadGeneral)
+        Call DatabaseManager.resetodbcCmd(odbccmdGeneral, odbcreadGeneral)
         Return boolReturn
     End Function
 End Class
