@@ -592,13 +592,13 @@ Public Class cls세금계산서원장
                     strSql = strSql & ",공급받는자담당자ID_RecMemID='" & DatabaseManager.EStr(공급받는자담당자ID_RecMemID, 12) & "'"
                     strSql = strSql & ",공급받는자담당자부서명_RecMemDeptName='" & DatabaseManager.EStr(공급받는자담당자부서명_RecMemDeptName, 40) & "'"
                     strSql = strSql & ",공급받는자담당자명_RecMemName='" & DatabaseManager.EStr(공급받는자담당자명_RecMemName, 30) & "'"
-                    strSql = strSql & ",공급받는자담당자이메일_RecEmail='" & DatabaseManager.EStr(공급받는자담당자이메일_RecEmail, 40) & "'"
+                    strSql = strSql & ",공급받는자담당자이메일_RecMemEmail='" & DatabaseManager.EStr(공급받는자담당자이메일_RecEmail, 40) & "'"
                     strSql = strSql & ",공급받는자담당자전화번호_RecTel='" & DatabaseManager.EStr(공급받는자담당자전화번호_RecTel, 20) & "'"
 
                     strSql = strSql & ",공급받는자담당자ID2_RecMemID2='" & DatabaseManager.EStr(공급받는자담당자ID2_RecMemID2, 12) & "'"
                     strSql = strSql & ",공급받는자담당자부서명2_RecMemDeptName2='" & DatabaseManager.EStr(공급받는자담당자부서명2_RecMemDeptName2, 40) & "'"
                     strSql = strSql & ",공급받는자담당자명2_RecMemName2='" & DatabaseManager.EStr(공급받는자담당자명2_RecMemName2, 30) & "'"
-                    strSql = strSql & ",공급받는자담당자이메일2_RecEmail2='" & DatabaseManager.EStr(공급받는자담당자이메일2_RecEmail2, 40) & "'"
+                    strSql = strSql & ",공급받는자담당자이메일2_RecMemEmail2='" & DatabaseManager.EStr(공급받는자담당자이메일2_RecEmail2, 40) & "'"
                     strSql = strSql & ",공급받는자담당자전화번호2_RecTel2='" & DatabaseManager.EStr(공급받는자담당자전화번호2_RecTel2, 20) & "'"
 
                     strSql = strSql & ",공급받는자사업자구분_RecCoRegNoType='" & DatabaseManager.EStr(공급받는자사업자구분_RecCoRegNoType, 2) & "'"
