@@ -559,9 +559,7 @@ Public Class cls신용카드
             strQuery = "select * from " & TBLNAME_신용카드 & " where "
 
             Dim condition As String = ""
-            If 신용카드.카드구분 <> "" Then
-                condition = condition & "카드구분=?"
-            End If
+            condition = condition & "카드구분=?"
 
             If condition <> "" Then
                 condition = condition & " and "
@@ -570,9 +568,7 @@ Public Class cls신용카드
             strQuery = strQuery & condition & " 카드번호=?"
 
             cmd.CommandText = strQuery
-            If 신용카드.카드구분 <> "" Then
-                addParam(cmd, 신용카드.카드구분)
-            End If
+            addParam(cmd, 신용카드.카드구분)
             addParam(cmd, 신용카드.카드번호)
             rd = cmd.ExecuteReader
             Dim bAppend As Boolean = True
