@@ -969,10 +969,10 @@ done:
                     ' A parent is looked up only when the level changes. Rows at the same level as
                     ' the row before reuse that parent, so the children of one parent must come in
                     ' an unbroken run.
+                    If n단계 >= 1 Then
+                        strARR상위코드(n단계 - 1) = cls공통.checknull(rs.Item("상품코드"), "S")
+                    End If
                     If n단계 <> n이전단계 Then
-                        If n단계 >= 1 Then
-                            strARR상위코드(n단계 - 1) = cls공통.checknull(rs.Item("상품코드"), "S")
-                        End If
                         str상위코드 = cls공통.checknull(rs.Item("상품분류상위코드"), "S")
                         ' A blank parent code at level 2 or deeper falls back to the last code
                         ' seen one level up.
