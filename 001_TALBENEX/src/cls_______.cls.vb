@@ -332,7 +332,8 @@ Public Class cls견적서유형항목
                 mActiveCMD.Parameters.Clear()
 
                 strSQL = "SELECT ID FROM " & TBLNAME_견적서유형항목
-                strSQL = strSQL & " WHERE 유형번호=" & Me.유형번호 & " AND 정렬순서=" & Me.정렬순서
+                strSQL = strSQL & " WHERE 유형번호=" & Me.유형번호 & " AND 정렬순서=" & Me.정렬순서 & " AND 등록자=?"
+                mActiveCMD.Parameters.AddWithValue("@등록자", Me.등록자 & "")
 
                 mActiveCMD.CommandText = strSQL
                 mActiveDR = mActiveCMD.ExecuteReader()
@@ -342,6 +343,7 @@ Public Class cls견적서유형항목
                     Me.ID = CType(checknull(mActiveDR("ID"), "N"), Integer)
                 End If
                 mActiveDR.Close()
+                mActiveCMD.Parameters.Clear()
             End If
 
             write레코드 = True
@@ -433,6 +435,7 @@ exit_function:
 
             sheet = spread.ActiveSheet
             sheet.RowCount = mytable.Rows.Count
+            검색결과_n자료개수 = mytable.Rows.Count
 
             For i = 0 To mytable.Rows.Count - 1
                 r = mytable.Rows.Item(i)
