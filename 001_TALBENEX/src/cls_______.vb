@@ -719,7 +719,7 @@ Public Class cls허브메카주문서
 
             setodbcCmd(odbcCmd, odbcReader)
 
-            If 접수일.Year <= 1 Then Exit Try
+            If 접수일.Year <= 1 Then Throw New Exception("주문번호 [" & 주문번호 & "]의 접수일이 없어 자료를 기록할 수 없습니다")
 
             odbcCmd.Parameters.Clear()
 
@@ -1256,6 +1256,8 @@ Public Class cls허브메카주문서
                                         chk_index = 3
                                     End If
                             End Select
+                        Else
+                            findElement = True
                         End If
                     Loop
 
@@ -1327,8 +1329,8 @@ Public Class cls허브메카주문서
         Try
             strURL = strArgURL
 
-            strURL &= "?wmid=" & cls공통.getSplitValue(strID, ",", 0)
-            strURL &= "&wmpw=" & cls공통.getSplitValue(strID, ",", 1)
+            strURL &= "?wmid=" & Uri.EscapeDataString(cls공통.getSplitValue(strID, ",", 0))
+            strURL &= "&wmpw=" & Uri.EscapeDataString(cls공통.getSplitValue(strID, ",", 1))
             strURL &= "&from=" & strStartDate
             strURL &= "&to=" & strEndDate
 
