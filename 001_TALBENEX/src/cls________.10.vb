@@ -250,7 +250,7 @@ Public Class cls오픈마켓상품정보
             .오픈마켓번호 = DatabaseManager.EStr(.오픈마켓번호, 2)
             .상품번호 = DatabaseManager.EStr(.상품번호, 32)
             .상품명 = DatabaseManager.EStr(.상품명, 255)
-            .규격 = DatabaseManager.EStr(.규격, 255)
+            .규격 = DatabaseManager.EStr(.규격, 128)
             .단위 = DatabaseManager.EStr(.단위, 32)
             .제조사 = DatabaseManager.EStr(.제조사, 32)
             .모델명 = DatabaseManager.EStr(.모델명, 32)
@@ -512,12 +512,12 @@ Public Class cls오픈마켓상품정보
             strSQL = "SELECT A.*"
             Dim cls상품마스터_f As cls상품마스터_필드정보
             cls상품마스터_f = g_작업환경.m_cls상품마스터_필드정보
-            ' The master's maker column is read through the join under the alias 만상_제조사. With no
+            ' The master's maker column is read through the join under the alias 마스터_제조사. With no
             ' configured name, a constant '' is selected instead.
             If cls상품마스터_f.상품제조사 <> "" Then
-                strSQL = strSQL & ",B." & cls상품마스터_f.상품제조사 & " AS 만상_제조사"
+                strSQL = strSQL & ",B." & cls상품마스터_f.상품제조사 & " AS 마스터_제조사"
             Else
-                strSQL = strSQL & ",'' AS 만상_제조사"
+                strSQL = strSQL & ",'' AS 마스터_제조사"
             End If
 
             Dim cls상품분류_f As cls상품분류_필드정보
@@ -621,6 +621,7 @@ Public Class cls오픈마켓상품정보
         Call DatabaseManager.resetodbcCmd(cmd, rs)
         If bProgressBar = True Then
             pb1.Visible = False
+            pb1.Dispose()
             StatusBar2.Refresh()
         End If
         Return ret
@@ -631,7 +632,7 @@ Public Class cls오픈마켓상품정보
     ''' Entry i is the result column shown in grid column COL_LIST i. The trailing "" is 수정여부, which
     ''' has no field.
     ''' </summary>
-    Public strFieldList() As String = New String() {"매칭여부", "만상등록여부", "상품번호", "상품명", "규격", "단위", "만상_상품분류", "만상_제조사", "만상_상품명", "만상_규격", "만상_단위", "만상_상품코드", ""}
+    Public strFieldList() As String = New String() {"매칭여부", "만상등록여부", "상품번호", "상품명", "규격", "단위", "만상_상품분류", "마스터_제조사", "만상_상품명", "만상_규격", "만상_단위", "만상_상품코드", ""}
 
     ''' <summary>
     ''' Tries to link every unlinked grid row to a master product, first by taking 상품번호 as the
@@ -846,6 +847,7 @@ Public Class cls오픈마켓상품정보
 
         If bProgressBar = True Then
             pb1.Visible = False
+            pb1.Dispose()
             StatusBar2.Refresh()
         End If
         Return ret
@@ -1005,11 +1007,12 @@ Public Class cls오픈마켓상품정보
             Call DatabaseManager.setodbcCmd(cmd, rs)
             Dim strSQL, strT As String
 
-            ' MYSQL takes the multi-table form UPDATE A, B. Other DB종류 use UPDATE ... FROM with a
+            ' MYSQL takes the multi-table form UPDATE A LEFT JOIN B. Other DB종류 use UPDATE ... FROM with a
             ' LEFT JOIN, where the target table resolves to the alias A used in the WHERE.
             If g_작업환경.DB종류 = "MYSQL" Then
                 strSQL = "UPDATE " & TBLNAME_오픈마켓상품정보 & " A"
-                strSQL = strSQL & ", " & cls상품마스터.TBLNAME_상품마스터 & " B"
+                strSQL = strSQL & " LEFT JOIN " & cls상품마스터.TBLNAME_상품마스터 & " B"
+                strSQL = strSQL & " ON A.만상_상품코드=B." & g_작업환경.m_cls상품마스터_필드정보.상품코드
             Else
                 strSQL = "UPDATE " & TBLNAME_오픈마켓상품정보
             End If
@@ -1069,7 +1072,8 @@ Public Class cls오픈마켓상품정보
 
             If g_작업환경.DB종류 = "MYSQL" Then
                 strSQL = "UPDATE " & TBLNAME_오픈마켓상품정보 & " A"
-                strSQL = strSQL & ", " & cls상품마스터.TBLNAME_상품마스터 & " B"
+                strSQL = strSQL & " LEFT JOIN " & cls상품마스터.TBLNAME_상품마스터 & " B"
+                strSQL = strSQL & " ON A.만상_상품코드=B." & g_작업환경.m_cls상품마스터_필드정보.상품코드
             Else
                 strSQL = "UPDATE " & TBLNAME_오픈마켓상품정보
             End If
@@ -1776,7 +1780,7 @@ Public Class cls오픈마켓상품정보
                     strSQL = strSQL & " WHERE 오픈마켓번호=? AND 상품번호=?"
                     strSQL = strSQL & " AND 상품명=?"
                     cmd.Parameters.AddWithValue("오픈마켓번호", "" & Me.오픈마켓번호)
-                    cmd.Parameters.AddWithValue("상품번호", "" & Me.상품번호)
+                    cmd.Parameters.AddWithValue("상품번호", "" & str상품번호)
                     cmd.Parameters.AddWithValue("상품명", "" & str트림)
                     cmd.CommandText = strSQL
                     rs = cmd.ExecuteReader
@@ -1784,7 +1788,7 @@ Public Class cls오픈마켓상품정보
                     b레코드있음 = rs.HasRows
                     If b레코드있음 Then
                         rs.Read()
-                        str만상상품코드_매칭 = cls공통.checknull(row("만상_상품코드"), "S")
+                        str만상상품코드_매칭 = cls공통.checknull(rs!만상_상품코드, "S")
                     End If
                     rs.Close()
                     cmd.Parameters.Clear()
@@ -1797,7 +1801,7 @@ Public Class cls오픈마켓상품정보
                         strSQL = strSQL & " WHERE 오픈마켓번호=? AND 상품번호=?"
                         strSQL = strSQL & " AND 상품명=?"
                         cmd.Parameters.AddWithValue("오픈마켓번호", "" & Me.오픈마켓번호)
-                        cmd.Parameters.AddWithValue("상품번호", "" & Me.상품번호)
+                        cmd.Parameters.AddWithValue("상품번호", "" & str상품번호)
                         cmd.Parameters.AddWithValue("상품명", "" & str상품명)
                         cmd.CommandText = strSQL
                         cmd.ExecuteNonQuery()
@@ -1813,7 +1817,7 @@ Public Class cls오픈마켓상품정보
                         strSQL = strSQL & " AND 만상_상품코드<>''"
                         cmd.Parameters.AddWithValue("만상_상품명", "" & str트림)
                         cmd.Parameters.AddWithValue("오픈마켓번호", "" & Me.오픈마켓번호)
-                        cmd.Parameters.AddWithValue("상품번호", "" & Me.상품번호)
+                        cmd.Parameters.AddWithValue("상품번호", "" & str상품번호)
                         cmd.Parameters.AddWithValue("상품명", "" & str상품명)
                         cmd.CommandText = strSQL
                         cmd.ExecuteNonQuery()
@@ -1825,7 +1829,7 @@ Public Class cls오픈마켓상품정보
                         strSQL = strSQL & " AND 상품명=?"
                         cmd.Parameters.AddWithValue("상품명", "" & str트림)
                         cmd.Parameters.AddWithValue("오픈마켓번호", "" & Me.오픈마켓번호)
-                        cmd.Parameters.AddWithValue("상품번호", "" & Me.상품번호)
+                        cmd.Parameters.AddWithValue("상품번호", "" & str상품번호)
                         cmd.Parameters.AddWithValue("W_상품명", "" & str상품명)
                         cmd.CommandText = strSQL
                         cmd.ExecuteNonQuery()
@@ -1855,7 +1859,7 @@ Public Class cls오픈마켓상품정보
                     strSQL = strSQL & " AND 상품명=?"
                     cmd.Parameters.AddWithValue("상품명", "" & str트림)
                     cmd.Parameters.AddWithValue("오픈마켓번호", "" & Me.오픈마켓번호)
-                    cmd.Parameters.AddWithValue("상품번호", "" & Me.상품번호)
+                    cmd.Parameters.AddWithValue("상품번호", "" & str상품번호)
                     cmd.Parameters.AddWithValue("W_상품명", "" & str상품명)
                     cmd.CommandText = strSQL
                     cmd.ExecuteNonQuery()
