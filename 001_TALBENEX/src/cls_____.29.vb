@@ -786,11 +786,11 @@ Public Class cls사내게시판
                 strSelect = strSelect & " SET "
                 strSelect = strSelect & " 보류여부=" & addParam(odbcCmd, Me.보류여부)
                 strSelect = strSelect & " WHERE ID=" & Me.ID
-            End If
-            odbcCmd.CommandText = strSelect
-            odbcCmd.ExecuteNonQuery()
+                odbcCmd.CommandText = strSelect
+                odbcCmd.ExecuteNonQuery()
 
-            update보류 = True
+                update보류 = True
+            End If
         Catch ex As Exception
             update보류 = False
             Call resetodbcCmd(odbcCmd, odbcReader)
@@ -832,11 +832,11 @@ Public Class cls사내게시판
                 strSelect = strSelect & " SET "
                 strSelect = strSelect & " 취소여부=" & addParam(odbcCmd, Me.취소여부)
                 strSelect = strSelect & " WHERE ID=" & Me.ID
-            End If
-            odbcCmd.CommandText = strSelect
-            odbcCmd.ExecuteNonQuery()
+                odbcCmd.CommandText = strSelect
+                odbcCmd.ExecuteNonQuery()
 
-            update취소 = True
+                update취소 = True
+            End If
         Catch ex As Exception
             update취소 = False
             Call resetodbcCmd(odbcCmd, odbcReader)
@@ -883,11 +883,11 @@ Public Class cls사내게시판
                     strSelect = strSelect & ", 폐기일시=" & DATE_QT & Me.폐기일시.ToString("u").Replace("Z", "") & DATE_QT
                 End If
                 strSelect = strSelect & " WHERE ID=" & Me.ID
-            End If
-            odbcCmd.CommandText = strSelect
-            odbcCmd.ExecuteNonQuery()
+                odbcCmd.CommandText = strSelect
+                odbcCmd.ExecuteNonQuery()
 
-            update폐기 = True
+                update폐기 = True
+            End If
         Catch ex As Exception
             update폐기 = False
             Call resetodbcCmd(odbcCmd, odbcReader)
