@@ -95,7 +95,7 @@ Partial Public Class frmMain
         infoTargetFileExe = System.Diagnostics.FileVersionInfo.GetVersionInfo(strTargetFileExe)
         strFileVersion_exe = infoTargetFileExe.ProductVersion
 
-        If strFileVersion_new <= strFileVersion_exe Then
+        If clsUpdate.compareVersion(strFileVersion_new, strFileVersion_exe) <= 0 Then
             Exit Sub
         End If
 
