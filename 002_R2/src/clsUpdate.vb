@@ -125,6 +125,24 @@ Public Class clsUpdate
         End Try
     End Function
 
+    Private Shared Function compareVersion(ByVal strA As String, ByVal strB As String) As Integer
+        Dim a() As String = If(strA, "").Split("."c)
+        Dim b() As String = If(strB, "").Split("."c)
+        For i As Integer = 0 To Math.Max(a.Length, b.Length) - 1
+            Dim sA As String = If(i < a.Length, Trim(a(i)), "0")
+            Dim sB As String = If(i < b.Length, Trim(b(i)), "0")
+            Dim nA, nB As Long
+            Dim nCmp As Integer
+            If Long.TryParse(sA, nA) And Long.TryParse(sB, nB) Then
+                nCmp = nA.CompareTo(nB)
+            Else
+                nCmp = String.CompareOrdinal(sA, sB)
+            End If
+            If nCmp <> 0 Then Return nCmp
+        Next
+        Return 0
+    End Function
+
     Function needUpdateFile() As Boolean
         Dim bFlag As Boolean = False
 
@@ -145,7 +163,7 @@ Public Class clsUpdate
                 If .strFDate = "" And .strVersion <> "" Then .strFlag = "V"
                 Select Case .strFlag
                     Case "V"
-                        If fi.ProductVersion < .strVersion _
+                        If compareVersion(fi.ProductVersion, .strVersion) < 0 _
                             Or strTargetFileDate < .strFDate Then
                             bFlag = True
                         End If
