@@ -576,7 +576,7 @@ Public Class clsUpdate
                                 m_nPositionGetFile += .SENTBYTES
 
                                 Dim nPercent As Integer
-                                nPercent = CInt(CDbl(m_nPositionGetFile) / CDbl(m_nSizeGetFile) * 100)
+                                nPercent = If(m_nSizeGetFile > 0, CInt(CDbl(m_nPositionGetFile) / CDbl(m_nSizeGetFile) * 100), 100)
                                 If nPercent > 100 Then nPercent = 100
 
                                 m_dlgMain.BeginInvoke(Sub() m_dlgMain.pb1.Value = nPercent)
