@@ -46,6 +46,24 @@ Public Class UpdateCheckTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub AServedFileWithATwoDigitVersionPartIsNewer()
+        ' The local file is 1.9.0.0 and the list names 1.10.0.0: compared as text "1.9" sorts after "1.1".
+        Dim strDir As String = Path.Combine(Path.GetTempPath(), "talbenex-version-" & Process.GetCurrentProcess().Id)
+        Directory.CreateDirectory(strDir)
+        Try
+            Dim cp As New CodeDom.Compiler.CompilerParameters With {.GenerateExecutable = True, .OutputAssembly = Path.Combine(strDir, "TALBENEX.exe")}
+            Assert.Empty(New Microsoft.CSharp.CSharpCodeProvider().CompileAssemblyFromSource(cp,
+                "[assembly: System.Reflection.AssemblyInformationalVersion(""1.9.0.0"")] class P { static void Main() { } }").Errors)
+            Dim upd As New clsUpdate(Nothing, strDir)
+            upd.m_strTargetFile = Path.Combine(strDir, "TALBENEX.exe")
+            upd.m_currFileInfo.FName = "TALBENEX.exe" : upd.m_currFileInfo.strFlag = "V" : upd.m_currFileInfo.strVersion = "1.10.0.0"
+            Assert.True(upd.needUpdateFile())
+        Finally
+            Directory.Delete(strDir, True)
+        End Try
+    End Sub
+
     ''' <summary>
     ''' Starts the check thread as frmMain's Load does, with nCheckANoCount account checks done
     ''' (1: the thread skips validANO); returns the update label once the check is over.
