@@ -81,7 +81,7 @@ Public Class cls다나와상품정보
 
         상품코드 = 128
         상품명 = 255
-        규격 = 255
+        규격 = 128
         단위 = 32
 
         매입부가세포함여부 = 1
@@ -1359,7 +1359,7 @@ ERROR_EXIT:
                     bExist = odbcDr.HasRows
                     If bExist Then
                         odbcDr.Read()
-                        str상품코드최종 = checknull(dr("만상_상품코드"), "S")
+                        str상품코드최종 = checknull(odbcDr("만상_상품코드"), "S")
                     End If
                     odbcDr.Close()
 
