@@ -1251,8 +1251,7 @@ returnLine:
 
             If b성공 Then
                 initData()
-                ' Only 상품명 is set. initData does not touch 상품코드, so the new row takes whatever
-                ' 상품코드 this object already holds.
+                Me.상품코드 = 운반비_명칭
                 Me.상품명 = 운반비_명칭
                 Me.소매가격 = d운반비_단가
                 update운반비 = Me.write레코드(DatabaseManager.cls기록종류.추가, False)
