@@ -1347,9 +1347,7 @@ returnLine:
                     b성공 = odbcDR.HasRows
                     If b성공 Then
                         odbcDR.Read()
-                        ' This reads the current row from DT, not the row just found. So on the
-                        ' delete path str변경전 equals this row's own 만상_상품코드.
-                        str변경전 = checknull(DROW.Item("만상_상품코드"), "S")
+                        str변경전 = checknull(odbcDR.Item("만상_상품코드"), "S")
                     End If
                     odbcDR.Close()
 
@@ -1387,9 +1385,8 @@ returnLine:
                         odbcCmd.ExecuteNonQuery()
                     End If
 
-                    ' On the delete path str변경전 is this row's own code, so the master rename runs
-                    ' only for renamed rows that carry a master code. It never runs for deleted
-                    ' rows.
+                    ' On the delete path str변경전 is the kept row's code, so the master rename runs
+                    ' for rows that carry a master code when the kept row has none.
                     If str만상상품코드 <> "" And str변경전 = "" Then
                         '변경대상
                         '만상 상품의 상품명 변경 : 첫째 item 변경
