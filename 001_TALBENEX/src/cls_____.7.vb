@@ -297,7 +297,7 @@ Public Class cls장돌거래처정보
                     .삭제여부 = False
                     ' The delete flag is read only for "D". Every other layout keeps False, which
                     ' includes "W", where fld삭제여부 is empty.
-                    If m_환경.m_str버전종류 = "D" Then
+                    If m_환경.m_str버전종류 = "D" AndAlso Not IsDBNull(dr(fld삭제여부)) Then
                         .삭제여부 = CBool(dr(fld삭제여부))
                     End If
                 End With
