@@ -316,7 +316,7 @@ Public Class cls장돌거래처원장
 
 
                     ' Only version "D" has a delete flag column.
-                    If m_환경.m_str버전종류 = "D" Then .삭제여부 = CBool(drSel(cls장돌거래처원장.fld삭제여부))
+                    If m_환경.m_str버전종류 = "D" AndAlso Not IsDBNull(drSel(cls장돌거래처원장.fld삭제여부)) Then .삭제여부 = CBool(drSel(cls장돌거래처원장.fld삭제여부))
                 End With
 
             End If
