@@ -259,6 +259,33 @@ Public Class ProductPurchaseImportScreensTests
     End Sub
 
     <Fact>
+    Public Sub OpenMarketCard_ReadsTheRowOfItsOwnNameWhenTwoCardsShareANumber()
+        ' Issue 47: two mall cards under one number, the first in key order booked to an own card.
+        Dim 국민 As New cls오픈마켓신용카드("") With {.카드명 = "국민카드", .카드번호 = "7777"}
+        Assert.True(국민.write레코드(DatabaseManager.cls기록종류.추가))
+        국민.매칭여부 = "Y" : 국민.만상_카드구분 = "1" : 국민.만상_카드번호 = "9410-88" : 국민.만상_카드명 = "법인카드"
+        Assert.True(국민.update만상카드정보())
+        Dim 삼성 As New cls오픈마켓신용카드("") With {.카드명 = "삼성카드", .카드번호 = "7777"}
+        Assert.True(삼성.write레코드(DatabaseManager.cls기록종류.추가))
+
+        Assert.True(삼성.read레코드())
+        Assert.Equal("N", 삼성.매칭여부)
+        Assert.Equal("", 삼성.만상_카드번호)
+    End Sub
+
+    <Fact>
+    Public Sub OpenMarketProducts_NameCleanUpRenamesEachRowUnderItsOwnNumber()
+        ' Issue 47: process품명정리 finds and renames each row by the row's own 상품번호.
+        Dim 상품 As New cls오픈마켓상품정보("") With {.오픈마켓번호 = "05", .상품번호 = "M47", .상품명 = "연필  세트"}
+        Assert.True(상품.write레코드(DatabaseManager.cls기록종류.추가))
+
+        Assert.True(New cls오픈마켓상품정보("") With {.오픈마켓번호 = "05"}.process품명정리())
+        Dim 읽기 As New cls오픈마켓상품정보("") With {.오픈마켓번호 = "05", .상품번호 = "M47"}
+        Assert.True(읽기.read레코드())
+        Assert.Equal("연필 세트", 읽기.상품명)
+    End Sub
+
+    <Fact>
     Public Sub ImportDialog_HandsTheFileAndOptionsToTheOpenMarketScreen()
         Dim main As New frmMain
         main.launch화면("2720")
