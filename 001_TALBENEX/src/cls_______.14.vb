@@ -628,6 +628,7 @@ ERROR_EXIT:
 
         If bUseProgressBar Then
             pb.Visible = False
+            pb.Dispose()
             sb1.Refresh()
         End If
 
@@ -800,6 +801,7 @@ ERROR_EXIT:
 
         If bUseProgressBar Then
             pb.Visible = False
+            pb.Dispose()
             sb1.Refresh()
         End If
 
