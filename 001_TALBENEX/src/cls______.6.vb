@@ -63,8 +63,8 @@ Public Class cls상품실사재고
             strQuery += "거래일자       datetime     NULL ,"
             strQuery += "전표번호       int          NULL DEFAULT 0,"
             strQuery += "폐기여부       char (1)     NULL DEFAULT 'N',"
-            ' write실사재고 finds rows by these three keys plus 폐기여부='N'. A row with the same keys but
-            ' another 폐기여부 goes undetected, so the insert hits this key.
+            ' write실사재고 finds rows by these three keys whatever their 폐기여부, so a row with the same
+            ' keys is updated rather than inserted again.
             strQuery += "CONSTRAINT PK_상품실사재고 PRIMARY KEY " & " (상품코드,조사일자,창고번호) "
             strQuery += ") " & g_strCHARSET
             odbccmd.CommandText = strQuery
@@ -121,7 +121,7 @@ Public Class cls상품실사재고
             With odbccmd
                 ' Existence decides between update and insert. Only HasRows is read, so the 실사재고
                 ' value is unused.
-                .CommandText = "select 실사재고 from " & TBLNAME_상품실사재고 & " where 상품코드=?" & " and 조사일자=" & adate & " and 창고번호=" & 창고번호 & " and 폐기여부='N'"
+                .CommandText = "select 실사재고 from " & TBLNAME_상품실사재고 & " where 상품코드=?" & " and 조사일자=" & adate & " and 창고번호=" & 창고번호
                 .Parameters.Clear()
                 .Parameters.AddWithValue("상품코드", If(상품코드, ""))
                 odbcdr = .ExecuteReader()
@@ -132,8 +132,8 @@ Public Class cls상품실사재고
             If (bFound = True) Then
                 ' 현재고 comes from the instance field, while the counted and adjusted quantities
                 ' come from the arguments.
-                odbccmd.CommandText = "update " & cls상품실사재고.TBLNAME_상품실사재고 & " set 현재고=" & 현재고 & ", 실사재고=" & n실사재고 & ", 조정수량=" & n조정수량 & ", 조정여부=?" & _
-                    " where 상품코드=?" & " and 조사일자=" & adate & " and 창고번호=" & 창고번호 & " and 폐기여부='N'"
+                odbccmd.CommandText = "update " & cls상품실사재고.TBLNAME_상품실사재고 & " set 현재고=" & 현재고 & ", 실사재고=" & n실사재고 & ", 조정수량=" & n조정수량 & ", 조정여부=?" & ", 폐기여부='N'" & _
+                    " where 상품코드=?" & " and 조사일자=" & adate & " and 창고번호=" & 창고번호
                 ' ODBC binds ? by position, not by name, so 조정여부 goes before 상품코드 here.
                 odbccmd.Parameters.AddWithValue("조정여부", If(str조정여부, ""))
                 odbccmd.Parameters.AddWithValue("상품코드", If(상품코드, ""))
