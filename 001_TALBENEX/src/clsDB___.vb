@@ -162,7 +162,7 @@ Partial Public Class cls상품마스터
                 If .상품등록일자 <> "" Then
                     ' Slashes become dashes before parsing. If the full text fails, the first 10
                     ' characters are parsed as a date alone, dropping a trailing time. A failure
-                    ' there too is thrown. A blank value leaves the previous date untouched.
+                    ' there too is thrown. A blank value clears the date.
                     ls = Trim(cls공통.checknull(odbcRd.GetValue(odbcRd.GetOrdinal(.상품등록일자)), "S"))
                     If ls <> "" Then
                         ls = ls.Replace("/", "-")
@@ -171,6 +171,8 @@ Partial Public Class cls상품마스터
                         Catch ex As Exception
                             상품등록일자 = Date.Parse(Mid(ls, 1, 10))
                         End Try
+                    Else
+                        상품등록일자 = Date.MinValue
                     End If
                 Else
                     상품등록일자 = Date.MinValue
@@ -191,6 +193,8 @@ Partial Public Class cls상품마스터
                         Catch ex As Exception
                             상품최종수정일자 = Date.Parse(Mid(ls, 1, 10))
                         End Try
+                    Else
+                        상품최종수정일자 = Date.MinValue
                     End If
                 Else
                     상품최종수정일자 = Date.MinValue
@@ -210,8 +214,7 @@ Partial Public Class cls상품마스터
                     상품단종자 = ""
                 End If
 
-                ' This has no Else branch, so an unmapped 단종일자 keeps its previous value instead of
-                ' being reset to Date.MinValue.
+                ' An unmapped 단종일자 is reset to Date.MinValue.
                 If .상품단종일자 <> "" Then
                     ls = Trim(cls공통.checknull(odbcRd.GetValue(odbcRd.GetOrdinal(.상품단종일자)), "S"))
                     If ls <> "" Then
@@ -221,7 +224,11 @@ Partial Public Class cls상품마스터
                         Catch ex As Exception
                             상품단종일자 = Date.Parse(Mid(ls, 1, 10))
                         End Try
+                    Else
+                        상품단종일자 = Date.MinValue
                     End If
+                Else
+                    상품단종일자 = Date.MinValue
                 End If
 
                 If .상품폐기여부 <> "" Then
