@@ -351,6 +351,14 @@ Public Class ProductPurchaseImportScreensTests
     End Sub
 
     <Fact>
+    Public Sub ProductLookupByName_FindsTheProductOfThatName()
+        ' The A/S voucher looks its 수리비 and 운반비 lines up this way: no code, only the name.
+        Dim 상품 As New cls상품마스터("") With {.상품코드 = "", .상품명 = "지우개", .창고번호 = 1}
+        Assert.True(상품.get레코드BY품명(True))
+        Assert.Equal("P200", 상품.상품코드)
+    End Sub
+
+    <Fact>
     Public Sub ExcelImportForm_AddsTheProductsOfTheSheetFromMenu8080()
         ' A sheet named like its file, its first row naming the columns, as the program's Excel imports read.
         Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "상품목록.xls")
