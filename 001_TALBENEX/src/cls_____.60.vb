@@ -1246,13 +1246,13 @@ EXIT_FUNC:
             bResut = False
             Call DatabaseManager.resetodbcCmd(cmd, dr)
             spread거래처외상잔액.Visible = True
-            If IsNothing(pb) = False Then pb.Visible = False
+            If IsNothing(pb) = False Then pb.Dispose()
             Throw New Exception(ex.ToString)
         End Try
         ' Both the normal path and the early exit through EXIT_FUNC reach this cleanup.
         Call DatabaseManager.resetodbcCmd(cmd, dr)
         spread거래처외상잔액.Visible = True
-        If IsNothing(pb) = False Then pb.Visible = False
+        If IsNothing(pb) = False Then pb.Dispose()
         Return bResut
     End Function
 
