@@ -63,3 +63,59 @@ Public Class ClientLedgerSalesByClientTests
         f.Close()
     End Sub
 End Class
+
+''' <summary>
+''' Issue 47: a sale of 10,000 + VAT 1,000 and an after-service pre-shipment of 1,000 + VAT 100 to 가나상사,
+''' and a receipt of 5,000 dated tomorrow.
+''' </summary>
+Public Class ClientLedgerAfterServiceDatabaseFixture
+    Inherits StartDatabaseFixture
+
+    Public Sub New()
+        ReportScreensDatabaseFixture.거래처와상품()
+        ReportScreensDatabaseFixture.전표(cls전표종류.매출, "C001", 10, 1000)
+        Dim 선출고 As New cls전표("") With {.거래일자 = Today, .전표종류 = cls전표종류.AS선출고, .전표종류명 = cls전표종류명.매출, .전표보조종류 = "1",
+            .거래처코드 = "C001", .계정코드 = cls계정코드.상품매출, .공급가액 = 1000, .부가세 = 100, .합계금액 = 1100,
+            .외상금액 = 1100, .고객담당자 = "홍길동", .창고번호 = 1, .폐기여부 = "N"}
+        Assert.True(선출고.write전표레코드("", 선출고, DatabaseManager.cls기록종류.추가))
+        Dim 분개 As New cls자동분개
+        Assert.True(분개.전표관련자료기록("", 선출고))
+        Assert.True(분개.거래처관련자료기록("", 선출고))
+        Dim 입금 As New cls거래처원장("") With {.거래일자 = Today.AddDays(1), .전표번호 = 99, .전표종류 = cls전표종류.입금,
+                                               .거래처코드 = "C001", .외상매출대변 = 5000, .계정코드 = ""}
+        Assert.True(입금.write거래처원장레코드("", 입금, DatabaseManager.cls기록종류.추가))
+    End Sub
+End Class
+
+Public Class ClientLedgerAfterServiceTests
+    Inherits LoggedInScreenTests
+    Implements IClassFixture(Of ClientLedgerAfterServiceDatabaseFixture)
+
+    <Fact>
+    Public Sub ClientLedger5310_CountsTheAfterServicePreShipmentOnceInTheSalesTotal()
+        권한("5120")
+        Dim f As Form = 메뉴("5310")
+        Dim box As TextBox = CType(f.Controls.Find("ed거래처명", True)(0), TextBox)
+        box.Text = "가나"
+        m_대화상자.Clear()
+        GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(box, New Object() {New KeyEventArgs(Keys.Enter)})
+        대기()
+        Assert.Empty(m_대화상자)
+        Dim s = CType(f.Controls.Find("spread거래처원장", True)(0), FarPoint.Win.Spread.FpSpread).ActiveSheet
+        Dim 총계 As String = ""
+        For r As Integer = 0 To s.RowCount - 1
+            If s.Cells(r, 5).Text = "(매출 총계)" Then 총계 = s.Cells(r, 11).Text
+        Next
+        ' The pre-shipment is already part of the sales total (11,000 + 1,100).
+        Assert.Equal("12,100", 총계)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ExpectedCollectionLeavesOutReceiptsAfterTheReferenceDate()
+        Dim 원장 As New cls거래처원장("")
+        Dim 수금예정액 As New cls수금예정액()
+        Assert.True(원장.get수금예정액("C001", Today, 30, 수금예정액))
+        Assert.Equal(0.0, 수금예정액.입금액)
+    End Sub
+End Class
