@@ -51,7 +51,7 @@ Partial Public Class cls자동분개
         ' The freight debit goes to the courier's code. Its offset depends on 운반비부담: "3" means
         ' cash paid (출금) and "4" means payable (대체). The matching credit is written further down,
         ' after the 외상매입금 row.
-        If 전표.운반비 <> 0 Then
+        If (전표.운반비 <> 0) And ((전표.운반비부담 = "3") Or (전표.운반비부담 = "4")) Then
             With m_계정원장
                 .거래처코드 = cls작업환경.택배사_거래처코드
                 .차변금액 = 전표.운반비
