@@ -250,7 +250,7 @@ Public Class cls차기이월
                 ' String comparison, so '0' and '1' both pass, while '3' does not.
                 strSQL = strSQL & "     자료종류 <='1'"
                 strSQL = strSQL & " AND 거래일자 >= " & 전기시작일 '거래개시월
-                strSQL = strSQL & " AND 거래일자 < " & 연말재고기준일
+                strSQL = strSQL & " AND 거래일자 <= " & 전기종료일
                 strSQL = strSQL & " AND 폐기여부='N'"
                 strSQL = strSQL & " GROUP BY 상품코드,창고번호"
             Else
