@@ -604,11 +604,11 @@ Public Class cls거래처마스터_필드정보
             End With
         Catch ex As Exception
             bolRtn = False
-            Call DatabaseManager.setodbcCmd(dbCmd, dbReader)
+            Call DatabaseManager.resetodbcCmd(dbCmd, dbReader)
             disErrMsg(scrid, "오류가 발생되었습니다.", ex, 0)
         Finally
         End Try
-        Call DatabaseManager.setodbcCmd(dbCmd, dbReader)
+        Call DatabaseManager.resetodbcCmd(dbCmd, dbReader)
         Return bolRtn
     End Function
 End Class
