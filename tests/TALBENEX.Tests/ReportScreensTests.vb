@@ -224,4 +224,22 @@ Public Class ReportScreensTests
         f5602.Close()
         f.Close()
     End Sub
+    <Fact>
+    Public Sub Form3240_ListsTheJournalWithTheClientNames()
+        Dim f As Form = 메뉴("3240")
+        ' The client master kept in the company database, not a separate one.
+        Dim b분리 As Boolean = g_작업환경.DB분리여부_거래처마스터
+        g_작업환경.DB분리여부_거래처마스터 = False
+        Try
+            호출(f, "process검색", False)
+        Finally
+            g_작업환경.DB분리여부_거래처마스터 = b분리
+        End Try
+        Assert.Empty(m_대화상자)
+        Dim s = sheet(f, "spread분개장")
+        Assert.Equal(13, s.RowCount)
+        Assert.Equal("다라상사=C002|가나상사=C001", s.Cells(0, 4).Text & "|" & s.Cells(4, 4).Text)
+        Assert.Equal("23,800|23,800", s.Cells(12, 7).Text & "|" & s.Cells(12, 8).Text)
+        f.Close()
+    End Sub
 End Class
