@@ -164,3 +164,24 @@ Public Class TransferVoucherCashTests
         f.Dispose()
     End Sub
 End Class
+
+''' <summary>
+''' Issue 47: a receipt voucher's ledger lines, written through the program's own classes.
+''' </summary>
+Public Class ReceiptVoucherLedgerTests
+    Inherits LoggedInScreenTests
+    Implements IClassFixture(Of StartDatabaseFixture)
+
+    <Fact>
+    Public Sub AReceiptPaidInCashAndToAnotherAccountBooksItsFreightOnce()
+        ' 10,000 received: 7,000 in cash and 3,000 to 잡이익, with a freight of 2,500 credited to the receivable.
+        Dim 전표 As New cls전표("") With {.거래일자 = Today, .전표종류 = cls전표종류.입금, .전표종류명 = cls전표종류명.입금, .전표보조종류 = "1",
+            .거래처코드 = "C001", .계정코드 = cls계정코드.외상매출금, .계정명 = "외상매출금", .공급가액 = 10000, .합계금액 = 10000,
+            .현금금액 = 7000, .상대계정코드 = cls계정코드.잡이익, .상대계정금액 = 3000, .운반비 = 2500, .폐기여부 = "N"}
+        Assert.True(전표.write전표레코드("", 전표, DatabaseManager.cls기록종류.추가))
+        Assert.True(New cls자동분개().전표관련자료기록("", 전표))
+        Assert.Equal("12500|12500", StartDatabaseFixture.값("select concat(round(sum(차변금액)),'|',round(sum(대변금액))) from " & cls계정원장.TBLNAME_계정원장 &
+            " where 자료종류='0' and 전표번호=" & 전표.전표번호))
+        Assert.Empty(m_대화상자)
+    End Sub
+End Class
