@@ -852,10 +852,10 @@ Public Class cls상품분류별가격등급
                 With tree상품분류
                     ' The parent is looked up only when the level changes. Consecutive rows of one
                     ' level are therefore placed under the same parent.
+                    If lev >= 1 Then    ''1단계 이상
+                        saveLevel(lev - 1) = checknull(dr.Item("상품분류코드"), "S")
+                    End If
                     If lev <> n단계 Then
-                        If lev >= 1 Then    ''1단계 이상
-                            saveLevel(lev - 1) = checknull(dr.Item("상품분류코드"), "S")
-                        End If
                         str상위코드 = checknull(dr.Item("상품분류상위코드"), "S")
                         ' A row above level 1 with no parent code falls back to the last code read
                         ' one level up.
