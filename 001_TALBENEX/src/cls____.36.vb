@@ -1657,8 +1657,8 @@ lb_exit:
 
                 With tree상품분류
 
+                    If n현재단계 >= 1 Then strParents(n현재단계 - 1) = cls공통.checknull(rs.Item("상품분류코드"), "S")
                     If n현재단계 <> old상품분류단계 Then
-                        If n현재단계 >= 1 Then strParents(n현재단계 - 1) = cls공통.checknull(rs.Item("상품분류코드"), "S")
 
                         str상위코드 = cls공통.checknull(rs.Item("상품분류상위코드"), "S")
                         ' With no stored parent code, the parent falls back to the code remembered
