@@ -116,12 +116,13 @@ Partial Public Class cls데이터테이블
                 mDataSet.Clear()
             Next
             If bmycmd Then
-                DatabaseManager.commitTrans()
+                bRtn = DatabaseManager.commitTrans()
+            Else
+                bRtn = True
             End If
             ' Clearing the flag after commit keeps the rollback check after the Try from firing on
             ' success.
             bmycmd = False
-            bRtn = True
 
         Catch ex As Exception
             If bmycmd Then
@@ -243,8 +244,9 @@ Partial Public Class cls데이터테이블
             Next
             If bmycmd Then
                 bRtn = DatabaseManager.commitTrans()
+            Else
+                bRtn = True
             End If
-            bRtn = True
 
         Catch ex As Exception
             If bmycmd Then
@@ -377,8 +379,9 @@ Partial Public Class cls데이터테이블
             Next
             If bmycmd Then
                 bRtn = DatabaseManager.commitTrans()
+            Else
+                bRtn = True
             End If
-            bRtn = True
 
         Catch ex As Exception
             bRtn = False
@@ -530,8 +533,9 @@ Partial Public Class cls데이터테이블
             Next
             If bmycmd Then
                 bRtn = DatabaseManager.commitTrans()
+            Else
+                bRtn = True
             End If
-            bRtn = True
 
         Catch ex As Exception
             If bmycmd Then
@@ -652,8 +656,9 @@ Partial Public Class cls데이터테이블
             Next
             If bmycmd Then
                 bRtn = DatabaseManager.commitTrans()
+            Else
+                bRtn = True
             End If
-            bRtn = True
 
         Catch ex As Exception
             bRtn = False
