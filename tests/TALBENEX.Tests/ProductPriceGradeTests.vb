@@ -65,4 +65,17 @@ Public Class ProductPriceGradeTests
             f.Close()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub AChildWithNoParentCodeGoesUnderTheLastClassOfTheLevelAbove()
+        ' Issue 47: two classes of level 1 in a row; the level-2 class after them has no stored
+        ' parent code and belongs under the second.
+        StartDatabaseFixture.execute("INSERT INTO " & cls상품분류.TBLNAME_상품분류 & " (상품분류코드, 상품분류명, 상품분류단계, 상품분류상위코드, 상품분류폐기여부)" &
+                                     " VALUES ('901', '가구', 1, '', 'N'), ('902', '문구', 1, '', 'N'), ('902001', '연필', 2, '', 'N')")
+        Dim tree As New Infragistics.Win.UltraWinTree.UltraTree
+        Dim images As New ImageList
+        images.Images.Add(New Drawing.Bitmap(4, 4))
+        Assert.True(New cls상품분류별가격등급("").loadTree상품분류(tree, images, 0, False))
+        Assert.Equal("902", tree.GetNodeByKey("902001").Parent.Name)
+    End Sub
 End Class
