@@ -56,4 +56,21 @@ Public Class DataFaultsTests
         Assert.True(m_대화상자.Count = 0, String.Join(" | ", m_대화상자.ToArray()))
         Assert.Equal(1, 행수)
     End Sub
+
+    <Fact>
+    Public Sub ThePatchAddsTheVatFlagToTheDanawaOrderTable()
+        ' Issue 47: on MySQL the character set clause must come before NULL DEFAULT 'N'.
+        Dim str컬럼 As String = "SELECT COUNT(*) FROM information_schema.COLUMNS WHERE TABLE_SCHEMA='" & StartDatabaseFixture.DB명 &
+            "' AND TABLE_NAME='" & cls다나와매출주문서.TBLNAME_다나와매출주문서.Split("."c).Last() & "' AND COLUMN_NAME='부가세포함여부'"
+        Assert.Equal("0", StartDatabaseFixture.값(str컬럼))
+        ' As the start runs its patches: on the MySQL connection it opens first.
+        Dim cDB As New cls데이터테이블("")
+        Assert.True(cDB.openMySQL(""))
+        Try
+            Assert.True(cDB.alterTable다나와매출주문서(""), String.Join(" | ", m_대화상자.ToArray()))
+        Finally
+            cDB.closeMySQL()
+        End Try
+        Assert.Equal("1", StartDatabaseFixture.값(str컬럼))
+    End Sub
 End Class
