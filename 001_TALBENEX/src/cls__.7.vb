@@ -286,7 +286,11 @@ Partial Public Class cls전표
 			If 검색조건.품목포함검색 Then
 				With g_작업환경.m_cls상품마스터_필드정보
 					strbCondition &= " left join " & cls상품마스터.TBLNAME_상품마스터 & " 상품"
-					strbCondition &= "    on 수불.상품코드=상품." & .상품코드
+					If .상품코드 <> "" Then
+						strbCondition &= "    on 수불.상품코드=상품." & .상품코드
+					Else
+						strbCondition &= "    on 1=0"
+					End If
 				End With
 			End If
 			If 검색조건.b오류전표 Then
