@@ -177,7 +177,7 @@ Partial Public Class cls카드내역
                     If n입출금금액 <> 0 Then
                         n입출금금액 -= CDbl(cls공통.checknull(odbcreader("카드수수료"), "D"))
                     End If
-                    d총매입금액 = d총매입금액 = n거래금액
+                    d총매입금액 = d총매입금액 + n거래금액
 
                     n카드수수료율 = CDbl(cls공통.checknull(odbcreader.GetValue(odbcreader.GetOrdinal("카드수수료율")), "D"))
 
