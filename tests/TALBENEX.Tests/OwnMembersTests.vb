@@ -408,6 +408,13 @@ Public Class EstimateAndVoucherStepTests
     End Sub
 
     <Fact>
+    Public Sub TheQuoteTotalInWordsTakes만OnlyWithItsDigits()
+        ' The quote print writes its total as 일금…정.
+        Assert.Equal("일억원", cls공통.get한글금액(100000000))
+        Assert.Equal("일억이천만원", cls공통.get한글금액(120000000))
+    End Sub
+
+    <Fact>
     Public Sub WithoutAnAccountTheBankNameAndAmountAreCleared()
         Using frm As New VoucherEntryForm
             컨트롤(Of ComboBox)(frm, "cb계좌번호").Text = ""
