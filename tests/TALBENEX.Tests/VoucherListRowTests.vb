@@ -23,4 +23,21 @@ Public Class VoucherListRowTests
             f.Close()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub TheTotalMismatchSearchSkipsVouchersWhoseLinesAddUp()
+        Dim f As Form = 메뉴("2100")
+        Dim b분리 As Boolean = g_작업환경.DB분리여부_거래처마스터
+        Try
+            ' The usual setting: the customer master in the company database. The purchase (voucher 1)
+            ' totals 8,800 in the voucher and in its ledger lines alike.
+            g_작업환경.DB분리여부_거래처마스터 = False
+            호출(f, "process합계금액불일치검색")
+            Assert.Equal(0, CType(f.Controls.Find("spread전표리스트", True)(0), FarPoint.Win.Spread.FpSpread).ActiveSheet.RowCount)
+            Assert.Empty(m_대화상자)
+        Finally
+            g_작업환경.DB분리여부_거래처마스터 = b분리
+            f.Close()
+        End Try
+    End Sub
 End Class
