@@ -456,7 +456,7 @@ Partial Public Class cls매입매출장
                     dt = Date.Parse(cls공통.checknull(iDr.Item("거래일자"), "S"))
                     ' Seeding n월 with the first row's month stops a subtotal row from appearing
                     ' before the first movement.
-                    n월 = dt.Month
+                    n월 = dt.Year * 100 + dt.Month
 
                 End If
 
@@ -587,10 +587,10 @@ Partial Public Class cls매입매출장
 
 
                 dt = Date.Parse(cls공통.checknull(iDr.Item("거래일자"), "S"))
-                nJ = dt.Month
+                nJ = dt.Year * 100 + dt.Month
 
                 ' The subtotal for the previous month is emitted before this row's quantities are
-                ' added, so the current row opens the new month. Only the month number is
+                ' added, so the current row opens the new month. The year and month are
                 ' compared.
                 If n월 <> nJ And Not 검색조건.b최근거래순서 And 검색조건.b월계표시 Then
 
