@@ -284,7 +284,7 @@ Partial Public Class cls매입매출장
                     If row_index = 1 Then
                         cls이월수량.copyto(cls누계)
                         cls월계.init()
-                        n월_지정 = DateTime.Parse(cls공통.checknull(dbRd.GetValue(dbRd.GetOrdinal("거래일자")), "S")).Month
+                        n월_지정 = CInt(DateTime.Parse(cls공통.checknull(dbRd.GetValue(dbRd.GetOrdinal("거래일자")), "S")).ToString("yyyyMM"))
 
                     End If
                     ' Per-slip buckets are reset for each row, so exactly one bucket holds this
@@ -366,7 +366,7 @@ Partial Public Class cls매입매출장
                     cls전표수량.재고수량 = cls전표수량.매입 - cls전표수량.매출 - cls전표수량.AS선출고 - cls전표수량.AS교체 - cls전표수량.자체소모 + cls전표수량.재고조정 + cls전표수량.재고이동 + cls전표수량.정상품전환 + cls전표수량.사업장입고 - cls전표수량.사업장출고
                     cls전표수량.실재고 = cls전표수량.재고수량 - cls전표수량.데모출입 - cls전표수량.위탁출입
 
-                    n월 = DateTime.Parse(cls공통.checknull(dbRd.GetValue(dbRd.GetOrdinal("거래일자")), "S")).Month
+                    n월 = CInt(DateTime.Parse(cls공통.checknull(dbRd.GetValue(dbRd.GetOrdinal("거래일자")), "S")).ToString("yyyyMM"))
                     ' A month change is detected only when the next slip arrives, so the subtotal
                     ' for the previous month goes into the row just added for this slip. A fresh
                     ' row is then added for the slip itself.
