@@ -316,9 +316,9 @@ Partial Public Class cls매입매출장
                     If strOrder <> "" Then strOrder = strOrder & ","
                     strOrder = strOrder & " 상품." & .상품제조사
                 End If
-                If strOrder <> "" Then strOrder = strOrder & ","
-                ' 상품명 is always the last sort key, so strOrder is never empty at 292.
-                strOrder = strOrder & " 상품." & .상품명
+                If strOrder <> "" And .상품명 <> "" Then strOrder = strOrder & ","
+                ' 상품명, when mapped, is the last sort key.
+                If .상품명 <> "" Then strOrder = strOrder & " 상품." & .상품명
 
                 If strOrder <> "" Then strSQL = strSQL + " ORDER BY " & strOrder
             End With
