@@ -384,8 +384,10 @@ Partial Public Class cls매입매출장
                         sort1 = sort1 + " 상품." & .상품제조사
 
                     End If
-                    If sort1 <> "" Then sort1 += ","
-                    sort1 = sort1 + " 상품." & .상품명
+                    If .상품명 <> "" Then
+                        If sort1 <> "" Then sort1 += ","
+                        sort1 = sort1 + " 상품." & .상품명
+                    End If
 
                     If sort1 <> "" Then
                         sql = sql + ", " & sort1
