@@ -543,7 +543,7 @@ Partial Public Class cls매입매출장
             Dim strSQL As String = "SELECT ID FROM " & TBLNAME_매입매출장
             strSQL = strSQL & " WHERE 자료종류='0'"
             ' "Later" means a later trade date, or the same date with a higher slip number. The
-            ' check uses this instance's 거래일자, 전표번호 and 상품코드. Discarded rows are not excluded.
+            ' check uses this instance's 거래일자, 전표번호 and 상품코드. Discarded rows are left out.
             strSQL = strSQL & " AND (거래일자 > " & cls공통.getStrDate(거래일자, True)
             strSQL = strSQL & "        OR (거래일자 = " & cls공통.getStrDate(거래일자, True)
             strSQL = strSQL & "            AND 전표번호 > " & CStr(전표번호)
@@ -552,6 +552,7 @@ Partial Public Class cls매입매출장
             strSQL = strSQL & " AND 전표종류 IN ('" & cls전표종류.매입 & "'"
             strSQL = strSQL & "                , '" & cls전표종류.재고조정 & "')"
             strSQL = strSQL & " AND 상품코드='" & Replace(상품코드, "'", "''") & "'"
+            strSQL = strSQL & " AND 폐기여부='N'"
 
             cmd.CommandText = strSQL
             dtr = cmd.ExecuteReader
