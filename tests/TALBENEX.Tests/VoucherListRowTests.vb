@@ -40,4 +40,23 @@ Public Class VoucherListRowTests
             f.Close()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub TheVoucherLinesLoadWithTheProductMasterInTheCompanyDatabase()
+        Dim spread As New FarPoint.Win.Spread.FpSpread
+        spread.Sheets.Add(New FarPoint.Win.Spread.SheetView With {.ColumnCount = 18})
+        Dim fields As String() = {"ID", "상품분류명", "상품제조사", "상품모델명", "상품명", "상품규격", "상품단위", "창고명", "수량", "단가", "공급가",
+                                  "부가세", "합계금액", "손익금액", "비고", "상품코드", "이전단가", ""}
+        Dim d매출원가 As Double
+        Dim b분리 As Boolean = g_작업환경.DB분리여부_상품마스터
+        g_작업환경.DB분리여부_상품마스터 = False
+        Try
+            ' The purchase of 10 pens, voucher 1.
+            Assert.True(cls매입매출장.loadSpread매입매출장(spread, 0, fields, 18, Today, 1, cls전표종류.매입, d매출원가, 10))
+        Finally
+            g_작업환경.DB분리여부_상품마스터 = b분리
+        End Try
+        Assert.Equal("볼펜|10", spread.Sheets(0).Cells(0, 4).Text & "|" & spread.Sheets(0).Cells(0, 8).Text)
+        Assert.Empty(m_대화상자)
+    End Sub
 End Class
