@@ -1251,8 +1251,7 @@ returnLine:
 
             If b성공 Then
                 initData()
-                ' Only 상품명 is set. initData does not touch 상품코드, so the new row takes whatever
-                ' 상품코드 this object already holds.
+                Me.상품코드 = 운반비_명칭
                 Me.상품명 = 운반비_명칭
                 Me.소매가격 = d운반비_단가
                 update운반비 = Me.write레코드(DatabaseManager.cls기록종류.추가, False)
@@ -1348,9 +1347,7 @@ returnLine:
                     b성공 = odbcDR.HasRows
                     If b성공 Then
                         odbcDR.Read()
-                        ' This reads the current row from DT, not the row just found. So on the
-                        ' delete path str변경전 equals this row's own 만상_상품코드.
-                        str변경전 = checknull(DROW.Item("만상_상품코드"), "S")
+                        str변경전 = checknull(odbcDR.Item("만상_상품코드"), "S")
                     End If
                     odbcDR.Close()
 
@@ -1388,9 +1385,8 @@ returnLine:
                         odbcCmd.ExecuteNonQuery()
                     End If
 
-                    ' On the delete path str변경전 is this row's own code, so the master rename runs
-                    ' only for renamed rows that carry a master code. It never runs for deleted
-                    ' rows.
+                    ' On the delete path str변경전 is the kept row's code, so the master rename runs
+                    ' for rows that carry a master code when the kept row has none.
                     If str만상상품코드 <> "" And str변경전 = "" Then
                         '변경대상
                         '만상 상품의 상품명 변경 : 첫째 item 변경
