@@ -654,6 +654,8 @@ Public Class cls디어몰매출주문서
             ' Anything other than Y, after trimming and in any case, is stored as N.
             If s <> "Y" Then
                 승인여부 = "N"
+            Else
+                승인여부 = "Y"
             End If
 
             Call setodbcCmd(cmd, dr)
@@ -1174,7 +1176,7 @@ write_exit:
     End Function
 
     ''' <summary>
-    ''' Reads the first HTML table from the response into the sheet. Labels of the first row become
+    ''' Reads the first HTML table from the response, or from strHTMLFile when strURL is empty, into the sheet. Labels of the first row become
     ''' column labels, and later rows fill cells from sheet row 1.
     ''' </summary>
     Public Function loadHTML(ByRef spread As FarPoint.Win.Spread.FpSpread, ByVal strHTMLFile As String, ByVal strURL As String) As Boolean
@@ -1198,17 +1200,21 @@ write_exit:
             Dim pos1, pos2 As Integer
 
             spread.ActiveSheet.RowCount = 0
-            m_httpReq = Net.WebRequest.Create(strURL)
-            With m_httpReq
-                ' The connection is not reused, so each import opens a fresh one.
-                .KeepAlive = False
-                m_httpResp = .GetResponse()
-                If Not .HaveResponse Then
-                    GoTo read_exit
-                End If
-            End With
+            If strURL = "" Then
+                st_stream = New System.IO.FileStream(strHTMLFile, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+            Else
+                m_httpReq = Net.WebRequest.Create(strURL)
+                With m_httpReq
+                    ' The connection is not reused, so each import opens a fresh one.
+                    .KeepAlive = False
+                    m_httpResp = .GetResponse()
+                    If Not .HaveResponse Then
+                        GoTo read_exit
+                    End If
+                End With
 
-            st_stream = m_httpResp.GetResponseStream()
+                st_stream = m_httpResp.GetResponseStream()
+            End If
             ' The shop's page is decoded as euc-kr. Another encoding would garble the Korean
             ' labels, and checkFormat would map no columns.
             st = New System.IO.StreamReader(st_stream, System.Text.Encoding.GetEncoding("euc-kr"))
@@ -1443,12 +1449,12 @@ read_exit:
         Dim b운반비추가됨 As Boolean
         Try
             strURL = 디어몰_매출자료URL()
-            ' strID carries two comma-separated parts, sent as the id and pwd query values. The
-            ' date strings are passed through unchanged.
-            strURL = strURL & "?id=" & getSplitValue(strID, ",", 0)
-            strURL = strURL & "&pwd=" & getSplitValue(strID, ",", 1)
-            strURL = strURL & "&sdate=" & strStartDate
-            strURL = strURL & "&edate=" & strEndDate
+            ' strID carries two comma-separated parts, sent as the id and pwd query values. All
+            ' query values are URL-encoded.
+            strURL = strURL & "?id=" & System.Uri.EscapeDataString(getSplitValue(strID, ",", 0))
+            strURL = strURL & "&pwd=" & System.Uri.EscapeDataString(getSplitValue(strID, ",", 1))
+            strURL = strURL & "&sdate=" & System.Uri.EscapeDataString(strStartDate)
+            strURL = strURL & "&edate=" & System.Uri.EscapeDataString(strEndDate)
 
 
             success = loadHTML(spread, "", strURL)
@@ -1876,7 +1882,7 @@ import_exit:
 
             Dim b기존자료 As Boolean
             Dim b자료반영 As Boolean = True
-            Call checkFormat(spread)
+            Call checkFormat2(spread)
             Dim r As Integer
             With spread.ActiveSheet
                 r = .RowCount
