@@ -394,7 +394,7 @@ Public Class cls계산서품목리스트
         Dim strSQL As String
 
         Dim strTableName As String = ""
-        ' The prefix becomes "DB.owner." or, with no owner, "DB.." before the table name.
+        ' The prefix becomes "DB.owner." or, with no owner, "DB." before the table name.
         If Me.DB명 <> "" Then
             strTableName = Me.DB명
             If Me.DB소유자 <> "" Then
