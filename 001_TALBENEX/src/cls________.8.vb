@@ -171,6 +171,7 @@ Public Class cls일련번호발행대장
      Cmd.ExecuteNonQuery()
     End If
    End Try
+   bSuccess = True
   Catch ex As Exception
    resetodbcCmd(Cmd, dr)
    Throw New Exception(ex.ToString)
