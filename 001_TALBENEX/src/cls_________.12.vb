@@ -255,6 +255,8 @@ Partial Public Class cls오픈마켓매출주문서
         EXCEL_COL_LIST_오픈마켓사용자.상품명 = -1
         EXCEL_COL_LIST_오픈마켓사용자.수량 = -1
         EXCEL_COL_LIST_오픈마켓사용자.금액 = -1
+        EXCEL_COL_LIST_오픈마켓사용자.주문자 = -1
+        EXCEL_COL_LIST_오픈마켓사용자.수령자 = -1
         EXCEL_COL_LIST_오픈마켓사용자.전화번호 = -1
         EXCEL_COL_LIST_오픈마켓사용자.휴대전화 = -1
         EXCEL_COL_LIST_오픈마켓사용자.주소 = -1
