@@ -42,7 +42,7 @@ Partial Public Class cls오픈마켓매출주문서
                     For j = 0 To .ColumnCount - 1
                         ' Only columns 0 to 199 are searched for 사이트.
                         If j >= 200 Then
-                            Return False
+                            Exit For
                         End If
 
                         str = Trim(.Cells(i, j).Text)
@@ -333,11 +333,11 @@ Partial Public Class cls오픈마켓매출주문서
                                 ''값 읽기
                                 strBuffer = Trim(Mid(sReadLine, j + 1))
 
-                                ' A literal lowercase td opening that comes before the closing tag
+                                ' A td opening, in any case, that comes before the closing tag
                                 ' means the cell was not closed. The value then ends at that next
                                 ' opening instead.
-                                k = InStr(strBuffer, "<td>")
-                                j = InStr(strBuffer, "</td>")
+                                k = InStr(1, strBuffer, "<td>", CompareMethod.Text)
+                                j = InStr(1, strBuffer, "</td>", CompareMethod.Text)
                                 If k > 0 And j > k Then
                                     j = 0
                                 End If
@@ -347,7 +347,7 @@ Partial Public Class cls오픈마켓매출주문서
 
                                     sValue = Mid(strBuffer, 1, j - 1)
                                 Else
-                                    j = InStr(strBuffer, "<td>")
+                                    j = InStr(1, strBuffer, "<td>", CompareMethod.Text)
                                     If j > 0 Then
                                         sValue = Mid(strBuffer, 1, j - 1)
 
@@ -379,8 +379,8 @@ Partial Public Class cls오픈마켓매출주문서
                                                 Exit Do
                                             End If
 
-                                            k = InStr(sReadLine, "<td>")
-                                            j = InStr(sReadLine, "</td>")
+                                            k = InStr(1, sReadLine, "<td>", CompareMethod.Text)
+                                            j = InStr(1, sReadLine, "</td>", CompareMethod.Text)
 
                                             If k > 0 And j > k Then
                                                 j = 0
@@ -394,7 +394,7 @@ Partial Public Class cls오픈마켓매출주문서
                                                 strBuffer = ""
                                                 Exit Do
                                             ElseIf j < 1 Then
-                                                k = InStr(sReadLine, "<td>")
+                                                k = InStr(1, sReadLine, "<td>", CompareMethod.Text)
                                                 If k > 0 Then
                                                     sValue = sValue & Mid(sReadLine, 1, k - 1)
 
