@@ -281,7 +281,11 @@ Partial Public Class cls오픈마켓매출주문서
 
                 ' The tax is taken as the remainder, so 공급가액 + 세액 always equals 합계금액 exactly,
                 ' whatever rounding round_internal applies.
-                Me.공급가액 = cls작업환경.round_internal(Me.합계금액 / d부가세)
+                If b부가세포함단가 Then
+                    Me.공급가액 = cls작업환경.round_internal(Me.합계금액 / d부가세)
+                Else
+                    Me.공급가액 = Me.합계금액
+                End If
                 Me.세액 = Me.합계금액 - Me.공급가액
                 ' The approval and voucher fields start empty, with the year-1 marker and 0,
                 ' for each imported row.
@@ -575,6 +579,7 @@ Partial Public Class cls오픈마켓매출주문서
             '      Exception
             '---------------------------------------------------------------------------
             Call DatabaseManager.resetodbcCmd(odbccmd, odbcdr)
+            spread.Cursor = System.Windows.Forms.Cursors.Default
             Throw New Exception(ex.ToString)
         End Try
 goto_Exit:
