@@ -477,7 +477,7 @@ Partial Public Class cls오픈마켓매출주문서
                         ' Points, e-money, coupon and other discounts are stored as quantity -1
                         ' lines with no tax. An amount of 3000 therefore gives a 합계금액 of -3000,
                         ' which reduces the order total.
-                        If b라인확인 = True And 사용적립금 <> 0 Then
+                        If b사용적립금추가 = True And b라인확인 = True And 사용적립금 <> 0 Then
                             With obj상품
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
@@ -496,7 +496,7 @@ Partial Public Class cls오픈마켓매출주문서
 
                         End If
 
-                        If b라인확인 = True And 사용이머니 <> 0 Then
+                        If b사용이머니추가 = True And b라인확인 = True And 사용이머니 <> 0 Then
                             With obj상품
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
@@ -515,7 +515,7 @@ Partial Public Class cls오픈마켓매출주문서
 
                         End If
 
-                        If b라인확인 = True And 사용쿠폰금액 <> 0 Then
+                        If b사용쿠폰추가 = True And b라인확인 = True And 사용쿠폰금액 <> 0 Then
                             With obj상품
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
@@ -533,7 +533,7 @@ Partial Public Class cls오픈마켓매출주문서
                             End With 'obj
                         End If
 
-                        If b라인확인 = True And 기타할인금액 <> 0 Then
+                        If b기타할인금액 = True And b라인확인 = True And 기타할인금액 <> 0 Then
                             With obj상품
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
