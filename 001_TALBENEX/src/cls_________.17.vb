@@ -402,8 +402,12 @@ Partial Public Class cls오픈마켓매출주문서
                         strTemp = checknull(spread.ActiveSheet.GetValue(i_row, EXCEL_COL_LIST_11번가.판매단가), "S").Replace("&nbsp;", "")
                         ' The unit price comes from the paid amount less shipping, spread over the
                         ' quantity. For example, 33000 paid, 3000 shipping and 2 units give 단가
-                        ' 15000 and 합계금액 30000. If 수량 is 0, the Double division does not throw.
-                        .단가 = (.결제금액 - .배송비) / .수량
+                        ' 15000 and 합계금액 30000. If 수량 is 0, 단가 is 0.
+                        If .수량 <> 0 Then
+                            .단가 = (.결제금액 - .배송비) / .수량
+                        Else
+                            .단가 = 0
+                        End If
                         .합계금액 = .수량 * .단가
                         ' The total is taken as VAT-inclusive. With a 10% rate, 30000 / 1.1 ≈
                         ' 27272.7 goes to round_internal. Tax is whatever remains, so 공급가액 + 세액
@@ -606,7 +610,7 @@ Partial Public Class cls오픈마켓매출주문서
                                 End With
                             End If
 
-                            If b_헤더확인 And (사용적립금 <> 0) Then
+                            If b사용적립금추가 And b_헤더확인 And (사용적립금 <> 0) Then
                                 With o_주문상품
                                     .initData()
                                     .오픈마켓번호 = Me.오픈마켓번호 : .주문번호 = Me.주문번호
@@ -620,7 +624,7 @@ Partial Public Class cls오픈마켓매출주문서
                                 End With
                             End If
 
-                            If b_헤더확인 And (사용이머니 <> 0) Then
+                            If b사용이머니추가 And b_헤더확인 And (사용이머니 <> 0) Then
                                 With o_주문상품
                                     .initData()
                                     .오픈마켓번호 = Me.오픈마켓번호 : .주문번호 = Me.주문번호
@@ -631,7 +635,7 @@ Partial Public Class cls오픈마켓매출주문서
                                     If b_Result = False Then Exit Try
                                 End With
                             End If
-                            If b_헤더확인 And (사용쿠폰금액 <> 0) Then
+                            If b사용쿠폰추가 And b_헤더확인 And (사용쿠폰금액 <> 0) Then
                                 With o_주문상품
                                     .initData()
                                     .오픈마켓번호 = Me.오픈마켓번호 : .주문번호 = Me.주문번호
@@ -642,7 +646,7 @@ Partial Public Class cls오픈마켓매출주문서
                                     If b_Result = False Then Exit Try
                                 End With
                             End If
-                            If b_헤더확인 And (기타할인금액 <> 0) Then
+                            If b기타할인금액 And b_헤더확인 And (기타할인금액 <> 0) Then
                                 With o_주문상품
                                     .initData()
                                     .오픈마켓번호 = Me.오픈마켓번호 : .주문번호 = Me.주문번호
@@ -673,6 +677,8 @@ Partial Public Class cls오픈마켓매출주문서
                 bTransBegined = False
 
                 Call DatabaseManager.resetodbcCmd(objOdbcCmd, objOdbcDataReader)
+                spread.Cursor = Cursors.Default
+                dlgStat.Visible = False
                 Throw New Exception(ex.ToString)
             End Try
 
