@@ -307,19 +307,13 @@ Partial Public Class cls오픈마켓매출주문서
 						수령인주소 = cls공통.checknull(spread.ActiveSheet.GetValue(i_row, EXCEL_COL_LIST_오픈마켓사용자.주소), "S").Replace("&nbsp;", "")
 
 					판매자메모 = "" '판매자메모
-					' The default fee passed in is discarded for every order. Only the sheet's 배송비
-					' column can set it.
-					d운반비단가 = 0
+					' The sheet's 배송비 column, when present, replaces the default fee passed in.
 					If EXCEL_COL_LIST_오픈마켓사용자.배송비 <> -1 Then
 
 						strDate = cls공통.checknull(spread.ActiveSheet.GetValue(i_row, EXCEL_COL_LIST_오픈마켓사용자.배송비), "S").Replace("&nbsp;", "")
 
 						배송비 = cls공통.checknull(strDate, "D")
 						d운반비단가 = 배송비
-						' The parameter stays False for all later rows. It suppresses the fee line
-						' at 544 and deletes any existing fee line at 432 for every following
-						' order.
-						b운반비추가 = False
 
 					End If
 
@@ -362,7 +356,7 @@ Partial Public Class cls오픈마켓매출주문서
 
 				합계금액 = 결제금액
 
-				단가 = 합계금액 / 수량
+				If 수량 <> 0 Then 단가 = 합계금액 / 수량
 
 				공급가액 = 합계금액
 				세액 = 0
@@ -720,6 +714,8 @@ Partial Public Class cls오픈마켓매출주문서
 
 			' Rethrowing skips Report_Exit. The caller receives a plain Exception carrying the
 			' original text.
+			spread.Cursor = System.Windows.Forms.Cursors.Default
+			dlgStat.Visible = False
 			Throw New Exception(excp.ToString)
 
 		End Try
