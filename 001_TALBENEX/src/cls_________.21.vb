@@ -271,7 +271,7 @@ Partial Public Class cls오픈마켓매출주문서
                         d후불광고비 += .후불광고비
 
                         If EXCEL_COL_LIST_스토어팜.정산금액 <> -1 Then
-                            strTmp = cls공통.checknull(spread.ActiveSheet.GetValue(lngRow2, cls오픈마켓매출주문서.EXCEL_COL_LIST_쿠팡.정산금액), "S").Replace("&nbsp;", "")
+                            strTmp = cls공통.checknull(spread.ActiveSheet.GetValue(lngRow2, cls오픈마켓매출주문서.EXCEL_COL_LIST_스토어팜.정산금액), "S").Replace("&nbsp;", "")
                             .결제금액 = CDbl(cls공통.checknull(strTmp, "D"))
                         Else
                             ' Without a settlement column, the payment amount is the order amount
@@ -396,9 +396,9 @@ Partial Public Class cls오픈마켓매출주문서
                     .단가 = .결제금액 / .수량
                     ' The total equals 결제금액 again, and the total read from the sheet above is not
                     ' kept. For example, 결제금액 22,000 with 수량 2 gives 단가 11,000 and 합계 22,000. With
-                    ' a VAT rate of 10, df is 1.1, so 공급가액 is 20,000 and 세액 is 2,000.
+                    ' VAT-inclusive prices and a VAT rate of 10, df is 1.1, so 공급가액 is 20,000 and 세액 is 2,000.
                     .합계금액 = .수량 * .단가
-                    .공급가액 = cls작업환경.round_internal(.합계금액 / df)
+                    .공급가액 = IIf(b부가세포함단가, cls작업환경.round_internal(.합계금액 / df), .합계금액)
                     .세액 = .합계금액 - .공급가액
 
                     '/* 전표 정보 */
