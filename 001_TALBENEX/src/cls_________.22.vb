@@ -42,15 +42,15 @@ Partial Public Class cls오픈마켓매출주문서
                     .주문자이메일 = cls공통.checknull(reader.Item("주문자이메일"), "S")
                     .주문자전화번호 = cls공통.checknull(reader.Item("주문자전화번호"), "S")
                     .주문자휴대폰 = cls공통.checknull(reader.Item("주문자휴대폰"), "S")
-                    .주문자우편번호 = cls공통.checknull(reader.Item("주문자휴대폰"), "S")
-                    .주문자주소 = cls공통.checknull(reader.Item("주문자휴대폰"), "S")
+                    .주문자우편번호 = cls공통.checknull(reader.Item("주문자우편번호"), "S")
+                    .주문자주소 = cls공통.checknull(reader.Item("주문자주소"), "S")
 
                     '사업자정보
-                    .주문자상호 = cls공통.checknull(reader.Item("주문자휴대폰"), "S")
-                    .주문자사업자번호 = cls공통.checknull(reader.Item("주문자휴대폰"), "S")
-                    .주문자대표자명 = cls공통.checknull(reader.Item("주문자휴대폰"), "S")
-                    .주문자업태 = cls공통.checknull(reader.Item("주문자휴대폰"), "S")
-                    .주문자종목 = cls공통.checknull(reader.Item("주문자휴대폰"), "S")
+                    .주문자상호 = cls공통.checknull(reader.Item("주문자상호"), "S")
+                    .주문자사업자번호 = cls공통.checknull(reader.Item("주문자사업자번호"), "S")
+                    .주문자대표자명 = cls공통.checknull(reader.Item("주문자대표자명"), "S")
+                    .주문자업태 = cls공통.checknull(reader.Item("주문자업태"), "S")
+                    .주문자종목 = cls공통.checknull(reader.Item("주문자종목"), "S")
 
                     '배송정보
                     .수령인명 = cls공통.checknull(reader.Item("수령인명"), "S")
