@@ -291,7 +291,8 @@ Partial Public Class cls오픈마켓매출주문서
                         d운반비단가 = .배송비
                         ' The fee is folded into both amounts before the unit price is derived.
                         ' For example, paid 20000 with fee 2500 and quantity 2 gives 결제금액 22500
-                        ' and 단가 11250.
+                        ' and 단가 11250. When fee lines are on, the product line leaves the fee
+                        ' out, because the fee line carries it.
                         .주문금액 += .배송비
                         .결제금액 += .배송비
                     End If
@@ -319,9 +320,9 @@ Partial Public Class cls오픈마켓매출주문서
                     '수량:
                     .수량 = CDbl(cls공통.checknull(strExcelText, "D"))
                     '단가:
-                    .단가 = CDbl(cls작업환경.format_internal_price(.결제금액 / .수량))
+                    .단가 = CDbl(cls작업환경.format_internal_price((.결제금액 - If(b운반비추가, .배송비, 0)) / If(.수량 = 0, 1, .수량)))
                     '합계금액:
-                    .합계금액 = .결제금액
+                    .합계금액 = .결제금액 - If(b운반비추가, .배송비, 0)
                     '공급가액:
                     .공급가액 = cls작업환경.round_internal(.합계금액 / n부가세율)
                     '세액:
@@ -465,10 +466,9 @@ Partial Public Class cls오픈마켓매출주문서
                                                    vbCrLf & _
                                                    "예) 상품명 A타입-2개" & vbCrLf & _
                                                    "2개 앞에 '-' 문자가 있어야 수량을 분리할 수 있습니다.", vbExclamation)
-                                            ' This Exit For leaves the row loop, not an inner
-                                            ' loop. The commit then runs with only the rows
-                                            ' processed so far.
-                                            Exit For
+                                            ' This ends the import without a commit, so the
+                                            ' rows processed so far are rolled back.
+                                            bSucc = False : GoTo ExitFunction
                                         End If
                                     End If
                                 End If
