@@ -40,6 +40,8 @@ Partial Public Class cls오픈마켓매출주문서
         Dim bExist상품 As Boolean = False
 
         Dim tmp주문번호 As String = ""
+        Dim prev주문키 As String = ""
+        Dim d기본운반비단가 As Double = d운반비단가
         Dim rowCount As Integer = 0
 
         ' This turns a percentage into a divisor. A rate of 10 gives 1.1.
@@ -301,15 +303,16 @@ Partial Public Class cls오픈마켓매출주문서
                             .배송비 = 0
                         End If
 
+                        d운반비단가 = d기본운반비단가
                         ' The 공급가 column is treated differently by market. For the 11st variants
                         ' it already includes the shipping fee, so 합계금액 is reduced at 370. For
                         ' every other market the fee is added on top of 결제금액 here.
                         If .배송비 <> 0 Then
                             If b운반비추가 Then
-                                ' This overwrites the ByVal parameter and keeps the value for
-                                ' later rows. A later 선불 row with a zero fee therefore gets a
-                                ' freight line at 480 priced at the last nonzero fee, or the
-                                ' default 2500.
+                                ' This overwrites the ByVal parameter for this row only. Each
+                                ' row starts again from the caller's value, so a 선불 row with a
+                                ' zero fee gets a freight line at 480 priced at that value, or
+                                ' the default 2500.
                                 d운반비단가 = .배송비
                             End If
 
@@ -360,9 +363,13 @@ Partial Public Class cls오픈마켓매출주문서
                         End Select
                     End If
 
-                    ' The VAT split is applied to every item line, whatever b부가세포함단가 says. That
-                    ' flag is only stored. With 합계금액 11000 and rate 10: 공급가액 10000, 세액 1000.
-                    .공급가액 = cls작업환경.round_internal(.합계금액 / d부가세율)
+                    ' The VAT split is applied only when b부가세포함단가 is True. With 합계금액 11000
+                    ' and rate 10: 공급가액 10000, 세액 1000.
+                    If b부가세포함단가 = True Then
+                        .공급가액 = cls작업환경.round_internal(.합계금액 / d부가세율)
+                    Else
+                        .공급가액 = .합계금액
+                    End If
                     .세액 = .합계금액 - .공급가액
                     ' With 합계금액 11000 and 수량 2, 단가 is 5500.
                     .단가 = CDbl(cls작업환경.format_internal_price(.합계금액 / .수량))
@@ -390,12 +397,20 @@ Partial Public Class cls오픈마켓매출주문서
                         End If
                     End If
 
-                    ' Stored item lines for this market and order number are deleted before they
-                    ' are rewritten from this row.
-                    bRet = lst매출주문상품.delete레코드BY주문번호(Me.오픈마켓번호, Me.주문번호)
-                    If bRet = False Then
-                        GoTo Exit_Function
+                    ' Stored item lines for this market and order number are deleted once, at the
+                    ' first row of the order, before they are rewritten from the sheet.
+                    Dim cur주문키 As String = CStr(Me.오픈마켓번호) & vbTab & Me.주문번호
+                    If cur주문키 <> prev주문키 Then
+                        bRet = lst매출주문상품.delete레코드BY주문번호(Me.오픈마켓번호, Me.주문번호)
+                        If bRet = False Then
+                            GoTo Exit_Function
+                        End If
+                    Else
+                        ' A later row of the same order adds its item line only. The freight and
+                        ' deduction lines were written at the order's first row.
+                        bExist상품 = False
                     End If
+                    prev주문키 = cur주문키
 
                     ' 갱신 is used when existing records should be updated. 추가 is used for plain
                     ' inserts.
@@ -480,8 +495,8 @@ Partial Public Class cls오픈마켓매출주문서
                         End With
                     End If
 
-                    ' bExist상품 is set True again at 391 for every row, so the extra lines below
-                    ' are written once per sheet row.
+                    ' bExist상품 stays True only at the first row of an order, so the extra lines
+                    ' below are written once per order.
                     If bExist상품 = True Then
                         bExist상품 = False
                         If b운반비추가 = True And d운반비단가 <> 0 Then
