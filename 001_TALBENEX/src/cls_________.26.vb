@@ -184,7 +184,7 @@ Partial Public Class cls오픈마켓매출주문서
                             COL_LIST_정산.주문상태 = alpCount
                         Case "구매확정일자"
                             COL_LIST_정산.구매확정일자 = alpCount
-                        Case "취소/반품 완료일자"
+                        Case "취소/반품완료일자", "취소/반품 완료일자"
                             COL_LIST_정산.취소반품 = alpCount
                         Case "건별정산금액", "건별 정산금액"
                             COL_LIST_정산.건별정산금액 = alpCount
@@ -196,7 +196,7 @@ Partial Public Class cls오픈마켓매출주문서
                             COL_LIST_정산.결제수수료 = alpCount
                         Case "판매수수료"
                             COL_LIST_정산.판매수수료 = alpCount
-                        Case "네이버마일리지 공제(상품주문)"
+                        Case "네이버마일리지공제(상품주문)", "네이버마일리지 공제(상품주문)"
                             COL_LIST_정산.네이버마일리지공제 = alpCount
 
 
