@@ -197,7 +197,10 @@ Partial Public Class cls오픈마켓매출주문서
 
                 d건별정산금액합 = 0
 
-                For rowXL As Integer = nRow To nTotalRow - 1
+                ' One blank row below the data lets the grouped formats close their last group.
+                .ActiveSheet.RowCount = nTotalRow + 1
+
+                For rowXL As Integer = nRow To nTotalRow
 
                     Dim strNO As String
                     Dim str상품주문번호 As String = ""
@@ -230,8 +233,8 @@ Partial Public Class cls오픈마켓매출주문서
                             ' The scan stops on a blank key only while no group is open. With
                             ' an open group (sum not zero), the blank row is processed
                             ' instead: its empty key differs from strPrev주문번호, which closes
-                            ' and writes the last group. The final group is written only if
-                            ' such a following row exists within RowCount.
+                            ' and writes the last group. A blank row is added below the sheet
+                            ' data before the scan, so such a following row always exists.
                             If d건별정산금액합 = 0 And str상품주문번호 = "" And strNO <> "합계" Then
                                 ' Exit For here sits inside the Select Case, so it ends the
                                 ' whole rowXL scan, not just this row. The same holds for
