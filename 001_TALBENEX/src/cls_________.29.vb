@@ -232,13 +232,14 @@ Public Class cls상품분류_필드정보
                     Next
                 Next
                 dt.Clear()
+                loadSpread = True
             End With
         Catch ex As Exception
             loadSpread = False
-            setodbcCmd(cmd, dr)
+            resetodbcCmd(cmd, dr)
             Throw New Exception(ex.ToString)
         End Try
-        setodbcCmd(cmd, dr)
+        resetodbcCmd(cmd, dr)
 
     End Function
 End Class
