@@ -1183,6 +1183,11 @@ Public Class cls계정일계
         Catch ex As Exception
             b_result = False
             Call resetodbcCmd(odbcCmd, odbcReader)
+            Call resetodbcCmd(odbcCmd_insert, odbcReader)
+            If Not sb1 Is Nothing AndAlso Not pb Is Nothing Then
+                pb.Visible = False
+                sb1.Refresh()
+            End If
             ' The last SQL text is appended so the message shows which statement failed.
             Throw New Exception(ex.ToString & vbCrLf & vbCrLf & dbCmd)
         End Try
@@ -1629,6 +1634,7 @@ Public Class cls계정일계
                 dbCmd = dbCmd & " AND A.거래일자 <=" & DATE_QT & cls기준일자종류.현재 & DATE_QT
                 dbCmd = dbCmd & " AND A.폐기여부='N'"
                 dbCmd = dbCmd & ") C WHERE C.일마감여부='N' OR C.일마감여부 IS NULL"
+                dbCmd = dbCmd & " ORDER BY C.거래일자"
 
                 '아래는 1년치 전체를 계산하는 것이므로 전표입력시 무조건 실행되어서는 안된다.
                 odbcCmd.CommandText = dbCmd
@@ -1769,6 +1775,7 @@ Public Class cls계정일계
         Catch ex As Exception
             If Not frmXX Is Nothing Then
                 frmXX.Visible = False
+                frmXX.Dispose()
             End If
             b_result = False
 
