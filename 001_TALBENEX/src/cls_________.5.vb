@@ -41,8 +41,8 @@ Partial Public Class cls종합쇼핑몰매출주문서
             End If
             ' strID holds the login as an "id,password" pair: field 0 is the id and field 1 is the
             ' password, and both go into the query string.
-            strURL = strURL & "?id=" & cls공통.getSplitValue(strID, ",", 0)
-            strURL = strURL & "&pwd=" & cls공통.getSplitValue(strID, ",", 1)
+            strURL = strURL & "?id=" & Uri.EscapeDataString(cls공통.getSplitValue(strID, ",", 0) & "")
+            strURL = strURL & "&pwd=" & Uri.EscapeDataString(cls공통.getSplitValue(strID, ",", 1) & "")
             ' The export expects compact dates, so "yyyy-MM-dd" is sent as "yyyyMMdd".
             strURL = strURL & "&sdate=" & strStartDate.Replace("-", "")
             strURL = strURL & "&edate=" & strEndDate.Replace("-", "")
