@@ -90,11 +90,10 @@ Partial Public Class cls오픈마켓매출주문서
                 Exit Function
             End If
             For col = 0 To sheet.ColumnCount - 1
-                ' On a sheet wider than 200 columns, a row without "선택" in its first 200 cells
-                ' fails the check. Later rows are not searched.
+                ' On a sheet wider than 200 columns, only the first 200 cells of each row are
+                ' searched. The search then moves on to the next row.
                 If col >= 200 Then
-                    checkFormat_G마켓 = False
-                    Exit Function
+                    Exit For
                 End If
                 If Trim(sheet.Cells(row, col).Text) = "선택" Then
                     blnFound = True
