@@ -191,6 +191,7 @@ Public Class cls거래처별상품별집계표
 
 			If Not g_canDoQuery(scrid) Then
 				MsgBox("잠시 후에 다시 시도하여주십시오.", MsgBoxStyle.Information)
+				prgbar.Dispose()
 				Return False
 			End If
 
@@ -265,7 +266,7 @@ Public Class cls거래처별상품별집계표
 							str상품마스터_상품분류 = str상품마스터_상품분류 & " '' as 상품분류코드"
 							str상품마스터_상품분류 = str상품마스터_상품분류 & ", '' as 상품분류명"
 							Sqry상품분류 = ""
-							str상품마스터_상품분류명 = "'"
+							str상품마스터_상품분류명 = ""
 						End If
 					End With
 
@@ -558,7 +559,7 @@ Public Class cls거래처별상품별집계표
 		Catch e As Exception
 			ret_val = False
 			resetodbcCmd(odbcCmd, odbcReader)
-			prgbar.Visible = False
+			prgbar.Dispose()
 			If sb1 IsNot Nothing Then
 				sb1.Refresh()
 			End If
@@ -566,7 +567,7 @@ Public Class cls거래처별상품별집계표
 		End Try
 		' This is the normal-path cleanup, identical to the failure path.
 		resetodbcCmd(odbcCmd, odbcReader)
-		prgbar.Visible = False
+		prgbar.Dispose()
 		If sb1 IsNot Nothing Then
 			sb1.Refresh()
 		End If
@@ -628,6 +629,7 @@ Public Class cls거래처별상품별집계표
 
 			If Not g_canDoQuery(scrid) Then
 				MsgBox("잠시 후에 다시 시도하여주십시오.", MsgBoxStyle.Information)
+				prgbar.Dispose()
 				Return False
 			End If
 
@@ -690,7 +692,7 @@ Public Class cls거래처별상품별집계표
 							str상품마스터_상품분류 = str상품마스터_상품분류 & " '' as 상품분류코드"
 							str상품마스터_상품분류 = str상품마스터_상품분류 & ", '' as 상품분류명"
 							Sqry상품분류 = ""
-							str상품마스터_상품분류명 = "'"
+							str상품마스터_상품분류명 = ""
 						End If
 					End With
 
@@ -910,14 +912,14 @@ Public Class cls거래처별상품별집계표
 		Catch e As Exception
 			ret_val = False
 			resetodbcCmd(odbcCmd, odbcReader)
-			prgbar.Visible = False
+			prgbar.Dispose()
 			If sb1 IsNot Nothing Then
 				sb1.Refresh()
 			End If
 			Throw New Exception(e.ToString)
 		End Try
 		resetodbcCmd(odbcCmd, odbcReader)
-		prgbar.Visible = False
+		prgbar.Dispose()
 		If sb1 IsNot Nothing Then
 			sb1.Refresh()
 		End If
