@@ -324,6 +324,7 @@ Public Class cls거래처별매입매출현황
                         If n운반비라인수 >= spread매입매출현황.ActiveSheet.RowCount Then
                             spread매입매출현황.ActiveSheet.AddRows(n운반비라인수, 1)
                         End If
+                        spread매입매출현황.ActiveSheet.ClearRange(n운반비라인수, 0, 1, COL_COUNT, True)
 
                         spread매입매출현황.ActiveSheet.Cells(n운반비라인수, cls거래처별매입매출현황.COL_상품명).Text = "운반비-" & cls운반비부담.get명칭(strOther)
                         spread매입매출현황.ActiveSheet.Cells(n운반비라인수, cls거래처별매입매출현황.COL_매출수량).Text = "1"

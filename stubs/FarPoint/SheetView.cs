@@ -234,6 +234,13 @@ namespace FarPoint.Win.Spread
         public void SetText(int row, int column, string value) => GetCell(row, column).Text = value;
         public void SetFormula(int row, int column, string value) => GetCell(row, column).Formula = value;
 
+        /// <summary>Empties the cells of the range (data only: styles stay either way here).</summary>
+        public void ClearRange(int row, int column, int rowCount, int columnCount, bool dataOnly)
+        {
+            for (int r = row; r < row + rowCount; r++)
+                for (int c = column; c < column + columnCount; c++) GetCell(r, c).Value = null;
+        }
+
         /// <summary>True where the user may change the cell: an unprotected sheet, or an unlocked cell.
         /// The select modes take no typing, but a check box there still toggles (check true).</summary>
         internal bool CanEdit(int row, int column, bool check = false)
