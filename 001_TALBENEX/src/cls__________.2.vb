@@ -645,6 +645,8 @@ Partial Public Class cls종합쇼핑몰매출주문서
             If str승인여부 <> "Y" Then
                 '@ 기본값 N로
                 Me.승인여부 = "N"
+            Else
+                Me.승인여부 = "Y"
             End If
 
             setodbcCmd(odbc_cmd, odbc_reader)
