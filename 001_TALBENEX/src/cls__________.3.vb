@@ -436,6 +436,7 @@ Partial Public Class cls종합쇼핑몰매출주문서
                     Dim respStream As Stream = m_httpResp.GetResponseStream()
                     Dim sr As StreamReader = New StreamReader(respStream, System.Text.Encoding.GetEncoding("euc-kr"))
                     Dim strMsg As String = sr.ReadLine()
+                    sr.Close()
                     ' Closed so that its connection goes back: Mono keeps two per server.
                     m_httpResp.Close()
 
@@ -569,6 +570,9 @@ Partial Public Class cls종합쇼핑몰매출주문서
                                         If Trim(line) <> "" Then b읽기 = False
                                         nStep = nStep + 1
                                         rpos = 0
+                                    Else
+                                        line = Mid(line, i2 + 1)
+                                        If Trim(line) <> "" Then b읽기 = False
                                     End If
                                 Case 2 : '// title 태그
                                     b읽기 = True
@@ -678,6 +682,7 @@ Partial Public Class cls종합쇼핑몰매출주문서
                             End Select
                         Else
                             line = line + getLine(sr)
+                            b읽기 = True
                         End If
                     End While
                     sht = Nothing
@@ -749,6 +754,7 @@ Partial Public Class cls종합쇼핑몰매출주문서
             End Select
         Next
 
+        b결과 = True
         sht = Nothing
 
         Return b결과
