@@ -39,13 +39,13 @@ Partial Public Class cls종합쇼핑몰매출주문서
             ' strID holds the id and the password separated by a comma. The first part is the id
             ' and the second is the password.
             strURL = strURL & "?id=" & getSplitValue(strID, ",", 0)
-            strURL = strURL & "&pwd=" & getSplitValue(strID, ",", 1)
+            strURL = strURL & "&pwd=" & UrlEncode(getSplitValue(strID, ",", 1))
 
             If str거래처코드 <> "" Then
                 ' The name is sent only together with a code. A name given without a code is
                 ' ignored.
-                strURL = strURL & "&ccode=" & str거래처코드       '2015.04.21 거래처코드 추가
-                strURL = strURL & "&cname=" & str거래처명       '2015.04.21 거래처명 추가
+                strURL = strURL & "&ccode=" & UrlEncode(str거래처코드)       '2015.04.21 거래처코드 추가
+                strURL = strURL & "&cname=" & UrlEncode(str거래처명)       '2015.04.21 거래처명 추가
             End If
 
             ' Old rows are cleared first so that a failed or short load does not count leftover
@@ -126,6 +126,7 @@ Partial Public Class cls종합쇼핑몰매출주문서
                     ' blank are skipped.
                     If Trim(.거래처코드) <> "" Or Trim(.거래처명) <> "" Then
                         If .write거래처마스터레코드(cls거래처, DatabaseManager.cls기록종류.갱신, False) = False Then
+                            bRet = False
                             GoTo reset_object
                         End If
                     End If
@@ -158,6 +159,7 @@ reset_object:
         If bTransBegin And bRet = False Then rollbackTrans()
 
         frm.Hide()
+        frm.Dispose()
 
         Return bRet
     End Function
@@ -357,6 +359,7 @@ reset_object:
                         .만상등록여부 = "N"
 
                         If .write레코드(DatabaseManager.cls기록종류.갱신, False) = False Then
+                            bRet = False
                             GoTo reset_object
                         End If
 
@@ -368,16 +371,17 @@ reset_object:
                         cls상품분류.상품분류단계 = .분류단계
 
                         If cls상품분류.write상품분류레코드(cls상품분류, DatabaseManager.cls기록종류.갱신, False) = False Then
+                            bRet = False
                             GoTo reset_object
                         End If
 
                         ' The registered flag is set before the matched flag, each with its own
                         ' update. Either failure ends the import.
                         .만상등록여부 = "Y"
-                        If .update만상등록여부() = False Then GoTo reset_object
+                        If .update만상등록여부() = False Then bRet = False : GoTo reset_object
 
                         .매칭여부 = "Y"
-                        If .update만상상품분류() = False Then GoTo reset_object
+                        If .update만상상품분류() = False Then bRet = False : GoTo reset_object
 
                     End If
                 End With
@@ -405,6 +409,7 @@ reset_object:
         If bTransBegin And bRet = False Then rollbackTrans()
 
         frm.Hide()
+        frm.Dispose()
 
         Return bRet
     End Function
@@ -626,10 +631,14 @@ reset_object:
                         End If
 
                         .만상등록여부 = "Y"
-                        If .update만상등록여부() = False Then GoTo reset_object
+                        If .update만상등록여부() = False Then
+                            Throw New Exception("만상등록여부 갱신 중 오류가 발생되었습니다.")
+                        End If
 
                         .매칭여부 = "Y"
-                        If .update만상상품정보() = False Then GoTo reset_object
+                        If .update만상상품정보() = False Then
+                            Throw New Exception("매칭여부 갱신 중 오류가 발생되었습니다.")
+                        End If
                     End If
                 End With
             Next
@@ -642,6 +651,7 @@ reset_object:
             bRet = True
 
         Catch ex As Exception
+            bRet = False
             If bTransBegin Then rollbackTrans()
             bTransBegin = False
             resetodbcCmd(odCmd1, odRd1)
@@ -657,6 +667,7 @@ reset_object:
         If bTransBegin Then rollbackTrans()
 
         frm.Hide()
+        frm.Dispose()
 
         Return bRet
     End Function
