@@ -154,7 +154,7 @@ Public Class cls상품마스터_필드정보_가져오기
     Public Function loadSpread(ByVal scrid As String, _
                              ByRef spread As FarPoint.Win.Spread.FpSpread) As Boolean
         Dim odad As New OdbcDataAdapter
-        Dim bln상품마스터_필드정보_조회 As Boolean
+        Dim bln상품마스터_필드정보_조회 As Boolean = True
 
         Dim odcmd As OdbcCommand
         Dim odrd As OdbcDataReader
