@@ -171,6 +171,7 @@ Public Class cls대차대조표
         Try
             ' Each page starts at a multiple of ROW_COUNT. Example: page 2 starts at grid row 53.
             m_row = (m_pageNo - 1) * ROW_COUNT
+            m_oldPageNo = m_pageNo
             With m_spread.ActiveSheet
                 .Rows(m_row).CellType = tcell
                 .Rows(m_row).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
@@ -300,6 +301,9 @@ Public Class cls대차대조표
             n분류레벨 = 계정과목분류레벨
         End If
         With m_spread.ActiveSheet
+            If .RowCount < (Fix((m_row + 2) / ROW_COUNT) + 1) * ROW_COUNT Then
+                .RowCount = (Fix((m_row + 2) / ROW_COUNT) + 1) * ROW_COUNT
+            End If
             .Rows(m_row).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
             .Rows(m_row).CellType = tcell
             ' Total rows pass False as the last border flag.
@@ -755,6 +759,12 @@ Public Class cls대차대조표
             계정명 = "자 본 총 계"
             당기잔액 = 당기자본총계
             전기잔액 = 전기자본총계
+            m_pageNo = Fix(m_row / ROW_COUNT) + 1
+            If m_pageNo <> m_oldPageNo Then
+                If m_oldPageNo <> -1 Then ret = drawFooter(m_oldPageNo)
+                If ret Then ret = drawHeader()
+                If Not ret Then GoTo gotoExit
+            End If
             ret = drawData()
             If Not ret Then
                 GoTo gotoExit
