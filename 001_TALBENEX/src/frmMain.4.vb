@@ -1082,13 +1082,12 @@ Partial Public Class frmMain
             Try
 
                 If g_작업환경.패치_상품일자별매입가격_재고수량 = False Then
-                    ' All four calls run on every startup until this flag is recorded. Each result
-                    ' overwrites the one before it, so only the last call decides whether the flag
-                    ' is written.
+                    ' All four calls run on every startup until this flag is recorded. The results
+                    ' are combined, so the flag is written only when all four calls succeed.
                     b변환매입매출데이터추가 = cDB.패치_상품일자별매입가격_수량(ScreenId)
-                    b변환매입매출데이터추가 = cDB.패치_상품일자별매입가격_재고수량(ScreenId)
-                    b변환매입매출데이터추가 = cDB.패치_상품일자별매입가격_전표종류(ScreenId)
-                    b변환매입매출데이터추가 = cDB.패치_상품일자별매입가격_매출가격세액미분리(ScreenId)
+                    b변환매입매출데이터추가 = cDB.패치_상품일자별매입가격_재고수량(ScreenId) And b변환매입매출데이터추가
+                    b변환매입매출데이터추가 = cDB.패치_상품일자별매입가격_전표종류(ScreenId) And b변환매입매출데이터추가
+                    b변환매입매출데이터추가 = cDB.패치_상품일자별매입가격_매출가격세액미분리(ScreenId) And b변환매입매출데이터추가
                     If b변환매입매출데이터추가 Then
 
                         g_작업환경.패치_상품일자별매입가격_재고수량 = True
