@@ -472,6 +472,7 @@ exit_sub:
         frm = New DiscountSalesForm
         ' The form is shown modally, so control returns only after it closes.
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub launch2939()
