@@ -98,6 +98,8 @@ Module 어음관련
             Catch ex As Exception
                 Delete어음대장레코드 = False
                 MsgBox(ex.ToString, MsgBoxStyle.Critical)
+            Finally
+                If Not cmd Is Nothing Then cmd.Dispose()
             End Try
         End Function
 
@@ -243,14 +245,14 @@ Module 어음관련
                                 "거래처코드=?," & _
                                 "어음종류=?," & _
                                 "액면가액=" & 어음대장.액면가액 & "," & _
-                                "발행일자=" & DATE_QT & 어음대장.발행일자.ToShortDateString & DATE_QT & "," & _
+                                "발행일자=" & str발행일자 & "," & _
                                 "발행인=?," & _
-                                "만기일자_지급일자=" & DATE_QT & 어음대장.만기일자_지급일자.ToShortDateString & DATE_QT & "," & _
+                                "만기일자_지급일자=" & str만기일자_지급일자 & "," & _
                                 "지급장소=?," & _
                                 "처리구분=?," & _
-                                "처리일자=" & DATE_QT & 어음대장.처리일자.ToShortDateString & DATE_QT & "," & _
+                                "처리일자=" & str처리일자 & "," & _
                                 "처리거래처코드=?," & _
-                                "처리전표일자=" & DATE_QT & 어음대장.처리전표일자.ToShortDateString & DATE_QT & "," & _
+                                "처리전표일자=" & str처리전표일자 & "," & _
                                 "처리전표번호=" & 어음대장.처리전표번호 & "," & _
                                 "처리전표종류=?," & _
                                 "비고=?," & _
@@ -385,14 +387,14 @@ ExitProc:
                                 "거래처코드=?," & _
                                 "어음종류=?," & _
                                 "액면가액=" & 어음대장.액면가액 & "," & _
-                                "발행일자=" & DATE_QT & 어음대장.발행일자.ToShortDateString & DATE_QT & "," & _
+                                "발행일자=" & str발행일자 & "," & _
                                 "발행인=?," & _
-                                "만기일자_지급일자=" & DATE_QT & 어음대장.만기일자_지급일자.ToShortDateString & DATE_QT & "," & _
+                                "만기일자_지급일자=" & str만기일자_지급일자 & "," & _
                                 "지급장소=?," & _
                                 "처리구분=?," & _
-                                "처리일자=" & DATE_QT & 어음대장.처리일자.ToShortDateString & DATE_QT & "," & _
+                                "처리일자=" & str처리일자 & "," & _
                                 "처리거래처코드=?," & _
-                                "처리전표일자=" & DATE_QT & 어음대장.처리전표일자.ToShortDateString & DATE_QT & "," & _
+                                "처리전표일자=" & str처리전표일자 & "," & _
                                 "처리전표번호=" & 어음대장.처리전표번호 & "," & _
                                 "처리전표종류=?," & _
                                 "비고=?," & _
@@ -542,6 +544,7 @@ ExitProc:
 
             If Not rd Is Nothing AndAlso Not rd.IsClosed Then rd.Close()
             rd = Nothing
+            If Not cmd Is Nothing Then cmd.Dispose()
             cmd = Nothing
         End Function
     End Class
