@@ -565,9 +565,10 @@ Module DatabaseManager
                 disErrMsg(scrid, "ADO.NET 관련 오류가 발생되었습니다.", ex, 0)
                 Exit Do
             Catch ex As Exception
-                ' Other exceptions are shown every time but do not end the loop.
+                ' Other exceptions are shown and end the loop with False.
                 checkDB도소매관리 = False
                 disErrMsg(scrid, "오류가 발생되었습니다.", ex, 0)
+                Exit Do
             End Try
             Application.DoEvents()
 
@@ -740,7 +741,7 @@ Module DatabaseManager
         Dim bVersion40 As Boolean = True
         Dim i As Integer = 0
         Dim j As Integer = 0
-        ' Up to three attempts. Only exceptions count against them, and a failed first open ends
+        ' Up to three attempts. Exceptions and failed reopens count against them; a failed first open ends
         ' the loop.
         Do While j < 3
             Try
@@ -756,7 +757,7 @@ Module DatabaseManager
                     Select Case g_odbcConnTarget.State
                         Case ConnectionState.Open
                             Try
-                                setodbcCmd(odbcCmd, odbcRd)
+                                setodbcCmdTarget(odbcCmd, odbcRd)
 
                                 odbcCmd.CommandText = "show variables like 'version'"
                                 odbcRd = odbcCmd.ExecuteReader
@@ -786,6 +787,7 @@ Module DatabaseManager
                         Case ConnectionState.Closed
                             g_canDoQueryTarget = openDBTarget(g_odbcConnTarget, g_작업환경.작업일자, False)
                             If g_canDoQueryTarget = False Then
+                                j = j + 1
                                 Continue Do
                             End If
                             Exit While
@@ -793,6 +795,7 @@ Module DatabaseManager
                         Case ConnectionState.Broken
                             g_canDoQueryTarget = openDBTarget(g_odbcConnTarget, g_작업환경.작업일자, False)
                             If g_canDoQueryTarget = False Then
+                                j = j + 1
                                 Continue Do
                             End If
                             Exit While
@@ -1324,6 +1327,7 @@ Module DatabaseManager
 
         If b대화상자표시 Then
             frm.Visible = False
+            frm.Dispose()
         End If
         Application.DoEvents()
     End Function
@@ -1599,10 +1603,14 @@ Module DatabaseManager
                 End Try
             End Try
 
-            ' Only Driver and DBQ are set here, with the port joined after a comma. "db1,3306"
-            ' gives "DBQ=db1,3306".
-            strConn = "Driver=" & strProvider & ";DBQ=" & strDataSource & ""
-            If str포트 <> "" Then strConn = strConn & "," & str포트
+            ' File types set only Driver and DBQ. Server types use getConnectionString with the
+            ' host, port, database name and the configured account.
+            If strDB종류 = "MDB" OrElse strDB종류 = "DBF" OrElse strDB종류 = "XLS" Then
+                strConn = "Driver=" & strProvider & ";DBQ=" & strDataSource & ""
+                If str포트 <> "" Then strConn = strConn & "," & str포트
+            Else
+                strConn = getConnectionString(strDB종류, str포트, g_작업환경.DB_UID, g_작업환경.DB_PWD, strProvider, strDataSource, strDBName)
+            End If
             odbcConn = New OdbcConnection(strConn)
             odbcConn.Open()
 
@@ -1661,12 +1669,12 @@ Module DatabaseManager
 
             Select Case g_작업환경.DB종류
                 Case "MSSQL"
-                    strProvider = "SQLOLEDB"
-                    strDataSource = CStr(bPersistSecurityInfo)
+                    strProvider = "{SQL Server}"
+                    strDataSource = cls공통.getSplitValue(g_strDBServer, ",", 0)
 
                 Case "ORACLE"
-                    strProvider = "MSDAORA"
-                    strDataSource = CStr(bPersistSecurityInfo)
+                    strProvider = "{Microsoft ODBC for Oracle}"
+                    strDataSource = g_strDBServer
 
                 Case "MYSQL"
 
@@ -2143,7 +2151,7 @@ Module DatabaseManager
         sqlCmd = sqlConn.CreateCommand
 
         With sqlCmd
-            .Transaction = g_sqlTrans
+            .Transaction = sqlTrans
             .CommandTimeout = g_작업환경.DB_TIMEOUT_기본
         End With
 
