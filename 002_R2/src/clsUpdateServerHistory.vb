@@ -108,6 +108,7 @@ Public Class clsUpdateServerHistory
                 Me.LastCommand = cls공통.checknull(dr.Item("LastCommand"), "S")
                 Me.ClientEndPoint = cls공통.checknull(dr.Item("ClientEndPoint"), "S")
                 Me.Remark = cls공통.checknull(dr.Item("Remark"), "S")
+                read_result = True
             End If
             odbcds.Clear()
         Catch ex As Exception
