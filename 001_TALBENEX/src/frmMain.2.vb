@@ -109,8 +109,7 @@ Partial Public Class frmMain
 
         Try
             If IO.File.Exists(strTargetFileNew) Then
-                IO.File.Delete(strTargetFileExe)
-                IO.File.Copy(strTargetFileNew, strTargetFileExe)
+                IO.File.Copy(strTargetFileNew, strTargetFileExe, True)
             End If
         Catch ex As Exception
         End Try
@@ -157,7 +156,7 @@ Partial Public Class frmMain
                         dlgMain.lbUpdateInfo.Text = strUpdateInfo
 
                         dlgMain.pnl업데이트알림.Visible = True
-                        strMsgSummary = String.Concat(strMsgSummary, strUpdateInfo)
+                        strMsgSummary = strUpdateInfo
                         dlgMain.lbNotice.Text = strMsgSummary
 
                         dlgMain.edNoticeContents.Text = String.Concat("업데이트 버전: ", clsUpdate.m_strSourceManSangVersion, ControlChars.CrLf, _
@@ -229,13 +228,13 @@ Partial Public Class frmMain
         Top = value
 
         value = CInt(checknull(cls환경설정.getConfigString폴더별("Width", getScrId(ScreenId)), "N"))
-        If value <= 0 Or Me.Width <= 300 Then
+        If value <= 0 Or value <= 300 Then
             value = 1100
         End If
         Width = value
 
         value = CInt(checknull(cls환경설정.getConfigString폴더별("Height", getScrId(ScreenId)), "N"))
-        If value <= 0 Or Me.Height <= 200 Then
+        If value <= 0 Or value <= 200 Then
             value = 700
         End If
         Height = value
