@@ -144,4 +144,15 @@ Public Class StartTests
         Dialog6012.Close()
         frm.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub ATinySavedWindowSizeGivesTheDefaultSize()
+        ' The main window's saved size (0001's Width/Height, as saveFormConfig stores it) is 120 x 80.
+        cls환경설정.setConfigString폴더별("Width", "120", "0001")
+        cls환경설정.setConfigString폴더별("Height", "80", "0001")
+        Dim frm As New frmMain
+        GetType(frmMain).GetMethod("loadFormConfig", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(frm, Nothing)
+        Assert.Equal(New Drawing.Size(1100, 700), frm.Size)
+        frm.Dispose()
+    End Sub
 End Class
