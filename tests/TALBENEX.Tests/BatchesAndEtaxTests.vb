@@ -166,6 +166,29 @@ Public Class BatchesAndEtaxTests
     End Sub
 
     <Fact>
+    Public Sub OpenMarketImport2720_KeepsEveryProductOfAPlayautoOrder()
+        ' A 플레이오토 sheet with one prepaid G마켓 order of two products on two rows.
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "플레이오토주문.xls")
+        Dim 제목 As String() = {"주문고유번호", "결제일", "사이트", "사이트주문번호", "상품명", "수량", "공급가", "판매가", "착불", "배송료"}
+        Dim 값 As String()() = {New String() {"1", "2024-03-05", "G마켓", "P-1", "볼펜", "1", "11000", "11000", "선불", "2500"},
+                                New String() {"2", "2024-03-05", "G마켓", "P-1", "공책", "1", "5500", "5500", "선불", "2500"}}
+        Dim spread As New FarPoint.Win.Spread.FpSpread
+        spread.Sheets.Add(New FarPoint.Win.Spread.SheetView With {.SheetName = "플레이오토주문", .ColumnCount = 제목.Length, .RowCount = 3})
+        For c As Integer = 0 To 제목.Length - 1
+            spread.ActiveSheet.Cells(0, c).Text = 제목(c)
+            spread.ActiveSheet.Cells(1, c).Text = 값(0)(c)
+            spread.ActiveSheet.Cells(2, c).Text = 값(1)(c)
+        Next
+        spread.SaveExcel(path)
+        Dim 주문 As New cls오픈마켓매출주문서("")
+        Using dlg As New Form
+            Assert.True(주문.importHTML_플레이오토(dlg, New FarPoint.Win.Spread.FpSpread, path, False, Today, True, True, True, 2500))
+        End Using
+        ' Both products stay, with one freight line for the order.
+        Assert.Equal("볼펜,운반비,공책", StartDatabaseFixture.값("select group_concat(상품명 order by ID) from " & cls오픈마켓매출주문상품.TBLNAME_오픈마켓매출주문상품 & " where 주문번호='P-1'"))
+    End Sub
+
+    <Fact>
     Public Sub ApprovalSettings_ComeFromTheSharedSettingsAndNumberTheApprovedPurchases()
         ' A new company holds both settings with their default, and the start loads them.
         Assert.Equal(2, g_작업환경.오픈마켓매출관리_승인처리방법)
