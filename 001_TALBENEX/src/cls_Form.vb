@@ -46,10 +46,9 @@ Partial Public Class cls오픈마켓매출주문서
                 ' method returns False without reading the rest of the sheet.
                 If j >= 10 Then Return False
                 For i = 0 To .ColumnCount - 1
-                    ' This is reached only on sheets wider than 200 columns. If a row has no title
-                    ' in its first 200 cells, the whole search ends and the next row is never
-                    ' checked.
-                    If i >= 200 Then Return False
+                    ' This is reached only on sheets wider than 200 columns. Only the first 200
+                    ' cells of each row are searched; the search then moves on to the next row.
+                    If i >= 200 Then Exit For
                     If Trim(.Cells(j, i).Text) = "주문번호" Then
                         ok = True
                         Exit For
@@ -201,7 +200,7 @@ Partial Public Class cls오픈마켓매출주문서
             For j = 0 To .RowCount - 1
                 If j >= 10 Then Return False
                 For i = 0 To .ColumnCount - 1
-                    If i >= 200 Then Return False
+                    If i >= 200 Then Exit For
                     ' The anchor is an exact match after Trim, so a title like 주문번호 does not count
                     ' as 번호.
                     If Trim(.Cells(j, i).Text) = "번호" Then
