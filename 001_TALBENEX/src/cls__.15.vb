@@ -39,9 +39,9 @@ Partial Public Class cls오픈마켓매출주문서
             ' rejected.
             If row >= 10 Then Return False
             For col = 0 To sheet.ColumnCount - 1
-                ' A wide row with no anchor in its first 200 cells ends the whole search here,
-                ' without trying the next row.
-                If col >= 200 Then Return False
+                ' A wide row is searched in its first 200 cells only; the search then moves on
+                ' to the next row.
+                If col >= 200 Then Exit For
                 col_name = Trim(sheet.Cells(row, col).Text)
                 Select Case col_name
                     Case "DB번호", "주문고유번호"
@@ -158,7 +158,7 @@ Partial Public Class cls오픈마켓매출주문서
         For row = 0 To sheet.RowCount - 1
             If row >= 10 Then Return False
             For col = 0 To sheet.ColumnCount - 1
-                If col >= 200 Then Return False
+                If col >= 200 Then Exit For
                 col_name = Trim(sheet.Cells(row, col).Text)
                 Select Case col_name
                     ' "수령자이름" is the only header that identifies this layout.
