@@ -45,7 +45,7 @@ Partial Public Class cls오픈마켓매출주문서
             End If
             For i_cc = 0 To sv.ColumnCount - 1
                 If i_cc >= 200 Then '임시
-                    Return False
+                    Exit For
                 End If
                 If Trim(sv.Cells(i_rc, i_cc).Text) = "순번" Then
                     bExistData = True
@@ -248,7 +248,7 @@ Partial Public Class cls오픈마켓매출주문서
             End If
             For i_cc = 0 To sv.ColumnCount - 1
                 If i_cc >= 200 Then '임시
-                    Return False
+                    Exit For
                 End If
                 If Trim(sv.Cells(i_rc, i_cc).Text) = "아이디" Then
                     bExistData = True
