@@ -28,10 +28,10 @@ Partial Public Class cls오픈마켓매출주문서
 
                 For intCol = 0 To fpSheet.ColumnCount - 1
 
-                    ' Only columns 0 to 199 are searched for "번호". Reaching column 200 rejects the
-                    ' sheet.
+                    ' Only columns 0 to 199 are searched for "번호". Reaching column 200 moves on
+                    ' to the next row.
                     If intCol >= 200 Then
-                        Return False
+                        Exit For
                     End If
 
                     If Trim(fpSheet.Cells(intRow, intCol).Text) = "번호" Then
