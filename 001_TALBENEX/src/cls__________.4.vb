@@ -254,7 +254,7 @@ reset_object:
         Try
             strURL = strURLArg & "/category.php"
             strURL = strURL & "?id=" & getSplitValue(strID, ",", 0)
-            strURL = strURL & "&pwd=" & getSplitValue(strID, ",", 1)
+            strURL = strURL & "&pwd=" & UrlEncode(getSplitValue(strID, ",", 1))
             If str분류코드 <> "" Then
                 ' The code is cut into 6-character parts. A 20-character code sends characters
                 ' 1-6, 7-12 and 13-18, and ccode4 gets the rest, 19-20.
@@ -504,7 +504,7 @@ reset_object:
         Try
             strURL = strURLArg & "/products.php"
             strURL = strURL & "?id=" & getSplitValue(strID, ",", 0)
-            strURL = strURL & "&pwd=" & getSplitValue(strID, ",", 1)
+            strURL = strURL & "&pwd=" & UrlEncode(getSplitValue(strID, ",", 1))
             If str상품코드 <> "" Then
                 strURL = strURL & "&pcode=" & str상품코드
             End If
@@ -513,7 +513,7 @@ reset_object:
             ' The check URL uses the same id and password as the fetch URL.
             strURL_chk = strURLArg & "/productsChk.php"
             strURL_chk = strURL_chk & "?id=" & getSplitValue(strID, ",", 0)
-            strURL_chk = strURL_chk & "&pwd=" & getSplitValue(strID, ",", 1)
+            strURL_chk = strURL_chk & "&pwd=" & UrlEncode(getSplitValue(strID, ",", 1))
             spread.ActiveSheet.RowCount = 0
             bRet = Me.loadHTML(spread, "", strURL, "상품")
             spread.Visible = False  '처리시간을 줄이기 위해서.
