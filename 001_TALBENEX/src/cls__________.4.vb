@@ -165,8 +165,8 @@ reset_object:
     End Function
 
     Private Function checkFormat_상품분류(ByVal spread As FarPoint.Win.Spread.FpSpread)
-        ' Maps column labels to the column indices in EXCEL_COL_LIST_상품분류. The result is never
-        ' True, and the caller ignores it.
+        ' Maps column labels to the column indices in EXCEL_COL_LIST_상품분류. The caller ignores
+        ' the result.
         Dim bRet As Boolean = False
         Dim i As Integer : Dim nColIdx As Integer
         Dim strFldNm As String
@@ -219,6 +219,7 @@ reset_object:
 
         Next
 
+        bRet = True
         sheet = Nothing
 
         Return bRet
@@ -415,8 +416,8 @@ reset_object:
     End Function
 
     Private Function checkFormat_상품(ByVal spread As FarPoint.Win.Spread.FpSpread)
-        ' Maps product column labels to indices in EXCEL_COL_LIST_상품. It never returns True, and
-        ' the caller ignores the result.
+        ' Maps product column labels to indices in EXCEL_COL_LIST_상품. The caller ignores the
+        ' result.
         Dim bRet As Boolean = False
         Dim i As Integer : Dim nColIdx As Integer
         Dim strFldNm As String
@@ -469,6 +470,7 @@ reset_object:
             End Select
         Next
 
+        bRet = True
         sheet = Nothing
 
         Return bRet
