@@ -1392,6 +1392,8 @@ write_exit:
                                     nStep = 3
                                 End If
                         End Select
+                    Else
+                        bNewLine = True
                     End If
                 Loop
             End With
