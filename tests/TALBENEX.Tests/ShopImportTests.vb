@@ -76,6 +76,31 @@ Public Class ShopImportTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub LoadHTMLFindsTheTableAfterThePagesOwnTags()
+        ' A whole page, as a web server writes it: the document and body tags come before the table.
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0) : listener.Start()
+        Dim nPort As Integer = CType(listener.LocalEndpoint, Net.IPEndPoint).Port : listener.Stop()
+        Dim http As New Net.HttpListener
+        http.Prefixes.Add("http://127.0.0.1:" & nPort & "/") : http.Start()
+        http.BeginGetContext(Sub(ar)
+                                 Dim c As Net.HttpListenerContext = http.EndGetContext(ar)
+                                 Dim body As Byte() = Text.Encoding.GetEncoding("euc-kr").GetBytes(String.Join(vbLf,
+                                     "<html>", "<body>", "<table>", "<tr><td>거래처코드</td></tr>", "<tr><td>C-1</td></tr>", "</table>", "</body></html>"))
+                                 c.Response.OutputStream.Write(body, 0, body.Length) : c.Response.Close()
+                             End Sub, Nothing)
+        Try
+            Dim spread As New FarPoint.Win.Spread.FpSpread
+            spread.Sheets.Add(New FarPoint.Win.Spread.SheetView)
+            Assert.True(New cls종합쇼핑몰매출주문서("").loadHTML(spread, "", "http://127.0.0.1:" & nPort & "/customer.php?id=shopid", "거래처"))
+            Assert.Equal("거래처코드", spread.ActiveSheet.Columns(0).Label)
+            Assert.Equal("C-1", spread.ActiveSheet.Cells(1, 0).Text)
+            Assert.Empty(m_대화상자)
+        Finally
+            http.Close()
+        End Try
+    End Sub
+
     ''' <summary>A file of the shop's folder: tab-separated ("|" here), the first line the column labels.</summary>
     Private Shared Sub 파일(ByVal strShop As String, ByVal name As String, ParamArray lines As String())
         File.WriteAllLines(Path.Combine(strShop, name), lines.Select(Function(l) l.Replace("|", vbTab)))
