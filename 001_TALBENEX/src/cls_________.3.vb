@@ -658,6 +658,7 @@ returnLine:
         resetodbcCmd(odbcCmd, odbcDR)
         If b프로그레스 Then
             pb.Visible = False
+            pb.Dispose()
             sb1.Refresh()
         End If
     End Function
