@@ -207,6 +207,9 @@ Public Class cls거래처마스터_필드정보
             End If
         End If
         dbReader1 = Nothing
+        If odCmd IsNot Nothing Then
+            odCmd.Dispose()
+        End If
         odCmd = Nothing
 
         Return bolRtn
@@ -543,7 +546,7 @@ Public Class cls거래처마스터_필드정보
     ''' </summary>
     Public Function loadSpread(ByVal scrid As String, ByRef spread As FarPoint.Win.Spread.FpSpread) As Boolean
         Dim dadapter As New Odbc.OdbcDataAdapter
-        Dim bolRtn As Boolean
+        Dim bolRtn As Boolean = True
         Dim dbCmd As Odbc.OdbcCommand
         Dim i As Integer
         Dim rowData As DataRow
