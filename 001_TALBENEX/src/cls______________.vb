@@ -261,6 +261,7 @@ Public Class cls상품분류_필드정보_가져오기
                     Next
                 Next
                 DT.Clear()
+                loadSpread = True
             End With
         Catch ex As System.Exception
             loadSpread = False
