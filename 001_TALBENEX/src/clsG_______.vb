@@ -601,6 +601,8 @@ Public Class clsG마켓매출주문서
             strValue = Trim(승인여부).ToUpper
             If strValue <> "Y" Then
                 승인여부 = "N"
+            Else
+                승인여부 = "Y"
             End If
 
             '   UPDATE
