@@ -600,7 +600,7 @@ Public Class cls허브메카주문서
 
             strVal = Trim(승인여부).ToUpper
 
-            If strVal <> "Y" Then 승인여부 = "N"
+            If strVal <> "Y" Then 승인여부 = "N" Else 승인여부 = "Y"
 
             setodbcCmd(odbcCmd, odbcReader)
 
