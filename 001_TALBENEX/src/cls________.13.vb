@@ -539,6 +539,8 @@ Public Class cls다나와매출주문서
             s = Trim(승인여부).ToUpper
             If (s <> "Y") Then
                 승인여부 = "N"
+            Else
+                승인여부 = "Y"
             End If
 
             setodbcCmd(odbccmd, odbcDR)
