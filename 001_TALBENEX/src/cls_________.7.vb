@@ -627,6 +627,8 @@ Partial Public Class cls오픈마켓매출주문서
             ' Any value other than Y is stored as N.
             If 승인여부 <> "Y" Then
                 Me.승인여부 = "N"
+            Else
+                Me.승인여부 = "Y"
             End If
 
             DatabaseManager.setodbcCmd(odbcCmd, udtRs)
