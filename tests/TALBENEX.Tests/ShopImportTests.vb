@@ -101,6 +101,34 @@ Public Class ShopImportTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ImportLogsInWithAPasswordHoldingAnAmpersand()
+        Dim strShop As String = Path.Combine(Path.GetTempPath(), "talbenex-shoppw-" & Process.GetCurrentProcess().Id)
+        Directory.CreateDirectory(strShop)
+        Dim d As String = Today.ToString("yyyyMMdd")
+        ' The shop's login as the shop list keeps it: a password with "&" in it.
+        파일(strShop, "login.txt", "shopid|pw&1")
+        파일(strShop, "orderSale.txt", "마켓종류|마켓주문번호|솔루션주문번호|주문일|완료일|주문자명|결제방법|상품총액|결제금액|상품분류코드|상품코드|상품명|수량|매출단가",
+             "01|M-9|S-9|" & d & "|" & d & "|김철수|현금|1000|1000|000001|P-100|볼펜|1|1000")
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0) : listener.Start()
+        Dim nPort As Integer = CType(listener.LocalEndpoint, Net.IPEndPoint).Port : listener.Stop()
+        Dim psi As New ProcessStartInfo("mono", String.Format("""{0}"" ""{1}"" {2}", Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ShopServer.exe"), strShop, nPort))
+        psi.UseShellExecute = False : psi.RedirectStandardOutput = True
+        Dim server As Process = Process.Start(psi)
+        Try
+            server.StandardOutput.ReadLine()
+            Dim preload As New FarPoint.Win.Spread.FpSpread, products As New FarPoint.Win.Spread.FpSpread
+            preload.Sheets.Add(New FarPoint.Win.Spread.SheetView)
+            products.Sheets.Add(New FarPoint.Win.Spread.SheetView)
+            Assert.True(New cls종합쇼핑몰매출주문서("").importHTML(preload, products, cls전표종류.매출, "암호샵", "shopid,pw&1", "http://127.0.0.1:" & nPort,
+                                                              Today.ToShortDateString, Today.ToShortDateString))
+            Assert.Equal("1", StartDatabaseFixture.값("select count(*) from " & cls종합쇼핑몰매출주문서.TBLNAME_종합쇼핑몰매출주문서 & " where 상점명='암호샵'"))
+        Finally
+            server.Kill()
+            Directory.Delete(strShop, True)
+        End Try
+    End Sub
+
     ''' <summary>A file of the shop's folder: tab-separated ("|" here), the first line the column labels.</summary>
     Private Shared Sub 파일(ByVal strShop As String, ByVal name As String, ParamArray lines As String())
         File.WriteAllLines(Path.Combine(strShop, name), lines.Select(Function(l) l.Replace("|", vbTab)))
