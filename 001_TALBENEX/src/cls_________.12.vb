@@ -151,15 +151,13 @@ Partial Public Class cls오픈마켓매출주문서
             ' 10행 200열까지..찾아서 데이타 시작행 넘겨줌
             bCheck = False
             For row_cnt = 0 To .RowCount - 1
-                ' The "주문번호" heading must sit in the first 10 rows. On a sheet wider than 200
-                ' columns, a row that lacks it in its first 200 cells returns False at once, and
-                ' later rows are not searched.
+                ' The "주문번호" heading must sit in the first 10 rows and the first 200 columns.
                 If row_cnt >= 10 Then
                     Return False
                 End If
                 For col_cnt = 0 To .ColumnCount - 1
                     If col_cnt >= 200 Then
-                        Return False
+                        Exit For
                     End If
                     If Trim(.Cells(row_cnt, col_cnt).Text) = "주문번호" Then
                         bCheck = True
@@ -297,7 +295,7 @@ Partial Public Class cls오픈마켓매출주문서
                 End If
                 For col_cnt = 0 To .ColumnCount - 1
                     If col_cnt >= 200 Then
-                        Return False
+                        Exit For
                     End If
                     If Trim(.Cells(row_cnt, col_cnt).Text) = "주문번호" Then
                         bCheck = True
