@@ -312,7 +312,11 @@ Partial Public Class cls오픈마켓매출주문서
                     '여기서의 단가는 vat포함일때 이다.
                     .단가 = cls작업환경.round_internal(.합계금액 / .수량)
                     'vat제외일때의 공급가액 계산
-                    .공급가액 = cls작업환경.round_internal(.합계금액 / d부가세포함매출단가배수)
+                    If b부가세포함단가 Then
+                        .공급가액 = cls작업환경.round_internal(.합계금액 / d부가세포함매출단가배수)
+                    Else
+                        .공급가액 = .합계금액
+                    End If
                     ' Tax is the remainder, so 공급가액 + 세액 always equals 합계금액 after rounding.
                     .세액 = .합계금액 - .공급가액
 
@@ -457,7 +461,6 @@ Partial Public Class cls오픈마켓매출주문서
                                         .부가세포함여부 = "Y"
                                     End If
                                     If .부가세포함여부 = "Y" Then
-                                        ' Unlike item lines, the freight split honours b부가세포함단가.
                                         ' For example, 2500 VAT-inclusive at 10% gives 공급가액 2273
                                         ' (if round_internal rounds to whole units) and 세액 227.
                                         .공급가액 = cls작업환경.round_internal(.합계금액 / d부가세포함매출단가배수)
