@@ -574,6 +574,7 @@ Partial Public Class cls오픈마켓매출주문서
             bBeginTrans = False
 
             Call DatabaseManager.resetodbcCmd(odbcCmd, odbcDataReader)
+            spread.Cursor = Cursors.Default
             Throw New Exception(e.ToString)
         End Try
 
