@@ -310,7 +310,11 @@ Partial Public Class cls오픈마켓매출주문서
                     str날짜 = checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_옥션.금액), "S").Replace("&nbsp;", "")
                     .합계금액 = CDbl(checknull(str날짜, "D"))
                     '여기서의 단가는 vat포함일때 이다.
-                    .단가 = cls작업환경.round_internal(.합계금액 / .수량)
+                    If .수량 <> 0 Then
+                        .단가 = cls작업환경.round_internal(.합계금액 / .수량)
+                    Else
+                        .단가 = 0
+                    End If
                     'vat제외일때의 공급가액 계산
                     If b부가세포함단가 Then
                         .공급가액 = cls작업환경.round_internal(.합계금액 / d부가세포함매출단가배수)
