@@ -409,10 +409,13 @@ Partial Public Class cls오픈마켓매출주문서
                             .단가 = 0
                         End If
                         .합계금액 = .수량 * .단가
-                        ' The total is taken as VAT-inclusive. With a 10% rate, 30000 / 1.1 ≈
-                        ' 27272.7 goes to round_internal. Tax is whatever remains, so 공급가액 + 세액
-                        ' always equals 합계금액.
-                        .공급가액 = cls작업환경.round_internal(.합계금액 / d_부가세포함계산용)
+                        ' With VAT-inclusive prices and a 10% rate, 30000 / 1.1 ≈ 27272.7 goes to
+                        ' round_internal. Tax is whatever remains, so 공급가액 + 세액 always equals 합계금액.
+                        If b부가세포함단가 Then
+                            .공급가액 = cls작업환경.round_internal(.합계금액 / d_부가세포함계산용)
+                        Else
+                            .공급가액 = .합계금액
+                        End If
                         .세액 = .합계금액 - .공급가액
                         ' 0000 is the integer 0. Approval, slip and purchase slip start empty,
                         ' with year-1 dates.
