@@ -464,7 +464,7 @@ Partial Public Class cls오픈마켓매출주문서
                         End If
 
                         '적립금 추가
-                        If b에러 And Me.사용적립금 <> 0 Then
+                        If b사용적립금추가 And b에러 And Me.사용적립금 <> 0 Then
                             With od상품
                                 .initData()
                                 .오픈마켓번호 = Me.오픈마켓번호
@@ -486,7 +486,7 @@ Partial Public Class cls오픈마켓매출주문서
                         End If
 
                         '이머니 추가
-                        If b에러 And Me.사용이머니 <> 0 Then
+                        If b사용이머니추가 And b에러 And Me.사용이머니 <> 0 Then
                             With od상품
                                 .initData()
                                 .오픈마켓번호 = Me.오픈마켓번호
@@ -508,7 +508,7 @@ Partial Public Class cls오픈마켓매출주문서
                         End If
 
                         '할인쿠폰 추가
-                        If b에러 And Me.사용쿠폰금액 <> 0 Then
+                        If b사용쿠폰추가 And b에러 And Me.사용쿠폰금액 <> 0 Then
                             With od상품
                                 .initData()
                                 .오픈마켓번호 = Me.오픈마켓번호
@@ -530,7 +530,7 @@ Partial Public Class cls오픈마켓매출주문서
                         End If
 
                         '기타할인금액 추가
-                        If b에러 And Me.기타할인금액 <> 0 Then
+                        If b기타할인금액 And b에러 And Me.기타할인금액 <> 0 Then
                             With od상품
                                 .initData()
                                 .오픈마켓번호 = Me.오픈마켓번호
