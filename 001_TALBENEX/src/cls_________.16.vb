@@ -853,7 +853,7 @@ Partial Public Class cls오픈마켓매출주문서
                             End With
                         End If
 
-                        If (bValidFormat And (사용적립금 <> 0)) Then
+                        If (b사용적립금추가 And bValidFormat And (사용적립금 <> 0)) Then
                             With rs상품
 
                                 .initData()
@@ -879,7 +879,7 @@ Partial Public Class cls오픈마켓매출주문서
                             End With
                         End If
 
-                        If (bValidFormat And (사용이머니 <> 0)) Then
+                        If (b사용이머니추가 And bValidFormat And (사용이머니 <> 0)) Then
                             With rs상품
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
@@ -901,7 +901,7 @@ Partial Public Class cls오픈마켓매출주문서
                             End With
                         End If
 
-                        If (bValidFormat And (사용쿠폰금액 <> 0)) Then
+                        If (b사용쿠폰추가 And bValidFormat And (사용쿠폰금액 <> 0)) Then
                             With rs상품
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
@@ -923,7 +923,7 @@ Partial Public Class cls오픈마켓매출주문서
                             End With
                         End If
 
-                        If (bValidFormat And (기타할인금액 <> 0)) Then
+                        If (b기타할인금액 And bValidFormat And (기타할인금액 <> 0)) Then
                             With rs상품
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
