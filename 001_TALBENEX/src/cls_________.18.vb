@@ -603,7 +603,7 @@ Partial Public Class cls오픈마켓매출주문서
 
                         ' Discount lines use quantity -1 and no tax. An amount of 1000 becomes a
                         ' total of -1000, which reduces the order.
-                        If b자료확인 = True And 사용적립금 <> 0 Then
+                        If b사용적립금추가 = True And b자료확인 = True And 사용적립금 <> 0 Then
                             ' 적립금
                             With r_orderItems
                                 .initData()
@@ -623,7 +623,7 @@ Partial Public Class cls오픈마켓매출주문서
                             End With
                         End If
 
-                        If b자료확인 = True And 사용이머니 <> 0 Then
+                        If b사용이머니추가 = True And b자료확인 = True And 사용이머니 <> 0 Then
                             ' 이머니
                             With r_orderItems
                                 .initData()
@@ -643,7 +643,7 @@ Partial Public Class cls오픈마켓매출주문서
                             End With
                         End If
 
-                        If b자료확인 = True And 사용쿠폰금액 <> 0 Then
+                        If b사용쿠폰추가 = True And b자료확인 = True And 사용쿠폰금액 <> 0 Then
                             '할인쿠폰금액
                             With r_orderItems
                                 .initData()
@@ -663,7 +663,7 @@ Partial Public Class cls오픈마켓매출주문서
                             End With
                         End If
 
-                        If b자료확인 = True And 기타할인금액 <> 0 Then
+                        If b기타할인금액 = True And b자료확인 = True And 기타할인금액 <> 0 Then
                             '기타할인금
                             With r_orderItems
                                 .initData()
