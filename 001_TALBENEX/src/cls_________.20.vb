@@ -641,7 +641,7 @@ Partial Public Class cls오픈마켓매출주문서
                         End If
                         ' Discount lines use quantity -1, so 합계금액 is negative and reduces the
                         ' order total. No VAT is split out (세액 0).
-                        If bcheck = True And 사용적립금 <> 0 Then
+                        If b사용적립금추가 = True And bcheck = True And 사용적립금 <> 0 Then
                             With o매출상품
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
@@ -660,7 +660,7 @@ Partial Public Class cls오픈마켓매출주문서
                                 End If
                             End With
                         End If
-                        If bcheck = True And 사용이머니 <> 0 Then
+                        If b사용이머니추가 = True And bcheck = True And 사용이머니 <> 0 Then
                             With o매출상품
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
@@ -679,7 +679,7 @@ Partial Public Class cls오픈마켓매출주문서
                                 End If
                             End With
                         End If
-                        If bcheck = True And 사용쿠폰금액 <> 0 Then
+                        If b사용쿠폰추가 = True And bcheck = True And 사용쿠폰금액 <> 0 Then
                             With o매출상품
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
@@ -698,7 +698,7 @@ Partial Public Class cls오픈마켓매출주문서
                                 End If
                             End With
                         End If
-                        If bcheck = True And 기타할인금액 <> 0 Then
+                        If b기타할인금액 = True And bcheck = True And 기타할인금액 <> 0 Then
                             With o매출상품
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
