@@ -980,7 +980,7 @@ Partial Public Class cls오픈마켓매출주문서
                         End If
 
                         '적립금
-                        If bCheckFormat And 사용적립금 <> 0 Then
+                        If b사용적립금추가 And bCheckFormat And 사용적립금 <> 0 Then
                             With o_spread1
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
@@ -1004,7 +1004,7 @@ Partial Public Class cls오픈마켓매출주문서
                         End If
 
                         '이머니
-                        If bCheckFormat And 사용이머니 <> 0 Then
+                        If b사용이머니추가 And bCheckFormat And 사용이머니 <> 0 Then
                             With o_spread1
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
@@ -1025,7 +1025,7 @@ Partial Public Class cls오픈마켓매출주문서
                         End If
 
                         '할인쿠폰
-                        If bCheckFormat And 사용쿠폰금액 <> 0 Then
+                        If b사용쿠폰추가 And bCheckFormat And 사용쿠폰금액 <> 0 Then
                             With o_spread1
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
@@ -1046,7 +1046,7 @@ Partial Public Class cls오픈마켓매출주문서
                         End If
 
                         '기타할인금
-                        If bCheckFormat And 기타할인금액 <> 0 Then
+                        If b기타할인금액 And bCheckFormat And 기타할인금액 <> 0 Then
                             With o_spread1
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
