@@ -1423,8 +1423,8 @@ Public Class cls다나와매출주문서
                                 bLoadAgain = True
                                 If (ss.ToLower = "td") Then
                                     s = Trim(Mid(last, t + 1))
-                                    nTd = InStr(s, "<td>")
-                                    t = InStr(s, "</td>")
+                                    nTd = InStr(1, s, "<td>", CompareMethod.Text)
+                                    t = InStr(1, s, "</td>", CompareMethod.Text)
                                     If ((nTd > 0) And (t > nTd)) Then
                                         t = 0
                                     End If
@@ -1432,7 +1432,7 @@ Public Class cls다나와매출주문서
                                         last = Mid(s, t)
                                         sCell = Mid(s, 1, t - 1)
                                     Else
-                                        t = InStr(s, "<td>")
+                                        t = InStr(1, s, "<td>", CompareMethod.Text)
                                         If (t > 0) Then
                                             sCell = Mid(s, 1, t - 1)
                                             last = "</td>"
@@ -1448,8 +1448,8 @@ Public Class cls다나와매출주문서
                                                     bOK = True
                                                     Exit While
                                                 End If
-                                                nTd = InStr(last, "<td>")
-                                                k = InStr(last, "</td>")
+                                                nTd = InStr(1, last, "<td>", CompareMethod.Text)
+                                                k = InStr(1, last, "</td>", CompareMethod.Text)
                                                 If ((nTd > 0) And (k > nTd)) Then
                                                     k = 0
                                                 End If
@@ -1458,7 +1458,7 @@ Public Class cls다나와매출주문서
                                                     s = ""
                                                     Exit While
                                                 ElseIf (k < 1) Then
-                                                    k = InStr(last, "<td>")
+                                                    k = InStr(1, last, "<td>", CompareMethod.Text)
 
                                                     If (k > 0) Then
                                                         sCell = sCell & Mid(last, 1, k - 1)
