@@ -189,6 +189,28 @@ Public Class BatchesAndEtaxTests
     End Sub
 
     <Fact>
+    Public Sub OpenMarketImport2720_11번가RowWithoutQuantityImportsWithAZeroUnitPrice()
+        ' An 11번가 sheet whose order row leaves 수량 empty.
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "수량없는11번가.xls")
+        Dim 제목 As String() = {"번호", "주문번호", "주문일시", "결제일시", "상품번호", "상품명", "수량", "주문금액"}
+        Dim 값 As String() = {"1", "E-11", "2024-03-05", "2024-03-05", "P-1", "볼펜", "", "11000"}
+        Dim spread As New FarPoint.Win.Spread.FpSpread
+        spread.Sheets.Add(New FarPoint.Win.Spread.SheetView With {.SheetName = "수량없음", .ColumnCount = 제목.Length, .RowCount = 2})
+        For c As Integer = 0 To 제목.Length - 1
+            spread.ActiveSheet.Cells(0, c).Text = 제목(c)
+            spread.ActiveSheet.Cells(1, c).Text = 값(c)
+        Next
+        spread.SaveExcel(path)
+        Dim 주문 As New cls오픈마켓매출주문서("") With {.오픈마켓번호 = cls오픈마켓종류.십일번가}
+        Using dlg As New Form
+            Assert.True(주문.importHTML_11번가(dlg, New FarPoint.Win.Spread.FpSpread, path, False, Today))
+        End Using
+        Dim sql As String = "select {0} from " & cls오픈마켓매출주문상품.TBLNAME_오픈마켓매출주문상품 & " where 주문번호='E-11' and 상품명='볼펜'"
+        Assert.Equal(0.0, CDbl(StartDatabaseFixture.값(String.Format(sql, "단가"))))
+        Assert.Equal(0.0, CDbl(StartDatabaseFixture.값(String.Format(sql, "합계금액"))))
+    End Sub
+
+    <Fact>
     Public Sub ApprovalSettings_ComeFromTheSharedSettingsAndNumberTheApprovedPurchases()
         ' A new company holds both settings with their default, and the start loads them.
         Assert.Equal(2, g_작업환경.오픈마켓매출관리_승인처리방법)
