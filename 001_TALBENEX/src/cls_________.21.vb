@@ -393,7 +393,7 @@ Partial Public Class cls오픈마켓매출주문서
                     .합계금액 = CDbl(cls공통.checknull(strTmp, "D"))
 
                     '/* 단가 */
-                    .단가 = .결제금액 / .수량
+                    .단가 = If(.수량 = 0, 0, .결제금액 / .수량)
                     ' The total equals 결제금액 again, and the total read from the sheet above is not
                     ' kept. For example, 결제금액 22,000 with 수량 2 gives 단가 11,000 and 합계 22,000. With
                     ' VAT-inclusive prices and a VAT rate of 10, df is 1.1, so 공급가액 is 20,000 and 세액 is 2,000.
