@@ -731,6 +731,8 @@ Partial Public Class cls오픈마켓매출주문서
 
             DatabaseManager.resetodbcCmd(OdbcCmd, odbcReader)
 
+            spread.Cursor = Cursors.Default
+            dlgStat.Visible = False
             Throw New Exception(ex.ToString)
         End Try
 
