@@ -899,6 +899,8 @@ Partial Public Class cls오픈마켓매출주문서
             If bBegTrans Then DatabaseManager.rollbackTrans()
             bBegTrans = False
             DatabaseManager.resetodbcCmd(objCmd, odr)
+            spread.Cursor = Cursors.Default
+            dlgStat.Visible = False
             ' The rethrown exception carries the original as text only, including its stack trace.
             Throw New Exception(ex.ToString)
         End Try
