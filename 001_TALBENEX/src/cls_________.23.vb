@@ -324,7 +324,7 @@ Partial Public Class cls오픈마켓매출주문서
                     '합계금액:
                     .합계금액 = .결제금액 - If(b운반비추가, .배송비, 0)
                     '공급가액:
-                    .공급가액 = cls작업환경.round_internal(.합계금액 / n부가세율)
+                    .공급가액 = If(b부가세포함단가, cls작업환경.round_internal(.합계금액 / n부가세율), .합계금액)
                     '세액:
                     .세액 = .합계금액 - .공급가액
 
@@ -613,10 +613,10 @@ Partial Public Class cls오픈마켓매출주문서
                                             .수량 = n수량
                                             .단가 = n가격
                                             .합계금액 = n수량 * n가격
-                                            ' Same VAT split as the header: 22500 / 1.1 gives
-                                            ' about 20454.55 before round_internal, and the tax is
-                                            ' the remainder.
-                                            .공급가액 = cls작업환경.round_internal(.합계금액 / n부가세율)
+                                            ' Same VAT split as the header: with VAT-inclusive
+                                            ' prices, 22500 / 1.1 gives about 20454.55 before
+                                            ' round_internal, and the tax is the remainder.
+                                            .공급가액 = If(b부가세포함단가, cls작업환경.round_internal(.합계금액 / n부가세율), .합계금액)
                                             .세액 = .합계금액 - .공급가액
                                             .부가세포함여부 = "N"
                                             If b부가세포함단가 Then
