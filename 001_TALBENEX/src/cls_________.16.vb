@@ -457,7 +457,7 @@ Partial Public Class cls오픈마켓매출주문서
                     Exit Try
                 End If
                 sDate = cls공통.checknull(spread.ActiveSheet.GetValue(i, EXCEL_COL_LIST_ESM옥션지마켓.판매단가), "S").Replace("&nbsp;", "")
-                단가 = (결제금액 - 배송비) / 수량
+                단가 = If(수량 = 0, 0, (결제금액 - 배송비) / 수량)
 
                 합계금액 = 수량 * 단가
 
@@ -710,7 +710,7 @@ Partial Public Class cls오픈마켓매출주문서
                                 ' unit price 26000 / 3.
                                 If (j = 1) Then
                                     .합계금액 -= tot금액
-                                    .단가 = .합계금액 / .수량
+                                    .단가 = If(.수량 = 0, 0, .합계금액 / .수량)
                                     .공급가액 = cls작업환경.round_internal(.합계금액 / dVATRate)
                                     .세액 = .합계금액 - .공급가액
                                 End If
