@@ -427,9 +427,8 @@ Partial Public Class cls오픈마켓매출주문서
                     ' 2500 = 32500. Unit price is then (32500 - 2500) / 3 = 10000, and the line
                     ' total is 30000.
                     .결제금액 = (.결제금액 - .배송비) * .수량 + .배송비
-                    ' 수량 must be nonzero. The division is in Double, so 0 yields NaN or infinity
-                    ' rather than an exception.
-                    .단가 = (.결제금액 - .배송비) / .수량
+                    ' A 수량 of 0 gives a unit price of 0.
+                    .단가 = If(.수량 = 0, 0, (.결제금액 - .배송비) / .수량)
                     .합계금액 = .수량 * .단가
                     ' The line total is treated as VAT-inclusive. With a rate of 1.1, 30000 / 1.1
                     ' is about 27272.7 before round_internal. Tax is the remainder, so supply
