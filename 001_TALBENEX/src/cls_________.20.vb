@@ -387,7 +387,7 @@ Partial Public Class cls오픈마켓매출주문서
                     strValue = checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_쿠팡.옵션판매가), "S").Replace("&nbsp;", "")
                     ' The unit price excludes shipping. Continuing the example with 수량 2: (30000 -
                     ' 2500) / 2 = 13750.
-                    .단가 = (.결제금액 - .배송비) / .수량
+                    .단가 = If(.수량 = 0, 0, (.결제금액 - .배송비) / .수량)
                     .합계금액 = .수량 * .단가
                     ' d부가세율 is a multiplier. With a 10 rate, 합계 11000 / 1.1 gives 공급가액 10000, and
                     ' 세액 takes the 1000 remainder so the two always add back to the total.
