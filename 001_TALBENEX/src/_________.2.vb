@@ -435,7 +435,7 @@ Partial Public Class cls오픈마켓매출주문서
 
                     ' The unit price is the settlement amount divided by the quantity, passed
                     ' through format_internal_price. Example: 30000 for 3 items gives 10000.
-                    .단가 = CDbl(cls작업환경.format_internal_price(CDbl(cls공통.checknull(tmp, "D")) / .수량))
+                    .단가 = CDbl(cls작업환경.format_internal_price(If(.수량 = 0, 0, CDbl(cls공통.checknull(tmp, "D")) / .수량)))
 
                     '합계금액
                     .합계금액 = .수량 * .단가
@@ -614,7 +614,7 @@ Partial Public Class cls오픈마켓매출주문서
                                 ' unit price of 5000.
                                 If 오픈마켓번호 = cls오픈마켓종류.십일번가 And 배송비 <> 0 Then
                                     .합계금액 = 합계금액 - 배송비
-                                    .단가 = .합계금액 / .수량
+                                    .단가 = If(.수량 = 0, 0, .합계금액 / .수량)
                                     .공급가액 = cls작업환경.round_internal(.합계금액 / svat)
                                     .세액 = (.합계금액 - .공급가액)
                                 End If
