@@ -461,7 +461,7 @@ Partial Public Class cls오픈마켓매출주문서
 
                 합계금액 = 수량 * 단가
 
-                공급가액 = cls작업환경.round_internal(합계금액 / dVATRate)
+                공급가액 = If(b부가세포함단가, cls작업환경.round_internal(합계금액 / dVATRate), 합계금액)
 
                 세액 = 합계금액 - 공급가액
 
@@ -645,7 +645,7 @@ Partial Public Class cls오픈마켓매출주문서
                                     .수량 = t수량
                                     .단가 = t금액
                                     .합계금액 = t수량 * t금액
-                                    .공급가액 = cls작업환경.round_internal(.합계금액 / dVATRate)
+                                    .공급가액 = If(b부가세포함단가, cls작업환경.round_internal(.합계금액 / dVATRate), .합계금액)
                                     .세액 = .합계금액 - .공급가액
                                     .부가세포함여부 = "N"
                                     If (b부가세포함단가 = True) Then
@@ -711,7 +711,7 @@ Partial Public Class cls오픈마켓매출주문서
                                 If (j = 1) Then
                                     .합계금액 -= tot금액
                                     .단가 = If(.수량 = 0, 0, .합계금액 / .수량)
-                                    .공급가액 = cls작업환경.round_internal(.합계금액 / dVATRate)
+                                    .공급가액 = If(b부가세포함단가, cls작업환경.round_internal(.합계금액 / dVATRate), .합계금액)
                                     .세액 = .합계금액 - .공급가액
                                 End If
                                 .부가세포함여부 = "N"
