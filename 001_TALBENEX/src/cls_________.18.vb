@@ -430,10 +430,10 @@ Partial Public Class cls오픈마켓매출주문서
                     ' A 수량 of 0 gives a unit price of 0.
                     .단가 = If(.수량 = 0, 0, (.결제금액 - .배송비) / .수량)
                     .합계금액 = .수량 * .단가
-                    ' The line total is treated as VAT-inclusive. With a rate of 1.1, 30000 / 1.1
-                    ' is about 27272.7 before round_internal. Tax is the remainder, so supply
-                    ' amount plus tax always equals the total.
-                    .공급가액 = cls작업환경.round_internal(.합계금액 / d부가세율)
+                    ' With VAT-inclusive prices and a rate of 1.1, 30000 / 1.1 is about 27272.7
+                    ' before round_internal. Tax is the remainder, so supply amount plus tax always
+                    ' equals the total.
+                    .공급가액 = If(b부가세포함단가, cls작업환경.round_internal(.합계금액 / d부가세율), .합계금액)
                     .세액 = .합계금액 - .공급가액
 
                     .승인일자 = Date.Parse("0001-01-01")
@@ -528,8 +528,7 @@ Partial Public Class cls오픈마켓매출주문서
                             .공급가액 = Me.공급가액
                             .세액 = Me.세액
 
-                            ' Only the stored flag depends on b부가세포함단가. The amounts above were
-                            ' already split as VAT-inclusive.
+                            ' The flag follows b부가세포함단가, as the amounts above were split.
                             .부가세포함여부 = "N"
                             If b부가세포함단가 Then .부가세포함여부 = "Y"
 
