@@ -389,9 +389,10 @@ Partial Public Class cls오픈마켓매출주문서
                     ' 2500) / 2 = 13750.
                     .단가 = If(.수량 = 0, 0, (.결제금액 - .배송비) / .수량)
                     .합계금액 = .수량 * .단가
-                    ' d부가세율 is a multiplier. With a 10 rate, 합계 11000 / 1.1 gives 공급가액 10000, and
-                    ' 세액 takes the 1000 remainder so the two always add back to the total.
-                    .공급가액 = cls작업환경.round_internal(.합계금액 / d부가세율)
+                    ' d부가세율 is a multiplier. With VAT-inclusive prices and a 10 rate, 합계 11000 / 1.1
+                    ' gives 공급가액 10000, and 세액 takes the 1000 remainder so the two always add
+                    ' back to the total.
+                    .공급가액 = If(b부가세포함단가, cls작업환경.round_internal(.합계금액 / d부가세율), .합계금액)
                     .세액 = .합계금액 - .공급가액
 
                     .승인일자 = Date.Parse("0001-01-01")
