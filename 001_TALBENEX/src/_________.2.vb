@@ -441,7 +441,7 @@ Partial Public Class cls오픈마켓매출주문서
                     .합계금액 = .수량 * .단가
 
                     '공급가액
-                    .공급가액 = cls작업환경.round_internal(.합계금액 / svat)
+                    .공급가액 = If(b부가세포함단가, cls작업환경.round_internal(.합계금액 / svat), .합계금액)
 
                     '세액
                     .세액 = (.합계금액 - .공급가액)
@@ -615,7 +615,7 @@ Partial Public Class cls오픈마켓매출주문서
                                 If 오픈마켓번호 = cls오픈마켓종류.십일번가 And 배송비 <> 0 Then
                                     .합계금액 = 합계금액 - 배송비
                                     .단가 = If(.수량 = 0, 0, .합계금액 / .수량)
-                                    .공급가액 = cls작업환경.round_internal(.합계금액 / svat)
+                                    .공급가액 = If(b부가세포함단가, cls작업환경.round_internal(.합계금액 / svat), .합계금액)
                                     .세액 = (.합계금액 - .공급가액)
                                 End If
 
@@ -743,7 +743,7 @@ Partial Public Class cls오픈마켓매출주문서
                                         .수량 = Qty
                                         .단가 = price
                                         .합계금액 = Qty * price
-                                        .공급가액 = cls작업환경.round_internal(.합계금액 / svat)
+                                        .공급가액 = If(b부가세포함단가, cls작업환경.round_internal(.합계금액 / svat), .합계금액)
                                         .세액 = (.합계금액 - .공급가액)
                                         .부가세포함여부 = "N"
                                         If b부가세포함단가 Then
