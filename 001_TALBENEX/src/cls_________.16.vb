@@ -975,6 +975,8 @@ Partial Public Class cls오픈마켓매출주문서
             End If
             bTransStarted = False
             DatabaseManager.resetodbcCmd(cmd, dr)
+            spread.Cursor = Cursors.Default
+            dlgStat.Visible = False
             Throw New Exception(ex.ToString)
         End Try
 
