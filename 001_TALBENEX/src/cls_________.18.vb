@@ -769,6 +769,8 @@ Partial Public Class cls오픈마켓매출주문서
             btrans = False
             DatabaseManager.resetodbcCmd(odbcCmd, odbcDr)
 
+            spread.Cursor = Cursors.Default
+            dlgStat.Visible = False
             Throw New Exception(ex.ToString)
         End Try
 
