@@ -742,6 +742,8 @@ Partial Public Class cls오픈마켓매출주문서
             End If
             blnBeginTrans = False
             DatabaseManager.resetodbcCmd(cmd, dr)
+            spread.Cursor = Cursors.Default
+            dlgStat.Visible = False
             Throw New Exception(e.ToString) '프로시저 콜스택에 의해 DatabaseManager.setodbcCmd에서 에러 발생시 cmd,dr 해제는 프로시저를 빠져나가기전 에러처리야 한다.
         End Try
 NormalExit:
