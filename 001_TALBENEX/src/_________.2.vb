@@ -1088,6 +1088,8 @@ Partial Public Class cls오픈마켓매출주문서
 
             Call DatabaseManager.resetodbcCmd(odbcCmd, dr)
 
+            spread.Cursor = System.Windows.Forms.Cursors.Default
+            dlgStat.Visible = False
             Throw New Exception(ex.ToString)
         End Try
 
