@@ -211,6 +211,26 @@ Public Class BatchesAndEtaxTests
     End Sub
 
     <Fact>
+    Public Sub OpenMarketImport2720_StoreFarmLineTakesItsSettlementAmount()
+        ' A 스토어팜 sheet: one order of 2 pens settled at 22,000.
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "스토어팜주문.xls")
+        Dim 제목 As String() = {"담당자-낙찰(구매)번호", "(삭제용)상품번호", "(삭제용)정산금액", "구매수량", "주문선택사항", "(삭제용)결제일"}
+        Dim 값 As String() = {"S-1", "P-1", "22000", "2", "볼펜", "2024-03-05"}
+        Dim spread As New FarPoint.Win.Spread.FpSpread
+        spread.Sheets.Add(New FarPoint.Win.Spread.SheetView With {.SheetName = "스토어팜주문", .ColumnCount = 제목.Length, .RowCount = 2})
+        For c As Integer = 0 To 제목.Length - 1
+            spread.ActiveSheet.Cells(0, c).Text = 제목(c)
+            spread.ActiveSheet.Cells(1, c).Text = 값(c)
+        Next
+        spread.SaveExcel(path)
+        Dim 주문 As New cls오픈마켓매출주문서("") With {.오픈마켓번호 = cls오픈마켓종류.스토어팜}
+        Using dlg As New Form
+            Assert.True(주문.importHTML_스토어팜(dlg, New FarPoint.Win.Spread.FpSpread, path, False, Today))
+        End Using
+        Assert.Equal("11000.0000/22000.0000", StartDatabaseFixture.값("select concat(단가, '/', 합계금액) from " & cls오픈마켓매출주문상품.TBLNAME_오픈마켓매출주문상품 & " where 주문번호='S-1' and 상품명='볼펜'"))
+    End Sub
+
+    <Fact>
     Public Sub ApprovalSettings_ComeFromTheSharedSettingsAndNumberTheApprovedPurchases()
         ' A new company holds both settings with their default, and the start loads them.
         Assert.Equal(2, g_작업환경.오픈마켓매출관리_승인처리방법)
