@@ -574,7 +574,7 @@ Partial Public Class cls오픈마켓매출주문서
 						End If
 
 
-						If b포맷First And 사용적립금 <> 0 Then
+						If b사용적립금추가 And b포맷First And 사용적립금 <> 0 Then
 
 
 							With clsMain
@@ -603,7 +603,7 @@ Partial Public Class cls오픈마켓매출주문서
 						End If
 
 
-						If b포맷First And 사용이머니 <> 0 Then
+						If b사용이머니추가 And b포맷First And 사용이머니 <> 0 Then
 
 							With clsMain
 								.initData()
@@ -629,7 +629,7 @@ Partial Public Class cls오픈마켓매출주문서
 						End If
 
 
-						If b포맷First And 사용쿠폰금액 <> 0 Then
+						If b사용쿠폰추가 And b포맷First And 사용쿠폰금액 <> 0 Then
 
 							With clsMain
 								.initData()
@@ -654,7 +654,7 @@ Partial Public Class cls오픈마켓매출주문서
 
 						End If
 
-						If b포맷First And 기타할인금액 <> 0 Then
+						If b기타할인금액 And b포맷First And 기타할인금액 <> 0 Then
 
 							With clsMain
 								.initData()
