@@ -632,7 +632,7 @@ Partial Public Class cls오픈마켓매출주문서
                         End If
 
                         '/* 적립금 입력 */
-                        If btypeOK = True And 사용적립금 <> 0 Then
+                        If b사용적립금추가 And btypeOK = True And 사용적립금 <> 0 Then
                             With oSOD
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
@@ -652,7 +652,7 @@ Partial Public Class cls오픈마켓매출주문서
                         End If
 
                         '/* 이머니 입력 */
-                        If btypeOK = True And 사용이머니 <> 0 Then
+                        If b사용이머니추가 And btypeOK = True And 사용이머니 <> 0 Then
                             With oSOD
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
@@ -672,7 +672,7 @@ Partial Public Class cls오픈마켓매출주문서
                         End If
 
                         '할인쿠폰 입력
-                        If btypeOK = True And 사용쿠폰금액 <> 0 Then
+                        If b사용쿠폰추가 And btypeOK = True And 사용쿠폰금액 <> 0 Then
                             With oSOD
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
@@ -692,7 +692,7 @@ Partial Public Class cls오픈마켓매출주문서
                         End If
 
                         '기타할인금 입력
-                        If btypeOK = True And 기타할인금액 <> 0 Then
+                        If b기타할인금액 And btypeOK = True And 기타할인금액 <> 0 Then
                             With oSOD
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
