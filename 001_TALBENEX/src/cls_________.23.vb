@@ -796,7 +796,7 @@ Partial Public Class cls오픈마켓매출주문서
 
                             ' Discount-type lines use quantity -1 and a positive unit price, so
                             ' 1000 of points gives total and supply of -1000 with no tax.
-                            If bFormat And (사용적립금) <> 0 Then
+                            If b사용적립금추가 And bFormat And (사용적립금) <> 0 Then
                                 '마지막 행: 적립금
                                 With cls오픈마켓매출주문상품
                                     .initData()
@@ -817,7 +817,7 @@ Partial Public Class cls오픈마켓매출주문서
                                 End With
                             End If
 
-                            If bFormat And (사용이머니) <> 0 Then
+                            If b사용이머니추가 And bFormat And (사용이머니) <> 0 Then
                                 '마지막 행: 이머니
                                 With cls오픈마켓매출주문상품
                                     .initData()
@@ -838,7 +838,7 @@ Partial Public Class cls오픈마켓매출주문서
                                 End With
                             End If
 
-                            If bFormat And (사용쿠폰금액) <> 0 Then
+                            If b사용쿠폰추가 And bFormat And (사용쿠폰금액) <> 0 Then
                                 '마지막 행: 쿠폰 할인금액
                                 With cls오픈마켓매출주문상품
                                     .initData()
@@ -859,7 +859,7 @@ Partial Public Class cls오픈마켓매출주문서
                                 End With
                             End If
 
-                            If bFormat And (기타할인금액) <> 0 Then
+                            If b기타할인금액 And bFormat And (기타할인금액) <> 0 Then
                                 '마지막 행: 기타할인금
                                 With cls오픈마켓매출주문상품
                                     .initData()
