@@ -45,8 +45,9 @@ Public Class AccountStatementsTests
 
     ''' <summary>Opens a statement's screen from the menu, searches, and gives its sheet's rows below the
     ''' heads as "label|amount" (the amount column of level-2 lines and totals).</summary>
-    Private Function 보고서(ByVal key As String, ByVal spreadName As String, ByVal col잔액 As Integer) As List(Of String)
+    Private Function 보고서(ByVal key As String, ByVal spreadName As String, ByVal col잔액 As Integer, Optional ByVal b잔액0포함 As Boolean = False) As List(Of String)
         Dim f As Form = 메뉴(key)
+        If b잔액0포함 Then CType(f.Controls.Find("chk잔액0포함", True)(0), CheckBox).Checked = True
         f.GetType().GetMethod("process검색", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, Nothing)
         Dim s = CType(f.Controls.Find(spreadName, True)(0), FarPoint.Win.Spread.FpSpread).ActiveSheet
         Dim 행 As New List(Of String)
@@ -74,6 +75,20 @@ Public Class AccountStatementsTests
                                    "부채|", "I.유동부채|9,300", "  1.외상매입금|8,800", "  2.부가세예수금|500", "II.비유동부채|",
                                    "III.기타비유동부채|", "부 채 총 계|9,300", "자본|", "I.자본금|", "II.자본잉여금|", "III.자본조정|",
                                    "IV.이익잉여금|", "자 본 총 계|", "부채와 자본 총계|9,300"}, 행.ToArray())
+    End Sub
+
+    ''' <summary>Issue 49: one more (zero) asset account, and the zero balances shown: the class lines and totals
+    ''' run past the one page that the query's rows sized, and the report still ends in its closing totals.</summary>
+    <Fact>
+    Public Sub BalanceSheet3310_WithZeroBalancesRunsOnToASecondPage()
+        Dim 계정 As New cls계정과목("")
+        Assert.True(계정.read계정과목레코드(StartDatabaseFixture.값("select 계정코드 from " & cls계정과목.TBLNAME_계정과목 & " where 계정명='비품'"), 계정))
+        계정.계정코드 = "차량운반구" : 계정.계정명 = "차량운반구" : 계정.재무제표라벨 = "차량운반구"
+        Assert.True(계정.write계정과목레코드(계정, "추가"))
+        Dim 행 = 보고서("3310", "spread대차대조표", 2, True)
+        Assert.Contains(행, Function(l) l.EndsWith("차량운반구|"))
+        Assert.Contains("자 본 총 계|", 행)
+        Assert.Equal("부채와 자본 총계|9,300", 행(행.Count - 1))
     End Sub
 End Class
 
