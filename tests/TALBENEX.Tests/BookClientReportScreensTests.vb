@@ -317,6 +317,21 @@ Public Class BookClientReportScreensTests
         f.Close()
     End Sub
 
+    ''' <summary>Issue 49: a product master kept with no class field still sorts and sums.</summary>
+    <Fact>
+    Public Sub ClientProducts5700_WithNoClassFieldSumsThePensSold()
+        Dim str분류 As String = g_작업환경.m_cls상품마스터_필드정보.상품분류코드
+        g_작업환경.m_cls상품마스터_필드정보.상품분류코드 = ""
+        Try
+            Dim f = 메뉴(Of DialogForm5700)("5700", False)
+            거래처(f)
+            Assert.NotNull(행(f, "spread집계표", "볼펜", "P001", "11,000"))
+            f.Close()
+        Finally
+            g_작업환경.m_cls상품마스터_필드정보.상품분류코드 = str분류
+        End Try
+    End Sub
+
     <Fact>
     Public Sub ClientProductLines5710_ListsTheLinesOfTheProduct()
         Dim f = 메뉴(Of DialogForm5710)("5710", False)
