@@ -248,6 +248,7 @@ Public Class cls손익계산서
         Dim bRet As Boolean = True
         Try
             m_row = (m_pageNo - 1) * ROW_COUNT
+            m_oldPageNo = m_pageNo
             With m_spread.ActiveSheet
                 '' Title
                 .Rows(m_row).CellType = tcell
@@ -406,6 +407,9 @@ Public Class cls손익계산서
         End If
 
         With m_spread.ActiveSheet
+            If .RowCount < (Fix((m_row + 1) / ROW_COUNT) + 1) * ROW_COUNT Then
+                .RowCount = (Fix((m_row + 1) / ROW_COUNT) + 1) * ROW_COUNT
+            End If
             .Rows(m_row).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
             .Rows(m_row).CellType = tcell
             .Cells(m_row, COL_계정과목).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Left
@@ -968,6 +972,12 @@ Public Class cls손익계산서
 
             ' Net income is recomputed from the running totals and drawn here after the last row,
             ' whether or not a 법인세비용 group was closed inside the loop.
+            m_pageNo = Fix(m_row / 53) + 1
+            If m_pageNo <> m_oldPageNo Then
+                If m_oldPageNo <> -1 Then bRet = drawFooter(m_oldPageNo)
+                If bRet Then bRet = drawHeader()
+                If bRet = False Then Exit Try
+            End If
             bRet = drawData(True)
             If bRet = False Then
                 Exit Try
