@@ -435,13 +435,13 @@ Partial Public Class cls오픈마켓매출주문서
 
                     ' The unit price is the settlement amount divided by the quantity, passed
                     ' through format_internal_price. Example: 30000 for 3 items gives 10000.
-                    .단가 = CDbl(cls작업환경.format_internal_price(CDbl(cls공통.checknull(tmp, "D")) / .수량))
+                    .단가 = CDbl(cls작업환경.format_internal_price(If(.수량 = 0, 0, CDbl(cls공통.checknull(tmp, "D")) / .수량)))
 
                     '합계금액
                     .합계금액 = .수량 * .단가
 
                     '공급가액
-                    .공급가액 = cls작업환경.round_internal(.합계금액 / svat)
+                    .공급가액 = If(b부가세포함단가, cls작업환경.round_internal(.합계금액 / svat), .합계금액)
 
                     '세액
                     .세액 = (.합계금액 - .공급가액)
@@ -614,8 +614,8 @@ Partial Public Class cls오픈마켓매출주문서
                                 ' unit price of 5000.
                                 If 오픈마켓번호 = cls오픈마켓종류.십일번가 And 배송비 <> 0 Then
                                     .합계금액 = 합계금액 - 배송비
-                                    .단가 = .합계금액 / .수량
-                                    .공급가액 = cls작업환경.round_internal(.합계금액 / svat)
+                                    .단가 = If(.수량 = 0, 0, .합계금액 / .수량)
+                                    .공급가액 = If(b부가세포함단가, cls작업환경.round_internal(.합계금액 / svat), .합계금액)
                                     .세액 = (.합계금액 - .공급가액)
                                 End If
 
@@ -743,7 +743,7 @@ Partial Public Class cls오픈마켓매출주문서
                                         .수량 = Qty
                                         .단가 = price
                                         .합계금액 = Qty * price
-                                        .공급가액 = cls작업환경.round_internal(.합계금액 / svat)
+                                        .공급가액 = If(b부가세포함단가, cls작업환경.round_internal(.합계금액 / svat), .합계금액)
                                         .세액 = (.합계금액 - .공급가액)
                                         .부가세포함여부 = "N"
                                         If b부가세포함단가 Then
@@ -980,7 +980,7 @@ Partial Public Class cls오픈마켓매출주문서
                         End If
 
                         '적립금
-                        If bCheckFormat And 사용적립금 <> 0 Then
+                        If b사용적립금추가 And bCheckFormat And 사용적립금 <> 0 Then
                             With o_spread1
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
@@ -1004,7 +1004,7 @@ Partial Public Class cls오픈마켓매출주문서
                         End If
 
                         '이머니
-                        If bCheckFormat And 사용이머니 <> 0 Then
+                        If b사용이머니추가 And bCheckFormat And 사용이머니 <> 0 Then
                             With o_spread1
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
@@ -1025,7 +1025,7 @@ Partial Public Class cls오픈마켓매출주문서
                         End If
 
                         '할인쿠폰
-                        If bCheckFormat And 사용쿠폰금액 <> 0 Then
+                        If b사용쿠폰추가 And bCheckFormat And 사용쿠폰금액 <> 0 Then
                             With o_spread1
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
@@ -1046,7 +1046,7 @@ Partial Public Class cls오픈마켓매출주문서
                         End If
 
                         '기타할인금
-                        If bCheckFormat And 기타할인금액 <> 0 Then
+                        If b기타할인금액 And bCheckFormat And 기타할인금액 <> 0 Then
                             With o_spread1
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
@@ -1088,6 +1088,8 @@ Partial Public Class cls오픈마켓매출주문서
 
             Call DatabaseManager.resetodbcCmd(odbcCmd, dr)
 
+            spread.Cursor = System.Windows.Forms.Cursors.Default
+            dlgStat.Visible = False
             Throw New Exception(ex.ToString)
         End Try
 

@@ -281,7 +281,11 @@ Partial Public Class cls오픈마켓매출주문서
 
                 ' The tax is taken as the remainder, so 공급가액 + 세액 always equals 합계금액 exactly,
                 ' whatever rounding round_internal applies.
-                Me.공급가액 = cls작업환경.round_internal(Me.합계금액 / d부가세)
+                If b부가세포함단가 Then
+                    Me.공급가액 = cls작업환경.round_internal(Me.합계금액 / d부가세)
+                Else
+                    Me.공급가액 = Me.합계금액
+                End If
                 Me.세액 = Me.합계금액 - Me.공급가액
                 ' The approval and voucher fields start empty, with the year-1 marker and 0,
                 ' for each imported row.
@@ -460,7 +464,7 @@ Partial Public Class cls오픈마켓매출주문서
                         End If
 
                         '적립금 추가
-                        If b에러 And Me.사용적립금 <> 0 Then
+                        If b사용적립금추가 And b에러 And Me.사용적립금 <> 0 Then
                             With od상품
                                 .initData()
                                 .오픈마켓번호 = Me.오픈마켓번호
@@ -482,7 +486,7 @@ Partial Public Class cls오픈마켓매출주문서
                         End If
 
                         '이머니 추가
-                        If b에러 And Me.사용이머니 <> 0 Then
+                        If b사용이머니추가 And b에러 And Me.사용이머니 <> 0 Then
                             With od상품
                                 .initData()
                                 .오픈마켓번호 = Me.오픈마켓번호
@@ -504,7 +508,7 @@ Partial Public Class cls오픈마켓매출주문서
                         End If
 
                         '할인쿠폰 추가
-                        If b에러 And Me.사용쿠폰금액 <> 0 Then
+                        If b사용쿠폰추가 And b에러 And Me.사용쿠폰금액 <> 0 Then
                             With od상품
                                 .initData()
                                 .오픈마켓번호 = Me.오픈마켓번호
@@ -526,7 +530,7 @@ Partial Public Class cls오픈마켓매출주문서
                         End If
 
                         '기타할인금액 추가
-                        If b에러 And Me.기타할인금액 <> 0 Then
+                        If b기타할인금액 And b에러 And Me.기타할인금액 <> 0 Then
                             With od상품
                                 .initData()
                                 .오픈마켓번호 = Me.오픈마켓번호
@@ -575,6 +579,7 @@ Partial Public Class cls오픈마켓매출주문서
             '      Exception
             '---------------------------------------------------------------------------
             Call DatabaseManager.resetodbcCmd(odbccmd, odbcdr)
+            spread.Cursor = System.Windows.Forms.Cursors.Default
             Throw New Exception(ex.ToString)
         End Try
 goto_Exit:

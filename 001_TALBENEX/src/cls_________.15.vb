@@ -310,9 +310,17 @@ Partial Public Class cls오픈마켓매출주문서
                     str날짜 = checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_옥션.금액), "S").Replace("&nbsp;", "")
                     .합계금액 = CDbl(checknull(str날짜, "D"))
                     '여기서의 단가는 vat포함일때 이다.
-                    .단가 = cls작업환경.round_internal(.합계금액 / .수량)
+                    If .수량 <> 0 Then
+                        .단가 = cls작업환경.round_internal(.합계금액 / .수량)
+                    Else
+                        .단가 = 0
+                    End If
                     'vat제외일때의 공급가액 계산
-                    .공급가액 = cls작업환경.round_internal(.합계금액 / d부가세포함매출단가배수)
+                    If b부가세포함단가 Then
+                        .공급가액 = cls작업환경.round_internal(.합계금액 / d부가세포함매출단가배수)
+                    Else
+                        .공급가액 = .합계금액
+                    End If
                     ' Tax is the remainder, so 공급가액 + 세액 always equals 합계금액 after rounding.
                     .세액 = .합계금액 - .공급가액
 
@@ -457,7 +465,6 @@ Partial Public Class cls오픈마켓매출주문서
                                         .부가세포함여부 = "Y"
                                     End If
                                     If .부가세포함여부 = "Y" Then
-                                        ' Unlike item lines, the freight split honours b부가세포함단가.
                                         ' For example, 2500 VAT-inclusive at 10% gives 공급가액 2273
                                         ' (if round_internal rounds to whole units) and 세액 227.
                                         .공급가액 = cls작업환경.round_internal(.합계금액 / d부가세포함매출단가배수)
@@ -477,7 +484,7 @@ Partial Public Class cls오픈마켓매출주문서
                         ' Points, e-money, coupon and other discounts are stored as quantity -1
                         ' lines with no tax. An amount of 3000 therefore gives a 합계금액 of -3000,
                         ' which reduces the order total.
-                        If b라인확인 = True And 사용적립금 <> 0 Then
+                        If b사용적립금추가 = True And b라인확인 = True And 사용적립금 <> 0 Then
                             With obj상품
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
@@ -496,7 +503,7 @@ Partial Public Class cls오픈마켓매출주문서
 
                         End If
 
-                        If b라인확인 = True And 사용이머니 <> 0 Then
+                        If b사용이머니추가 = True And b라인확인 = True And 사용이머니 <> 0 Then
                             With obj상품
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
@@ -515,7 +522,7 @@ Partial Public Class cls오픈마켓매출주문서
 
                         End If
 
-                        If b라인확인 = True And 사용쿠폰금액 <> 0 Then
+                        If b사용쿠폰추가 = True And b라인확인 = True And 사용쿠폰금액 <> 0 Then
                             With obj상품
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
@@ -533,7 +540,7 @@ Partial Public Class cls오픈마켓매출주문서
                             End With 'obj
                         End If
 
-                        If b라인확인 = True And 기타할인금액 <> 0 Then
+                        If b기타할인금액 = True And b라인확인 = True And 기타할인금액 <> 0 Then
                             With obj상품
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
@@ -571,6 +578,7 @@ Partial Public Class cls오픈마켓매출주문서
             bBeginTrans = False
 
             Call DatabaseManager.resetodbcCmd(odbcCmd, odbcDataReader)
+            spread.Cursor = Cursors.Default
             Throw New Exception(e.ToString)
         End Try
 

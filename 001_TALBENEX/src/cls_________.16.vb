@@ -457,11 +457,11 @@ Partial Public Class cls오픈마켓매출주문서
                     Exit Try
                 End If
                 sDate = cls공통.checknull(spread.ActiveSheet.GetValue(i, EXCEL_COL_LIST_ESM옥션지마켓.판매단가), "S").Replace("&nbsp;", "")
-                단가 = (결제금액 - 배송비) / 수량
+                단가 = If(수량 = 0, 0, (결제금액 - 배송비) / 수량)
 
                 합계금액 = 수량 * 단가
 
-                공급가액 = cls작업환경.round_internal(합계금액 / dVATRate)
+                공급가액 = If(b부가세포함단가, cls작업환경.round_internal(합계금액 / dVATRate), 합계금액)
 
                 세액 = 합계금액 - 공급가액
 
@@ -645,7 +645,7 @@ Partial Public Class cls오픈마켓매출주문서
                                     .수량 = t수량
                                     .단가 = t금액
                                     .합계금액 = t수량 * t금액
-                                    .공급가액 = cls작업환경.round_internal(.합계금액 / dVATRate)
+                                    .공급가액 = If(b부가세포함단가, cls작업환경.round_internal(.합계금액 / dVATRate), .합계금액)
                                     .세액 = .합계금액 - .공급가액
                                     .부가세포함여부 = "N"
                                     If (b부가세포함단가 = True) Then
@@ -710,8 +710,8 @@ Partial Public Class cls오픈마켓매출주문서
                                 ' unit price 26000 / 3.
                                 If (j = 1) Then
                                     .합계금액 -= tot금액
-                                    .단가 = .합계금액 / .수량
-                                    .공급가액 = cls작업환경.round_internal(.합계금액 / dVATRate)
+                                    .단가 = If(.수량 = 0, 0, .합계금액 / .수량)
+                                    .공급가액 = If(b부가세포함단가, cls작업환경.round_internal(.합계금액 / dVATRate), .합계금액)
                                     .세액 = .합계금액 - .공급가액
                                 End If
                                 .부가세포함여부 = "N"
@@ -853,7 +853,7 @@ Partial Public Class cls오픈마켓매출주문서
                             End With
                         End If
 
-                        If (bValidFormat And (사용적립금 <> 0)) Then
+                        If (b사용적립금추가 And bValidFormat And (사용적립금 <> 0)) Then
                             With rs상품
 
                                 .initData()
@@ -879,7 +879,7 @@ Partial Public Class cls오픈마켓매출주문서
                             End With
                         End If
 
-                        If (bValidFormat And (사용이머니 <> 0)) Then
+                        If (b사용이머니추가 And bValidFormat And (사용이머니 <> 0)) Then
                             With rs상품
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
@@ -901,7 +901,7 @@ Partial Public Class cls오픈마켓매출주문서
                             End With
                         End If
 
-                        If (bValidFormat And (사용쿠폰금액 <> 0)) Then
+                        If (b사용쿠폰추가 And bValidFormat And (사용쿠폰금액 <> 0)) Then
                             With rs상품
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
@@ -923,7 +923,7 @@ Partial Public Class cls오픈마켓매출주문서
                             End With
                         End If
 
-                        If (bValidFormat And (기타할인금액 <> 0)) Then
+                        If (b기타할인금액 And bValidFormat And (기타할인금액 <> 0)) Then
                             With rs상품
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
@@ -975,6 +975,8 @@ Partial Public Class cls오픈마켓매출주문서
             End If
             bTransStarted = False
             DatabaseManager.resetodbcCmd(cmd, dr)
+            spread.Cursor = Cursors.Default
+            dlgStat.Visible = False
             Throw New Exception(ex.ToString)
         End Try
 

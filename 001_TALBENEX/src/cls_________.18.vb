@@ -427,14 +427,13 @@ Partial Public Class cls오픈마켓매출주문서
                     ' 2500 = 32500. Unit price is then (32500 - 2500) / 3 = 10000, and the line
                     ' total is 30000.
                     .결제금액 = (.결제금액 - .배송비) * .수량 + .배송비
-                    ' 수량 must be nonzero. The division is in Double, so 0 yields NaN or infinity
-                    ' rather than an exception.
-                    .단가 = (.결제금액 - .배송비) / .수량
+                    ' A 수량 of 0 gives a unit price of 0.
+                    .단가 = If(.수량 = 0, 0, (.결제금액 - .배송비) / .수량)
                     .합계금액 = .수량 * .단가
-                    ' The line total is treated as VAT-inclusive. With a rate of 1.1, 30000 / 1.1
-                    ' is about 27272.7 before round_internal. Tax is the remainder, so supply
-                    ' amount plus tax always equals the total.
-                    .공급가액 = cls작업환경.round_internal(.합계금액 / d부가세율)
+                    ' With VAT-inclusive prices and a rate of 1.1, 30000 / 1.1 is about 27272.7
+                    ' before round_internal. Tax is the remainder, so supply amount plus tax always
+                    ' equals the total.
+                    .공급가액 = If(b부가세포함단가, cls작업환경.round_internal(.합계금액 / d부가세율), .합계금액)
                     .세액 = .합계금액 - .공급가액
 
                     .승인일자 = Date.Parse("0001-01-01")
@@ -529,8 +528,7 @@ Partial Public Class cls오픈마켓매출주문서
                             .공급가액 = Me.공급가액
                             .세액 = Me.세액
 
-                            ' Only the stored flag depends on b부가세포함단가. The amounts above were
-                            ' already split as VAT-inclusive.
+                            ' The flag follows b부가세포함단가, as the amounts above were split.
                             .부가세포함여부 = "N"
                             If b부가세포함단가 Then .부가세포함여부 = "Y"
 
@@ -603,7 +601,7 @@ Partial Public Class cls오픈마켓매출주문서
 
                         ' Discount lines use quantity -1 and no tax. An amount of 1000 becomes a
                         ' total of -1000, which reduces the order.
-                        If b자료확인 = True And 사용적립금 <> 0 Then
+                        If b사용적립금추가 = True And b자료확인 = True And 사용적립금 <> 0 Then
                             ' 적립금
                             With r_orderItems
                                 .initData()
@@ -623,7 +621,7 @@ Partial Public Class cls오픈마켓매출주문서
                             End With
                         End If
 
-                        If b자료확인 = True And 사용이머니 <> 0 Then
+                        If b사용이머니추가 = True And b자료확인 = True And 사용이머니 <> 0 Then
                             ' 이머니
                             With r_orderItems
                                 .initData()
@@ -643,7 +641,7 @@ Partial Public Class cls오픈마켓매출주문서
                             End With
                         End If
 
-                        If b자료확인 = True And 사용쿠폰금액 <> 0 Then
+                        If b사용쿠폰추가 = True And b자료확인 = True And 사용쿠폰금액 <> 0 Then
                             '할인쿠폰금액
                             With r_orderItems
                                 .initData()
@@ -663,7 +661,7 @@ Partial Public Class cls오픈마켓매출주문서
                             End With
                         End If
 
-                        If b자료확인 = True And 기타할인금액 <> 0 Then
+                        If b기타할인금액 = True And b자료확인 = True And 기타할인금액 <> 0 Then
                             '기타할인금
                             With r_orderItems
                                 .initData()
@@ -771,6 +769,8 @@ Partial Public Class cls오픈마켓매출주문서
             btrans = False
             DatabaseManager.resetodbcCmd(odbcCmd, odbcDr)
 
+            spread.Cursor = Cursors.Default
+            dlgStat.Visible = False
             Throw New Exception(ex.ToString)
         End Try
 

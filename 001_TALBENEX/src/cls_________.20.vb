@@ -387,11 +387,12 @@ Partial Public Class cls오픈마켓매출주문서
                     strValue = checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_쿠팡.옵션판매가), "S").Replace("&nbsp;", "")
                     ' The unit price excludes shipping. Continuing the example with 수량 2: (30000 -
                     ' 2500) / 2 = 13750.
-                    .단가 = (.결제금액 - .배송비) / .수량
+                    .단가 = If(.수량 = 0, 0, (.결제금액 - .배송비) / .수량)
                     .합계금액 = .수량 * .단가
-                    ' d부가세율 is a multiplier. With a 10 rate, 합계 11000 / 1.1 gives 공급가액 10000, and
-                    ' 세액 takes the 1000 remainder so the two always add back to the total.
-                    .공급가액 = cls작업환경.round_internal(.합계금액 / d부가세율)
+                    ' d부가세율 is a multiplier. With VAT-inclusive prices and a 10 rate, 합계 11000 / 1.1
+                    ' gives 공급가액 10000, and 세액 takes the 1000 remainder so the two always add
+                    ' back to the total.
+                    .공급가액 = If(b부가세포함단가, cls작업환경.round_internal(.합계금액 / d부가세율), .합계금액)
                     .세액 = .합계금액 - .공급가액
 
                     .승인일자 = Date.Parse("0001-01-01")
@@ -641,7 +642,7 @@ Partial Public Class cls오픈마켓매출주문서
                         End If
                         ' Discount lines use quantity -1, so 합계금액 is negative and reduces the
                         ' order total. No VAT is split out (세액 0).
-                        If bcheck = True And 사용적립금 <> 0 Then
+                        If b사용적립금추가 = True And bcheck = True And 사용적립금 <> 0 Then
                             With o매출상품
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
@@ -660,7 +661,7 @@ Partial Public Class cls오픈마켓매출주문서
                                 End If
                             End With
                         End If
-                        If bcheck = True And 사용이머니 <> 0 Then
+                        If b사용이머니추가 = True And bcheck = True And 사용이머니 <> 0 Then
                             With o매출상품
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
@@ -679,7 +680,7 @@ Partial Public Class cls오픈마켓매출주문서
                                 End If
                             End With
                         End If
-                        If bcheck = True And 사용쿠폰금액 <> 0 Then
+                        If b사용쿠폰추가 = True And bcheck = True And 사용쿠폰금액 <> 0 Then
                             With o매출상품
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
@@ -698,7 +699,7 @@ Partial Public Class cls오픈마켓매출주문서
                                 End If
                             End With
                         End If
-                        If bcheck = True And 기타할인금액 <> 0 Then
+                        If b기타할인금액 = True And bcheck = True And 기타할인금액 <> 0 Then
                             With o매출상품
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
@@ -741,6 +742,8 @@ Partial Public Class cls오픈마켓매출주문서
             End If
             blnBeginTrans = False
             DatabaseManager.resetodbcCmd(cmd, dr)
+            spread.Cursor = Cursors.Default
+            dlgStat.Visible = False
             Throw New Exception(e.ToString) '프로시저 콜스택에 의해 DatabaseManager.setodbcCmd에서 에러 발생시 cmd,dr 해제는 프로시저를 빠져나가기전 에러처리야 한다.
         End Try
 NormalExit:

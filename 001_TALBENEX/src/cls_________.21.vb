@@ -271,7 +271,7 @@ Partial Public Class cls오픈마켓매출주문서
                         d후불광고비 += .후불광고비
 
                         If EXCEL_COL_LIST_스토어팜.정산금액 <> -1 Then
-                            strTmp = cls공통.checknull(spread.ActiveSheet.GetValue(lngRow2, cls오픈마켓매출주문서.EXCEL_COL_LIST_쿠팡.정산금액), "S").Replace("&nbsp;", "")
+                            strTmp = cls공통.checknull(spread.ActiveSheet.GetValue(lngRow2, cls오픈마켓매출주문서.EXCEL_COL_LIST_스토어팜.정산금액), "S").Replace("&nbsp;", "")
                             .결제금액 = CDbl(cls공통.checknull(strTmp, "D"))
                         Else
                             ' Without a settlement column, the payment amount is the order amount
@@ -393,12 +393,12 @@ Partial Public Class cls오픈마켓매출주문서
                     .합계금액 = CDbl(cls공통.checknull(strTmp, "D"))
 
                     '/* 단가 */
-                    .단가 = .결제금액 / .수량
+                    .단가 = If(.수량 = 0, 0, .결제금액 / .수량)
                     ' The total equals 결제금액 again, and the total read from the sheet above is not
                     ' kept. For example, 결제금액 22,000 with 수량 2 gives 단가 11,000 and 합계 22,000. With
-                    ' a VAT rate of 10, df is 1.1, so 공급가액 is 20,000 and 세액 is 2,000.
+                    ' VAT-inclusive prices and a VAT rate of 10, df is 1.1, so 공급가액 is 20,000 and 세액 is 2,000.
                     .합계금액 = .수량 * .단가
-                    .공급가액 = cls작업환경.round_internal(.합계금액 / df)
+                    .공급가액 = IIf(b부가세포함단가, cls작업환경.round_internal(.합계금액 / df), .합계금액)
                     .세액 = .합계금액 - .공급가액
 
                     '/* 전표 정보 */
@@ -632,7 +632,7 @@ Partial Public Class cls오픈마켓매출주문서
                         End If
 
                         '/* 적립금 입력 */
-                        If btypeOK = True And 사용적립금 <> 0 Then
+                        If b사용적립금추가 And btypeOK = True And 사용적립금 <> 0 Then
                             With oSOD
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
@@ -652,7 +652,7 @@ Partial Public Class cls오픈마켓매출주문서
                         End If
 
                         '/* 이머니 입력 */
-                        If btypeOK = True And 사용이머니 <> 0 Then
+                        If b사용이머니추가 And btypeOK = True And 사용이머니 <> 0 Then
                             With oSOD
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
@@ -672,7 +672,7 @@ Partial Public Class cls오픈마켓매출주문서
                         End If
 
                         '할인쿠폰 입력
-                        If btypeOK = True And 사용쿠폰금액 <> 0 Then
+                        If b사용쿠폰추가 And btypeOK = True And 사용쿠폰금액 <> 0 Then
                             With oSOD
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
@@ -692,7 +692,7 @@ Partial Public Class cls오픈마켓매출주문서
                         End If
 
                         '기타할인금 입력
-                        If btypeOK = True And 기타할인금액 <> 0 Then
+                        If b기타할인금액 And btypeOK = True And 기타할인금액 <> 0 Then
                             With oSOD
                                 .initData()
                                 .오픈마켓번호 = 오픈마켓번호
@@ -731,6 +731,8 @@ Partial Public Class cls오픈마켓매출주문서
 
             DatabaseManager.resetodbcCmd(OdbcCmd, odbcReader)
 
+            spread.Cursor = Cursors.Default
+            dlgStat.Visible = False
             Throw New Exception(ex.ToString)
         End Try
 

@@ -291,7 +291,8 @@ Partial Public Class cls오픈마켓매출주문서
                         d운반비단가 = .배송비
                         ' The fee is folded into both amounts before the unit price is derived.
                         ' For example, paid 20000 with fee 2500 and quantity 2 gives 결제금액 22500
-                        ' and 단가 11250.
+                        ' and 단가 11250. When fee lines are on, the product line leaves the fee
+                        ' out, because the fee line carries it.
                         .주문금액 += .배송비
                         .결제금액 += .배송비
                     End If
@@ -319,11 +320,11 @@ Partial Public Class cls오픈마켓매출주문서
                     '수량:
                     .수량 = CDbl(cls공통.checknull(strExcelText, "D"))
                     '단가:
-                    .단가 = CDbl(cls작업환경.format_internal_price(.결제금액 / .수량))
+                    .단가 = CDbl(cls작업환경.format_internal_price((.결제금액 - If(b운반비추가, .배송비, 0)) / If(.수량 = 0, 1, .수량)))
                     '합계금액:
-                    .합계금액 = .결제금액
+                    .합계금액 = .결제금액 - If(b운반비추가, .배송비, 0)
                     '공급가액:
-                    .공급가액 = cls작업환경.round_internal(.합계금액 / n부가세율)
+                    .공급가액 = If(b부가세포함단가, cls작업환경.round_internal(.합계금액 / n부가세율), .합계금액)
                     '세액:
                     .세액 = .합계금액 - .공급가액
 
@@ -465,10 +466,9 @@ Partial Public Class cls오픈마켓매출주문서
                                                    vbCrLf & _
                                                    "예) 상품명 A타입-2개" & vbCrLf & _
                                                    "2개 앞에 '-' 문자가 있어야 수량을 분리할 수 있습니다.", vbExclamation)
-                                            ' This Exit For leaves the row loop, not an inner
-                                            ' loop. The commit then runs with only the rows
-                                            ' processed so far.
-                                            Exit For
+                                            ' This ends the import without a commit, so the
+                                            ' rows processed so far are rolled back.
+                                            bSucc = False : GoTo ExitFunction
                                         End If
                                     End If
                                 End If
@@ -613,10 +613,10 @@ Partial Public Class cls오픈마켓매출주문서
                                             .수량 = n수량
                                             .단가 = n가격
                                             .합계금액 = n수량 * n가격
-                                            ' Same VAT split as the header: 22500 / 1.1 gives
-                                            ' about 20454.55 before round_internal, and the tax is
-                                            ' the remainder.
-                                            .공급가액 = cls작업환경.round_internal(.합계금액 / n부가세율)
+                                            ' Same VAT split as the header: with VAT-inclusive
+                                            ' prices, 22500 / 1.1 gives about 20454.55 before
+                                            ' round_internal, and the tax is the remainder.
+                                            .공급가액 = If(b부가세포함단가, cls작업환경.round_internal(.합계금액 / n부가세율), .합계금액)
                                             .세액 = .합계금액 - .공급가액
                                             .부가세포함여부 = "N"
                                             If b부가세포함단가 Then
@@ -796,7 +796,7 @@ Partial Public Class cls오픈마켓매출주문서
 
                             ' Discount-type lines use quantity -1 and a positive unit price, so
                             ' 1000 of points gives total and supply of -1000 with no tax.
-                            If bFormat And (사용적립금) <> 0 Then
+                            If b사용적립금추가 And bFormat And (사용적립금) <> 0 Then
                                 '마지막 행: 적립금
                                 With cls오픈마켓매출주문상품
                                     .initData()
@@ -817,7 +817,7 @@ Partial Public Class cls오픈마켓매출주문서
                                 End With
                             End If
 
-                            If bFormat And (사용이머니) <> 0 Then
+                            If b사용이머니추가 And bFormat And (사용이머니) <> 0 Then
                                 '마지막 행: 이머니
                                 With cls오픈마켓매출주문상품
                                     .initData()
@@ -838,7 +838,7 @@ Partial Public Class cls오픈마켓매출주문서
                                 End With
                             End If
 
-                            If bFormat And (사용쿠폰금액) <> 0 Then
+                            If b사용쿠폰추가 And bFormat And (사용쿠폰금액) <> 0 Then
                                 '마지막 행: 쿠폰 할인금액
                                 With cls오픈마켓매출주문상품
                                     .initData()
@@ -859,7 +859,7 @@ Partial Public Class cls오픈마켓매출주문서
                                 End With
                             End If
 
-                            If bFormat And (기타할인금액) <> 0 Then
+                            If b기타할인금액 And bFormat And (기타할인금액) <> 0 Then
                                 '마지막 행: 기타할인금
                                 With cls오픈마켓매출주문상품
                                     .initData()
@@ -899,6 +899,8 @@ Partial Public Class cls오픈마켓매출주문서
             If bBegTrans Then DatabaseManager.rollbackTrans()
             bBegTrans = False
             DatabaseManager.resetodbcCmd(objCmd, odr)
+            spread.Cursor = Cursors.Default
+            dlgStat.Visible = False
             ' The rethrown exception carries the original as text only, including its stack trace.
             Throw New Exception(ex.ToString)
         End Try

@@ -39,13 +39,13 @@ Partial Public Class cls종합쇼핑몰매출주문서
             ' strID holds the id and the password separated by a comma. The first part is the id
             ' and the second is the password.
             strURL = strURL & "?id=" & getSplitValue(strID, ",", 0)
-            strURL = strURL & "&pwd=" & getSplitValue(strID, ",", 1)
+            strURL = strURL & "&pwd=" & UrlEncode(getSplitValue(strID, ",", 1))
 
             If str거래처코드 <> "" Then
                 ' The name is sent only together with a code. A name given without a code is
                 ' ignored.
-                strURL = strURL & "&ccode=" & str거래처코드       '2015.04.21 거래처코드 추가
-                strURL = strURL & "&cname=" & str거래처명       '2015.04.21 거래처명 추가
+                strURL = strURL & "&ccode=" & UrlEncode(str거래처코드)       '2015.04.21 거래처코드 추가
+                strURL = strURL & "&cname=" & UrlEncode(str거래처명)       '2015.04.21 거래처명 추가
             End If
 
             ' Old rows are cleared first so that a failed or short load does not count leftover
@@ -126,6 +126,7 @@ Partial Public Class cls종합쇼핑몰매출주문서
                     ' blank are skipped.
                     If Trim(.거래처코드) <> "" Or Trim(.거래처명) <> "" Then
                         If .write거래처마스터레코드(cls거래처, DatabaseManager.cls기록종류.갱신, False) = False Then
+                            bRet = False
                             GoTo reset_object
                         End If
                     End If
@@ -158,13 +159,14 @@ reset_object:
         If bTransBegin And bRet = False Then rollbackTrans()
 
         frm.Hide()
+        frm.Dispose()
 
         Return bRet
     End Function
 
     Private Function checkFormat_상품분류(ByVal spread As FarPoint.Win.Spread.FpSpread)
-        ' Maps column labels to the column indices in EXCEL_COL_LIST_상품분류. The result is never
-        ' True, and the caller ignores it.
+        ' Maps column labels to the column indices in EXCEL_COL_LIST_상품분류. The caller ignores
+        ' the result.
         Dim bRet As Boolean = False
         Dim i As Integer : Dim nColIdx As Integer
         Dim strFldNm As String
@@ -217,6 +219,7 @@ reset_object:
 
         Next
 
+        bRet = True
         sheet = Nothing
 
         Return bRet
@@ -252,7 +255,7 @@ reset_object:
         Try
             strURL = strURLArg & "/category.php"
             strURL = strURL & "?id=" & getSplitValue(strID, ",", 0)
-            strURL = strURL & "&pwd=" & getSplitValue(strID, ",", 1)
+            strURL = strURL & "&pwd=" & UrlEncode(getSplitValue(strID, ",", 1))
             If str분류코드 <> "" Then
                 ' The code is cut into 6-character parts. A 20-character code sends characters
                 ' 1-6, 7-12 and 13-18, and ccode4 gets the rest, 19-20.
@@ -357,6 +360,7 @@ reset_object:
                         .만상등록여부 = "N"
 
                         If .write레코드(DatabaseManager.cls기록종류.갱신, False) = False Then
+                            bRet = False
                             GoTo reset_object
                         End If
 
@@ -368,16 +372,17 @@ reset_object:
                         cls상품분류.상품분류단계 = .분류단계
 
                         If cls상품분류.write상품분류레코드(cls상품분류, DatabaseManager.cls기록종류.갱신, False) = False Then
+                            bRet = False
                             GoTo reset_object
                         End If
 
                         ' The registered flag is set before the matched flag, each with its own
                         ' update. Either failure ends the import.
                         .만상등록여부 = "Y"
-                        If .update만상등록여부() = False Then GoTo reset_object
+                        If .update만상등록여부() = False Then bRet = False : GoTo reset_object
 
                         .매칭여부 = "Y"
-                        If .update만상상품분류() = False Then GoTo reset_object
+                        If .update만상상품분류() = False Then bRet = False : GoTo reset_object
 
                     End If
                 End With
@@ -405,13 +410,14 @@ reset_object:
         If bTransBegin And bRet = False Then rollbackTrans()
 
         frm.Hide()
+        frm.Dispose()
 
         Return bRet
     End Function
 
     Private Function checkFormat_상품(ByVal spread As FarPoint.Win.Spread.FpSpread)
-        ' Maps product column labels to indices in EXCEL_COL_LIST_상품. It never returns True, and
-        ' the caller ignores the result.
+        ' Maps product column labels to indices in EXCEL_COL_LIST_상품. The caller ignores the
+        ' result.
         Dim bRet As Boolean = False
         Dim i As Integer : Dim nColIdx As Integer
         Dim strFldNm As String
@@ -464,6 +470,7 @@ reset_object:
             End Select
         Next
 
+        bRet = True
         sheet = Nothing
 
         Return bRet
@@ -499,7 +506,7 @@ reset_object:
         Try
             strURL = strURLArg & "/products.php"
             strURL = strURL & "?id=" & getSplitValue(strID, ",", 0)
-            strURL = strURL & "&pwd=" & getSplitValue(strID, ",", 1)
+            strURL = strURL & "&pwd=" & UrlEncode(getSplitValue(strID, ",", 1))
             If str상품코드 <> "" Then
                 strURL = strURL & "&pcode=" & str상품코드
             End If
@@ -508,7 +515,7 @@ reset_object:
             ' The check URL uses the same id and password as the fetch URL.
             strURL_chk = strURLArg & "/productsChk.php"
             strURL_chk = strURL_chk & "?id=" & getSplitValue(strID, ",", 0)
-            strURL_chk = strURL_chk & "&pwd=" & getSplitValue(strID, ",", 1)
+            strURL_chk = strURL_chk & "&pwd=" & UrlEncode(getSplitValue(strID, ",", 1))
             spread.ActiveSheet.RowCount = 0
             bRet = Me.loadHTML(spread, "", strURL, "상품")
             spread.Visible = False  '처리시간을 줄이기 위해서.
@@ -626,10 +633,14 @@ reset_object:
                         End If
 
                         .만상등록여부 = "Y"
-                        If .update만상등록여부() = False Then GoTo reset_object
+                        If .update만상등록여부() = False Then
+                            Throw New Exception("만상등록여부 갱신 중 오류가 발생되었습니다.")
+                        End If
 
                         .매칭여부 = "Y"
-                        If .update만상상품정보() = False Then GoTo reset_object
+                        If .update만상상품정보() = False Then
+                            Throw New Exception("매칭여부 갱신 중 오류가 발생되었습니다.")
+                        End If
                     End If
                 End With
             Next
@@ -642,6 +653,7 @@ reset_object:
             bRet = True
 
         Catch ex As Exception
+            bRet = False
             If bTransBegin Then rollbackTrans()
             bTransBegin = False
             resetodbcCmd(odCmd1, odRd1)
@@ -657,6 +669,7 @@ reset_object:
         If bTransBegin Then rollbackTrans()
 
         frm.Hide()
+        frm.Dispose()
 
         Return bRet
     End Function

@@ -166,6 +166,71 @@ Public Class BatchesAndEtaxTests
     End Sub
 
     <Fact>
+    Public Sub OpenMarketImport2720_KeepsEveryProductOfAPlayautoOrder()
+        ' A 플레이오토 sheet with one prepaid G마켓 order of two products on two rows.
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "플레이오토주문.xls")
+        Dim 제목 As String() = {"주문고유번호", "결제일", "사이트", "사이트주문번호", "상품명", "수량", "공급가", "판매가", "착불", "배송료"}
+        Dim 값 As String()() = {New String() {"1", "2024-03-05", "G마켓", "P-1", "볼펜", "1", "11000", "11000", "선불", "2500"},
+                                New String() {"2", "2024-03-05", "G마켓", "P-1", "공책", "1", "5500", "5500", "선불", "2500"}}
+        Dim spread As New FarPoint.Win.Spread.FpSpread
+        spread.Sheets.Add(New FarPoint.Win.Spread.SheetView With {.SheetName = "플레이오토주문", .ColumnCount = 제목.Length, .RowCount = 3})
+        For c As Integer = 0 To 제목.Length - 1
+            spread.ActiveSheet.Cells(0, c).Text = 제목(c)
+            spread.ActiveSheet.Cells(1, c).Text = 값(0)(c)
+            spread.ActiveSheet.Cells(2, c).Text = 값(1)(c)
+        Next
+        spread.SaveExcel(path)
+        Dim 주문 As New cls오픈마켓매출주문서("")
+        Using dlg As New Form
+            Assert.True(주문.importHTML_플레이오토(dlg, New FarPoint.Win.Spread.FpSpread, path, False, Today, True, True, True, 2500))
+        End Using
+        ' Both products stay, with one freight line for the order.
+        Assert.Equal("볼펜,운반비,공책", StartDatabaseFixture.값("select group_concat(상품명 order by ID) from " & cls오픈마켓매출주문상품.TBLNAME_오픈마켓매출주문상품 & " where 주문번호='P-1'"))
+    End Sub
+
+    <Fact>
+    Public Sub OpenMarketImport2720_11번가RowWithoutQuantityImportsWithAZeroUnitPrice()
+        ' An 11번가 sheet whose order row leaves 수량 empty.
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "수량없는11번가.xls")
+        Dim 제목 As String() = {"번호", "주문번호", "주문일시", "결제일시", "상품번호", "상품명", "수량", "주문금액"}
+        Dim 값 As String() = {"1", "E-11", "2024-03-05", "2024-03-05", "P-1", "볼펜", "", "11000"}
+        Dim spread As New FarPoint.Win.Spread.FpSpread
+        spread.Sheets.Add(New FarPoint.Win.Spread.SheetView With {.SheetName = "수량없음", .ColumnCount = 제목.Length, .RowCount = 2})
+        For c As Integer = 0 To 제목.Length - 1
+            spread.ActiveSheet.Cells(0, c).Text = 제목(c)
+            spread.ActiveSheet.Cells(1, c).Text = 값(c)
+        Next
+        spread.SaveExcel(path)
+        Dim 주문 As New cls오픈마켓매출주문서("") With {.오픈마켓번호 = cls오픈마켓종류.십일번가}
+        Using dlg As New Form
+            Assert.True(주문.importHTML_11번가(dlg, New FarPoint.Win.Spread.FpSpread, path, False, Today))
+        End Using
+        Dim sql As String = "select {0} from " & cls오픈마켓매출주문상품.TBLNAME_오픈마켓매출주문상품 & " where 주문번호='E-11' and 상품명='볼펜'"
+        Assert.Equal(0.0, CDbl(StartDatabaseFixture.값(String.Format(sql, "단가"))))
+        Assert.Equal(0.0, CDbl(StartDatabaseFixture.값(String.Format(sql, "합계금액"))))
+    End Sub
+
+    <Fact>
+    Public Sub OpenMarketImport2720_StoreFarmLineTakesItsSettlementAmount()
+        ' A 스토어팜 sheet: one order of 2 pens settled at 22,000.
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "스토어팜주문.xls")
+        Dim 제목 As String() = {"담당자-낙찰(구매)번호", "(삭제용)상품번호", "(삭제용)정산금액", "구매수량", "주문선택사항", "(삭제용)결제일"}
+        Dim 값 As String() = {"S-1", "P-1", "22000", "2", "볼펜", "2024-03-05"}
+        Dim spread As New FarPoint.Win.Spread.FpSpread
+        spread.Sheets.Add(New FarPoint.Win.Spread.SheetView With {.SheetName = "스토어팜주문", .ColumnCount = 제목.Length, .RowCount = 2})
+        For c As Integer = 0 To 제목.Length - 1
+            spread.ActiveSheet.Cells(0, c).Text = 제목(c)
+            spread.ActiveSheet.Cells(1, c).Text = 값(c)
+        Next
+        spread.SaveExcel(path)
+        Dim 주문 As New cls오픈마켓매출주문서("") With {.오픈마켓번호 = cls오픈마켓종류.스토어팜}
+        Using dlg As New Form
+            Assert.True(주문.importHTML_스토어팜(dlg, New FarPoint.Win.Spread.FpSpread, path, False, Today))
+        End Using
+        Assert.Equal("11000.0000/22000.0000", StartDatabaseFixture.값("select concat(단가, '/', 합계금액) from " & cls오픈마켓매출주문상품.TBLNAME_오픈마켓매출주문상품 & " where 주문번호='S-1' and 상품명='볼펜'"))
+    End Sub
+
+    <Fact>
     Public Sub ApprovalSettings_ComeFromTheSharedSettingsAndNumberTheApprovedPurchases()
         ' A new company holds both settings with their default, and the start loads them.
         Assert.Equal(2, g_작업환경.오픈마켓매출관리_승인처리방법)
