@@ -165,21 +165,27 @@ Public Class BatchesAndEtaxTests
         Assert.Equal("2024-03-05", CDate(StartDatabaseFixture.값("select 배송일자 from " & cls오픈마켓매출주문서.TBLNAME_오픈마켓매출주문서 & " where 주문번호='D-1'")).ToString("yyyy-MM-dd"))
     End Sub
 
+    ''' <summary>Saves a sheet of the title row and the given rows as NAME.xls in the temporary folder, as a market exports it.</summary>
+    Private Shared Function 시트저장(ByVal name As String, ByVal 제목 As String(), ParamArray 행 As String()()) As String
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), name & ".xls")
+        Dim spread As New FarPoint.Win.Spread.FpSpread
+        spread.Sheets.Add(New FarPoint.Win.Spread.SheetView With {.SheetName = name, .ColumnCount = 제목.Length, .RowCount = 행.Length + 1})
+        For c As Integer = 0 To 제목.Length - 1
+            spread.ActiveSheet.Cells(0, c).Text = 제목(c)
+            For r As Integer = 0 To 행.Length - 1
+                spread.ActiveSheet.Cells(r + 1, c).Text = 행(r)(c)
+            Next
+        Next
+        spread.SaveExcel(path)
+        Return path
+    End Function
+
     <Fact>
     Public Sub OpenMarketImport2720_KeepsEveryProductOfAPlayautoOrder()
         ' A 플레이오토 sheet with one prepaid G마켓 order of two products on two rows.
-        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "플레이오토주문.xls")
         Dim 제목 As String() = {"주문고유번호", "결제일", "사이트", "사이트주문번호", "상품명", "수량", "공급가", "판매가", "착불", "배송료"}
-        Dim 값 As String()() = {New String() {"1", "2024-03-05", "G마켓", "P-1", "볼펜", "1", "11000", "11000", "선불", "2500"},
-                                New String() {"2", "2024-03-05", "G마켓", "P-1", "공책", "1", "5500", "5500", "선불", "2500"}}
-        Dim spread As New FarPoint.Win.Spread.FpSpread
-        spread.Sheets.Add(New FarPoint.Win.Spread.SheetView With {.SheetName = "플레이오토주문", .ColumnCount = 제목.Length, .RowCount = 3})
-        For c As Integer = 0 To 제목.Length - 1
-            spread.ActiveSheet.Cells(0, c).Text = 제목(c)
-            spread.ActiveSheet.Cells(1, c).Text = 값(0)(c)
-            spread.ActiveSheet.Cells(2, c).Text = 값(1)(c)
-        Next
-        spread.SaveExcel(path)
+        Dim path As String = 시트저장("플레이오토주문", 제목, {"1", "2024-03-05", "G마켓", "P-1", "볼펜", "1", "11000", "11000", "선불", "2500"},
+                                      {"2", "2024-03-05", "G마켓", "P-1", "공책", "1", "5500", "5500", "선불", "2500"})
         Dim 주문 As New cls오픈마켓매출주문서("")
         Using dlg As New Form
             Assert.True(주문.importHTML_플레이오토(dlg, New FarPoint.Win.Spread.FpSpread, path, False, Today, True, True, True, 2500))
@@ -191,16 +197,9 @@ Public Class BatchesAndEtaxTests
     <Fact>
     Public Sub OpenMarketImport2720_11번가RowWithoutQuantityImportsWithAZeroUnitPrice()
         ' An 11번가 sheet whose order row leaves 수량 empty.
-        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "수량없는11번가.xls")
         Dim 제목 As String() = {"번호", "주문번호", "주문일시", "결제일시", "상품번호", "상품명", "수량", "주문금액"}
         Dim 값 As String() = {"1", "E-11", "2024-03-05", "2024-03-05", "P-1", "볼펜", "", "11000"}
-        Dim spread As New FarPoint.Win.Spread.FpSpread
-        spread.Sheets.Add(New FarPoint.Win.Spread.SheetView With {.SheetName = "수량없음", .ColumnCount = 제목.Length, .RowCount = 2})
-        For c As Integer = 0 To 제목.Length - 1
-            spread.ActiveSheet.Cells(0, c).Text = 제목(c)
-            spread.ActiveSheet.Cells(1, c).Text = 값(c)
-        Next
-        spread.SaveExcel(path)
+        Dim path As String = 시트저장("수량없음", 제목, 값)
         Dim 주문 As New cls오픈마켓매출주문서("") With {.오픈마켓번호 = cls오픈마켓종류.십일번가}
         Using dlg As New Form
             Assert.True(주문.importHTML_11번가(dlg, New FarPoint.Win.Spread.FpSpread, path, False, Today))
@@ -213,16 +212,9 @@ Public Class BatchesAndEtaxTests
     <Fact>
     Public Sub OpenMarketImport2720_StoreFarmLineTakesItsSettlementAmount()
         ' A 스토어팜 sheet: one order of 2 pens settled at 22,000.
-        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "스토어팜주문.xls")
         Dim 제목 As String() = {"담당자-낙찰(구매)번호", "(삭제용)상품번호", "(삭제용)정산금액", "구매수량", "주문선택사항", "(삭제용)결제일"}
         Dim 값 As String() = {"S-1", "P-1", "22000", "2", "볼펜", "2024-03-05"}
-        Dim spread As New FarPoint.Win.Spread.FpSpread
-        spread.Sheets.Add(New FarPoint.Win.Spread.SheetView With {.SheetName = "스토어팜주문", .ColumnCount = 제목.Length, .RowCount = 2})
-        For c As Integer = 0 To 제목.Length - 1
-            spread.ActiveSheet.Cells(0, c).Text = 제목(c)
-            spread.ActiveSheet.Cells(1, c).Text = 값(c)
-        Next
-        spread.SaveExcel(path)
+        Dim path As String = 시트저장("스토어팜주문", 제목, 값)
         Dim 주문 As New cls오픈마켓매출주문서("") With {.오픈마켓번호 = cls오픈마켓종류.스토어팜}
         Using dlg As New Form
             Assert.True(주문.importHTML_스토어팜(dlg, New FarPoint.Win.Spread.FpSpread, path, False, Today))
