@@ -1,4 +1,4 @@
-/* BriteTec: a stand-in for the Windows DLL "BriteTec" that cls공통 (cls__.18.vb) declares, built by
+/* BriteTec: a stand-in for the Windows DLL "BriteTec" that cls공통 (cls공통.vb) declares, built by
    TALBENEX.vbproj into libBriteTec.so beside the exe, where Mono's P/Invoke finds it. It holds the two
    called functions, written from their callers: a search that finds nothing with a word holding no
    Hangul converts the word as if it had been typed on the Korean 2-set (dubeolsik) keyboard with the
