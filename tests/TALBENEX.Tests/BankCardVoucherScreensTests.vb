@@ -568,7 +568,7 @@ Public Class BankCardVoucherScreensTests
 
     <Fact>
     Public Sub VoucherEntryForm_CopiesTheVouchersBankAndCardLinesUnderTheNewNumber()
-        ' As 2110 does when a saved voucher takes another number (VoucherEntryForm.2.vb): its lines go
+        ' As 2110 does when a saved voucher takes another number (VoucherEntryForm.SetupAndSaving.vb): its lines go
         ' to the temp tables under the new number, on MySQL too.
         Dim 내역 As New cls은행계좌내역("") With {.거래일자 = Today, .자료종류 = "0", .전표번호 = 71, .전표종류 = cls전표종류.입금,
                                                  .계좌번호 = "500-3", .적요 = "이체 입금", .입금액 = 3000, .비고 = ""}
