@@ -1,7 +1,7 @@
 Imports System.Reflection
 
 ''' <summary>
-''' Issue 21: a new company database keeps its accounts through the first start's one-time patches,
+''' A new company database keeps its accounts through the first start's one-time patches,
 ''' and 3310 대차대조표 / 3320 손익계산서 draw their headings and the totals their classes close.
 ''' </summary>
 Public Class NewDatabaseFirstStartTests
@@ -77,7 +77,7 @@ Public Class AccountStatementsTests
                                    "IV.이익잉여금|", "자 본 총 계|", "부채와 자본 총계|9,300"}, 행.ToArray())
     End Sub
 
-    ''' <summary>Issue 49: one more (zero) asset account, and the zero balances shown: the class lines and totals
+    ''' <summary>One more (zero) asset account, and the zero balances shown: the class lines and totals
     ''' run past the one page that the query's rows sized, and the report still ends in its closing totals.</summary>
     <Fact>
     Public Sub BalanceSheet3310_WithZeroBalancesRunsOnToASecondPage()
@@ -93,7 +93,7 @@ Public Class AccountStatementsTests
 End Class
 
 ''' <summary>
-''' Issue 31: journal vouchers (2130) of two and three lines, saved and one of them edited, add each line
+''' Journal vouchers (2130) of two and three lines, saved and one of them edited, add each line
 ''' once to the day and running totals, as 3005's forced close sums them from the ledger.
 ''' </summary>
 Public Class TransferVoucherDayTotalsTests
@@ -135,7 +135,7 @@ Public Class TransferVoucherDayTotalsTests
 End Class
 
 ''' <summary>
-''' Issue 34: 2130 shows the cash account's balance at the work date when it opens, and the new one
+''' 2130 shows the cash account's balance at the work date when it opens, and the new one
 ''' after a cash voucher is saved, the same as 3010 현금출납장 shows.
 ''' </summary>
 Public Class TransferVoucherCashTests
@@ -181,7 +181,7 @@ Public Class TransferVoucherCashTests
 End Class
 
 ''' <summary>
-''' Issue 47: a receipt voucher's ledger lines, written through the program's own classes.
+''' A receipt voucher's ledger lines, written through the program's own classes.
 ''' </summary>
 Public Class ReceiptVoucherLedgerTests
     Inherits LoggedInScreenTests

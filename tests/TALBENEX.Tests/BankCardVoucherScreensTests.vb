@@ -21,7 +21,7 @@ Public Class ScreenDatabaseFixture
 End Class
 
 ''' <summary>
-''' Issue 7: the voucher, bank-account and card screens, each opened where the program opens it (a
+''' The voucher, bank-account and card screens, each opened where the program opens it (a
 ''' menu key or the calling screen) against a company database of their own. A dialog
 ''' that the program shows modally is driven from Application.Idle while its caller waits.
 ''' </summary>

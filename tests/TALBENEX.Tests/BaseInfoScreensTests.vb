@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 25: the base-info screens 6010 and 6170 save what their 추가/수정 buttons are given, and
+''' The base-info screens 6010 and 6170 save what their 추가/수정 buttons are given, and
 ''' answer 엑셀파일로저장 behind the licence gate with the gate's own message.
 ''' </summary>
 Public Class BaseInfoScreensTests

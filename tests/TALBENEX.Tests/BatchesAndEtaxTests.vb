@@ -1,7 +1,7 @@
 Imports System.Reflection
 
 ''' <summary>
-''' Issue 24: 2030's 입금 box in its SingleSelect grid, 2720's card number, the approval settings of
+''' 2030's 입금 box in its SingleSelect grid, 2720's card number, the approval settings of
 ''' 오픈마켓/허브메카 that fill 2010, and 국세청 전송 of an issued e-tax invoice; each against a company
 ''' database of its own (ScreenDatabaseFixture: bank 04).
 ''' </summary>

@@ -1,7 +1,7 @@
 Imports System.Reflection
 
 ''' <summary>
-''' Issue 8: the book, statement and client report screens, each opened where the program opens it
+''' The book, statement and client report screens, each opened where the program opens it
 ''' (menu key or calling screen) against the company database of StartDatabaseFixture, over vouchers
 ''' written through the program's own classes: a sale of 10 pens to 가나상사 (salesperson 홍길동), a
 ''' consignment of 10 pens to it, a cash borrowing of 500,000 and a card charge.
@@ -317,7 +317,7 @@ Public Class BookClientReportScreensTests
         f.Close()
     End Sub
 
-    ''' <summary>Issue 49: a product master kept with no class field still sorts and sums.</summary>
+    ''' <summary>A product master kept with no class field still sorts and sums.</summary>
     <Fact>
     Public Sub ClientProducts5700_WithNoClassFieldSumsThePensSold()
         Dim str분류 As String = g_작업환경.m_cls상품마스터_필드정보.상품분류코드

@@ -1,7 +1,7 @@
 Imports System.Reflection
 
 ''' <summary>
-''' Issue 19's data: a sale of 10,000 + VAT 1,000 to 가나상사 and a purchase of 8,000 + VAT 800 from it,
+''' The data: a sale of 10,000 + VAT 1,000 to 가나상사 and a purchase of 8,000 + VAT 800 from it,
 ''' both on credit, written through the program's own classes as a voucher's lines are.
 ''' </summary>
 Public Class ClientLedgerDatabaseFixture
@@ -15,7 +15,7 @@ Public Class ClientLedgerDatabaseFixture
 End Class
 
 ''' <summary>
-''' Issue 19: 5310 거래처원장 picks its client by Enter and lists the vouchers with the running balance;
+''' 5310 거래처원장 picks its client by Enter and lists the vouchers with the running balance;
 ''' 5600 with 세액 미포함 sums the amounts without VAT. Each screen is opened as the main menu opens it.
 ''' </summary>
 Public Class ClientLedgerSalesByClientTests
@@ -65,7 +65,7 @@ Public Class ClientLedgerSalesByClientTests
 End Class
 
 ''' <summary>
-''' Issue 47: a sale of 10,000 + VAT 1,000 and an after-service pre-shipment of 1,000 + VAT 100 to 가나상사,
+''' A sale of 10,000 + VAT 1,000 and an after-service pre-shipment of 1,000 + VAT 100 to 가나상사,
 ''' and a receipt of 5,000 dated tomorrow.
 ''' </summary>
 Public Class ClientLedgerAfterServiceDatabaseFixture

@@ -59,7 +59,7 @@ Public Class DataFaultsTests
 
     <Fact>
     Public Sub ThePatchAddsTheVatFlagToTheDanawaOrderTable()
-        ' Issue 47: on MySQL the character set clause must come before NULL DEFAULT 'N'.
+        ' On MySQL the character set clause must come before NULL DEFAULT 'N'.
         Dim str컬럼 As String = "SELECT COUNT(*) FROM information_schema.COLUMNS WHERE TABLE_SCHEMA='" & StartDatabaseFixture.DB명 &
             "' AND TABLE_NAME='" & cls다나와매출주문서.TBLNAME_다나와매출주문서.Split("."c).Last() & "' AND COLUMN_NAME='부가세포함여부'"
         Assert.Equal("0", StartDatabaseFixture.값(str컬럼))

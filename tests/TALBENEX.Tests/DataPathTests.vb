@@ -2,7 +2,7 @@ Imports System.IO
 Imports NPOI.HSSF.UserModel
 
 ''' <summary>
-''' The data path (issue 11): the OleDb sources as DatabaseManager opens them (the base-data .mdb,
+''' The data path: the OleDb sources as DatabaseManager opens them (the base-data .mdb,
 ''' an Excel 8.0 workbook, an xBase folder), and the company database that the first run creates on
 ''' MariaDB (127.0.0.1:3306, talbenex/talbenex, as setup.sh leaves it).
 ''' </summary>

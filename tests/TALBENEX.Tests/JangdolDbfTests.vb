@@ -1,7 +1,7 @@
 Imports System.IO
 
 ''' <summary>
-''' Issue 20: the 장돌뷰어 screens read another program's DBF files over the ODBC driver
+''' The 장돌뷰어 screens read another program's DBF files over the ODBC driver
 ''' {Microsoft Visual FoxPro Driver} (stubs/dbf-odbc, registered by setup.sh). The test writes a
 ''' folder of such files as that program keeps them (&lt;데이터폴더&gt;\&lt;회계연도&gt;\BGERA.DBF) and
 ''' searches it through the 9520 class.

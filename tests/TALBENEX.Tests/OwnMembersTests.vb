@@ -3,7 +3,7 @@ Imports FarPoint.Win.Spread
 Imports Infragistics.Win.UltraWinToolbars
 
 ''' <summary>
-''' Issue 5 (sections C and D of own-missing.txt): the members that stood nowhere in the program and
+''' The members that stood nowhere in the program and
 ''' were written from their callers. The forms' own steps are private, so they are called the way
 ''' their keys and menus call them, through reflection.
 ''' </summary>

@@ -1,8 +1,8 @@
 ''' <summary>
-''' 6172 상품별 가격등급 (issue 29): the class chosen in the tree lists its products, and 등급자동추가
+''' 6172 상품별 가격등급: the class chosen in the tree lists its products, and 등급자동추가
 ''' gives the product chosen in the list the class's grades; 추가 with no product chosen writes nothing.
-''' Issue 34: 수정 -> 기록 saves with no error, and 등급자동삭제 deletes the grades and clears the 설정 tick.
-''' Issue 39: 등급자동추가 sets the chosen product's 설정 tick at once; issue 42: not for a class with no grades.
+''' 수정 -> 기록 saves with no error, and 등급자동삭제 deletes the grades and clears the 설정 tick.
+''' 등급자동추가 sets the chosen product's 설정 tick at once; not for a class with no grades.
 ''' </summary>
 Public Class ProductPriceGradeTests
     Inherits LoggedInScreenTests
@@ -68,7 +68,7 @@ Public Class ProductPriceGradeTests
 
     <Fact>
     Public Sub AChildWithNoParentCodeGoesUnderTheLastClassOfTheLevelAbove()
-        ' Issue 47: two classes of level 1 in a row; the level-2 class after them has no stored
+        ' Two classes of level 1 in a row; the level-2 class after them has no stored
         ' parent code and belongs under the second.
         StartDatabaseFixture.execute("INSERT INTO " & cls상품분류.TBLNAME_상품분류 & " (상품분류코드, 상품분류명, 상품분류단계, 상품분류상위코드, 상품분류폐기여부)" &
                                      " VALUES ('901', '가구', 1, '', 'N'), ('902', '문구', 1, '', 'N'), ('902001', '연필', 2, '', 'N')")

@@ -1,7 +1,7 @@
 Imports System.Reflection
 
 ''' <summary>
-''' Issue 9: the product, purchase-order and shop-import screens, each opened where the program opens
+''' The product, purchase-order and shop-import screens, each opened where the program opens
 ''' it (menu key or calling screen) against the company database of StartDatabaseFixture. A dialog
 ''' that the program shows modally is driven from Application.Idle while its caller waits.
 ''' </summary>
@@ -260,7 +260,7 @@ Public Class ProductPurchaseImportScreensTests
 
     <Fact>
     Public Sub OpenMarketCard_ReadsTheRowOfItsOwnNameWhenTwoCardsShareANumber()
-        ' Issue 47: two mall cards under one number, the first in key order booked to an own card.
+        ' Two mall cards under one number, the first in key order booked to an own card.
         Dim 국민 As New cls오픈마켓신용카드("") With {.카드명 = "국민카드", .카드번호 = "7777"}
         Assert.True(국민.write레코드(DatabaseManager.cls기록종류.추가))
         국민.매칭여부 = "Y" : 국민.만상_카드구분 = "1" : 국민.만상_카드번호 = "9410-88" : 국민.만상_카드명 = "법인카드"
@@ -275,7 +275,7 @@ Public Class ProductPurchaseImportScreensTests
 
     <Fact>
     Public Sub OpenMarketProducts_NameCleanUpRenamesEachRowUnderItsOwnNumber()
-        ' Issue 47: process품명정리 finds and renames each row by the row's own 상품번호.
+        ' process품명정리 finds and renames each row by the row's own 상품번호.
         Dim 상품 As New cls오픈마켓상품정보("") With {.오픈마켓번호 = "05", .상품번호 = "M47", .상품명 = "연필  세트"}
         Assert.True(상품.write레코드(DatabaseManager.cls기록종류.추가))
 

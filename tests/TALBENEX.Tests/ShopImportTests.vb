@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Linq
 
 ''' <summary>
-''' 2820 샵킬러 (issue 23): the import of a shop's orders (cls종합쇼핑몰매출주문서.importHTML, as
+''' 2820 샵킬러: the import of a shop's orders (cls종합쇼핑몰매출주문서.importHTML, as
 ''' SalesOrderForm.process매출자료가져오기 calls it for a ticked shop) against the shop web-service
 ''' stand-in (stubs/ShopServer, a process on a free loopback port) serving two orders of two products.
 ''' </summary>

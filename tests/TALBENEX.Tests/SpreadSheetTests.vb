@@ -1,9 +1,9 @@
 Imports FarPoint.Win.Spread
 
 ''' <summary>
-''' The grid (issue 4): the employee list's own load fills a sheet, a cell edited in the grid
+''' The grid: the employee list's own load fills a sheet, a cell edited in the grid
 ''' raises LeaveCell with that cell's row and column and keeps the new text, and SaveExcel writes
-''' a real .xls that reads back. Its print (issue 22) puts the cells' text on the printer's page.
+''' a real .xls that reads back. Its print puts the cells' text on the printer's page.
 ''' </summary>
 Public Class SpreadSheetTests
     Implements IClassFixture(Of StartDatabaseFixture)

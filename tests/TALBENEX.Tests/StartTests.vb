@@ -113,7 +113,7 @@ Public MustInherit Class LoggedInScreenTests
 End Class
 
 ''' <summary>
-''' The start (issue 10): the login against 직원마스터 and the menu dispatch of frmMain.
+''' The start: the login against 직원마스터 and the menu dispatch of frmMain.
 ''' </summary>
 Public Class StartTests
     Implements IClassFixture(Of StartDatabaseFixture)

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The tax-invoice register (issue 6): cls계산서발행대장 writes its records and reads them back on
+''' The tax-invoice register: cls계산서발행대장 writes its records and reads them back on
 ''' MariaDB (127.0.0.1:3306, talbenex/talbenex, as setup.sh leaves it), through the program's own
 ''' DatabaseManager connection, the MYSQL kind over ODBC.
 ''' </summary>

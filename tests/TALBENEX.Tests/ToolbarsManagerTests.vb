@@ -2,7 +2,7 @@ Imports System.Linq
 Imports Infragistics.Win.UltraWinToolbars
 
 ''' <summary>
-''' The toolbars manager (issue 3): the main screen's designer code builds its menu bar on a
+''' The toolbars manager: the main screen's designer code builds its menu bar on a
 ''' MenuStrip, and a click on a menu entry raises ToolClick with that tool's key.
 ''' </summary>
 Public Class ToolbarsManagerTests

@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Reflection
 
 ''' <summary>
-''' The background update check (issue 12): frmMain's own check thread against the update server
+''' The background update check: frmMain's own check thread against the update server
 ''' stand-in (stubs/UpdateServer, a process on a free loopback port) serving a newer TALBENEX.exe.
 ''' </summary>
 Public Class UpdateCheckTests

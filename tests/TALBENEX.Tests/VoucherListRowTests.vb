@@ -1,5 +1,5 @@
 ''' <summary>
-''' 2100 거래 입력 및 조회 (issue 18): the voucher the user picks in the list shows in the voucher panel
+''' 2100 거래 입력 및 조회: the voucher the user picks in the list shows in the voucher panel
 ''' and its item list, over the report fixture's purchase (voucher 1) and sale (voucher 2).
 ''' </summary>
 Public Class VoucherListRowTests
