@@ -11,7 +11,7 @@ Partial Public Class AccountSubjectForm
 
             ' The action does nothing while its toolbar tool is disabled, whatever path calls it.
             With Me.MainToolbarsManager.Tools("추가").SharedProps
-                If DirectCast(.Enabled, Boolean) = False Then
+                If .Enabled = False Then
                     Exit Sub
                 End If
             End With
@@ -50,7 +50,7 @@ Partial Public Class AccountSubjectForm
         Try
 
             With Me.MainToolbarsManager.Tools("수정").SharedProps
-                If DirectCast(.Enabled, Boolean) = False Then
+                If .Enabled = False Then
                     Exit Sub
                 End If
             End With
@@ -79,7 +79,7 @@ Partial Public Class AccountSubjectForm
         Try
 
             With Me.MainToolbarsManager.Tools("조회").SharedProps
-                If DirectCast(.Enabled, Boolean) = False Then
+                If .Enabled = False Then
                     Exit Sub
                 End If
             End With
@@ -110,7 +110,7 @@ Partial Public Class AccountSubjectForm
         Try
 
             With Me.MainToolbarsManager.Tools("폐기").SharedProps
-                If DirectCast(.Enabled, Boolean) = False Then
+                If .Enabled = False Then
                     Exit Sub
                 End If
             End With
@@ -243,7 +243,7 @@ ENDPROC:
         Try
 
             With Me.MainToolbarsManager.Tools("엑셀파일로저장").SharedProps
-                If DirectCast(.Enabled, Boolean) = False Then
+                If .Enabled = False Then
                     Exit Sub
                 End If
             End With

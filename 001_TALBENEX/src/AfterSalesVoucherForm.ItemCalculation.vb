@@ -229,9 +229,9 @@ Partial Public Class AfterSalesVoucherForm
 
                 Select Case str전표종류
                     Case cls전표종류.매입, cls전표종류.재고조정, cls전표종류.데모수탁, cls전표종류.판매수탁
-                        b부가세포함단가 = CBool(g_작업환경.b부가세포함매입단가)
+                        b부가세포함단가 = g_작업환경.b부가세포함매입단가
                     Case Else
-                        b부가세포함단가 = CBool(g_작업환경.b부가세포함단가)
+                        b부가세포함단가 = g_작업환경.b부가세포함단가
                 End Select
 
                 ' The Boolean is stored in a Double, so True becomes -1 and the nonzero test

@@ -207,7 +207,7 @@ Partial Public Class AfterSalesVoucherForm
             ' An empty or zero bank amount is prefilled with the credit amount, except in view
             ' mode. This happens before getDialogItems so the prefill reaches the voucher passed
             ' to the dialog.
-            If cls공통.checknull(CStr(VB.Trim(ed은행금액.Text)), "D") = 0 And m_str작업종류 <> DatabaseManager.cls작업종류.조회 Then ed은행금액.Text = ed외상금액.Text
+            If cls공통.checknull(VB.Trim(ed은행금액.Text), "D") = 0 And m_str작업종류 <> DatabaseManager.cls작업종류.조회 Then ed은행금액.Text = ed외상금액.Text
 
             getDialogItems()
             If m_전표.거래처코드 = "" Then
@@ -254,7 +254,7 @@ Partial Public Class AfterSalesVoucherForm
 
             ' An empty or zero card amount is prefilled with the credit amount, except in view
             ' mode, before the voucher is read.
-            If cls공통.checknull(CStr(VB.Trim(ed카드금액.Text)), "D") = 0 And m_str작업종류 <> DatabaseManager.cls작업종류.조회 Then ed카드금액.Text = ed외상금액.Text
+            If cls공통.checknull(VB.Trim(ed카드금액.Text), "D") = 0 And m_str작업종류 <> DatabaseManager.cls작업종류.조회 Then ed카드금액.Text = ed외상금액.Text
             getDialogItems()
             If m_전표.거래처코드 = "" Then
                 MsgBox("거래처가 지정되지 않았습니다.", MsgBoxStyle.OkOnly + MsgBoxStyle.Information)

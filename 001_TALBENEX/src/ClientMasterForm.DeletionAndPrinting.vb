@@ -397,7 +397,7 @@ L_ERR:
 
         If Not e.PageSettings.Color Then
             ' A light gray mark is used when the page prints without color.
-            Dim oldDemoBrush As SolidBrush = TryCast(demoBrush, SolidBrush)
+            Dim oldDemoBrush As SolidBrush = demoBrush
             If oldDemoBrush Is Nothing OrElse oldDemoBrush.Color <> Color.LightGray Then
                 demoBrush = New SolidBrush(Color.LightGray)
             End If

@@ -317,7 +317,7 @@ NEXT_PAGE:
 
 
             X = Me.base_x + mm2unit(1)
-            y = CInt(Me.start_y)
+            y = Me.start_y
 
             Dim i_row As Integer = 0
             count_row = CInt((Me.end_y - Me.start_y) / Me.data_step)

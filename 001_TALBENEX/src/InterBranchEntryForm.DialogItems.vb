@@ -16,7 +16,7 @@ Partial Public Class InterBranchEntryForm
         m_전표.거래일자 = dt거래일자.Value.Date
         m_전표.전표번호 = CInt(cls공통.checknull(ed전표번호.Text, "N"))
         m_전표.전표종류 = CStr(ucb전표종류.Value)
-        m_전표.전표종류명 = CStr(ucb전표종류.Text)
+        m_전표.전표종류명 = ucb전표종류.Text
         m_전표.전표보조종류 = "1"
         m_str전표종류 = m_전표.전표종류
         ' A new voucher has no previous, related or last-modified voucher. The 0001-01-01 dates

@@ -824,7 +824,7 @@ Partial Public Class InterBranchEntryForm
 				If is부가세포함단가 Then
 					n공급가액합계 = n수량 * n단가
 					' round후 역산과정에서 다시 round하므로 이와 같이 처리함
-					n공급가액 = cls작업환경.round_internal(n공급가액합계 / (CDbl(g_작업환경.d부가세율 + 100) / 100.0#))
+					n공급가액 = cls작업환경.round_internal(n공급가액합계 / ((g_작업환경.d부가세율 + 100) / 100.0#))
 					n부가세 = n공급가액합계 - n공급가액
 				Else
 					'' 부가세포함단가가 아니면 합계금액 x 부가세

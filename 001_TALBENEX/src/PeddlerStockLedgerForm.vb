@@ -349,7 +349,7 @@ Public Class PeddlerStockLedgerForm
                 Throw New Exception(str메시지)
             End If
             '
-            Dim str파일명 As String = CType(g_작업환경, cls작업환경).출력문서폴더 + "\" + _
+            Dim str파일명 As String = g_작업환경.출력문서폴더 + "\" + _
                                        ScreenId + "_" + _
                                        getStr현재시각() + _
                                        ".xls"
