@@ -18,7 +18,7 @@ Partial Public Class BankAccountForm
 
             ' An empty grid still opens the dialog, with an empty account number.
             If spread은행계좌.ActiveSheet.RowCount > 0 Then
-                str계좌번호 = spread은행계좌.ActiveSheet.Cells(spread은행계좌.ActiveSheet.ActiveRowIndex, 2).Text
+                str계좌번호 = spread은행계좌.ActiveSheet.Cells(spread은행계좌.ActiveSheet.ActiveRowIndex, COL_계좌번호).Text
             Else
                 str계좌번호 = ""
             End If
@@ -54,7 +54,7 @@ Partial Public Class BankAccountForm
 
             If strBankKind <> "" Then
                 Dim strOpenId As String = Trim(spread은행계좌.ActiveSheet.Cells(spread은행계좌.ActiveSheet.ActiveRowIndex, COL_개설번호).Text)
-                Dim strAccountNo As String = Trim(spread은행계좌.ActiveSheet.Cells(spread은행계좌.ActiveSheet.ActiveRowIndex, 2).Text)
+                Dim strAccountNo As String = Trim(spread은행계좌.ActiveSheet.Cells(spread은행계좌.ActiveSheet.ActiveRowIndex, COL_계좌번호).Text)
 
                 ' When checked, the grid lists retired accounts, so the action restores instead of
                 ' retiring.
@@ -696,7 +696,7 @@ continue_multiline:
             Dim nRow As Integer
 
             If spread은행계좌.ActiveSheet.RowCount > 0 Then
-                str계좌번호 = spread은행계좌.ActiveSheet.Cells(spread은행계좌.ActiveSheet.ActiveRowIndex, 2).Text
+                str계좌번호 = spread은행계좌.ActiveSheet.Cells(spread은행계좌.ActiveSheet.ActiveRowIndex, COL_계좌번호).Text
             Else
                 Exit Sub
             End If

@@ -318,7 +318,7 @@ Partial Public Class CustomerBalanceForm
             With spread거래처외상잔액.ActiveSheet
                 If .RowCount > 0 Then
                     v거래처 = New cls거래처마스터(ScreenId)
-                    v거래처.거래처코드 = VB.Trim(.Cells(.ActiveRowIndex, 5).Text)
+                    v거래처.거래처코드 = VB.Trim(.Cells(.ActiveRowIndex, COL_LIST.거래처코드).Text)
                     If v거래처.거래처코드 <> "" Then
                         If v거래처.read레코드() = True Then
                             frm.m_str거래처코드 = v거래처.거래처코드
@@ -345,7 +345,7 @@ Partial Public Class CustomerBalanceForm
             With spread거래처외상잔액.ActiveSheet
                 If .RowCount > 0 Then
                     v거래처 = New cls거래처마스터(ScreenId)
-                    v거래처.거래처코드 = VB.Trim(.Cells(.ActiveRowIndex, 5).Text)
+                    v거래처.거래처코드 = VB.Trim(.Cells(.ActiveRowIndex, COL_LIST.거래처코드).Text)
                     If v거래처.거래처코드 <> "" Then
                         If v거래처.read레코드() = True Then
                             frm.m_str거래처 = v거래처.거래처명 & "=" & v거래처.거래처코드
@@ -411,7 +411,7 @@ Partial Public Class CustomerBalanceForm
             With spread거래처외상잔액.ActiveSheet
                 If .RowCount > 0 Then
                     v거래처 = New cls거래처마스터(ScreenId)
-                    v거래처.거래처코드 = VB.Trim(.Cells(.ActiveRowIndex, 5).Text)
+                    v거래처.거래처코드 = VB.Trim(.Cells(.ActiveRowIndex, COL_LIST.거래처코드).Text)
                     If v거래처.거래처코드 <> "" Then
                         If v거래처.read레코드() = True Then
                             frm.m_str거래처코드 = v거래처.거래처코드
@@ -456,7 +456,7 @@ Partial Public Class CustomerBalanceForm
             With spread거래처외상잔액.ActiveSheet
                 If .RowCount > 0 Then
                     v거래처 = New cls거래처마스터(ScreenId)
-                    v거래처.거래처코드 = VB.Trim(.Cells(.ActiveRowIndex, 5).Text)
+                    v거래처.거래처코드 = VB.Trim(.Cells(.ActiveRowIndex, COL_LIST.거래처코드).Text)
                     If v거래처.거래처코드 <> "" Then
                         If v거래처.read레코드() = True Then
                             frm.m_str거래처코드 = v거래처.거래처코드
@@ -483,7 +483,7 @@ Partial Public Class CustomerBalanceForm
             With spread거래처외상잔액.ActiveSheet
                 If .RowCount > 0 Then
                     v거래처 = New cls거래처마스터(ScreenId)
-                    v거래처.거래처코드 = VB.Trim(.Cells(.ActiveRowIndex, 5).Text)
+                    v거래처.거래처코드 = VB.Trim(.Cells(.ActiveRowIndex, COL_LIST.거래처코드).Text)
                     If v거래처.거래처코드 <> "" Then
                         If v거래처.read레코드() = True Then
                             frm.m_str거래처코드 = v거래처.거래처코드
@@ -512,7 +512,7 @@ Partial Public Class CustomerBalanceForm
             With spread거래처외상잔액.ActiveSheet
                 If .RowCount > 0 Then
                     v거래처 = New cls거래처마스터(ScreenId)
-                    v거래처.거래처코드 = VB.Trim(.Cells(.ActiveRowIndex, 5).Text)
+                    v거래처.거래처코드 = VB.Trim(.Cells(.ActiveRowIndex, COL_LIST.거래처코드).Text)
                     If v거래처.거래처코드 <> "" Then
                         If v거래처.read레코드() = True Then
                             frm.m_str거래처코드 = v거래처.거래처코드
@@ -540,7 +540,7 @@ Partial Public Class CustomerBalanceForm
             With spread거래처외상잔액.ActiveSheet
                 If .RowCount > 0 Then
                     v거래처 = New cls거래처마스터(ScreenId)
-                    v거래처.거래처코드 = VB.Trim(.Cells(.ActiveRowIndex, 5).Text)
+                    v거래처.거래처코드 = VB.Trim(.Cells(.ActiveRowIndex, COL_LIST.거래처코드).Text)
                     If v거래처.거래처코드 <> "" Then
                         If v거래처.read레코드() = True Then
                             frm.m_str거래처코드 = v거래처.거래처코드

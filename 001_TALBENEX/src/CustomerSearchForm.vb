@@ -492,42 +492,42 @@ Public Class CustomerSearchForm
 
     Private Sub chk거래처명_CheckedChanged(sender As Object, e As EventArgs) Handles chk거래처명.CheckedChanged
         If Not m_bDoEvents Then Exit Sub
-        spread거래처리스트.ActiveSheet.Columns(1).Visible = chk거래처명.Checked
+        spread거래처리스트.ActiveSheet.Columns(COL_LIST.거래처명).Visible = chk거래처명.Checked
     End Sub
 
     Private Sub chk아이디_CheckedChanged(sender As Object, e As EventArgs) Handles chk아이디.CheckedChanged
         If Not m_bDoEvents Then Exit Sub
-        spread거래처리스트.ActiveSheet.Columns(2).Visible = chk아이디.Checked
+        spread거래처리스트.ActiveSheet.Columns(COL_LIST.아이디).Visible = chk아이디.Checked
     End Sub
 
     Private Sub chk상호_CheckedChanged(sender As Object, e As EventArgs) Handles chk상호.CheckedChanged
         If Not m_bDoEvents Then Exit Sub
-        spread거래처리스트.ActiveSheet.Columns(3).Visible = chk상호.Checked
+        spread거래처리스트.ActiveSheet.Columns(COL_LIST.상호).Visible = chk상호.Checked
     End Sub
 
     Private Sub chk사업자번호_CheckedChanged(sender As Object, e As EventArgs) Handles chk사업자번호.CheckedChanged
         If Not m_bDoEvents Then Exit Sub
-        spread거래처리스트.ActiveSheet.Columns(4).Visible = chk사업자번호.Checked
+        spread거래처리스트.ActiveSheet.Columns(COL_LIST.사업자번호).Visible = chk사업자번호.Checked
     End Sub
 
     Private Sub chk대표자_CheckedChanged(sender As Object, e As EventArgs) Handles chk대표자.CheckedChanged
         If Not m_bDoEvents Then Exit Sub
-        spread거래처리스트.ActiveSheet.Columns(5).Visible = chk대표자.Checked
+        spread거래처리스트.ActiveSheet.Columns(COL_LIST.대표자명).Visible = chk대표자.Checked
     End Sub
 
     Private Sub chk상가명_CheckedChanged(sender As Object, e As EventArgs) Handles chk상가명.CheckedChanged
         If Not m_bDoEvents Then Exit Sub
-        spread거래처리스트.ActiveSheet.Columns(6).Visible = chk상가명.Checked
+        spread거래처리스트.ActiveSheet.Columns(COL_LIST.상가명).Visible = chk상가명.Checked
     End Sub
 
     Private Sub chk자사담당_CheckedChanged(sender As Object, e As EventArgs) Handles chk자사담당.CheckedChanged
         If Not m_bDoEvents Then Exit Sub
-        spread거래처리스트.ActiveSheet.Columns(8).Visible = chk자사담당.Checked
+        spread거래처리스트.ActiveSheet.Columns(COL_LIST.담당자명).Visible = chk자사담당.Checked
     End Sub
 
     Private Sub chk주소_CheckedChanged(sender As Object, e As EventArgs) Handles chk주소.CheckedChanged
         If Not m_bDoEvents Then Exit Sub
-        spread거래처리스트.ActiveSheet.Columns(11).Visible = chk주소.Checked
+        spread거래처리스트.ActiveSheet.Columns(COL_LIST.주소).Visible = chk주소.Checked
     End Sub
 
     Private Sub btn검색_Click(sender As Object, e As EventArgs) Handles btn검색.Click
