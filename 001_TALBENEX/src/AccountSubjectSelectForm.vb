@@ -270,8 +270,7 @@ exit_AccountSubjectSelectForm_Load:
 
     Private Sub spread계정과목_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles spread계정과목.KeyDown
         If m_bDoEvents = False Then Exit Sub
-        Dim KeyCode As Integer = eventArgs.KeyValue
-        Select Case KeyCode
+        Select Case eventArgs.KeyValue
             Case System.Windows.Forms.Keys.Enter
                 Call process선택()
             Case System.Windows.Forms.Keys.Escape

@@ -813,8 +813,7 @@ Public Class CardReceiptBatchForm
 
     Private Sub CardReceiptBatchForm_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         Try
-            Dim key As Integer = e.KeyValue
-            Select Case key
+            Select Case e.KeyValue
                 Case Windows.Forms.Keys.F
                     If e.Control Then
                         Me.ed검색어.Focus()
@@ -910,8 +909,7 @@ Public Class CardReceiptBatchForm
         Try
             If Not Me.m_bDoEvents Then Exit Sub
 
-            Dim key As Integer = e.KeyValue
-            Select Case key
+            Select Case e.KeyValue
                 Case Windows.Forms.Keys.Enter, Windows.Forms.Keys.F5
                     Call process검색()
 

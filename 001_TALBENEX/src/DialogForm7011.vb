@@ -511,8 +511,7 @@ Public Class DialogForm7011
         If btn확인.Enabled = False Then Exit Sub
         If btn적용.Enabled = False Then Exit Sub
 
-        Dim strActiveTabKey As String = utc1.ActiveTab.Key
-        Select Case strActiveTabKey
+        Select Case utc1.ActiveTab.Key
             Case "화면별"
                 If Me.spread화면리스트.ActiveSheet.RowCount <= 0 Then
                     Exit Sub

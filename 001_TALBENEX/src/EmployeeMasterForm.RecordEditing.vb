@@ -402,9 +402,7 @@ ERROR_EXIT:
         nxKey = Format(m_직원마스터.getMaxID직원마스터(), "000")
         Dim tempKey As String = Chr(Now.Year - 1995 + 65)
 
-        Dim result As String
-        result = tempKey & Chr(Now.Month + 64) & nxKey
-        Return result
+        Return tempKey & Chr(Now.Month + 64) & nxKey
     End Function
 #End Region
 

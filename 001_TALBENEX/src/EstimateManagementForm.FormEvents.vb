@@ -130,11 +130,9 @@ Partial Public Class EstimateManagementForm
         ' control events do no work.
         If m_bDoEvents = False Then Exit Sub
 
-        Dim strToolKey As String = e.Tool.Key
-        Select Case strToolKey
+        Select Case e.Tool.Key
             Case "신규"
-                Dim eType As String = cls전표종류.견적서
-                Me.process전표(eType, DatabaseManager.cls작업종류.추가)
+                Me.process전표(cls전표종류.견적서, DatabaseManager.cls작업종류.추가)
             Case "수정"
                 Me.process수정()
             Case "조회"

@@ -439,8 +439,7 @@ endsub:
     End Sub
 
     Private Sub check검색어()
-        Dim tmp As String = Trim(sed검색어.Text)
-        If cls공통.한글문자포함(tmp) = False Then
+        If cls공통.한글문자포함(Trim(sed검색어.Text)) = False Then
         End If
     End Sub
 

@@ -340,8 +340,7 @@ Partial Public Class InterBranchEntryForm
 
 		For i = 0 To cb거래처코드.Items.Count - 1
 			cb거래처코드.SelectedIndex = i
-			Dim s As String = cb거래처코드.Text
-			Dim arrstr() As String = s.Split("="c)
+			Dim arrstr() As String = cb거래처코드.Text.Split("="c)
 			If UBound(arrstr, 1) >= 1 Then
 				If arrstr(1) = str거래처코드 Then
 					Exit For

@@ -134,8 +134,7 @@ Public Class PastDataDeleteForm
 
         Dim i As Integer
         Dim tCell As FarPoint.Win.Spread.CellType.TextCellType = New FarPoint.Win.Spread.CellType.TextCellType()
-        Dim textString As FarPoint.Win.Spread.CellType.TextCellType = New FarPoint.Win.Spread.CellType.TextCellType()
-        Me.spread테이블.ActiveSheet.RowHeader.DefaultStyle.CellType = textString
+        Me.spread테이블.ActiveSheet.RowHeader.DefaultStyle.CellType = New FarPoint.Win.Spread.CellType.TextCellType()
 
         With Me.spread테이블.ActiveSheet
             .ColumnHeader.DefaultStyle.BackColor = Common.g_작업환경.스프레드_배경색상

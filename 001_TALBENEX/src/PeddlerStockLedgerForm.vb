@@ -419,8 +419,7 @@ Public Class PeddlerStockLedgerForm
             Exit Sub
         End If
         '
-        Dim strToolKey As String = e.Tool.Key
-        Select Case strToolKey
+        Select Case e.Tool.Key
             Case "재고수불부"
                 Call process재고수불부()
 

@@ -1214,8 +1214,7 @@ Public Class ProductAsSummaryForm2
     Private Sub ToolbarsManager_ToolClick(ByVal sender As System.Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles ToolbarsManager.ToolClick
         Try
             If m_bDoEvents = False Then Exit Sub
-            Dim strToolKey As String = e.Tool.Key
-            Select Case strToolKey
+            Select Case e.Tool.Key
                 Case "상품별입출고내역"
                     process품목별AS내역()
                 Case "엑셀파일로저장"
