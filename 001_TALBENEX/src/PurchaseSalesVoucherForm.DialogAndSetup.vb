@@ -159,7 +159,7 @@ Partial Public Class PurchaseSalesVoucherForm
                 ed전표번호.Text = CStr(.전표번호)
                 ucb전표종류.Text = .전표종류명
                 ucb전표종류.Value = .전표종류
-                cb거래처코드.Text = .거래처명 & "=" & CStr(.거래처코드)
+                cb거래처코드.Text = .거래처명 & "=" & .거래처코드
 
                 ' This is set before setDialog외상잔액, whose branch on the voucher kind reads
                 ' m_str전표종류.

@@ -204,7 +204,7 @@ Partial Public Class PurchaseSalesVoucherForm
             '변수가 세팅된 것을 우선시 하고,
             If m_str거래처코드 <> "" Then
                 ' Uses the same "name=code" form as the own-company check in 전표종류별_환경설정.
-                cb거래처코드.Text = CStr(m_str거래처명 & "=" & m_str거래처코드)
+                cb거래처코드.Text = m_str거래처명 & "=" & m_str거래처코드
                 setDialog외상잔액(m_str거래처코드)
             Else
                 cb거래처코드.Text = ""

@@ -243,7 +243,7 @@ Partial Public Class PurchaseSalesVoucherForm2
                     ' The second "="-separated field is converted with CInt. A non-numeric item
                     ' throws here, and the Catch makes the function return False.
                     If CInt(
-                        cls공통.getSplitValue(CStr(cb창고번호.Items(i)), 1)) = CInt(Me.m_n창고번호) Then _
+                        cls공통.getSplitValue(CStr(cb창고번호.Items(i)), 1)) = Me.m_n창고번호 Then _
                         Exit For
                 Next
 

@@ -113,7 +113,7 @@ Partial Public Class SalesOrderForm
                             ' The account name and representative are passed together as one
                             ' comma-joined value.
                             _url = 거래처명 & "," & 대표자명
-                            _주문번호 = Trim(CStr(.Cells.Item(iRow, 4).Text))
+                            _주문번호 = Trim(.Cells.Item(iRow, 4).Text)
 
 
                             ' Dates are passed in the current culture's short date format.

@@ -674,7 +674,7 @@ Public Class StockLedgerByProductForm
 
             'one line
             l = CSng(base_x)
-            Dim r2 As Single = CSng(l + mm2unit(page_width))
+            Dim r2 As Single = l + mm2unit(page_width)
             Dim b As Single = t
             e.Graphics.DrawLine(pen, l, t, r2, b)
 
@@ -720,7 +720,7 @@ Public Class StockLedgerByProductForm
             l = CSng(base_x)
             t = CSng(end_y)
             r2 = CSng(base_x + mm2unit(page_width))
-            b = CSng(t)
+            b = t
             e.Graphics.DrawLine(pen, l, t, r2, b)
 
             ' empty line

@@ -37,7 +37,7 @@ Partial Public Class TaxInvoiceForm '세금계산서
             .단가(0) = CDbl(cls공통.checknull(ed단가1.Text, "D"))
             .공급가액(0) = CDbl(cls공통.checknull(ed공급가액1.Text, "D"))
             .세액(0) = CDbl(cls공통.checknull(ed세액1.Text, "D"))
-            .b비과세(0) = CBool(chk비과세1.Checked)
+            .b비과세(0) = chk비과세1.Checked
             ' The remark is reset first so that an unchecked line never keeps the tax-free remark
             ' from an earlier fill.
             .상품비고(0) = ""
@@ -52,7 +52,7 @@ Partial Public Class TaxInvoiceForm '세금계산서
             .단가(1) = CDbl(cls공통.checknull(ed단가2.Text, "D"))
             .공급가액(1) = CDbl(cls공통.checknull(ed공급가액2.Text, "D"))
             .세액(1) = CDbl(cls공통.checknull(ed세액2.Text, "D"))
-            .b비과세(1) = CBool(chk비과세2.Checked)
+            .b비과세(1) = chk비과세2.Checked
             .상품비고(1) = ""
             If .b비과세(1) Then
                 .상품비고(1) = "비과세품목"
@@ -65,7 +65,7 @@ Partial Public Class TaxInvoiceForm '세금계산서
             .단가(2) = CDbl(cls공통.checknull(ed단가3.Text, "D"))
             .공급가액(2) = CDbl(cls공통.checknull(ed공급가액3.Text, "D"))
             .세액(2) = CDbl(cls공통.checknull(ed세액3.Text, "D"))
-            .b비과세(2) = CBool(chk비과세3.Checked)
+            .b비과세(2) = chk비과세3.Checked
             .상품비고(2) = ""
             If .b비과세(2) Then
                 .상품비고(2) = "비과세품목"
@@ -78,7 +78,7 @@ Partial Public Class TaxInvoiceForm '세금계산서
             .단가(3) = CDbl(cls공통.checknull(ed단가4.Text, "D"))
             .공급가액(3) = CDbl(cls공통.checknull(ed공급가액4.Text, "D"))
             .세액(3) = CDbl(cls공통.checknull(ed세액4.Text, "D"))
-            .b비과세(3) = CBool(chk비과세4.Checked)
+            .b비과세(3) = chk비과세4.Checked
             .상품비고(3) = ""
             If .b비과세(3) Then
                 .상품비고(3) = "비과세품목"
@@ -90,8 +90,8 @@ Partial Public Class TaxInvoiceForm '세금계산서
             .어음 = CDbl(cls공통.checknull(ed어음.Text, "D"))
             .외상미수금 = CDbl(cls공통.checknull(ed외상미수금.Text, "D"))
             ' Both radio states are stored as separate flags, not as one value.
-            .b영수 = CBool(rb영수.Checked)
-            .b청구 = CBool(rb청구.Checked)
+            .b영수 = rb영수.Checked
+            .b청구 = rb청구.Checked
 
         End With
     End Sub

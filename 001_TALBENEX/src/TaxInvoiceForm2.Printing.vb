@@ -380,7 +380,7 @@ Partial Public Class TaxInvoiceForm2
                 Space_x = Space_x + mm2unit(8)
                 ' The supply total is right-aligned in 11 cells of 4 mm. With a 7-character total,
                 ' n_Len is 4, so drawing starts 16 mm further right.
-                n_Len = 11 - CStr(str내용1).Length
+                n_Len = 11 - str내용1.Length
                 Space_x = Space_x + mm2unit(4 * CInt(n_Len))
 
                 '합계금액 공급가액을 출력---------------------------------------------------
@@ -459,7 +459,7 @@ Partial Public Class TaxInvoiceForm2
                     Next
                     ' n_startpos is reused here to hold this row's top, so a wrapped name does not
                     ' shift the spec, quantity, price and amount columns.
-                    n_startpos = CInt(Space_Y)
+                    n_startpos = Space_Y
                     str내용1 = .상품명(i_count)
                     szText1 = e.Graphics.MeasureString(str내용1, f월일2)
                     If szText1.Width > mm2unit(33) Then
