@@ -226,8 +226,7 @@ Partial Public Class ProductInfoForm2
 
     Private Sub cb상품분류_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cb상품분류.KeyDown
         Try
-            Dim KeyValue As Integer = e.KeyValue
-            Select Case KeyValue
+            Select Case e.KeyValue
                 Case Keys.Enter
                     process분류검색및설정()
                 Case Keys.PageUp
@@ -252,8 +251,7 @@ Partial Public Class ProductInfoForm2
 
     Private Sub ed상품코드_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ed상품코드.KeyDown
         Try
-            Dim KeyValue As Integer = e.KeyValue
-            Select Case KeyValue
+            Select Case e.KeyValue
                 Case Keys.PageUp, Keys.Up
                     cb상품분류.Focus()
                 Case Keys.Enter, Keys.PageDown, Keys.Down
@@ -270,8 +268,7 @@ Partial Public Class ProductInfoForm2
 
     Private Sub ed상품제조사_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ed상품제조사.KeyDown
         Try
-            Dim KeyValue As Integer = e.KeyValue
-            Select Case KeyValue
+            Select Case e.KeyValue
                 Case Keys.PageUp, Keys.Up
                     ed상품코드.Focus()
                 Case Keys.Enter, Keys.PageDown, Keys.Down
@@ -288,8 +285,7 @@ Partial Public Class ProductInfoForm2
 
     Private Sub ed상품모델명_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ed상품모델명.KeyDown
         Try
-            Dim KeyValue As Integer = e.KeyValue
-            Select Case KeyValue
+            Select Case e.KeyValue
                 Case Keys.PageUp, Keys.Up
                     ed상품제조사.Focus()
                 Case Keys.Enter, Keys.PageDown, Keys.Down
@@ -306,8 +302,7 @@ Partial Public Class ProductInfoForm2
 
     Private Sub ed상품명_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ed상품명.KeyDown
         Try
-            Dim KeyValue As Integer = e.KeyValue
-            Select Case KeyValue
+            Select Case e.KeyValue
                 Case Keys.PageUp, Keys.Up
                     ed상품모델명.Focus()
                 Case Keys.Enter, Keys.PageDown, Keys.Down
@@ -324,8 +319,7 @@ Partial Public Class ProductInfoForm2
 
     Private Sub ed상품규격_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ed상품규격.KeyDown
         Try
-            Dim KeyValue As Integer = e.KeyValue
-            Select Case KeyValue
+            Select Case e.KeyValue
                 Case Keys.PageUp, Keys.Up
                     ed상품명.Focus()
                 Case Keys.Enter, Keys.PageDown, Keys.Down
@@ -342,8 +336,7 @@ Partial Public Class ProductInfoForm2
 
     Private Sub ed상품단위_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ed상품단위.KeyDown
         Try
-            Dim KeyValue As Integer = e.KeyValue
-            Select Case KeyValue
+            Select Case e.KeyValue
                 Case Keys.PageUp, Keys.Up
                     ed상품규격.Focus()
                 Case Keys.Enter, Keys.PageDown, Keys.Down
@@ -360,8 +353,7 @@ Partial Public Class ProductInfoForm2
 
     Private Sub ed상품설명_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ed상품설명.KeyDown
         Try
-            Dim KeyValue As Integer = e.KeyValue
-            Select Case KeyValue
+            Select Case e.KeyValue
                 Case Keys.PageUp, Keys.Up
                     ed상품단위.Focus()
                 Case Keys.Enter, Keys.PageDown, Keys.Down
@@ -378,8 +370,7 @@ Partial Public Class ProductInfoForm2
 
     Private Sub ed상품검색키워드_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ed상품검색키워드.KeyDown
         Try
-            Dim KeyValue As Integer = e.KeyValue
-            Select Case KeyValue
+            Select Case e.KeyValue
                 Case Keys.PageUp, Keys.Up
                     ed상품설명.Focus()
                 Case Keys.Enter, Keys.PageDown, Keys.Down
@@ -396,8 +387,7 @@ Partial Public Class ProductInfoForm2
 
     Private Sub ed상품매출계정_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ed상품매출계정.KeyDown
         Try
-            Dim KeyValue As Integer = e.KeyValue
-            Select Case KeyValue
+            Select Case e.KeyValue
                 Case Keys.PageUp, Keys.Up
                     ed상품검색키워드.Focus()
                 Case Keys.Enter, Keys.PageDown, Keys.Down
@@ -414,8 +404,7 @@ Partial Public Class ProductInfoForm2
 
     Private Sub ed상품카드부가율_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ed상품카드부가율.KeyDown
         Try
-            Dim KeyValue As Integer = e.KeyValue
-            Select Case KeyValue
+            Select Case e.KeyValue
                 Case Keys.PageUp, Keys.Up
                     ed상품매출계정.Focus()
                 Case Keys.Enter, Keys.PageDown, Keys.Down
@@ -432,8 +421,7 @@ Partial Public Class ProductInfoForm2
 
     Private Sub ed상품최대주문허용수량_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ed상품최대주문허용수량.KeyDown
         Try
-            Dim KeyValue As Integer = e.KeyValue
-            Select Case KeyValue
+            Select Case e.KeyValue
                 Case Keys.PageUp, Keys.Up
                     ed상품카드부가율.Focus()
                 Case Keys.Enter, Keys.PageDown, Keys.Down
@@ -450,8 +438,7 @@ Partial Public Class ProductInfoForm2
 
     Private Sub ed상품매입가격_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ed상품매입가격.KeyDown
         Try
-            Dim KeyValue As Integer = e.KeyValue
-            Select Case KeyValue
+            Select Case e.KeyValue
                 Case Keys.PageUp, Keys.Up
                     ed상품최대주문허용수량.Focus()
                 Case Keys.Enter, Keys.PageDown, Keys.Down
@@ -468,8 +455,7 @@ Partial Public Class ProductInfoForm2
 
     Private Sub chk매입가세액포함_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles chk매입가격세액포함.KeyDown
         Try
-            Dim KeyValue As Integer = e.KeyValue
-            Select Case KeyValue
+            Select Case e.KeyValue
                 Case Keys.PageUp, Keys.Up
                     ed상품매입가격.Focus()
                 Case Keys.Enter, Keys.PageDown, Keys.Down
@@ -486,8 +472,7 @@ Partial Public Class ProductInfoForm2
 
     Private Sub ed상품도매출가_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ed상품도매출가격.KeyDown
         Try
-            Dim KeyValue As Integer = e.KeyValue
-            Select Case KeyValue
+            Select Case e.KeyValue
                 Case Keys.PageUp, Keys.Up
                     ed상품매입가격.Focus()
                 Case Keys.Enter, Keys.PageDown, Keys.Down
@@ -504,8 +489,7 @@ Partial Public Class ProductInfoForm2
 
     Private Sub ed상품소매출가_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ed상품소매출가격.KeyDown
         Try
-            Dim KeyValue As Integer = e.KeyValue
-            Select Case KeyValue
+            Select Case e.KeyValue
                 Case Keys.PageUp, Keys.Up
                     ed상품도매출가격.Focus()
                 Case Keys.Enter, Keys.PageDown, Keys.Down
@@ -522,8 +506,7 @@ Partial Public Class ProductInfoForm2
 
     Private Sub ed기초매입가격_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ed기초매입가격.KeyDown
         Try
-            Dim KeyValue As Integer = e.KeyValue
-            Select Case KeyValue
+            Select Case e.KeyValue
                 Case Keys.PageUp, Keys.Up
                     ed상품소매출가격.Focus()
                 Case Keys.Enter, Keys.PageDown, Keys.Down
@@ -540,8 +523,7 @@ Partial Public Class ProductInfoForm2
 
     Private Sub ed상품기초재고_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ed상품기초재고.KeyDown
         Try
-            Dim KeyValue As Integer = e.KeyValue
-            Select Case KeyValue
+            Select Case e.KeyValue
                 Case Keys.PageUp, Keys.Up
                     ed기초매입가격.Focus()
                 Case Keys.Enter, Keys.PageDown, Keys.Down
@@ -558,8 +540,7 @@ Partial Public Class ProductInfoForm2
 
     Private Sub edAS입고기초재고_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles edAS입고기초재고.KeyDown
         Try
-            Dim KeyValue As Integer = e.KeyValue
-            Select Case KeyValue
+            Select Case e.KeyValue
                 Case Keys.PageUp, Keys.Up
                     ed상품기초재고.Focus()
                 Case Keys.Enter, Keys.PageDown, Keys.Down
@@ -576,8 +557,7 @@ Partial Public Class ProductInfoForm2
 
     Private Sub ed데모입고기초재고_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ed데모입고기초재고.KeyDown
         Try
-            Dim KeyValue As Integer = e.KeyValue
-            Select Case KeyValue
+            Select Case e.KeyValue
                 Case Keys.PageUp, Keys.Up
                     edAS입고기초재고.Focus()
                 Case Keys.Enter, Keys.PageDown, Keys.Down
@@ -594,8 +574,7 @@ Partial Public Class ProductInfoForm2
 
     Private Sub ed수탁입고기초재고_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ed수탁입고기초재고.KeyDown
         Try
-            Dim KeyValue As Integer = e.KeyValue
-            Select Case KeyValue
+            Select Case e.KeyValue
                 Case Keys.PageUp, Keys.Up
                     ed데모입고기초재고.Focus()
                 Case Keys.Enter, Keys.PageDown, Keys.Down
@@ -612,8 +591,7 @@ Partial Public Class ProductInfoForm2
 
     Private Sub ed데모출고기초수량_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ed데모출고기초수량.KeyDown
         Try
-            Dim KeyValue As Integer = e.KeyValue
-            Select Case KeyValue
+            Select Case e.KeyValue
                 Case Keys.PageUp, Keys.Up
                     ed수탁입고기초재고.Focus()
                 Case Keys.Enter, Keys.PageDown, Keys.Down

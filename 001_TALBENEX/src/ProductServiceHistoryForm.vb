@@ -502,8 +502,7 @@ Public Class ProductServiceHistoryForm
 
                     For i = 0 To UBound(col_pos)
                         s = hdr(i)
-                        Dim cell_area As String = col_cell_area(i)
-                        If cell_area = "C" Then
+                        If col_cell_area(i) = "C" Then
                             i_x = base_x + mm2unit(hdr_col_pos(i))
                             If i = 0 Then i_x += mm2unit(1)
                         Else

@@ -89,8 +89,7 @@ Partial Public Class ProductStockLedgerForm
                 Select Case e.Column
                     Case 8
 
-                        Dim strValue As String = .Cells(e.Row, e.Column).Text
-                        .SetFormula(e.Row, e.Column, strValue)
+                        .SetFormula(e.Row, e.Column, .Cells(e.Row, e.Column).Text)
 
                         Dim cls상품매입가격 As New cls상품매입가격(SCR_ID)
                         Dim str상품코드 As String = _
@@ -140,8 +139,7 @@ functionExit:
     Private Sub spread상품재고장_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles spread상품재고장.KeyUp
         If m_bDoEvents = False Then Exit Sub
 
-        Dim key As Int32 = e.KeyValue
-        Select Case key
+        Select Case e.KeyValue
             Case 32
                 process거래조회()
                 '================================================
@@ -199,8 +197,7 @@ functionExit:
         Try
             If m_bDoEvents = False Then Exit Sub
 
-            Dim key As Int32 = e.KeyValue
-            Select Case key
+            Select Case e.KeyValue
                 Case 120 '인쇄
                     Call process인쇄(False)
                     '================================================
@@ -219,8 +216,7 @@ functionExit:
         Try
             If m_bDoEvents = False Then Exit Sub
 
-            Dim key As Int32 = e.KeyValue
-            Select Case key
+            Select Case e.KeyValue
                 Case 120 '인쇄
                     Call process인쇄(False)
                     '================================================
@@ -240,8 +236,7 @@ functionExit:
         Try
             If m_bDoEvents = False Then Exit Sub
 
-            Dim key As Int32 = e.KeyValue
-            Select Case key
+            Select Case e.KeyValue
                 Case 13 '검색
                     Call process검색()
                     '================================================
@@ -265,8 +260,7 @@ functionExit:
         Try
             If m_bDoEvents = False Then Exit Sub
 
-            Dim key As Int32 = e.KeyValue
-            Select Case key
+            Select Case e.KeyValue
                 Case 120 '인쇄
                     Call process인쇄(False)
                     '================================================
@@ -459,8 +453,7 @@ functionExit:
 
                             If g_작업환경.b로그기록여부_등록 = True Then
                                 str상세 = "자료 갱신"
-                                Dim str내용 As String = "품목 실사재고 기록 [" & m_cls상품.상품명 & "," & m_cls상품.상품코드 & "]"
-                                str내역 = str내용
+                                str내역 = "품목 실사재고 기록 [" & m_cls상품.상품명 & "," & m_cls상품.상품코드 & "]"
                             End If
                             bRet = .write실사재고(g_작업환경.작업일자, dblInput실사재고, dbl재고합, str조정완료)
                             If bRet = False Then GoTo functionExit

@@ -717,8 +717,7 @@ Partial Public Class PurchaseSalesVoucherForm
     ''' 1920, a width of 400 and x = 1700, x becomes 1520.
     ''' </summary>
     Private Sub set단가윈도우위치()
-        Dim pt As Point = New Point(Me.Left, Me.Top)
-        Dim rcArea As Rectangle = Screen.GetWorkingArea(pt)
+        Dim rcArea As Rectangle = Screen.GetWorkingArea(New Point(Me.Left, Me.Top))
 
         Dim x As Integer = Me.Left + spread매입매출장.Width
         If x + m_dlg단가.Width > rcArea.Right Then

@@ -312,8 +312,7 @@ Public Class QuickProductEntryForm
         Try
             If m_strCallerID <> "6100" Then Exit Sub
 
-            Dim row As Integer = _productListForm.spread상품마스터.ActiveSheet.ActiveRowIndex
-            updateRowSpread상품마스터(row, cls상품)
+            updateRowSpread상품마스터(_productListForm.spread상품마스터.ActiveSheet.ActiveRowIndex, cls상품)
         Catch ex As Exception
             disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
         End Try

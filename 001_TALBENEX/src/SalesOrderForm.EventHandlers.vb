@@ -104,8 +104,7 @@ Partial Public Class SalesOrderForm
     Private Sub utbm1_ToolClick(ByVal sender As Object, _
                             ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles toolbarsManager.ToolClick
         If m_bDoEvents = False Then Exit Sub
-        Dim toolKey As String = e.Tool.Key
-        Select Case toolKey
+        Select Case e.Tool.Key
             Case key일괄처리
                 process일괄처리()
             Case key매출자료가져오기

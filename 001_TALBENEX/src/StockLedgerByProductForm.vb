@@ -395,8 +395,7 @@ Public Class StockLedgerByProductForm
     Private Sub call전표작업(ByVal str작업종류 As String)
         If spread상품별재고장.ActiveSheet.RowCount <= 0 Then Exit Sub
 
-        Dim row As Integer = spread상품별재고장.ActiveSheet.ActiveRowIndex
-        getValueSpread상품별재고장(row)
+        getValueSpread상품별재고장(spread상품별재고장.ActiveSheet.ActiveRowIndex)
 
         Select Case m_cls매입매출장.전표종류
             Case cls전표종류.매입, cls전표종류.매출, _
@@ -1124,8 +1123,7 @@ GET_SIZE_C1:
         Try
             If m_bDoEvents = False Then Exit Sub
 
-            Dim KeyCode As Integer = e.KeyValue
-            Select Case KeyCode
+            Select Case e.KeyValue
                 Case 13 'Keys.Enter
                     process전표수정()
                 Case 32 'Keys.Space
@@ -1145,8 +1143,7 @@ GET_SIZE_C1:
         Try
             If m_bDoEvents = False Then Exit Sub
 
-            Dim KeyCode As Integer = e.KeyValue
-            Select Case KeyCode
+            Select Case e.KeyValue
                 Case 118 'Keys.F7
                     process이익()
                 Case 120 'Keys.F9
@@ -1165,8 +1162,7 @@ GET_SIZE_C1:
         Try
             If m_bDoEvents = False Then Exit Sub
 
-            Dim KeyCode As Integer = e.KeyValue
-            Select Case KeyCode
+            Select Case e.KeyValue
                 Case 118 'Keys.F7
                     process이익()
                 Case 120 'Keys.F9
@@ -1186,8 +1182,7 @@ GET_SIZE_C1:
         Try
             If m_bDoEvents = False Then Exit Sub
 
-            Dim KeyCode As Integer = e.KeyValue
-            Select Case KeyCode
+            Select Case e.KeyValue
                 Case 118 'Keys.F7
                     process이익()
                 Case 120 'Keys.F9
@@ -1207,8 +1202,7 @@ GET_SIZE_C1:
         Try
             If m_bDoEvents = False Then Exit Sub
 
-            Dim KeyCode As Integer = e.KeyValue
-            Select Case KeyCode
+            Select Case e.KeyValue
                 Case 118 'Keys.F7
                     process이익()
                 Case 120 'Keys.F9
@@ -1228,8 +1222,7 @@ GET_SIZE_C1:
         Try
             If m_bDoEvents = False Then Exit Sub
 
-            Dim KeyCode As Integer = e.KeyValue
-            Select Case KeyCode
+            Select Case e.KeyValue
                 Case 118 'Keys.F7
                     process이익()
                 Case 120 'Keys.F9
@@ -1249,8 +1242,7 @@ GET_SIZE_C1:
         Try
             If m_bDoEvents = False Then Exit Sub
 
-            Dim KeyCode As Integer = e.KeyValue
-            Select Case KeyCode
+            Select Case e.KeyValue
                 Case 118 'Keys.F7
                     process이익()
                 Case 120 'Keys.F9
@@ -1268,8 +1260,7 @@ GET_SIZE_C1:
         Try
             If m_bDoEvents = False Then Exit Sub
 
-            Dim KeyCode As Integer = e.KeyValue
-            Select Case KeyCode
+            Select Case e.KeyValue
                 Case 118 'Keys.F7
                     process이익()
                 Case 120 'Keys.F9

@@ -250,8 +250,7 @@ Partial Public Class TransferVoucherForm
         oSelectDlg.m_str거래처명 = str거래처명
         oSelectDlg.m_str거래처코드 = ""
         oSelectDlg.m_str거래처구분 = ""
-        Dim selectedValue As String = cls공통.checknull(Me.ucb전표종류.Value, "S")
-        Select Case selectedValue
+        Select Case cls공통.checknull(Me.ucb전표종류.Value, "S")
             Case cls전표종류.매입, cls전표종류.데모수탁, cls전표종류.판매수탁
                 oSelectDlg.m_str거래처구분 = cls거래처구분.매입처
             Case cls전표종류.매출,

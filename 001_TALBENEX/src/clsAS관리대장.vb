@@ -2106,8 +2106,7 @@ Public Class clsAS관리대장
                                 If cls공통.checknull(dr.Item("폐기여부"), "S") = "Y" Then
                                     celldata = cls공통.checknull(dr.Item(strFieldList(col)), "S")
                                     If celldata <> "" Then
-                                        Dim t As Date = Date.Parse(celldata)
-                                        celldata = t.ToString("u").Replace("Z", "")
+                                        celldata = Date.Parse(celldata).ToString("u").Replace("Z", "")
                                     End If
                                 End If
                             Case COL_LIST.폐기자
