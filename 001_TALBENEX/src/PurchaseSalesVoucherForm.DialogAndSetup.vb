@@ -263,34 +263,34 @@ Partial Public Class PurchaseSalesVoucherForm
                 Return False
             End If
 
-            If Trim(spread매입매출장.ActiveSheet.Cells(row, 4).Text) = "" Then
+            If Trim(spread매입매출장.ActiveSheet.Cells(row, COL_LIST.상품코드).Text) = "" Then
                 m_매입매출장.상품코드 = ""
                 Return True
             Else
                 With spread매입매출장.ActiveSheet
-                    m_매입매출장.상품코드 = .Cells(row, 4).Text
+                    m_매입매출장.상품코드 = .Cells(row, COL_LIST.상품코드).Text
                     m_매입매출장.상품마스터.상품코드 = m_매입매출장.상품코드
 
                     m_매입매출장.상품마스터.상품분류코드 = ""
-                    m_매입매출장.상품마스터.상품분류명 = .Cells(row, 1).Text
+                    m_매입매출장.상품마스터.상품분류명 = .Cells(row, COL_LIST.상품분류명).Text
 
-                    m_매입매출장.상품마스터.상품제조사 = .Cells(row, 2).Text
-                    m_매입매출장.상품마스터.상품모델명 = .Cells(row, 3).Text
+                    m_매입매출장.상품마스터.상품제조사 = .Cells(row, COL_LIST.상품제조사).Text
+                    m_매입매출장.상품마스터.상품모델명 = .Cells(row, COL_LIST.상품모델명).Text
 
-                    m_매입매출장.상품마스터.상품명 = .Cells(row, 5).Text
-                    m_매입매출장.상품마스터.상품규격 = .Cells(row, 6).Text
-                    m_매입매출장.상품마스터.상품단위 = .Cells(row, 7).Text
+                    m_매입매출장.상품마스터.상품명 = .Cells(row, COL_LIST.상품명).Text
+                    m_매입매출장.상품마스터.상품규격 = .Cells(row, COL_LIST.상품규격).Text
+                    m_매입매출장.상품마스터.상품단위 = .Cells(row, COL_LIST.상품단위).Text
 
                     ' Columns 9 and 8 are converted without checknull, so blank text throws. The
                     ' error is shown and the function falls through to return False.
-                    m_매입매출장.상품마스터.매입가격 = CType(.Cells(row, 9).Text, Double)
-                    cls상품마스터.상품현재고.상품현재고 = CType(.Cells(row, 8).Text, Double)
+                    m_매입매출장.상품마스터.매입가격 = CType(.Cells(row, COL_LIST.이전매입단가).Text, Double)
+                    cls상품마스터.상품현재고.상품현재고 = CType(.Cells(row, COL_LIST.현재고).Text, Double)
 
-                    m_매입매출장.수량 = CType(cls공통.checknull(.Cells(row, 10).Text, "D"), Double)
-                    m_매입매출장.단가 = CType(cls공통.checknull(.Cells(row, 11).Text, "D"), Double)
-                    m_매입매출장.공급가 = CType(cls공통.checknull(.Cells(row, 13).Text, "D"), Double)
-                    m_매입매출장.부가세 = CType(cls공통.checknull(.Cells(row, 14).Text, "D"), Double)
-                    m_매입매출장.합계금액 = CType(cls공통.checknull(.Cells(row, 15).Text, "D"), Double)
+                    m_매입매출장.수량 = CType(cls공통.checknull(.Cells(row, COL_LIST.수량).Text, "D"), Double)
+                    m_매입매출장.단가 = CType(cls공통.checknull(.Cells(row, COL_LIST.단가).Text, "D"), Double)
+                    m_매입매출장.공급가 = CType(cls공통.checknull(.Cells(row, COL_LIST.공급가).Text, "D"), Double)
+                    m_매입매출장.부가세 = CType(cls공통.checknull(.Cells(row, COL_LIST.부가세).Text, "D"), Double)
+                    m_매입매출장.합계금액 = CType(cls공통.checknull(.Cells(row, COL_LIST.합계금액).Text, "D"), Double)
 
                 End With
 

@@ -571,30 +571,30 @@ Partial Public Class PurchaseSalesVoucherForm
 			getDialogItems()
 			With spread매입매출장.ActiveSheet
 				If m_str작업종류 = DatabaseManager.cls작업종류.수정 Then
-					If Trim(.Cells(row, 20).Text) = "" And Trim(.Cells(row, 4).Text) <> "" Then
-						.Cells(row, 20).Text = .Cells(row, 4).Text
+					If Trim(.Cells(row, COL_LIST.수정전품번).Text) = "" And Trim(.Cells(row, COL_LIST.상품코드).Text) <> "" Then
+						.Cells(row, COL_LIST.수정전품번).Text = .Cells(row, COL_LIST.상품코드).Text
 					End If
 				End If
-				.Cells(row, 1).Text = 상품.상품분류명
-				.Cells(row, 2).Text = 상품.상품제조사
-				.Cells(row, 3).Text = 상품.상품모델명
-				.Cells(row, 4).Text = 상품.상품코드
-				.Cells(row, 5).Text = 상품.상품명
-				.Cells(row, 6).Text = 상품.상품규격
-				.Cells(row, 7).Text = 상품.상품단위
+				.Cells(row, COL_LIST.상품분류명).Text = 상품.상품분류명
+				.Cells(row, COL_LIST.상품제조사).Text = 상품.상품제조사
+				.Cells(row, COL_LIST.상품모델명).Text = 상품.상품모델명
+				.Cells(row, COL_LIST.상품코드).Text = 상품.상품코드
+				.Cells(row, COL_LIST.상품명).Text = 상품.상품명
+				.Cells(row, COL_LIST.상품규격).Text = 상품.상품규격
+				.Cells(row, COL_LIST.상품단위).Text = 상품.상품단위
 				If m_str작업종류 = DatabaseManager.cls작업종류.추가 Then
-					.Cells(row, 9).Text = cls작업환경.format_internal_price(상품.매입가격)
-					.Cells(row, 17).Text = 상품.매입가격세액포함여부
-					.Cells(row, 8).Text = cls작업환경.format_internal_qty(cls상품마스터.상품현재고.상품현재고)
-					.Cells(row, 18).Text = ""
-					.Cells(row, 19).Text = ""
-				ElseIf Trim(.Cells(row, 9).Text) = "" Or Trim(.Cells(row, 20).Text) <> 상품.상품코드 Then
-					.Cells(row, 9).Text = cls작업환경.format_internal_price(상품.매입가격)
-					.Cells(row, 17).Text = 상품.매입가격세액포함여부
-					.Cells(row, 8).Text = cls작업환경.format_internal_qty(cls상품마스터.상품현재고.상품현재고)
-					.Cells(row, 20).Text = 상품.상품코드
-					.Cells(row, 18).Text = ""
-					.Cells(row, 19).Text = ""
+					.Cells(row, COL_LIST.이전매입단가).Text = cls작업환경.format_internal_price(상품.매입가격)
+					.Cells(row, COL_LIST.이전매입단가세액포함여부).Text = 상품.매입가격세액포함여부
+					.Cells(row, COL_LIST.현재고).Text = cls작업환경.format_internal_qty(cls상품마스터.상품현재고.상품현재고)
+					.Cells(row, COL_LIST.수정전매입단가).Text = ""
+					.Cells(row, COL_LIST.수정전매입단가세액포함여부).Text = ""
+				ElseIf Trim(.Cells(row, COL_LIST.이전매입단가).Text) = "" Or Trim(.Cells(row, COL_LIST.수정전품번).Text) <> 상품.상품코드 Then
+					.Cells(row, COL_LIST.이전매입단가).Text = cls작업환경.format_internal_price(상품.매입가격)
+					.Cells(row, COL_LIST.이전매입단가세액포함여부).Text = 상품.매입가격세액포함여부
+					.Cells(row, COL_LIST.현재고).Text = cls작업환경.format_internal_qty(cls상품마스터.상품현재고.상품현재고)
+					.Cells(row, COL_LIST.수정전품번).Text = 상품.상품코드
+					.Cells(row, COL_LIST.수정전매입단가).Text = ""
+					.Cells(row, COL_LIST.수정전매입단가세액포함여부).Text = ""
 				End If
 			End With
 
