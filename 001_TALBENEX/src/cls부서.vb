@@ -137,7 +137,7 @@ Public Class cls부서
             ' code adds at that level.
             If dr.HasRows Then
                 dr.Read()
-                int부서코드길이 = CStr(cls공통.checknull(dr.GetValue(dr.GetOrdinal("부서코드길이")), "N"))
+                int부서코드길이 = cls공통.checknull(dr.GetValue(dr.GetOrdinal("부서코드길이")), "N")
             Else
                 Throw New Exception("부서단계 " & n부서단계 & "은(는) 등록되어 있지않습니다." & vbCrLf & "먼저 부서단계 정보를 등록하여주십시오.")
             End If
@@ -166,7 +166,7 @@ Public Class cls부서
 
             If dr.HasRows Then
                 dr.Read()
-                strMax = Mid$(Trim(CStr(cls공통.checknull(dr.GetValue(dr.GetOrdinal("max부서코드")), "S"))), str부서상위코드.Length + 1)
+                strMax = Mid$(Trim(cls공통.checknull(dr.GetValue(dr.GetOrdinal("max부서코드")), "S")), str부서상위코드.Length + 1)
 
                 ' An aggregate MAX returns a row even when nothing matches. The first child at a
                 ' level therefore arrives here with an empty suffix and gets number 1, e.g.
@@ -373,8 +373,8 @@ Public Class cls부서
 
             If dr.HasRows = True Then
                 dr.Read()
-                부서명 = CStr(cls공통.checknull(dr.Item("부서명"), "S"))
-                부서코드 = CStr(cls공통.checknull(dr.Item("부서코드"), "S"))
+                부서명 = cls공통.checknull(dr.Item("부서명"), "S")
+                부서코드 = cls공통.checknull(dr.Item("부서코드"), "S")
             Else
             End If
             dr.Close()
@@ -771,7 +771,7 @@ Public Class cls부서
                             ' strFieldArray must hold at least col_count column names from this
                             ' query, in sheet column order.
                             For i = 0 To col_count - 1
-                                strField = CStr(cls공통.checknull(dr.GetValue(dr.GetOrdinal(strFieldArray(i))), "S"))
+                                strField = cls공통.checknull(dr.GetValue(dr.GetOrdinal(strFieldArray(i))), "S")
                                 .Cells(n부서그룹행, i).Text = strField
                             Next
                         End With
@@ -877,7 +877,7 @@ Public Class cls부서
                         End If
 
                         For i = 0 To col_count - 1
-                            strFieldValue(i) = CStr(cls공통.checknull(dtr.Item(strFieldArray(i)), "S"))
+                            strFieldValue(i) = cls공통.checknull(dtr.Item(strFieldArray(i)), "S")
                         Next
                         dtbls(int단계 - 1).Rows.Add(strFieldValue)
 

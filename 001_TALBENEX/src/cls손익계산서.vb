@@ -636,14 +636,14 @@ Public Class cls손익계산서
                 Call initData()
                 bDataOutput = True
                 분류레벨 = CType(cls공통.checknull(dr("분류레벨"), "N"), Integer)
-                계정분류코드 = CType(cls공통.checknull(dr("계정대분류"), "S"), String)
-                계정분류명 = CType(cls공통.checknull(dr("계정대분류명"), "S"), String)
-                상위식별자 = CType(cls공통.checknull(dr("상위식별자"), "S"), String)
-                식별자 = CType(cls공통.checknull(dr("식별자"), "S"), String)
+                계정분류코드 = cls공통.checknull(dr("계정대분류"), "S")
+                계정분류명 = cls공통.checknull(dr("계정대분류명"), "S")
+                상위식별자 = cls공통.checknull(dr("상위식별자"), "S")
+                식별자 = cls공통.checknull(dr("식별자"), "S")
                 계정과목분류레벨 = CType(cls공통.checknull(dr("계정과목분류레벨"), "N"), Integer)
-                계정코드 = CType(cls공통.checknull(dr("계정코드"), "S"), String)
-                계정명 = CType(cls공통.checknull(dr("계정명"), "S"), String)
-                차대변구분2 = CType(cls공통.checknull(dr("차대변구분"), "S"), String)
+                계정코드 = cls공통.checknull(dr("계정코드"), "S")
+                계정명 = cls공통.checknull(dr("계정명"), "S")
+                차대변구분2 = cls공통.checknull(dr("차대변구분"), "S")
 
                 '식별자별 차대변구분
                 Select Case 식별자
@@ -681,7 +681,7 @@ Public Class cls손익계산서
                         dr = dt.Rows(j)
 
                         '' 레벨이 같거나 작고 계정분류코드가 다른경우 소계종료
-                        If (분류레벨 >= CType(cls공통.checknull(dr("분류레벨"), "N"), Integer)) And (계정분류코드 <> CType(cls공통.checknull(dr("계정대분류"), "S"), String)) Then
+                        If (분류레벨 >= CType(cls공통.checknull(dr("분류레벨"), "N"), Integer)) And (계정분류코드 <> cls공통.checknull(dr("계정대분류"), "S")) Then
                             Exit For
                         End If
 
@@ -728,11 +728,11 @@ Public Class cls손익계산서
 
                         Select Case 계정코드
                             Case cls계정코드.상품매출, cls계정코드.제품매출
-                                If (계정코드 <> CType(cls공통.checknull(dr("계정코드"), "S"), String)) And (CType(cls공통.checknull(dr("차대변구분"), "S"), String) = "대") Then
+                                If (계정코드 <> cls공통.checknull(dr("계정코드"), "S")) And (cls공통.checknull(dr("차대변구분"), "S") = "대") Then
                                     Exit For
                                 End If
                             Case cls계정코드.상품매출원가
-                                If (계정코드 <> CType(cls공통.checknull(dr("계정코드"), "S"), String)) And (CType(cls공통.checknull(dr("차대변구분"), "S"), String) = "차") Then
+                                If (계정코드 <> cls공통.checknull(dr("계정코드"), "S")) And (cls공통.checknull(dr("차대변구분"), "S") = "차") Then
                                     Exit For
                                 End If
                         End Select
@@ -773,7 +773,7 @@ Public Class cls손익계산서
                     If (계정코드 <> "") And (이전분류명 <> 계정분류명) Then
                         '' 대분류명 출력
                         계정과목분류레벨 = 0
-                        계정명 = CType(cls공통.checknull(dr("계정대분류명"), "S"), String)
+                        계정명 = cls공통.checknull(dr("계정대분류명"), "S")
                         bRet = drawData()
                         If bRet = False Then
                             Exit Try
@@ -796,7 +796,7 @@ Public Class cls손익계산서
 
                         '' 계정번호나 계정명 표시
                         계정과목분류레벨 = CType(cls공통.checknull(dr("계정과목분류레벨"), "N"), Integer)
-                        계정명 = CType(cls공통.checknull(dr("계정명"), "S"), String)
+                        계정명 = cls공통.checknull(dr("계정명"), "S")
                     End If
 
                     '' 총계
