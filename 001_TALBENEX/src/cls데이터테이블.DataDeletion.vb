@@ -97,7 +97,7 @@ Partial Public Class cls데이터테이블
             '###############################################
 
             '*** 거래처 기초정보
-            If CStr(checknull(g_작업환경.m_cls거래처마스터_필드정보.DB명, "S")).ToLower() = CStr(checknull(g_작업환경.DB명, "S")).ToLower() And _
+            If checknull(g_작업환경.m_cls거래처마스터_필드정보.DB명, "S").ToLower() = checknull(g_작업환경.DB명, "S").ToLower() And _
                     (g_작업환경.m_cls거래처마스터_필드정보.테이블명 = cls거래처마스터.TBLNAME_거래처마스터_기본 Or _
                      g_작업환경.m_cls거래처마스터_필드정보.테이블명 = cls거래처마스터.TBLNAME_거래처마스터_기본_ENG) Then
                 ' Reached only when the configured customer master is in this same database (names
@@ -190,7 +190,7 @@ Partial Public Class cls데이터테이블
 
             '*** 상품마스터
             '### 연동된경우 삭제하지 않음
-            If CStr(checknull(g_작업환경.m_cls상품마스터_필드정보.DB명, "S")).ToLower() = CStr(checknull(g_작업환경.DB명, "S")).ToLower() And _
+            If checknull(g_작업환경.m_cls상품마스터_필드정보.DB명, "S").ToLower() = checknull(g_작업환경.DB명, "S").ToLower() And _
                     (g_작업환경.m_cls상품마스터_필드정보.테이블명 = cls상품마스터.TBLNAME_상품마스터_기본 Or _
                      g_작업환경.m_cls상품마스터_필드정보.테이블명 = cls상품마스터.TBLNAME_상품마스터_기본_ENG) Then
                 ' Same rule as the customer master: the product master is deleted only when it is

@@ -71,8 +71,8 @@ Partial Public Class cls상품마스터
                     .상품코드 = str상품코드
                     .가격등급코드 = CType(cls공통.checknull(myDataReader("가격등급코드"), "N"), Integer)
                     .기준항목 = cls공통.checknull(myDataReader("기준항목"), "S")
-                    .비율 = CType(CType(cls공통.checknull(myDataReader("비율"), "D"), Double), Double)
-                    .금액 = CType(CType(cls공통.checknull(myDataReader("금액"), "D"), Double), Double)
+                    .비율 = CType(cls공통.checknull(myDataReader("비율"), "D"), Double)
+                    .금액 = CType(cls공통.checknull(myDataReader("금액"), "D"), Double)
                     .재고표시여부 = cls공통.checknull(myDataReader("재고표시여부"), "S")
                     .가격표시여부 = cls공통.checknull(myDataReader("가격표시여부"), "S")
                     .가격변동표시여부 = cls공통.checknull(myDataReader("가격변동표시여부"), "S")

@@ -311,10 +311,10 @@ Public Class cls신용카드
                     n개수 = n개수 + 1
                     ' The LEFT JOINs give null sums for a card with no transactions. checknull is
                     ' applied before CDbl so such a card still adds a row.
-                    d기초잔액 = CDbl(CStr(checknull(rd.GetValue(rd.GetOrdinal("기초잔액")), "D")))
+                    d기초잔액 = CDbl(checknull(rd.GetValue(rd.GetOrdinal("기초잔액")), "D"))
                     d기초잔액합계 = d기초잔액합계 + d기초잔액
-                    d거래금액누계 = CDbl(CStr(checknull(rd.GetValue(rd.GetOrdinal("거래금액합계")), "D")))
-                    d입출금액누계 = CDbl(CStr(checknull(rd.GetValue(rd.GetOrdinal("입출금액합계")), "D")))
+                    d거래금액누계 = CDbl(checknull(rd.GetValue(rd.GetOrdinal("거래금액합계")), "D"))
+                    d입출금액누계 = CDbl(checknull(rd.GetValue(rd.GetOrdinal("입출금액합계")), "D"))
                     ' Current balance is 거래금액 minus 입출금액. For example, 500000 traded and 200000
                     ' paid gives 300000 added to d잔액합계.
                     d잔액합계 = d잔액합계 + (d거래금액누계 - d입출금액누계)
@@ -337,7 +337,7 @@ Public Class cls신용카드
                         ElseIf str필드명 = "계좌번호" Then
                             value = checknull(rd.GetValue(rd.GetOrdinal("거래계좌번호")), "S") & "=" & checknull(rd.GetValue(rd.GetOrdinal("거래계좌명")), "S")
                         ElseIf str필드명 = "정액수수료" Then
-                            value = g_작업환경.format_internal(CDbl(CStr(checknull(rd(strFieldsArray(i)), "D"))))
+                            value = g_작업환경.format_internal(CDbl(checknull(rd(strFieldsArray(i)), "D")))
                         ElseIf str필드명 = "기초잔액" Then
                             value = g_작업환경.format_internal(d기초잔액)
                         ElseIf str필드명 = "현잔액" Then
@@ -505,9 +505,9 @@ Public Class cls신용카드
                 신용카드.거래계좌명 = checknull(rd(rd.GetOrdinal("거래계좌명")), "S")
                 신용카드.승인전화번호 = checknull(rd(rd.GetOrdinal("승인전화번호")), "S")
                 신용카드.가맹점번호 = checknull(rd(rd.GetOrdinal("가맹점번호")), "S")
-                신용카드.카드수수료율 = CDbl(CStr(checknull(rd(rd.GetOrdinal("카드수수료")), "D")))
-                신용카드.정액수수료 = CDbl(CStr(checknull(rd(rd.GetOrdinal("정액수수료")), "D")))
-                신용카드.카드사용한도 = CDbl(CStr(checknull(rd(rd.GetOrdinal("카드사용한도")), "D")))
+                신용카드.카드수수료율 = CDbl(checknull(rd(rd.GetOrdinal("카드수수료")), "D"))
+                신용카드.정액수수료 = CDbl(checknull(rd(rd.GetOrdinal("정액수수료")), "D"))
+                신용카드.카드사용한도 = CDbl(checknull(rd(rd.GetOrdinal("카드사용한도")), "D"))
                 신용카드.비고 = checknull(rd(rd.GetOrdinal("비고")), "S")
                 ' The registrant is read only together with a non-null date, and the same holds
                 ' for the modifier below.
@@ -691,8 +691,8 @@ Public Class cls신용카드
 
             If rd.HasRows Then
                 rd.Read()
-                d수수료율 = CDbl(CStr(checknull(rd("카드수수료"), "D")))
-                d정액수수료 = CDbl(CStr(checknull(rd("정액수수료"), "D")))
+                d수수료율 = CDbl(checknull(rd("카드수수료"), "D"))
+                d정액수수료 = CDbl(checknull(rd("정액수수료"), "D"))
             End If
             rd.Close()
 
