@@ -598,8 +598,7 @@ out:
                             ' written, without the Z.
                             Case COL_LIST_견적서.등록일자, COL_LIST_견적서.수정일자, COL_LIST_견적서.폐기일자
                                 If strVALUE <> "" Then
-                                    Dim curDATE As Date = Date.Parse(strVALUE)
-                                    strVALUE = curDATE.ToString("u").Replace("Z", "")
+                                    strVALUE = Date.Parse(strVALUE).ToString("u").Replace("Z", "")
                                 End If
                         End Select
 

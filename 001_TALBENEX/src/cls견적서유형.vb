@@ -460,8 +460,7 @@ Public Class cls견적서유형
                                 End If
                             Case COL_LIST_유형.등록일자, COL_LIST_유형.수정일자, COL_LIST_유형.폐기일자
                                 If str <> "" Then
-                                    Dim dtmp As Date = Date.Parse(str)
-                                    str = dtmp.ToString("u").Replace("Z", "")
+                                    str = Date.Parse(str).ToString("u").Replace("Z", "")
                                 End If
                         End Select
 

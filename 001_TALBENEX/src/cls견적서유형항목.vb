@@ -459,8 +459,7 @@ exit_function:
                                 COL_LIST_유형항목.폐기일자
                             ' Dates are shown as "yyyy-MM-dd HH:mm:ss". Empty dates stay blank.
                             If val <> "" Then
-                                Dim dtt As Date = Date.Parse(val)
-                                val = dtt.ToString("u").Replace("Z", "")
+                                val = Date.Parse(val).ToString("u").Replace("Z", "")
                             End If
                     End Select
 
