@@ -81,7 +81,6 @@ Public Class cls계정과목
     End Sub
 
     Public Shared Function create계정과목(ByVal scrid As String) As Boolean
-        Dim bRet As Boolean = True
         Dim odbcCmd As OdbcCommand
         Dim odbcRd As OdbcDataReader
         Dim strSQL As String
@@ -142,8 +141,7 @@ Public Class cls계정과목
         End Try
         Call DatabaseManager.resetodbcCmd(odbcCmd, odbcRd)
 
-        bRet = createIndex(scrid)
-        Return bRet
+        Return createIndex(scrid)
     End Function
 
     ''' <summary>

@@ -856,8 +856,7 @@ Public Class cls공통
     ' =================================================================================================================
     Public Shared Function getStrTime(ByVal dt날짜 As Date) As String
         ' This also follows the current culture, and unlike the date helpers it is always quoted.
-        Dim strREs As String = dt날짜.ToShortTimeString
-        Return DatabaseManager.DATE_QT & strREs & DatabaseManager.DATE_QT
+        Return DatabaseManager.DATE_QT & dt날짜.ToShortTimeString & DatabaseManager.DATE_QT
     End Function
     ' =================================================================================================================
     ' * 기능 : DB쿼리를 위해서 날짜를 스트링으로 변환. -없음.
@@ -949,8 +948,7 @@ Public Class cls공통
     ' =================================================================================================================
     Public Shared Function getStr월초(ByVal dt날짜 As Date) As String
         ' This is unquoted, unlike getStr기초일자 and getStr기말일자.
-        Dim strREs As String = Format(dt날짜.Year, "0000") & "-" & Format(dt날짜.Month, "00") & "-01"
-        Return strREs
+        Return Format(dt날짜.Year, "0000") & "-" & Format(dt날짜.Month, "00") & "-01"
     End Function
     ' =================================================================================================================
     ' * 기능 : 해당년월의 마지막날. ex) 2010-12-31
@@ -959,8 +957,7 @@ Public Class cls공통
     ' =================================================================================================================
     Public Shared Function getStr월말(ByVal dt날짜 As Date) As String
         ' DaysInMonth handles leap years, so February gives 28 or 29.
-        Dim strREs As String = Format(dt날짜.Year, "0000") & "-" & Format(dt날짜.Month, "00") & "-" & Format(Date.DaysInMonth(dt날짜.Year, dt날짜.Month), "00")
-        Return strREs
+        Return Format(dt날짜.Year, "0000") & "-" & Format(dt날짜.Month, "00") & "-" & Format(Date.DaysInMonth(dt날짜.Year, dt날짜.Month), "00")
     End Function
     ' =================================================================================================================
     ' * 기능 : String변수 초기화

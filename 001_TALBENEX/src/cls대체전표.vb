@@ -654,14 +654,10 @@ Public Class cls대체전표
         cmd.Parameters.AddWithValue("?", If(value, ""))
     End Sub
     Public Function get개설번호() As Boolean
-        Dim bReturn As Boolean = True
-        bReturn = cls은행계좌.get개설번호(Me.계좌번호, Me.은행코드, Me.개설번호, Me.계좌계정코드, Me.계좌계정명)
-        Return bReturn
+        Return cls은행계좌.get개설번호(Me.계좌번호, Me.은행코드, Me.개설번호, Me.계좌계정코드, Me.계좌계정명)
     End Function
     Public Function get카드수수료율() As Boolean
-        Dim bReturn As Boolean = True
-        bReturn = cls신용카드.get수수료율(Me.카드구분, Me.카드번호, Me.카드수수료율, Me.카드수수료)
-        Return bReturn
+        Return cls신용카드.get수수료율(Me.카드구분, Me.카드번호, Me.카드수수료율, Me.카드수수료)
     End Function
 
     ''' <summary>
