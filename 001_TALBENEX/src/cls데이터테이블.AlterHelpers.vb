@@ -259,8 +259,7 @@ Partial Public Class cls데이터테이블
             DatabaseManager.setodbcCmd(cmd, reader)
             cmd.CommandTimeout = 3600
 
-            Dim Query As String = "CREATE INDEX " & str인덱스명 & " ON " & str테이블명 & " (" & str필드 & ")"
-            cmd.CommandText = Query
+            cmd.CommandText = "CREATE INDEX " & str인덱스명 & " ON " & str테이블명 & " (" & str필드 & ")"
             cmd.ExecuteNonQuery()
 
             If bath Then

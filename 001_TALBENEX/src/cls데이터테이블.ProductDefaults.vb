@@ -285,8 +285,7 @@ goout:
 
             'Odbc 이용하여 기존 데이타 삭제
             '-----------------------------------------------------------------
-            Dim query As String = "DELETE FROM " & cls상품마스터_필드정보.TBLNAME_상품마스터_필드정보
-            ocmd.CommandText = query
+            ocmd.CommandText = "DELETE FROM " & cls상품마스터_필드정보.TBLNAME_상품마스터_필드정보
             ' The table must be emptied first. Otherwise the write method finds existing rows and
             ' copies nothing.
             ocmd.ExecuteNonQuery()

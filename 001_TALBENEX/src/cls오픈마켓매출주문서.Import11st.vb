@@ -129,8 +129,7 @@ Partial Public Class cls오픈마켓매출주문서
                             strPrev주문번호 = str주문번호
                             .주문번호 = str주문번호
 
-                            Dim str배송상태 As String = ""
-                            .배송상태 = str배송상태
+                            .배송상태 = ""
 
                             strTemp = ""
                             If EXCEL_COL_LIST_11번가.발송처리일 <> -1 Then strTemp = checknull(spread.ActiveSheet.GetValue(i_row, EXCEL_COL_LIST_11번가.발송처리일), "S").Replace("&nbsp;", "")
