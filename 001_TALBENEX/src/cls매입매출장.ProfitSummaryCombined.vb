@@ -462,14 +462,14 @@ Partial Public Class cls매입매출장
                             With spread.ActiveSheet
                                 .AddRows(nRowPos, 1)
                                 .Rows(nRowPos).BackColor = Color.Linen
-                                .Cells(nRowPos, 3).Text = "분류 소계"
-                                .Cells(nRowPos, 6).Text = cls작업환경.format_internal_qty(d2매입수량합계)
-                                .Cells(nRowPos, 8).Text = cls작업환경.format_internal(d2매입금액합계)
-                                .Cells(nRowPos, 9).Text = cls작업환경.format_internal_qty(d2매출수량합계)
-                                .Cells(nRowPos, 11).Text = cls작업환경.format_internal(d2매출금액합계)
-                                .Cells(nRowPos, 12).Text = cls작업환경.format_internal(d2매출원가합계)
-                                .Cells(nRowPos, 13).Text = cls작업환경.format_internal(d2매출손익합계)
-                                .Cells(nRowPos, 15).Text = cls작업환경.format_internal(d2매출손익합계2)   'Ver 2.2.1.3
+                                .Cells(nRowPos, COL_LIST_매입매출집계표_통합.상품명).Text = "분류 소계"
+                                .Cells(nRowPos, COL_LIST_매입매출집계표_통합.매입수량).Text = cls작업환경.format_internal_qty(d2매입수량합계)
+                                .Cells(nRowPos, COL_LIST_매입매출집계표_통합.매입금액).Text = cls작업환경.format_internal(d2매입금액합계)
+                                .Cells(nRowPos, COL_LIST_매입매출집계표_통합.매출수량).Text = cls작업환경.format_internal_qty(d2매출수량합계)
+                                .Cells(nRowPos, COL_LIST_매입매출집계표_통합.매출금액).Text = cls작업환경.format_internal(d2매출금액합계)
+                                .Cells(nRowPos, COL_LIST_매입매출집계표_통합.매출원가).Text = cls작업환경.format_internal(d2매출원가합계)
+                                .Cells(nRowPos, COL_LIST_매입매출집계표_통합.매출이익).Text = cls작업환경.format_internal(d2매출손익합계)
+                                .Cells(nRowPos, COL_LIST_매입매출집계표_통합.매출이익세액미포함).Text = cls작업환경.format_internal(d2매출손익합계2)   'Ver 2.2.1.3
 
                                 ' Subtotal rates divide by the absolute group cost, in the same
                                 ' way as the row rates.
@@ -480,7 +480,7 @@ Partial Public Class cls매입매출장
                                     d매출원가율D = 100
                                 End If
                                 d매출원가율D = cls작업환경.round_internal(d매출원가율D, 2)
-                                .Cells(nRowPos, 14).Text = d매출원가율D
+                                .Cells(nRowPos, COL_LIST_매입매출집계표_통합.매출이익율).Text = d매출원가율D
 
                                 'Ver 2.2.1.3 , 세액미포합 로직 반영
                                 If d2매출원가합계2 <> 0 Then
@@ -490,7 +490,7 @@ Partial Public Class cls매입매출장
                                     d매출원가율D = 100
                                 End If
                                 d매출원가율D = cls작업환경.round_internal(d매출원가율D, 2)
-                                .Cells(nRowPos, 16).Text = d매출원가율D
+                                .Cells(nRowPos, COL_LIST_매입매출집계표_통합.매출이익율2).Text = d매출원가율D
 
                                 nRowPos = nRowPos + 1
                             End With
@@ -519,17 +519,17 @@ Partial Public Class cls매입매출장
                     Dim sTemp1 As String = ""
 
                     Select Case column
-                        Case 6 '매입수량
+                        Case COL_LIST_매입매출집계표_통합.매입수량 '매입수량
                             d = CDbl(cls공통.checknull(drow(sFieldList(column)), "D"))
                             If 검색조건.b분류별집계 Then
                                 d2매입수량합계 = d2매입수량합계 + d
                             End If
                             sTemp1 = cls작업환경.format_internal_qty(d)
-                        Case 7 '매입단가
+                        Case COL_LIST_매입매출집계표_통합.평균매입단가 '매입단가
                             ' The unit price is derived rather than read. For example, an amount
                             ' of 1,100 over 10 units gives 110.
                             sTemp1 = cls작업환경.format_internal_price(CDbl(cls공통.checknull(drow("매입금액"), "D")) / CDbl(cls공통.checknull(drow("매입수량"), "D")))
-                        Case 8 '매입금액
+                        Case COL_LIST_매입매출집계표_통합.매입금액 '매입금액
                             d = CDbl(cls공통.checknull(drow(sFieldList(column)), "D"))
                             If 검색조건.b분류별집계 Then
                                 d2매입금액합계 = d2매입금액합계 + d
@@ -538,15 +538,15 @@ Partial Public Class cls매입매출장
                             검색조건.매입금액합계 = 검색조건.매입금액합계 + d
 
                             sTemp1 = cls작업환경.format_internal(d)
-                        Case 9 '매출수량
+                        Case COL_LIST_매입매출집계표_통합.매출수량 '매출수량
                             d = CDbl(cls공통.checknull(drow(sFieldList(column)), "D"))
                             If 검색조건.b분류별집계 Then
                                 d2매출수량합계 = d2매출수량합계 + d
                             End If
                             sTemp1 = cls작업환경.format_internal_qty(d)
-                        Case 10 '매출단가
+                        Case COL_LIST_매입매출집계표_통합.평균매출단가 '매출단가
                             sTemp1 = cls작업환경.format_internal_price(CDbl(cls공통.checknull(drow("매출금액"), "D")) / CDbl(cls공통.checknull(drow("매출수량"), "D")))
-                        Case 11 '매출금액
+                        Case COL_LIST_매입매출집계표_통합.매출금액 '매출금액
                             d = CDbl(cls공통.checknull(drow(sFieldList(column)), "D"))
                             If 검색조건.b분류별집계 Then
                                 d2매출금액합계 = d2매출금액합계 + d
@@ -558,7 +558,7 @@ Partial Public Class cls매입매출장
                             ' separately from the sales total they are already part of.
                             d = CDbl(cls공통.checknull(drow("AS선출고금액"), "D"))
                             검색조건.AS선출고합계 = 검색조건.AS선출고합계 + d
-                        Case 12 '매출원가 , 2014 01 14, 손익계산은, 매출원가 *1.1
+                        Case COL_LIST_매입매출집계표_통합.매출원가 '매출원가 , 2014 01 14, 손익계산은, 매출원가 *1.1
                             ' The cost with VAT is rebuilt from the cost without VAT times the VAT
                             ' factor instead of being read from the 매출원가 column. For example,
                             ' 1,000 × 1.1 = 1,100.
@@ -568,7 +568,7 @@ Partial Public Class cls매입매출장
                                 d2매출원가합계 = d2매출원가합계 + d
                             End If
                             검색조건.매출원가합계 = 검색조건.매출원가합계 + d
-                        Case 13    '매출손익
+                        Case COL_LIST_매입매출집계표_통합.매출이익    '매출손익
                             '2014 01 14, 손익계산은, 매출원가 *1.1
                             Dim d2매출금액 = CDbl(cls공통.checknull(drow("매출금액"), "D"))
                             Dim d2매출원가세액미포함 = CDbl(cls공통.checknull(drow("매출원가세액미포함"), "D")) * d2부가세율D
@@ -590,7 +590,7 @@ Partial Public Class cls매입매출장
                             If d < 0 Then
                                 spread.ActiveSheet.Cells(nRowPos, column).ForeColor = Color.Blue
                             End If
-                        Case 14 '매출원가율
+                        Case COL_LIST_매입매출집계표_통합.매출이익율 '매출원가율
                             '2014 01.14 매출원가 * 1.1
                             Dim d2매출금액 = CDbl(cls공통.checknull(drow("매출금액"), "D"))
                             Dim d2매출원가 = CDbl(cls공통.checknull(drow("매출원가세액미포함"), "D")) * d2부가세율D
@@ -610,7 +610,7 @@ Partial Public Class cls매입매출장
 
                             sTemp1 = cls작업환경.format_internal(d, 2)
 
-                        Case 15 '매출금액2
+                        Case COL_LIST_매입매출집계표_통합.매출이익세액미포함 '매출금액2
                             d = CDbl(cls공통.checknull(drow("매출금액세액미포함"), "D")) '매출금액세액미포함
                             If 검색조건.b분류별집계 Then
                                 d2매출금액합계2 = d2매출금액합계2 + d
@@ -639,7 +639,7 @@ Partial Public Class cls매입매출장
                                 spread.ActiveSheet.Cells(nRowPos, column).ForeColor = Color.Blue
                             End If
 
-                        Case 16 '매출원가율2
+                        Case COL_LIST_매입매출집계표_통합.매출이익율2 '매출원가율2
                             Dim d매출금액 As Double = CDbl(cls공통.checknull(drow("매출금액세액미포함"), "D"))
                             Dim d매출원가 As Double = CDbl(cls공통.checknull(drow("매출원가세액미포함"), "D"))
 
@@ -656,7 +656,7 @@ Partial Public Class cls매입매출장
                             sTemp1 = cls작업환경.format_internal(d, 2)
 
                         ' Column 18 is left blank.
-                        Case 18
+                        Case COL_LIST_매입매출집계표_통합.비고
                             '비고 2014 01.14, 노출되던 것 비고 란 삭제
 
                         Case Else
@@ -670,7 +670,7 @@ Partial Public Class cls매입매출장
 
 
                     column = column + 1
-                    If column >= 20 Then Exit Do
+                    If column >= COL_LIST_매입매출집계표_통합.COUNT Then Exit Do
                 Loop
 
 
@@ -684,14 +684,14 @@ Partial Public Class cls매입매출장
                 With spread.ActiveSheet
                     .AddRows(nRowPos, 1)
                     .Rows(nRowPos).BackColor = Color.Linen
-                    .Cells(nRowPos, 3).Text = "분류 소계"
-                    .Cells(nRowPos, 6).Text = cls작업환경.format_internal_qty(d2매입수량합계)
-                    .Cells(nRowPos, 8).Text = cls작업환경.format_internal(d2매입금액합계)
-                    .Cells(nRowPos, 9).Text = cls작업환경.format_internal_qty(d2매출수량합계)
-                    .Cells(nRowPos, 11).Text = cls작업환경.format_internal(d2매출금액합계)
-                    .Cells(nRowPos, 12).Text = cls작업환경.format_internal(d2매출원가합계)
-                    .Cells(nRowPos, 13).Text = cls작업환경.format_internal(d2매출손익합계)
-                    .Cells(nRowPos, 15).Text = cls작업환경.format_internal(d2매출손익합계2)  'Ver 2.2.1.3
+                    .Cells(nRowPos, COL_LIST_매입매출집계표_통합.상품명).Text = "분류 소계"
+                    .Cells(nRowPos, COL_LIST_매입매출집계표_통합.매입수량).Text = cls작업환경.format_internal_qty(d2매입수량합계)
+                    .Cells(nRowPos, COL_LIST_매입매출집계표_통합.매입금액).Text = cls작업환경.format_internal(d2매입금액합계)
+                    .Cells(nRowPos, COL_LIST_매입매출집계표_통합.매출수량).Text = cls작업환경.format_internal_qty(d2매출수량합계)
+                    .Cells(nRowPos, COL_LIST_매입매출집계표_통합.매출금액).Text = cls작업환경.format_internal(d2매출금액합계)
+                    .Cells(nRowPos, COL_LIST_매입매출집계표_통합.매출원가).Text = cls작업환경.format_internal(d2매출원가합계)
+                    .Cells(nRowPos, COL_LIST_매입매출집계표_통합.매출이익).Text = cls작업환경.format_internal(d2매출손익합계)
+                    .Cells(nRowPos, COL_LIST_매입매출집계표_통합.매출이익세액미포함).Text = cls작업환경.format_internal(d2매출손익합계2)  'Ver 2.2.1.3
 
 
                     If d2매출원가합계 <> 0 Then
@@ -701,7 +701,7 @@ Partial Public Class cls매입매출장
                         d매출원가율D = 100
                     End If
                     d매출원가율D = cls작업환경.round_internal(d매출원가율D, 2)
-                    .Cells(nRowPos, 14).Text = d매출원가율D
+                    .Cells(nRowPos, COL_LIST_매입매출집계표_통합.매출이익율).Text = d매출원가율D
 
 
                     If d2매출원가합계2 <> 0 Then
@@ -711,7 +711,7 @@ Partial Public Class cls매입매출장
                         d매출원가율D = 100
                     End If
                     d매출원가율D = cls작업환경.round_internal(d매출원가율D, 2)
-                    .Cells(nRowPos, 16).Text = d매출원가율D
+                    .Cells(nRowPos, COL_LIST_매입매출집계표_통합.매출이익율2).Text = d매출원가율D
 
                     nRowPos = nRowPos + 1
                 End With
