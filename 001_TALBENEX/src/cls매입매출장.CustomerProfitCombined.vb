@@ -553,23 +553,23 @@ Partial Public Class cls매입매출장
                                 .AddRows(nSpread행, 1)
                                 .Rows(nSpread행).BackColor = Color.Linen
 
-                                .Cells(nSpread행, 6).Text = "분류 소계"
-                                .Cells(nSpread행, 9).Text = g_작업환경.format_internal_qty(v소계수량)
-                                .Cells(nSpread행, 11).Text = g_작업환경.format_internal(v소계금액)
-                                .Cells(nSpread행, 12).Text = g_작업환경.format_internal_qty(v소계매입금액)
-                                .Cells(nSpread행, 14).Text = g_작업환경.format_internal(v소계금액2)
-                                .Cells(nSpread행, 15).Text = g_작업환경.format_internal(v소계매출원가)
-                                .Cells(nSpread행, 16).Text = g_작업환경.format_internal(v소계매출손익)
-                                .Cells(nSpread행, 18).Text = g_작업환경.format_internal(v소계매출손익2)
+                                .Cells(nSpread행, COL_LIST_집계표_거래처별_통합.상품명).Text = "분류 소계"
+                                .Cells(nSpread행, COL_LIST_집계표_거래처별_통합.매입수량).Text = g_작업환경.format_internal_qty(v소계수량)
+                                .Cells(nSpread행, COL_LIST_집계표_거래처별_통합.매입금액).Text = g_작업환경.format_internal(v소계금액)
+                                .Cells(nSpread행, COL_LIST_집계표_거래처별_통합.매출수량).Text = g_작업환경.format_internal_qty(v소계매입금액)
+                                .Cells(nSpread행, COL_LIST_집계표_거래처별_통합.매출금액).Text = g_작업환경.format_internal(v소계금액2)
+                                .Cells(nSpread행, COL_LIST_집계표_거래처별_통합.매출원가).Text = g_작업환경.format_internal(v소계매출원가)
+                                .Cells(nSpread행, COL_LIST_집계표_거래처별_통합.매출이익).Text = g_작업환경.format_internal(v소계매출손익)
+                                .Cells(nSpread행, COL_LIST_집계표_거래처별_통합.매출이익세액미포함).Text = g_작업환경.format_internal(v소계매출손익2)
                                 v1 = If(v소계매출원가 <> 0, v소계매출손익 / System.Math.Abs(v소계매출원가), 1)
                                 v1 *= 100
                                 v1 = g_작업환경.round_internal(v1, 2)
-                                .Cells(nSpread행, 17).Text = CType(v1, String)
+                                .Cells(nSpread행, COL_LIST_집계표_거래처별_통합.매출이익율).Text = CType(v1, String)
 
                                 v1 = If(v소계매출원가2 <> 0, v소계매출손익2 / System.Math.Abs(v소계매출원가2), 1)
                                 v1 *= 100
                                 v1 = g_작업환경.round_internal(v1, 2)
-                                .Cells(nSpread행, 19).Text = CType(v1, String)
+                                .Cells(nSpread행, COL_LIST_집계표_거래처별_통합.매출이익율2).Text = CType(v1, String)
                                 nSpread행 += 1
                             End With
                         End If
@@ -596,17 +596,17 @@ Partial Public Class cls매입매출장
                 For i = 0 To 22
                     strFields = ""
                     Select Case i
-                        Case 9
+                        Case COL_LIST_집계표_거래처별_통합.매입수량
                             v1 = CType(checknull(dr사업장(strFieldsArray(i)), "D"), Double)
                             If 검색조건.b분류별집계 Then
                                 v소계수량 += v1
                             End If
                             strFields = g_작업환경.format_internal_qty(v1)
-                        Case 10
+                        Case COL_LIST_집계표_거래처별_통합.평균매입단가
                             ' The unit price is recomputed as amount ÷ quantity instead of using
                             ' the SQL average.
                             strFields = g_작업환경.format_internal_price(If(CType(checknull(dr사업장("매입수량"), "D"), Double) <> 0, CType(checknull(dr사업장("매입금액"), "D"), Double) / CType(checknull(dr사업장("매입수량"), "D"), Double), 0.0))
-                        Case 11
+                        Case COL_LIST_집계표_거래처별_통합.매입금액
                             v1 = CType(checknull(dr사업장(strFieldsArray(i)), "D"), Double)
                             If 검색조건.b분류별집계 Then
                                 v소계금액 += v1
@@ -615,15 +615,15 @@ Partial Public Class cls매입매출장
                                 .매입금액합계 += v1
                             End With
                             strFields = g_작업환경.format_internal(v1)
-                        Case 12
+                        Case COL_LIST_집계표_거래처별_통합.매출수량
                             v1 = CType(checknull(dr사업장(strFieldsArray(i)), "D"), Double)
                             If 검색조건.b분류별집계 Then
                                 v소계매입금액 += v1
                             End If
                             strFields = g_작업환경.format_internal_qty(v1)
-                        Case 13
+                        Case COL_LIST_집계표_거래처별_통합.평균매출단가
                             strFields = g_작업환경.format_internal_price(If(CType(checknull(dr사업장("매출수량"), "D"), Double) <> 0, CType(checknull(dr사업장("매출금액"), "D"), Double) / CType(checknull(dr사업장("매출수량"), "D"), Double), 0.0))
-                        Case 14
+                        Case COL_LIST_집계표_거래처별_통합.매출금액
                             v1 = CType(checknull(dr사업장(strFieldsArray(i)), "D"), Double)
                             If 검색조건.b분류별집계 Then
                                 v소계금액2 += v1
@@ -637,7 +637,7 @@ Partial Public Class cls매입매출장
                             With 검색조건
                                 .AS선출고합계 += v1
                             End With
-                        Case 15
+                        Case COL_LIST_집계표_거래처별_통합.매출원가
                             ' 매출원가금액
                             v1 = CType(checknull(dr사업장("매출원가세액미포함"), "D"), Double) * ratio부가세율
                             strFields = g_작업환경.format_internal(v1)
@@ -647,7 +647,7 @@ Partial Public Class cls매입매출장
                             With 검색조건
                                 .매출원가합계 += v1
                             End With
-                        Case 16
+                        Case COL_LIST_집계표_거래처별_통합.매출이익
                             '매출손익금액
                             Dim v1매출금액, v2매출원가 As Double
                             v1매출금액 = CType(checknull(dr사업장("매출금액"), "D"), Double)
@@ -663,7 +663,7 @@ Partial Public Class cls매입매출장
                             If v1 < 0 Then
                                 spread.ActiveSheet.Cells(nSpread행, i).ForeColor = Color.Blue
                             End If
-                        Case 17
+                        Case COL_LIST_집계표_거래처별_통합.매출이익율
                             Dim v1매출금액, v2매출원가 As Double
                             v1매출금액 = CType(checknull(dr사업장("매출금액"), "D"), Double)
                             v2매출원가 = CType(checknull(dr사업장("매출원가세액미포함"), "D"), Double) * ratio부가세율
@@ -679,7 +679,7 @@ Partial Public Class cls매입매출장
                                 v1 = 100
                             End If
                             strFields = g_작업환경.format_internal(v1, 2)
-                        Case 18
+                        Case COL_LIST_집계표_거래처별_통합.매출이익세액미포함
                             '18-매출금액2
                             Dim v1매출금액, v2매출원가 As Double
                             ' The VAT-excluded figures feed the …2 totals, which the final cost
@@ -710,7 +710,7 @@ Partial Public Class cls매입매출장
                             If v1 < 0 Then
                                 spread.ActiveSheet.Cells(nSpread행, i).ForeColor = Color.Blue
                             End If
-                        Case 19
+                        Case COL_LIST_집계표_거래처별_통합.매출이익율2
                             '19-매출이익율2
                             Dim v1매출금액, v2매출원가 As Double
                             v1매출금액 = CType(checknull(dr사업장("매출금액세액미포함"), "D"), Double)
@@ -724,7 +724,7 @@ Partial Public Class cls매입매출장
                                 v1 = 100
                             End If
                             strFields = g_작업환경.format_internal(v1, 2)
-                        Case 20
+                        Case COL_LIST_집계표_거래처별_통합.비고
 
                         Case Else
                             v1 = 0
@@ -770,23 +770,23 @@ Partial Public Class cls매입매출장
                     .AddRows(nSpread행, 1)
                     .Rows(nSpread행).BackColor = Color.Linen
 
-                    .Cells(nSpread행, 6).Text = "분류 소계"
-                    .Cells(nSpread행, 9).Text = g_작업환경.format_internal_qty(v소계수량)
-                    .Cells(nSpread행, 11).Text = g_작업환경.format_internal(v소계금액)
-                    .Cells(nSpread행, 12).Text = g_작업환경.format_internal_qty(v소계매입금액)
-                    .Cells(nSpread행, 14).Text = g_작업환경.format_internal(v소계금액2)
-                    .Cells(nSpread행, 15).Text = g_작업환경.format_internal(v소계매출원가)
-                    .Cells(nSpread행, 16).Text = g_작업환경.format_internal(v소계매출손익)
-                    .Cells(nSpread행, 18).Text = g_작업환경.format_internal(v소계매출손익2)
+                    .Cells(nSpread행, COL_LIST_집계표_거래처별_통합.상품명).Text = "분류 소계"
+                    .Cells(nSpread행, COL_LIST_집계표_거래처별_통합.매입수량).Text = g_작업환경.format_internal_qty(v소계수량)
+                    .Cells(nSpread행, COL_LIST_집계표_거래처별_통합.매입금액).Text = g_작업환경.format_internal(v소계금액)
+                    .Cells(nSpread행, COL_LIST_집계표_거래처별_통합.매출수량).Text = g_작업환경.format_internal_qty(v소계매입금액)
+                    .Cells(nSpread행, COL_LIST_집계표_거래처별_통합.매출금액).Text = g_작업환경.format_internal(v소계금액2)
+                    .Cells(nSpread행, COL_LIST_집계표_거래처별_통합.매출원가).Text = g_작업환경.format_internal(v소계매출원가)
+                    .Cells(nSpread행, COL_LIST_집계표_거래처별_통합.매출이익).Text = g_작업환경.format_internal(v소계매출손익)
+                    .Cells(nSpread행, COL_LIST_집계표_거래처별_통합.매출이익세액미포함).Text = g_작업환경.format_internal(v소계매출손익2)
                     v1 = If(v소계매출원가 <> 0, v소계매출손익 / System.Math.Abs(v소계매출원가), 1)
                     v1 *= 100
                     v1 = g_작업환경.round_internal(v1, 2)
-                    .Cells(nSpread행, 17).Text = CType(v1, String)
+                    .Cells(nSpread행, COL_LIST_집계표_거래처별_통합.매출이익율).Text = CType(v1, String)
 
                     v1 = If(v소계매출원가2 <> 0, v소계매출손익2 / System.Math.Abs(v소계매출원가2), 1)
                     v1 *= 100
                     v1 = g_작업환경.round_internal(v1, 2)
-                    .Cells(nSpread행, 19).Text = CType(v1, String)
+                    .Cells(nSpread행, COL_LIST_집계표_거래처별_통합.매출이익율2).Text = CType(v1, String)
                     nSpread행 += 1
                 End With
             End If
