@@ -125,7 +125,7 @@ Partial Public Class cls오픈마켓매출주문서
                     .배송일자 = Date.Parse("0001-01-01")
                 End With
                 '-주문번호
-                문자열 = CStr(cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.체결번호), "S")).Replace("&nbsp;", "") '주문번호
+                문자열 = cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.체결번호), "S").Replace("&nbsp;", "") '주문번호
 
                 If 문자열 = "" Then
                     Exit For
@@ -142,11 +142,11 @@ Partial Public Class cls오픈마켓매출주문서
                         s기존 = 문자열
                         Me.주문번호 = 문자열  'sub행
                         '배송상태-----------------
-                        문자열 = CStr(cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.배송상태), "S")).Replace("&nbsp;", "")
+                        문자열 = cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.배송상태), "S").Replace("&nbsp;", "")
                         문자열 = cls오픈마켓_배송상태.get번호(문자열)
                         Me.배송상태 = 문자열
                         '배송확인일-----------------
-                        문자열 = CStr(cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.배송일), "S")).Replace("&nbsp;", "")
+                        문자열 = cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.배송일), "S").Replace("&nbsp;", "")
                         문자열 = 문자열.Replace("/", "-")
                         ' An empty date, or one with year 0000, becomes the year-1 marker and
                         ' means not shipped.
@@ -167,12 +167,12 @@ Partial Public Class cls오픈마켓매출주문서
                             Me.배송일자 = Date.FromOADate(CDbl(문자열))
                         End If
                         '배송회사-----------------
-                        Me.배송회사 = CStr(cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.택배사), "S")).Replace("&nbsp;", "")
+                        Me.배송회사 = cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.택배사), "S").Replace("&nbsp;", "")
                         '송장번호-----------------
-                        Me.송장번호 = CStr(cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.송장번호), "S")).Replace("&nbsp;", "")
+                        Me.송장번호 = cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.송장번호), "S").Replace("&nbsp;", "")
 
                         '결제일자-----------------
-                        문자열 = CStr(cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.배송확인일), "S")).Replace("&nbsp;", "")
+                        문자열 = cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.배송확인일), "S").Replace("&nbsp;", "")
                         문자열 = 문자열.Replace("/", "-")
                         If Trim(문자열) <> "" _
                         AndAlso (Mid(문자열, 5, 1) <> "-" And Len(문자열) >= 8 _
@@ -197,10 +197,10 @@ Partial Public Class cls오픈마켓매출주문서
                             Me.결제일자 = dt매출일자
                         End If
                         Me.주문일자 = Me.결제일자
-                        문자열 = CStr(cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.구매자결제금액), "S")).Replace("&nbsp;", "")
+                        문자열 = cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.구매자결제금액), "S").Replace("&nbsp;", "")
                         Me.결제금액 = CDbl(cls공통.checknull(문자열, "D"))
 
-                        문자열 = CStr(cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.총체결액), "S")).Replace("&nbsp;", "")
+                        문자열 = cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.총체결액), "S").Replace("&nbsp;", "")
                         Me.주문금액 = CDbl(cls공통.checknull(문자열, "D"))
 
                         ' Because 주문일자 equals 결제일자, a row with a date gets 주문확인 and 입금확인. A
@@ -217,22 +217,22 @@ Partial Public Class cls오픈마켓매출주문서
                         Else
                             If Me.주문상태 <> "" Then Me.결제상태 = cls오픈마켓_결제상태.입금대기 Else Me.결제상태 = ""
                         End If
-                        Me.주문자명 = CStr(cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.구매자명), "S")).Replace("&nbsp;", "")
+                        Me.주문자명 = cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.구매자명), "S").Replace("&nbsp;", "")
 
-                        Me.주문자전화번호 = CStr(cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.구매자연락처1), "S")).Replace("&nbsp;", "")
-                        Me.주문자휴대폰 = CStr(cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.구매자연락처2), "S")).Replace("&nbsp;", "")
+                        Me.주문자전화번호 = cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.구매자연락처1), "S").Replace("&nbsp;", "")
+                        Me.주문자휴대폰 = cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.구매자연락처2), "S").Replace("&nbsp;", "")
                         Me.주문자이메일 = ""
                         Me.주문자아이디 = ""
-                        Me.수령인명 = CStr(cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.수취인명), "S")).Replace("&nbsp;", "")
-                        Me.수령인전화번호 = CStr(cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.수취인연락처1), "S")).Replace("&nbsp;", "")
-                        Me.수령인휴대폰 = CStr(cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.수취인연락처2), "S")).Replace("&nbsp;", "")
-                        Me.수령인주소 = CStr(cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.배송지), "S")).Replace("&nbsp;", "")
-                        Me.수령인우편번호 = CStr(cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.배송지우편번호), "S")).Replace("&nbsp;", "")
-                        Me.배송메모 = CStr(cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.구매자메모), "S")).Replace("&nbsp;", "")
-                        Me.판매자메모 = CStr(cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.G마켓메모), "S")).Replace("&nbsp;", "")
+                        Me.수령인명 = cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.수취인명), "S").Replace("&nbsp;", "")
+                        Me.수령인전화번호 = cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.수취인연락처1), "S").Replace("&nbsp;", "")
+                        Me.수령인휴대폰 = cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.수취인연락처2), "S").Replace("&nbsp;", "")
+                        Me.수령인주소 = cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.배송지), "S").Replace("&nbsp;", "")
+                        Me.수령인우편번호 = cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.배송지우편번호), "S").Replace("&nbsp;", "")
+                        Me.배송메모 = cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.구매자메모), "S").Replace("&nbsp;", "")
+                        Me.판매자메모 = cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.G마켓메모), "S").Replace("&nbsp;", "")
 
                         '배송방법
-                        문자열 = CStr(cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.배송비형태), "S")).Replace("&nbsp;", "")
+                        문자열 = cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.배송비형태), "S").Replace("&nbsp;", "")
                         문자열 = cls오픈마켓_배송방법.get번호(문자열)
                         Me.배송방법 = 문자열
                         Me.배송비 = 0
@@ -255,27 +255,27 @@ Partial Public Class cls오픈마켓매출주문서
                 End If
 
                 '상품번호
-                문자열 = CStr(cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.상품번호), "S")).Replace("&nbsp;", "")
+                문자열 = cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.상품번호), "S").Replace("&nbsp;", "")
                 Me.상품번호 = 문자열
 
                 '상품명
-                문자열 = CStr(cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.상품명), "S")).Replace("&nbsp;", "")
+                문자열 = cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.상품명), "S").Replace("&nbsp;", "")
                 Me.상품명 = 문자열
 
                 '제조사
-                문자열 = CStr(cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.브랜드), "S")).Replace("&nbsp;", "")
+                문자열 = cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.브랜드), "S").Replace("&nbsp;", "")
                 Me.제조사 = 문자열
 
                 '수량
-                문자열 = CStr(cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.수량), "S")).Replace("&nbsp;", "")
+                문자열 = cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.수량), "S").Replace("&nbsp;", "")
                 Me.수량 = CDbl(cls공통.checknull(문자열, "D"))
 
                 '단가
-                문자열 = CStr(cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.체결가), "S")).Replace("&nbsp;", "")
+                문자열 = cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.체결가), "S").Replace("&nbsp;", "")
                 Me.단가 = CDbl(cls공통.checknull(문자열, "D"))
 
                 '합계금액
-                문자열 = CStr(cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.총체결액), "S")).Replace("&nbsp;", "")
+                문자열 = cls공통.checknull(spread.ActiveSheet.GetValue(i, cls오픈마켓매출주문서.EXCEL_COL_LIST_G마켓.총체결액), "S").Replace("&nbsp;", "")
                 ' This reads the same 총체결액 column as 주문금액.
                 Me.합계금액 = CDbl(cls공통.checknull(문자열, "D"))
 

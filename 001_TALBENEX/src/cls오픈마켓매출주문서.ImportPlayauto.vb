@@ -399,7 +399,7 @@ Partial Public Class cls오픈마켓매출주문서
 
                     ' Stored item lines for this market and order number are deleted once, at the
                     ' first row of the order, before they are rewritten from the sheet.
-                    Dim cur주문키 As String = CStr(Me.오픈마켓번호) & vbTab & Me.주문번호
+                    Dim cur주문키 As String = Me.오픈마켓번호 & vbTab & Me.주문번호
                     If cur주문키 <> prev주문키 Then
                         bRet = lst매출주문상품.delete레코드BY주문번호(Me.오픈마켓번호, Me.주문번호)
                         If bRet = False Then

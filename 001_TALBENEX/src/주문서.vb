@@ -867,7 +867,7 @@ LABEL_EXIT:
                     부가세포함단가 = cls공통.checknull(odbcDataReader.GetValue(odbcDataReader.GetOrdinal("부가세포함단가")), "S")
                     금액 = CDbl(cls공통.checknull(odbcDataReader.GetValue(odbcDataReader.GetOrdinal("금액")), "D"))
                     부가세 = CDbl(cls공통.checknull(odbcDataReader.GetValue(odbcDataReader.GetOrdinal("부가세")), "D"))
-                    합계금액 = CDbl(금액 + 부가세)
+                    합계금액 = 금액 + 부가세
                     외상금액 = CDbl(cls공통.checknull(odbcDataReader.GetValue(odbcDataReader.GetOrdinal("외상금액")), "D"))
                     현금금액 = CDbl(cls공통.checknull(odbcDataReader.GetValue(odbcDataReader.GetOrdinal("현금금액")), "D"))
                     주문처리 = Trim(cls공통.checknull(odbcDataReader.GetValue(odbcDataReader.GetOrdinal("주문처리")), "S"))   '주문도중에 빠진 경우 True된 상태.
@@ -1035,7 +1035,7 @@ LABEL_EXIT:
                     부가세포함단가 = cls공통.checknull(odbcDataReader.GetValue(odbcDataReader.GetOrdinal("부가세포함단가")), "S")
                     금액 = CDbl(cls공통.checknull(odbcDataReader.GetValue(odbcDataReader.GetOrdinal("금액")), "D"))
                     부가세 = CDbl(cls공통.checknull(odbcDataReader.GetValue(odbcDataReader.GetOrdinal("부가세")), "D"))
-                    합계금액 = CDbl(금액 + 부가세)
+                    합계금액 = 금액 + 부가세
                     외상금액 = CDbl(cls공통.checknull(odbcDataReader.GetValue(odbcDataReader.GetOrdinal("외상금액")), "D"))
                     현금금액 = CDbl(cls공통.checknull(odbcDataReader.GetValue(odbcDataReader.GetOrdinal("현금금액")), "D"))
                     주문처리 = cls공통.checknull(odbcDataReader.GetValue(odbcDataReader.GetOrdinal("주문처리")), "S")
@@ -2490,7 +2490,7 @@ LABEL_EXIT:
                                     End If
                                 Case COL_LIST.COL_수량
                                     str_temp = cls작업환경.format_internal_qty(CDbl(cls공통.checknull(OdbcDataReader.Item(strFieldArray(i)), "D")))
-                                    If Trim(CStr(cls공통.checknull(OdbcDataReader.Item("수량수정여부"), "S"))) = "Y" Then
+                                    If Trim(cls공통.checknull(OdbcDataReader.Item("수량수정여부"), "S")) = "Y" Then
                                         spread매입주문서.ActiveSheet.Cells(row, i).BackColor = myCOLOR.COLOR_수정수량
                                     End If
                                     ' Zero quantities are shown blank, here and in the split
@@ -3083,7 +3083,7 @@ LABEL_EXIT:
                                     End If
 
                                 Case COL_LIST.COL_상품현재고
-                                    str_temp = CStr(cls공통.checknull(OdbcDataReader.Item(strFieldArray(i)), "N"))
+                                    str_temp = cls공통.checknull(OdbcDataReader.Item(strFieldArray(i)), "N")
                                     If CInt(str_temp) < 0 Then
                                         spread매입주문서.ActiveSheet.Cells(real_row, i).ForeColor = myCOLOR.COLOR_MINUS_재고수량
                                     End If
@@ -3092,8 +3092,8 @@ LABEL_EXIT:
                                         str_temp = ""
                                     End If
                                 Case COL_LIST.COL_수량
-                                    str_temp = CStr(cls공통.checknull(OdbcDataReader.Item(strFieldArray(i)), "N"))
-                                    If Trim(CStr(cls공통.checknull(OdbcDataReader.Item("수량수정여부"), "S"))) = "Y" Then
+                                    str_temp = cls공통.checknull(OdbcDataReader.Item(strFieldArray(i)), "N")
+                                    If Trim(cls공통.checknull(OdbcDataReader.Item("수량수정여부"), "S")) = "Y" Then
                                         spread매입주문서.ActiveSheet.Cells(real_row, i).BackColor = myCOLOR.COLOR_수정수량
                                     End If
                                 Case COL_LIST.COL_거래처
@@ -3415,7 +3415,7 @@ LABEL_EXIT:
                                 spread개별매입주문서.ActiveSheet.Rows(lCount).BackColor = myCOLOR.COLOR_ONLINE
                         End Select
 
-                        If Trim(CStr(cls공통.checknull(OdbcDataReader.Item("취소여부"), "S"))) = "Y" Then
+                        If Trim(cls공통.checknull(OdbcDataReader.Item("취소여부"), "S")) = "Y" Then
                             spread개별매입주문서.ActiveSheet.Rows(lCount).ForeColor = myCOLOR.COLOR_취소
                         End If
                         For i = 0 To COL_개별_COUNT - 1
