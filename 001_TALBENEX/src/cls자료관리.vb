@@ -562,8 +562,7 @@ TRANS_END:
         ' 진행상황 메시지 35
         fMsg = New ProgressForm
 
-        Dim loc As Point = New Point(50, 50)
-        Dim scrBound As Rectangle = Screen.GetBounds(loc)
+        Dim scrBound As Rectangle = Screen.GetBounds(New Point(50, 50))
 
         fMsg.Left = (scrBound.Width - fMsg.Width) / 2
         fMsg.Top = (scrBound.Height - fMsg.Height) / 2

@@ -949,23 +949,19 @@ Public Class cls작업환경
     ''' quantities default to 0.
     ''' </summary>
     Public Shared Function round_internal(ByVal dVal As Double) As Double
-        Dim n소수점자릿수 As Integer = g_작업환경.n소수점자릿수_내부계산
-        round_internal = cls공통.round(dVal, n소수점자릿수, "")
+        round_internal = cls공통.round(dVal, g_작업환경.n소수점자릿수_내부계산, "")
     End Function
 
     Public Shared Function round_internal_금액(ByVal dVal As Double) As Double
-        Dim n소수점자릿수 As Integer = g_작업환경.n소수점자릿수
-        round_internal_금액 = cls공통.round(dVal, n소수점자릿수, "")
+        round_internal_금액 = cls공통.round(dVal, g_작업환경.n소수점자릿수, "")
     End Function
 
     Public Shared Function round_internal_단가(ByVal dVal As Double) As Double
-        Dim n소수점자릿수 As Integer = g_작업환경.n소수점자릿수_단가
-        round_internal_단가 = cls공통.round(dVal, n소수점자릿수, "")
+        round_internal_단가 = cls공통.round(dVal, g_작업환경.n소수점자릿수_단가, "")
     End Function
 
     Public Shared Function round_internal_수량(ByVal dVal As Double) As Double
-        Dim n소수점자릿수 As Integer = g_작업환경.n소수점자릿수_수량
-        round_internal_수량 = cls공통.round(dVal, n소수점자릿수, "")
+        round_internal_수량 = cls공통.round(dVal, g_작업환경.n소수점자릿수_수량, "")
     End Function
 
     Public Shared Function round_internal(ByVal dVal As Double, ByVal n소수점자릿수 As Integer) As Double

@@ -283,8 +283,7 @@ Partial Public Class cls전표
                     End If
                     stemp = cls공통.checknull(objReader("관련일자"), "S")
                     If stemp <> "" Then
-                        Dim d As Date = Date.Parse(stemp)
-                        If d.Year <> 1 Then
+                        If Date.Parse(stemp).Year <> 1 Then
                             .관련일자 = Date.Parse(stemp)
                         Else
                             .관련일자 = Nothing

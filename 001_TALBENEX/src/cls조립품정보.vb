@@ -636,8 +636,7 @@ Exiting:
             da.Fill(dt)
 
             Dim lngCount As Integer = 0
-            Dim icount As Integer = dt.Rows.Count
-            For i As Integer = 0 To icount - 1
+            For i As Integer = 0 To dt.Rows.Count - 1
                 rowTemp = dt.Rows(i)
 
                 If lngCount >= spread.ActiveSheet.RowCount Then
@@ -820,8 +819,7 @@ Exiting:
             da.Fill(dt)
 
             Dim lngLevel As Integer = 0
-            Dim lngCount As Integer = dt.Rows.Count
-            For i As Integer = 0 To lngCount - 1
+            For i As Integer = 0 To dt.Rows.Count - 1
                 rowTemp = dt.Rows(i)
 
                 strList.Add(cls공통.checknull(rowTemp.Item("부품코드"), "S"))

@@ -750,10 +750,8 @@ Public Class cls직원마스터
                                 End If
                             Case Is = COL_LIST.등록일자, Is = COL_LIST.최종수정일자
                                 If strValue <> "" Then
-                                    Dim date1 As Date = DateTime.Parse(strValue)
-                                    If date1.ToShortDateString <> "0001-01-01" Then
-                                        Dim date2 As Date = DateTime.Parse(strValue)
-                                        strValue = date2.ToString("u").Replace("Z", "")
+                                    If DateTime.Parse(strValue).ToShortDateString <> "0001-01-01" Then
+                                        strValue = DateTime.Parse(strValue).ToString("u").Replace("Z", "")
                                     Else
                                         strValue = ""
                                     End If

@@ -457,8 +457,7 @@ Exit_Function:
 
             Dim i As Integer
             Dim ROWCNT As Integer = 0
-            Dim maxrows As Integer = dt.Rows.Count
-            For i = 0 To maxrows - 1
+            For i = 0 To dt.Rows.Count - 1
                 R = dt.Rows(i)
                 ' RowCount was set to 0 above, so one row is added for each record.
                 If ROWCNT >= Sheet.RowCount Then

@@ -393,8 +393,7 @@ Public Class cls카드구분
     ''' Returns an empty string for any code other than 구매 or 판매.
     ''' </summary>
     Public Function get카드구분명(ByVal str구분 As String) As String
-        Dim str1 As String = str구분
-        Select Case str1
+        Select Case str구분
             Case 구매
                 Return "구매카드"
             Case 판매

@@ -391,14 +391,12 @@ Partial Public Class cls카드내역
                     spread카드출납장.ActiveSheet.AddRows(j, 1)
                     ' The first record sets the month, so no 월계 row comes before it.
                     If n비교월 = -1 Then
-                        Dim userDatetime As System.DateTime = Date.Parse(cls공통.checknull(odRd.GetValue(odRd.GetOrdinal("거래일자")), "S"))
-                        n비교월 = userDatetime.Month
+                        n비교월 = Date.Parse(cls공통.checknull(odRd.GetValue(odRd.GetOrdinal("거래일자")), "S")).Month
                     End If
                     d결재금액 = CDbl(cls공통.checknull(odRd.GetValue(odRd.GetOrdinal("거래금액")), "D"))
                     d수령금액 = CDbl(cls공통.checknull(odRd.GetValue(odRd.GetOrdinal("입출금액")), "D"))
 
-                    Dim userDatetime2 As System.DateTime = Date.Parse(cls공통.checknull(odRd.GetValue(odRd.GetOrdinal("거래일자")), "S"))
-                    n월 = userDatetime2.Month
+                    n월 = Date.Parse(cls공통.checknull(odRd.GetValue(odRd.GetOrdinal("거래일자")), "S")).Month
 
                     ' The row added above becomes the previous month's 월계 row, and a fresh row is
                     ' added for this record.
