@@ -41,8 +41,7 @@ Public Class cls허브메카상품정보
     ''' <summary>
     ''' Enum values are grid column indexes and must stay in step with strFieldList, entry for
     ''' entry. 수정여부 maps to "", so that column is always written blank. COUNT (16) is the number of
-    ''' grid columns loadSpread fills. assign완전매핑 reads cells 4 to 8 and 14 by number, which are
-    ''' 상품코드 to 상품옵션 and 만상_상품코드 here.
+    ''' grid columns loadSpread fills.
     ''' </summary>
     Enum COL_LIST
         매핑여부 = 0
@@ -695,13 +694,13 @@ Public Class cls허브메카상품정보
                         End If
                     End If
 
-                    ' Cells 4 to 8 are COL_LIST.상품코드 to 상품옵션. A row whose 만상_상품코드 cell (14) is
-                    ' already filled is skipped and never queried again.
-                    Dim str상품코드 As String = Trim(.Cells(nSpreadRow, 4).Text)
-                    Dim str상품제조사 As String = Trim(.Cells(nSpreadRow, 5).Text)
-                    Dim str상품명 As String = Trim(.Cells(nSpreadRow, 6).Text)
-                    Dim str상품약정 As String = Trim(.Cells(nSpreadRow, 7).Text)
-                    Dim str상품옵션 As String = Trim(.Cells(nSpreadRow, 8).Text)
+                    ' A row whose 만상_상품코드 cell is already filled is skipped and never queried
+                    ' again.
+                    Dim str상품코드 As String = Trim(.Cells(nSpreadRow, COL_LIST.상품코드).Text)
+                    Dim str상품제조사 As String = Trim(.Cells(nSpreadRow, COL_LIST.상품제조사).Text)
+                    Dim str상품명 As String = Trim(.Cells(nSpreadRow, COL_LIST.상품명).Text)
+                    Dim str상품약정 As String = Trim(.Cells(nSpreadRow, COL_LIST.상품약정).Text)
+                    Dim str상품옵션 As String = Trim(.Cells(nSpreadRow, COL_LIST.상품옵션).Text)
                     ' The lookup key combines the supplier fields. Manufacturer "ABC", name
                     ' "Phone", term "24" and option "Black" give "[ABC]Phone(24,Black)", and the
                     ' master must hold exactly that as its product name.
@@ -710,7 +709,7 @@ Public Class cls허브메카상품정보
                     '----------------------------------------
                     '이전에 __완전매핑__ 되지 않은 경우에만 처리
                     '----------------------------------------
-                    If Trim(.Cells(nSpreadRow, 14).Text) <> "" Then GoTo NextRow
+                    If Trim(.Cells(nSpreadRow, COL_LIST.만상_상품코드).Text) <> "" Then GoTo NextRow
 
 
                     '----------------------------------------

@@ -136,8 +136,8 @@ Module 주문서
         Public 상품정보 As New cls상품마스터("")
 
         ''' <summary>
-        ''' Column order of the aggregate grid. strFieldArray and the literal column numbers in
-        ''' checkUpdatedData are indexed by these values and must change with them.
+        ''' Column order of the aggregate grid. strFieldArray is indexed by these values and must
+        ''' change with them.
         ''' </summary>
         Enum COL_LIST
             COL_처리결과
@@ -1434,7 +1434,7 @@ LABEL_EXIT:
                             ' The highlighted cell is restored before the jump; otherwise the mark
                             ' would stay on a row that is no longer being checked.
                             If bViewCursor = True Then
-                                spread주문서.ActiveSheet.Cells(old_nRow, 14).BackColor = old_backcolor
+                                spread주문서.ActiveSheet.Cells(old_nRow, COL_LIST.COL_수량).BackColor = old_backcolor
                             End If
                         End If
                         nRow = spread주문서.GetViewportTopRow(nViewPort)
@@ -1480,23 +1480,20 @@ LABEL_EXIT:
 
                 If bViewCursor = True Then
                     If old_nRow <> -1 And nRow <> old_nRow Then
-                        spread주문서.ActiveSheet.Cells(old_nRow, 14).BackColor = old_backcolor
+                        spread주문서.ActiveSheet.Cells(old_nRow, COL_LIST.COL_수량).BackColor = old_backcolor
                     End If
 
                     ' The cell's own color is saved before it is painted COLOR_검사행, so the next
                     ' call can put it back.
-                    old_backcolor = spread주문서.ActiveSheet.Cells(nRow, 14).BackColor
-                    spread주문서.ActiveSheet.Cells(nRow, 14).BackColor = myCOLOR.COLOR_검사행
+                    old_backcolor = spread주문서.ActiveSheet.Cells(nRow, COL_LIST.COL_수량).BackColor
+                    spread주문서.ActiveSheet.Cells(nRow, COL_LIST.COL_수량).BackColor = myCOLOR.COLOR_검사행
                 End If
 
                 cret = False
 
                 temp_sheet = spread주문서.ActiveSheet
 
-                ' Literal column numbers here follow COL_LIST: 3 is 작업일자, 4 작업번호, 14 수량, 19 거래처,
-                ' 39 상품코드, 41 수량수정여부, and so on. A change to the order of COL_LIST must be made
-                ' here as well.
-                temp = Trim(cls공통.checknull(temp_sheet.Cells(nRow, 3).Text, "S"))
+                temp = Trim(cls공통.checknull(temp_sheet.Cells(nRow, COL_LIST.COL_작업일자).Text, "S"))
                 If temp = "" Then
                     temp = "0001-01-01"
                 End If
@@ -1504,7 +1501,7 @@ LABEL_EXIT:
                 ' old주문서 is filled from the grid row and Me from the database, and each field pair
                 ' is then compared.
                 old주문서.작업일자 = Date.Parse(temp)
-                old주문서.작업번호 = CInt(cls공통.checknull(temp_sheet.Cells(nRow, 4).Text, "N"))
+                old주문서.작업번호 = CInt(cls공통.checknull(temp_sheet.Cells(nRow, COL_LIST.COL_작업번호).Text, "N"))
 
                 ' A row whose 작업번호 cell is empty or 0 is not looked up.
                 If old주문서.작업번호 <> 0 Then
@@ -1518,7 +1515,7 @@ LABEL_EXIT:
 
                     ' The supplier cell holds 'name=code' as written by the loaders; getSplitValue
                     ' with index 1 gives the code compared here.
-                    old주문서.거래처코드 = cls공통.getSplitValue(cls공통.checknull(temp_sheet.Cells(nRow, 19).Text, "S"), 1)
+                    old주문서.거래처코드 = cls공통.getSplitValue(cls공통.checknull(temp_sheet.Cells(nRow, COL_LIST.COL_거래처).Text, "S"), 1)
 
                     ' Names are looked up only when the code differs, because read주문서레코드2 leaves
                     ' them empty.
@@ -1530,11 +1527,11 @@ LABEL_EXIT:
                                 거래처명 = .거래처명
                             End If
                         End With
-                        temp_sheet.Cells(nRow, 19).Text = 거래처명 & "=" & 거래처코드
+                        temp_sheet.Cells(nRow, COL_LIST.COL_거래처).Text = 거래처명 & "=" & 거래처코드
                     End If
 
                     '해당 row에 대한 상품이 next row와 다르면
-                    old주문서.상품코드 = cls공통.checknull(temp_sheet.Cells(nRow, 39).Text, "S")
+                    old주문서.상품코드 = cls공통.checknull(temp_sheet.Cells(nRow, COL_LIST.COL_상품코드).Text, "S")
 
                     ' Same as for the supplier: product names are fetched only when the product
                     ' code changed.
@@ -1549,57 +1546,57 @@ LABEL_EXIT:
                             End If
                         End With
 
-                        temp_sheet.Cells(nRow, 39).Text = 상품코드
-                        temp_sheet.Cells(nRow, 9).Text = 상품제조사
-                        temp_sheet.Cells(nRow, 10).Text = 상품명
-                        temp_sheet.Cells(nRow, 11).Text = 상품규격
+                        temp_sheet.Cells(nRow, COL_LIST.COL_상품코드).Text = 상품코드
+                        temp_sheet.Cells(nRow, COL_LIST.COL_상품제조사).Text = 상품제조사
+                        temp_sheet.Cells(nRow, COL_LIST.COL_상품명).Text = 상품명
+                        temp_sheet.Cells(nRow, COL_LIST.COL_상품규격).Text = 상품규격
                     End If
 
-                    old주문서.단가 = CDbl(cls공통.checknull(temp_sheet.Cells(nRow, 20).Text, "D"))
+                    old주문서.단가 = CDbl(cls공통.checknull(temp_sheet.Cells(nRow, COL_LIST.COL_단가).Text, "D"))
                     If old주문서.단가 <> 단가 Then
                         cret = True
-                        temp_sheet.Cells(nRow, 20).Text = cls작업환경.format_internal_price(단가)
+                        temp_sheet.Cells(nRow, COL_LIST.COL_단가).Text = cls작업환경.format_internal_price(단가)
                     End If
 
-                    old주문서.수량 = CDbl(cls공통.checknull(temp_sheet.Cells(nRow, 14).Text, "D"))
+                    old주문서.수량 = CDbl(cls공통.checknull(temp_sheet.Cells(nRow, COL_LIST.COL_수량).Text, "D"))
                     If old주문서.수량 <> 수량 Then
                         cret = True
-                        temp_sheet.Cells(nRow, 14).Text = cls작업환경.format_internal_qty(수량)
+                        temp_sheet.Cells(nRow, COL_LIST.COL_수량).Text = cls작업환경.format_internal_qty(수량)
                     End If
 
-                    old주문서.온라인수량 = CDbl(cls공통.checknull(temp_sheet.Cells(nRow, 15).Text, "D"))
+                    old주문서.온라인수량 = CDbl(cls공통.checknull(temp_sheet.Cells(nRow, COL_LIST.COL_온라인수량).Text, "D"))
                     If old주문서.온라인수량 <> 온라인수량 Then
                         cret = True
-                        temp_sheet.Cells(nRow, 15).Text = cls작업환경.format_internal_qty(온라인수량)
+                        temp_sheet.Cells(nRow, COL_LIST.COL_온라인수량).Text = cls작업환경.format_internal_qty(온라인수량)
                     End If
 
-                    old주문서.두시간배송수량 = CDbl(cls공통.checknull(temp_sheet.Cells(nRow, 16).Text, "D"))
+                    old주문서.두시간배송수량 = CDbl(cls공통.checknull(temp_sheet.Cells(nRow, COL_LIST.COL_두시간배송수량).Text, "D"))
                     If old주문서.두시간배송수량 <> 두시간배송수량 Then
                         cret = True
-                        temp_sheet.Cells(nRow, 16).Text = cls작업환경.format_internal_qty(두시간배송수량)
+                        temp_sheet.Cells(nRow, COL_LIST.COL_두시간배송수량).Text = cls작업환경.format_internal_qty(두시간배송수량)
                     End If
 
-                    old주문서.당일배송수량 = CDbl(cls공통.checknull(temp_sheet.Cells(nRow, 17).Text, "D"))
+                    old주문서.당일배송수량 = CDbl(cls공통.checknull(temp_sheet.Cells(nRow, COL_LIST.COL_당일배송수량).Text, "D"))
                     If old주문서.당일배송수량 <> 당일배송수량 Then
                         cret = True
-                        temp_sheet.Cells(nRow, 17).Text = cls작업환경.format_internal_qty(당일배송수량)
+                        temp_sheet.Cells(nRow, COL_LIST.COL_당일배송수량).Text = cls작업환경.format_internal_qty(당일배송수량)
                     End If
 
-                    old주문서.매장수량 = CDbl(cls공통.checknull(temp_sheet.Cells(nRow, 18).Text, "D"))
+                    old주문서.매장수량 = CDbl(cls공통.checknull(temp_sheet.Cells(nRow, COL_LIST.COL_매장수량).Text, "D"))
                     If old주문서.매장수량 <> 매장수량 Then
                         cret = True
-                        temp_sheet.Cells(nRow, 18).Text = cls작업환경.format_internal_qty(매장수량)
+                        temp_sheet.Cells(nRow, COL_LIST.COL_매장수량).Text = cls작업환경.format_internal_qty(매장수량)
                     End If
 
-                    old주문서.수량수정여부 = Trim(cls공통.checknull(temp_sheet.Cells(nRow, 41).Text, "S"))
+                    old주문서.수량수정여부 = Trim(cls공통.checknull(temp_sheet.Cells(nRow, COL_LIST.COL_수량수정여부).Text, "S"))
                     If old주문서.수량수정여부 <> 수량수정여부 Then
                         cret = True
-                        temp_sheet.Cells(nRow, 41).Text = 수량수정여부
+                        temp_sheet.Cells(nRow, COL_LIST.COL_수량수정여부).Text = 수량수정여부
                     End If
 
                     ' Checkbox cells report 'True' or 'False' as text and are written through
                     ' Formula; the stored flags are 'Y' and 'N'.
-                    temp = cls공통.checknull(temp_sheet.Cells(nRow, 21).Text, "S")
+                    temp = cls공통.checknull(temp_sheet.Cells(nRow, COL_LIST.COL_부가세포함단가).Text, "S")
                     If temp = "True" Then
                         old주문서.부가세포함단가 = "Y"
                     Else
@@ -1612,37 +1609,37 @@ LABEL_EXIT:
                         If 부가세포함단가 = "Y" Then
                             temp = "True"
                         End If
-                        temp_sheet.Cells(nRow, 21).Formula = temp
+                        temp_sheet.Cells(nRow, COL_LIST.COL_부가세포함단가).Formula = temp
                     End If
 
-                    old주문서.금액 = CDbl(cls공통.checknull(temp_sheet.Cells(nRow, 22).Text, "D"))
+                    old주문서.금액 = CDbl(cls공통.checknull(temp_sheet.Cells(nRow, COL_LIST.COL_공급가).Text, "D"))
                     If old주문서.금액 <> 금액 Then
                         cret = True
-                        temp_sheet.Cells(nRow, 22).Text = cls작업환경.format_internal(금액)
+                        temp_sheet.Cells(nRow, COL_LIST.COL_공급가).Text = cls작업환경.format_internal(금액)
                     End If
 
-                    old주문서.부가세 = CDbl(cls공통.checknull(temp_sheet.Cells(nRow, 23).Text, "D"))
+                    old주문서.부가세 = CDbl(cls공통.checknull(temp_sheet.Cells(nRow, COL_LIST.COL_부가세).Text, "D"))
                     If old주문서.부가세 <> 부가세 Then
                         cret = True
-                        temp_sheet.Cells(nRow, 23).Text = cls작업환경.format_internal(부가세)
+                        temp_sheet.Cells(nRow, COL_LIST.COL_부가세).Text = cls작업환경.format_internal(부가세)
                     End If
 
-                    old주문서.합계금액 = CDbl(cls공통.checknull(temp_sheet.Cells(nRow, 24).Text, "D"))
+                    old주문서.합계금액 = CDbl(cls공통.checknull(temp_sheet.Cells(nRow, COL_LIST.COL_합계금액).Text, "D"))
                     If old주문서.합계금액 <> 합계금액 Then
                         cret = True
-                        temp_sheet.Cells(nRow, 24).Text = cls작업환경.format_internal(합계금액)
+                        temp_sheet.Cells(nRow, COL_LIST.COL_합계금액).Text = cls작업환경.format_internal(합계금액)
                     End If
 
-                    old주문서.외상금액 = CDbl(cls공통.checknull(temp_sheet.Cells(nRow, 31).Text, "D"))
+                    old주문서.외상금액 = CDbl(cls공통.checknull(temp_sheet.Cells(nRow, COL_LIST.COL_외상금액).Text, "D"))
                     If old주문서.외상금액 <> 외상금액 Then
                         cret = True
-                        temp_sheet.Cells(nRow, 31).Text = cls작업환경.format_internal(외상금액)
+                        temp_sheet.Cells(nRow, COL_LIST.COL_외상금액).Text = cls작업환경.format_internal(외상금액)
                     End If
 
-                    old주문서.현금금액 = CDbl(cls공통.checknull(temp_sheet.Cells(nRow, 32).Text, "D"))
+                    old주문서.현금금액 = CDbl(cls공통.checknull(temp_sheet.Cells(nRow, COL_LIST.COL_현금금액).Text, "D"))
                     If old주문서.현금금액 <> 현금금액 Then
                         cret = True
-                        temp_sheet.Cells(nRow, 32).Text = cls작업환경.format_internal(현금금액)
+                        temp_sheet.Cells(nRow, COL_LIST.COL_현금금액).Text = cls작업환경.format_internal(현금금액)
                     End If
 
                     ' The credit and cash checkboxes are recomputed from the amounts on every
@@ -1658,10 +1655,10 @@ LABEL_EXIT:
                         temp현금금액 = "True"
                     End If
 
-                    temp_sheet.Cells(nRow, 29).Formula = temp외상금액
-                    temp_sheet.Cells(nRow, 30).Formula = temp현금금액
+                    temp_sheet.Cells(nRow, COL_LIST.COL_외상여부).Formula = temp외상금액
+                    temp_sheet.Cells(nRow, COL_LIST.COL_현금여부).Formula = temp현금금액
 
-                    temp = cls공통.checknull(temp_sheet.Cells(nRow, 26).Text, "S")
+                    temp = cls공통.checknull(temp_sheet.Cells(nRow, COL_LIST.COL_주문처리).Text, "S")
                     If temp = "True" Then
                         old주문서.주문처리 = "Y"
                     Else
@@ -1674,10 +1671,10 @@ LABEL_EXIT:
                         If 주문처리 = "Y" Then
                             temp = "True"
                         End If
-                        temp_sheet.Cells(nRow, 26).Formula = temp
+                        temp_sheet.Cells(nRow, COL_LIST.COL_주문처리).Formula = temp
                     End If
 
-                    temp = cls공통.checknull(temp_sheet.Cells(nRow, 27).Text, "S")
+                    temp = cls공통.checknull(temp_sheet.Cells(nRow, COL_LIST.COL_주문여부).Text, "S")
                     If temp = "True" Then
                         old주문서.주문여부 = "Y"
                     Else
@@ -1689,19 +1686,19 @@ LABEL_EXIT:
                         If 주문여부 = "Y" Then
                             temp = "True"
                         End If
-                        temp_sheet.Cells(nRow, 27).Formula = temp
+                        temp_sheet.Cells(nRow, COL_LIST.COL_주문여부).Formula = temp
                     End If
 
-                    old주문서.주문자 = Trim(cls공통.checknull(temp_sheet.Cells(nRow, 6).Text, "S"))
+                    old주문서.주문자 = Trim(cls공통.checknull(temp_sheet.Cells(nRow, COL_LIST.COL_주문자).Text, "S"))
                     If old주문서.주문자 <> 주문자 Then
                         cret = True
-                        temp_sheet.Cells(nRow, 6).Text = 주문자
+                        temp_sheet.Cells(nRow, COL_LIST.COL_주문자).Text = 주문자
                     End If
 
                     ' The grid shows an order date only when an orderer is shown, so an empty
                     ' orderer cell compares as the unset date.
                     If old주문서.주문자 <> "" Then
-                        temp = Trim(cls공통.checknull(temp_sheet.Cells(nRow, 5).Text, "S"))
+                        temp = Trim(cls공통.checknull(temp_sheet.Cells(nRow, COL_LIST.COL_주문일자).Text, "S"))
                     Else
                         temp = "0001-01-01"
                     End If
@@ -1713,10 +1710,10 @@ LABEL_EXIT:
                         Else
                             temp = ""
                         End If
-                        temp_sheet.Cells(nRow, 5).Text = temp
+                        temp_sheet.Cells(nRow, COL_LIST.COL_주문일자).Text = temp
                     End If
 
-                    temp = cls공통.checknull(temp_sheet.Cells(nRow, 28).Text, "S")
+                    temp = cls공통.checknull(temp_sheet.Cells(nRow, COL_LIST.COL_취소여부).Text, "S")
                     If temp = "True" Then
                         old주문서.취소여부 = "Y"
                     Else
@@ -1728,17 +1725,17 @@ LABEL_EXIT:
                         If 취소여부 = "Y" Then
                             temp = "True"
                         End If
-                        temp_sheet.Cells(nRow, 28).Formula = temp
+                        temp_sheet.Cells(nRow, COL_LIST.COL_취소여부).Formula = temp
                     End If
 
-                    old주문서.취소자 = Trim(cls공통.checknull(temp_sheet.Cells(nRow, 37).Text, "S"))
+                    old주문서.취소자 = Trim(cls공통.checknull(temp_sheet.Cells(nRow, COL_LIST.COL_취소자).Text, "S"))
                     If old주문서.취소자 <> 취소자 Then
                         cret = True
-                        temp_sheet.Cells(nRow, 37).Text = 취소자
+                        temp_sheet.Cells(nRow, COL_LIST.COL_취소자).Text = 취소자
                     End If
 
                     If old주문서.취소자 <> "" Then
-                        temp = Trim(cls공통.checknull(temp_sheet.Cells(nRow, 36).Text, "S"))
+                        temp = Trim(cls공통.checknull(temp_sheet.Cells(nRow, COL_LIST.COL_취소일자).Text, "S"))
                     Else
                         temp = "0001-01-01"
                     End If
@@ -1750,38 +1747,38 @@ LABEL_EXIT:
                         Else
                             temp = ""
                         End If
-                        temp_sheet.Cells(nRow, 36).Text = temp
+                        temp_sheet.Cells(nRow, COL_LIST.COL_취소일자).Text = temp
                     End If
 
-                    old주문서.비고 = cls공통.checknull(temp_sheet.Cells(nRow, 33).Text, "S")
+                    old주문서.비고 = cls공통.checknull(temp_sheet.Cells(nRow, COL_LIST.COL_비고).Text, "S")
                     If old주문서.비고 <> 비고 Then
                         cret = True
-                        temp_sheet.Cells(nRow, 33).Text = 비고
+                        temp_sheet.Cells(nRow, COL_LIST.COL_비고).Text = 비고
                     End If
                 End If
 
                 ' The remembered color is replaced too. When the highlight moves on, the cell
                 ' keeps the edited-quantity color instead of its older one.
                 If 수량수정여부 = "Y" Then
-                    spread주문서.ActiveSheet.Cells(nRow, 14).BackColor = myCOLOR.COLOR_수정수량
+                    spread주문서.ActiveSheet.Cells(nRow, COL_LIST.COL_수량).BackColor = myCOLOR.COLOR_수정수량
                     old_backcolor = myCOLOR.COLOR_수정수량
                 End If
 
                 '색깔 설정
                 If 주문처리 = "Y" Then
-                    spread주문서.ActiveSheet.Cells(nRow, 26).BackColor = myCOLOR.COLOR_주문처리
-                    spread주문서.ActiveSheet.Cells(nRow, 10).BackColor = myCOLOR.COLOR_주문처리
+                    spread주문서.ActiveSheet.Cells(nRow, COL_LIST.COL_주문처리).BackColor = myCOLOR.COLOR_주문처리
+                    spread주문서.ActiveSheet.Cells(nRow, COL_LIST.COL_상품명).BackColor = myCOLOR.COLOR_주문처리
                 End If
                 If 주문여부 = "Y" Then
-                    spread주문서.ActiveSheet.Cells(nRow, 27).BackColor = myCOLOR.COLOR_주문확인
-                    spread주문서.ActiveSheet.Cells(nRow, 10).BackColor = myCOLOR.COLOR_주문확인
+                    spread주문서.ActiveSheet.Cells(nRow, COL_LIST.COL_주문여부).BackColor = myCOLOR.COLOR_주문확인
+                    spread주문서.ActiveSheet.Cells(nRow, COL_LIST.COL_상품명).BackColor = myCOLOR.COLOR_주문확인
                 End If
                 If 취소여부 = "Y" Then
                     spread주문서.ActiveSheet.Rows(nRow).ForeColor = myCOLOR.COLOR_취소
                 End If
 
                 '상품현재고
-                spread주문서.ActiveSheet.Cells(nRow, 13).BackColor = myCOLOR.COLOR_상품현재고
+                spread주문서.ActiveSheet.Cells(nRow, COL_LIST.COL_상품현재고).BackColor = myCOLOR.COLOR_상품현재고
 
                 ' Without bViewCursor the caller advances nRow itself.
                 If bViewCursor = True Then
@@ -2438,8 +2435,7 @@ LABEL_EXIT:
                         ' The parameter is reused for each row's own type. The filter is already
                         ' in the query text, so this does not change which rows are read.
                         str주문서매입종류 = Trim(cls공통.checknull(OdbcDataReader.GetValue(OdbcDataReader.GetOrdinal("매입종류")), "S"))
-                        ' Column 1 is COL_매입종류.
-                        spread매입주문서.ActiveSheet.Cells(row, 1).BackColor = cls주문서매입종류.get색상(str주문서매입종류)
+                        spread매입주문서.ActiveSheet.Cells(row, COL_LIST.COL_매입종류).BackColor = cls주문서매입종류.get색상(str주문서매입종류)
 
                         For i = 0 To COL_LIST.COL_COUNT - 1
                             str_temp = ""
@@ -3051,7 +3047,7 @@ LABEL_EXIT:
                         End If
                         str주문서매입종류 = Trim(cls공통.checknull(OdbcDataReader.GetValue(OdbcDataReader.GetOrdinal("매입종류")), "S"))
 
-                        spread매입주문서.ActiveSheet.Cells(real_row, 1).BackColor = cls주문서매입종류.get색상(str주문서매입종류)
+                        spread매입주문서.ActiveSheet.Cells(real_row, COL_LIST.COL_매입종류).BackColor = cls주문서매입종류.get색상(str주문서매입종류)
 
                         For i = 0 To COL_LIST.COL_COUNT - 1
                             Select Case i
