@@ -18,7 +18,7 @@ namespace NorlaTia
             // Throws a COMException when the container exposes no connection point for this
             // interface ID, leaving m_ConnectionPoint unset.
             m_ConnectionPointContainer.FindConnectionPoint(ref IID__DSolvetroWebCtrlEvents, out coconnPoint);
-            m_ConnectionPoint = (IConnectionPoint) coconnPoint;
+            m_ConnectionPoint = coconnPoint;
             m_aEventSinkHelpers = new ArrayList();
         }
 
