@@ -307,8 +307,7 @@ Public Class clsUpdate
         If strVer = "" Then
             Dim strPathManSangSetup As String = System.IO.Path.Combine(Application.StartupPath, "TALBENEX.exe")
             If System.IO.File.Exists(strPathManSangSetup) Then
-                Dim fi As FileVersionInfo = FileVersionInfo.GetVersionInfo(strPathManSangSetup)
-                strVer = fi.ProductVersion
+                strVer = FileVersionInfo.GetVersionInfo(strPathManSangSetup).ProductVersion
             End If
 
             If strVer = "" Then
@@ -416,8 +415,7 @@ Public Class clsUpdate
                     .RESULT = buffText(buffOffset)
                     buffOffset += 1
 
-                    Dim buffContent As Byte() = defProtocol.g_copyArray(buffText, buffOffset, 2048 * 2)
-                    .CONTENTS = System.Text.Encoding.Unicode.GetString(buffContent)
+                    .CONTENTS = System.Text.Encoding.Unicode.GetString(defProtocol.g_copyArray(buffText, buffOffset, 2048 * 2))
 
                     Select Case .RESULT
                         Case 1
@@ -531,8 +529,7 @@ Public Class clsUpdate
                     End If
                     ms.Read(buffText, buffOffset, buffText.Length)
 
-                    Dim buffText_512 As Byte() = defProtocol.g_copyArray(buffText, buffOffset, (32 + 32 + 128) * 2)
-                    Dim src As String = System.Text.Encoding.Unicode.GetString(buffText_512)
+                    Dim src As String = System.Text.Encoding.Unicode.GetString(defProtocol.g_copyArray(buffText, buffOffset, (32 + 32 + 128) * 2))
                     .PNAME = Trim(Mid(src, 1, 32))
                     .VERSION = Trim(Mid(src, 33, 32))
                     .FNAME = Trim(Mid(src, 65, 128))
@@ -557,17 +554,15 @@ Public Class clsUpdate
                             b2 = buffText(buffOffset + 1)
                             b3 = buffText(buffOffset + 2)
                             b4 = buffText(buffOffset + 3)
-                            Dim nSentBytes As Integer = ((CInt(b4) << 24) + (CInt(b3) << 16) _
+                            .SENTBYTES = ((CInt(b4) << 24) + (CInt(b3) << 16) _
                                 + (CInt(b2) << 8) + CInt(b1))
-                            .SENTBYTES = nSentBytes
                             buffOffset += 4
                             b1 = buffText(buffOffset)
                             b2 = buffText(buffOffset + 1)
                             b3 = buffText(buffOffset + 2)
                             b4 = buffText(buffOffset + 3)
-                            Dim cs As Integer = ((CInt(b4) << 24) + (CInt(b3) << 16) _
+                            .CHECKSUM = ((CInt(b4) << 24) + (CInt(b3) << 16) _
                                 + (CInt(b2) << 8) + CInt(b1))
-                            .CHECKSUM = cs
 
                             buffOffset += 4
 

@@ -32,9 +32,7 @@ Public Class frmUpdate
     End Sub
 
     Private Sub newUpdate()
-        Dim strStartupPath As String = Application.StartupPath()
-
-        m_update = New clsUpdate(Me, strStartupPath)
+        m_update = New clsUpdate(Me, Application.StartupPath())
         If Not m_update Is Nothing Then
             m_update.getTargetMansangVersion()
         End If
