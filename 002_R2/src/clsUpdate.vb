@@ -374,10 +374,10 @@ Public Class clsUpdate
                     .RESULT = ms.ReadByte()
 
                     Select Case .RESULT
-                        Case 1
+                        Case RESULT_CODE.OK_CODE
                             frmUpdate.addlog("업데이트 서버에 연결 완료.", True)
                             m_bLoginDone = True
-                        Case 100, 200
+                        Case RESULT_CODE.INVALID_CODE, RESULT_CODE.ERROR_CODE
                             m_bUpdateError = True
                         Case Else
                             m_bUpdateError = True
@@ -392,7 +392,7 @@ Public Class clsUpdate
                     .PNAME = Trim(Mid(src, 1, 32))
                     .RESULT = buffText(64)
                     Select Case .RESULT
-                        Case 1
+                        Case RESULT_CODE.OK_CODE
                             m_bCanDown = True
                             m_bCanDownDone = True
                         Case Else
@@ -418,14 +418,14 @@ Public Class clsUpdate
                     .CONTENTS = System.Text.Encoding.Unicode.GetString(defProtocol.g_copyArray(buffText, buffOffset, 2048 * 2))
 
                     Select Case .RESULT
-                        Case 1
+                        Case RESULT_CODE.OK_CODE
                             m_strSourceManSangVersion = .VERSION
                             m_strUpdateContents = .CONTENTS
 
                             frmUpdate.addlog("버전정보 가져오기 수행 완료.", True)
                             m_bVerInfoDone = True
                             m_bValidVersion = True
-                        Case 200
+                        Case RESULT_CODE.ERROR_CODE
                             m_bUpdateError = True
                             m_bValidVersion = False
                         Case Else
@@ -462,7 +462,7 @@ Public Class clsUpdate
                     .FSIZE += CInt(b1)
 
                     Select Case .RESULT
-                        Case 2, 4
+                        Case RESULT_CODE.CONT_CODE, RESULT_CODE.DONE_CODE
                             Dim rqList As New clsRSGETFLIST
 
                             With rqList
@@ -477,7 +477,7 @@ Public Class clsUpdate
                     End Select
 
                     Select Case .RESULT
-                        Case 2
+                        Case RESULT_CODE.CONT_CODE
                             With state.m_rqGetFList
                                 .PNAME = m_StateObject.m_rqGetFList.PNAME
                                 .VERSION = m_StateObject.m_rqGetFList.VERSION
@@ -485,7 +485,7 @@ Public Class clsUpdate
                             End With
                             Send(state.workSocket, state.RQGETFLIST2MemoryStream, True)
 
-                        Case 4
+                        Case RESULT_CODE.DONE_CODE
                             With state.m_rqGetFList
                                 .PNAME = m_StateObject.m_rqGetFList.PNAME
                                 .VERSION = m_StateObject.m_rqGetFList.VERSION
@@ -539,12 +539,12 @@ Public Class clsUpdate
                     buffOffset += 1
 
                     Select Case .RESULT
-                        Case 2, 4
+                        Case RESULT_CODE.CONT_CODE, RESULT_CODE.DONE_CODE
                             Dim bRtn As Boolean = True
                             bRtn = defProtocol.g_copyToArray(buffText, buffOffset, 1048576, .DATA, 0)
 
                             If Not bRtn Then
-                                .RESULT = 200
+                                .RESULT = RESULT_CODE.ERROR_CODE
                                 Exit Select
                             End If
 
@@ -582,7 +582,7 @@ Public Class clsUpdate
 
 
                     Select Case .RESULT
-                        Case 2
+                        Case RESULT_CODE.CONT_CODE
                             With state.m_rqGetFile
                                 .PNAME = m_StateObject.m_rqGetFile.PNAME
                                 .VERSION = m_StateObject.m_rqGetFile.VERSION
@@ -591,7 +591,7 @@ Public Class clsUpdate
                             End With
                             Send(state.workSocket, state.RQGETFILE2MemoryStream, True)
                             m_getFileDone.Reset()
-                        Case 4
+                        Case RESULT_CODE.DONE_CODE
                             With state.m_rqGetFile
                                 .PNAME = m_StateObject.m_rqGetFile.PNAME
                                 .VERSION = m_StateObject.m_rqGetFile.VERSION
