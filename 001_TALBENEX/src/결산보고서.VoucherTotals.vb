@@ -11,14 +11,14 @@ Partial Module 결산보고서
         Public Function get시재(ByVal scrid As String, ByVal dt기준일자 As Date) As Boolean
             Try
                 init()
-                Dim cls__ As cls계정일계 = New cls계정일계("")
+                Dim lcl계정일계 As cls계정일계 = New cls계정일계("")
 
                 ' The site and combined-total conditions are passed to the close so it covers the
                 ' same scope as the balances.
-                cls__.조건_사업장코드 = 조건_사업장코드
-                cls__.조건_b통합집계 = 조건_b통합집계
+                lcl계정일계.조건_사업장코드 = 조건_사업장코드
+                lcl계정일계.조건_b통합집계 = 조건_b통합집계
 
-                If Not cls__.일마감(scrid, dt기준일자, dt기준일자, False, Nothing) Then Return False
+                If Not lcl계정일계.일마감(scrid, dt기준일자, dt기준일자, False, Nothing) Then Return False
 
                 If Not 자산.get자산(dt기준일자) Then Return False
                 If Not 부채.get부채(dt기준일자) Then Return False
