@@ -45,6 +45,7 @@ Public Class DanawaProductForm
             .Tools("만상상품찾기").SharedProps.Enabled = bVal
             .Tools("만상상품으로등록하기").SharedProps.Enabled = bVal
             .Tools("품명정리").SharedProps.Enabled = bVal
+            .Tools("매칭해제").SharedProps.Enabled = bVal
         End With
     End Sub
 
@@ -116,6 +117,7 @@ Public Class DanawaProductForm
 
     Private Sub initFirst()
         Call set윈도우제목(Me, ScreenId)
+        Call setAuthority()
         Call setToolTips()
 
         Me.BackColor = g_작업환경.윈도우_배경색상
@@ -434,7 +436,7 @@ abort:
 
         Dim bVal As String = checknull(spread상품목록.ActiveSheet.GetValue(e.NewRow, 0), "S")
 
-        ToolbarsManager.Tools("만상상품으로등록하기").SharedProps.Enabled = True
+        ToolbarsManager.Tools("만상상품으로등록하기").SharedProps.Enabled = m_사용권한.have모든권한()
         If bVal.ToLower() = "true" Then
             ToolbarsManager.Tools("만상상품으로등록하기").SharedProps.Enabled = False
         End If

@@ -41,6 +41,7 @@ Public Class DanawaProductForm2
             .Tools("만상상품찾기").SharedProps.Enabled = bVal
             .Tools("만상상품으로등록하기").SharedProps.Enabled = bVal
             .Tools("품명정리").SharedProps.Enabled = bVal
+            .Tools("매칭해제").SharedProps.Enabled = bVal
         End With
     End Sub
 
@@ -114,6 +115,8 @@ Public Class DanawaProductForm2
     Private Sub initFirst()
 
         cls공통.set윈도우제목(Me, DanawaProductForm2.ScreenId)
+
+        setAuthority()
 
         setToolTips()
 
@@ -508,7 +511,7 @@ Public Class DanawaProductForm2
         With Me.spread상품목록.ActiveSheet
             strKey = cls공통.checknull(.GetValue(e.NewRow, 0), "S")
         End With
-        Me.toolbarsManager.Tools("만상상품으로등록하기").SharedProps.Enabled = True
+        Me.toolbarsManager.Tools("만상상품으로등록하기").SharedProps.Enabled = Me.m_사용권한.have모든권한()
         If strKey.ToLower = "true" Then
             Me.toolbarsManager.Tools("만상상품으로등록하기").SharedProps.Enabled = False
         End If

@@ -77,6 +77,9 @@ Partial Public Class OpenMarketProductForm
             .Tools("만상상품찾기").SharedProps.Enabled = bVal
             .Tools("만상상품으로등록하기").SharedProps.Enabled = bVal
             .Tools("품명정리").SharedProps.Enabled = bVal
+            .Tools("매칭해제").SharedProps.Enabled = bVal
+            .Tools("비매칭상품삭제").SharedProps.Enabled = bVal
+            .Tools("전체상품삭제").SharedProps.Enabled = bVal
         End With
 
     End Sub
@@ -151,6 +154,7 @@ Partial Public Class OpenMarketProductForm
 
     Private Sub initFirst()
         cls공통.set윈도우제목(Me, ScreenId)
+        setAuthority()
         setToolTips()
 
         Me.BackColor = g_작업환경.윈도우_배경색상
@@ -670,7 +674,7 @@ Partial Public Class OpenMarketProductForm
         g_작업환경.화면보호기_시작시간 = Date.Now
 
         Dim 체크 As String = cls공통.checknull(spread상품목록.ActiveSheet.GetValue(e.NewRow, 0), "S")
-        ToolbarsManager.Tools("만상상품으로등록하기").SharedProps.Enabled = True
+        ToolbarsManager.Tools("만상상품으로등록하기").SharedProps.Enabled = m_사용권한.have모든권한()
         If 체크.ToLower = "true" Then
             ToolbarsManager.Tools("만상상품으로등록하기").SharedProps.Enabled = False
         End If

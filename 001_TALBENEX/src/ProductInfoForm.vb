@@ -64,6 +64,7 @@ Public Class ProductInfoForm
         bar = toolbarsManager
         bar.Tools.Item("만상상품찾기").SharedProps.Enabled = bVal
         bar.Tools.Item("만상상품으로등록하기").SharedProps.Enabled = bVal
+        bar.Tools.Item("품명정리").SharedProps.Enabled = bVal
         bar = Nothing
     End Sub
 
@@ -147,6 +148,7 @@ Public Class ProductInfoForm
 
     Private Sub initFirst()
         set윈도우제목(Me, SCR_ID)
+        setAuthority()
         setToolTips()
         Me.BackColor = g_작업환경.윈도우_배경색상
         pnl검색조건.BackColor = g_작업환경.검색조건_배경색상
@@ -495,7 +497,7 @@ Public Class ProductInfoForm
 
         g_작업환경.화면보호기_시작시간 = Now
         s = checknull(spread상품목록.ActiveSheet.GetValue(e.NewRow, 0), "S")
-        toolbarsManager.Tools("만상상품으로등록하기").SharedProps.Enabled = True
+        toolbarsManager.Tools("만상상품으로등록하기").SharedProps.Enabled = m_사용권한.have모든권한()
         If s.ToLower = "true" Then
             toolbarsManager.Tools("만상상품으로등록하기").SharedProps.Enabled = False
         End If

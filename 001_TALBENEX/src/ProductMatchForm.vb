@@ -121,6 +121,7 @@ Public Class ProductMatchForm
     Private Sub initFirst()
         With Me
             Call cls공통.set윈도우제목(Me, ScreenId)
+            Call setAuthority()
             Call setToolTips()
             .BackColor = Common.g_작업환경.윈도우_배경색상
             pnl검색조건.BackColor = Common.g_작업환경.검색조건_배경색상
@@ -449,7 +450,7 @@ Public Class ProductMatchForm
             .화면보호기_시작시간 = DateTime.Now()
         End With
         s매칭여부 = cls공통.checknull(spread상품목록.ActiveSheet.GetValue(e.NewRow, 1), "S")
-        ToolbarManager.Tools("만상상품으로등록하기").SharedProps.Enabled = True
+        ToolbarManager.Tools("만상상품으로등록하기").SharedProps.Enabled = m_사용권한.have모든권한()
         If s매칭여부.ToLower() = "true" Then
             ToolbarManager.Tools("만상상품으로등록하기").SharedProps.Enabled = False
         End If

@@ -110,7 +110,7 @@ Partial Public Class ProductMatchForm2
 
         Dim str만상상품 As String = checknull(Me.spread상품목록.ActiveSheet.GetValue(e.NewRow, 1), "S")
 
-        Me.ToolbarsManager.Tools.Item("만상상품으로등록하기").SharedProps.Enabled = True
+        Me.ToolbarsManager.Tools.Item("만상상품으로등록하기").SharedProps.Enabled = m_사용권한.have모든권한()
         If (str만상상품.ToLower = "true") Then
             Me.ToolbarsManager.Tools.Item("만상상품으로등록하기").SharedProps.Enabled = False
         End If

@@ -162,6 +162,7 @@ Partial Public Class ProductMatchForm2
     End Sub
     Private Sub initFirst()
         set윈도우제목(Me, SCR_ID)
+        setAuthority()
         setToolTips()
 
         Me.BackColor = g_작업환경.윈도우_배경색상

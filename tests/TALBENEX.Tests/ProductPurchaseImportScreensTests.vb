@@ -286,6 +286,29 @@ Public Class ProductPurchaseImportScreensTests
     End Sub
 
     <Fact>
+    Public Sub MallProductScreens_KeepTheirWriteToolsOffForAViewOnlyUser()
+        ' The tester may only view these screens: each opens with registration and unmatching off,
+        ' and moving in its grid does not turn registration back on.
+        For Each 화면 As Object() In New Object()() {New Object() {"2401", New DanawaProductForm}, New Object() {"2921", New DanawaProductForm2},
+                New Object() {"2721", New OpenMarketProductForm}, New Object() {"2711", New ProductInfoForm},
+                New Object() {"2811", New ProductMatchForm}, New Object() {"2821", New ProductMatchForm2}}
+            Dim 권한 As New cls사용권한("") With {.화면번호 = CStr(화면(0)), .사용자아이디 = "tester", .사용권한조회 = "Y", .사용거부 = "N"}
+            Assert.True(권한.write레코드(DatabaseManager.cls작업종류.추가))
+            Dim f As Form = CType(화면(1), Form)
+            f.Show()
+            Application.DoEvents()
+            Dim 툴 As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager = f.GetType().GetFields(BindingFlags.Instance Or BindingFlags.NonPublic) _
+                .First(Function(x) x.FieldType Is GetType(Infragistics.Win.UltraWinToolbars.UltraToolbarsManager)).GetValue(f)
+            Assert.True(f.Visible, CStr(화면(0)))
+            Assert.False(툴.Tools("만상상품으로등록하기").SharedProps.Enabled, CStr(화면(0)))
+            Assert.False(툴.Tools.Exists("매칭해제") AndAlso 툴.Tools("매칭해제").SharedProps.Enabled, CStr(화면(0)))
+            호출(f, "spread상품목록_LeaveCell", Nothing, New FarPoint.Win.Spread.LeaveCellEventArgs(0, 0, 0, 1))
+            Assert.False(툴.Tools("만상상품으로등록하기").SharedProps.Enabled, CStr(화면(0)))
+            f.Close()
+        Next
+    End Sub
+
+    <Fact>
     Public Sub ImportDialog_HandsTheFileAndOptionsToTheOpenMarketScreen()
         Dim main As New frmMain
         main.launch화면("2720")
