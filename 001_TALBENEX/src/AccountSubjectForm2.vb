@@ -252,7 +252,6 @@ Public Class AccountSubjectForm2
                 End If
                 If .have추가권한() Then
                     btnAppend.Enabled = bEnable
-                    btnWrite.Enabled = bEnable
                 End If
                 If .have수정권한() Then
                     btnWrite.Enabled = bEnable
