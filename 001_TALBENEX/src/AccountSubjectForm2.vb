@@ -201,7 +201,8 @@ Public Class AccountSubjectForm2
             chk수정가능여부.Enabled = bVal
             chk폐기여부.Enabled = bVal
 
-            btnAppend.Enabled = bVal
+            ' Only the edit and view modes come here, and neither adds the account again.
+            btnAppend.Enabled = False
         Catch ex As Exception
             disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
         End Try

@@ -409,6 +409,29 @@ Public Class BankCardVoucherScreensTests
         frm.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub AccountSubjectForm2_OffersTheSaveOfAnEditedAccountByTheEditRightAndNeverItsAdd()
+        ' 6410 opened to edit an editable account: with only the add right on 6410 the tester may not
+        ' save it; the administrator, with the add and edit rights, may save it but not add it again.
+        Dim 계정 As New cls계정과목("")
+        Assert.True(계정.read계정과목레코드("현금", 계정))
+        계정.계정코드 = "시험계정" : 계정.계정명 = "시험계정" : 계정.내부계정코드 = "11999" : 계정.수정가능여부 = "Y"
+        Assert.True(계정.write계정과목레코드(계정, "추가"))
+        For Each 사용자 As String In New String() {"tester", 관리자ID()}
+            Dim 권한 As New cls사용권한("") With {.화면번호 = "6410", .사용자아이디 = 사용자, .사용권한추가 = "Y",
+                .사용권한수정 = If(사용자 = "tester", "N", "Y"), .사용거부 = "N"}
+            Assert.True(권한.write레코드(DatabaseManager.cls작업종류.추가))
+            g_작업환경.작업자아이디 = 사용자
+            Dim f As New AccountSubjectForm2 With {.m_str작업종류 = DatabaseManager.cls작업종류.수정, .m_str계정코드 = "시험계정"}
+            f.Show()
+            Application.DoEvents()
+            Assert.False(ctl(Of Control)(f, "btnAppend").Enabled)
+            Assert.Equal(사용자 <> "tester", ctl(Of Control)(f, "btnWrite").Enabled)
+            f.Close()
+        Next
+        g_작업환경.작업자아이디 = "tester"
+    End Sub
+
     Private Shared m_n접수 As Integer = 900
 
     Private Shared Function AS접수(ByVal str거래처코드 As String, ByVal str접수내용 As String) As clsAS관리대장
