@@ -199,7 +199,6 @@ Public Class CreditCardForm
 
                 If .have추가권한 Then
                     Me.btnAppend.Enabled = bRtn
-                    Me.btnWrite.Enabled = bRtn
                 End If
 
                 If .have수정권한 Then

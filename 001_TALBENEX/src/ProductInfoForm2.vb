@@ -167,7 +167,6 @@ Partial Public Class ProductInfoForm2
                 End If
                 If .have추가권한 Then
                     btnAppend.Enabled = bVal
-                    btnWrite.Enabled = bVal
                 End If
                 ' Modify rights enable saving only. Adding a new product still needs add rights.
                 If .have수정권한 Then

@@ -429,6 +429,17 @@ Public Class BankCardVoucherScreensTests
             Assert.Equal(사용자 <> "tester", ctl(Of Control)(f, "btnWrite").Enabled)
             f.Close()
         Next
+        ' 6310 keeps the same rule for an edited card.
+        Dim 카드 As New cls신용카드("") With {.카드구분 = cls카드구분.판매, .카드번호 = "9410-0113", .카드명 = "법인카드", .카드소유자 = "", .거래은행코드 = "",
+                                             .거래개설번호 = "", .승인전화번호 = "", .가맹점번호 = "", .비고 = "", .폐기여부 = "N"}
+        Assert.True(카드.write신용카드레코드(카드, DatabaseManager.cls기록종류.추가))
+        Assert.True(New cls사용권한("") With {.화면번호 = "6310", .사용자아이디 = "clerk", .사용권한추가 = "Y", .사용거부 = "N"}.write레코드(DatabaseManager.cls작업종류.추가))
+        g_작업환경.작업자아이디 = "clerk"
+        Dim c As New CreditCardForm With {.m_str작업종류 = DatabaseManager.cls작업종류.수정, .m_str카드구분 = cls카드구분.판매, .m_str카드번호 = "9410-0113"}
+        c.Show()
+        Application.DoEvents()
+        Assert.False(ctl(Of Control)(c, "btnWrite").Enabled)
+        c.Close()
         g_작업환경.작업자아이디 = "tester"
     End Sub
 
