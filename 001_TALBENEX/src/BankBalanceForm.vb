@@ -378,6 +378,7 @@ Public Class BankBalanceForm
             demoBrush = New System.Drawing.SolidBrush(System.Drawing.Color.LightGray)
         End If
 
+next_page:
         e.Graphics.Clear(System.Drawing.Color.White)
 
         Dim row As Integer = current_row
@@ -386,7 +387,7 @@ Public Class BankBalanceForm
 
             If ((PrintRange = System.Drawing.Printing.PrintRange.AllPages) Or _
                 (PrintRange = System.Drawing.Printing.PrintRange.SomePages And _
-                page_no >= FromPage And page_no <= ToPage)) And _
+                page_no <= ToPage)) And _
                 row < .RowCount Then
 
                 'page margin
@@ -653,6 +654,12 @@ L2:                                 GoTo L1
             End If
             page_no = page_no + 1
 
+            ' A page before FromPage is laid out only to use up its rows; it is cleared and the next
+            ' page is drawn on the same sheet.
+            If PrintRange = System.Drawing.Printing.PrintRange.SomePages And page_no <= FromPage Then
+                e.Graphics.Clear(System.Drawing.Color.White)
+                If e.HasMorePages Then GoTo next_page
+            End If
         End With
     End Sub
 

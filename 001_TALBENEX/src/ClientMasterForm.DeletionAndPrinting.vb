@@ -404,16 +404,17 @@ L_ERR:
         End If
 
         Dim dx, dx1, dy As Single
+L_NEXTPAGE:
         e.Graphics.Clear(Color.White)
 
         iCurrentRecord = current_row
 
         ' 구역자료
         With spread거래처마스터.ActiveSheet
-            ' Prints only for all pages, or for a page inside the requested range, and only while
-            ' rows remain. Pages outside a SomePages range still advance page_no.
+            ' Prints only for all pages, or for a page up to the end of the requested range, and only
+            ' while rows remain. Pages before fromPage are laid out to use up their rows, then cleared.
             If (printRange = Drawing.Printing.PrintRange.AllPages Or _
-               printRange = Drawing.Printing.PrintRange.SomePages And page_no >= fromPage And page_no <= toPage) And _
+               printRange = Drawing.Printing.PrintRange.SomePages And page_no <= toPage) And _
                iCurrentRecord < .RowCount Then
                 wDouble = 195
                 hDouble = 263
@@ -657,5 +658,10 @@ L_PRINTSTRING:
             e.HasMorePages = True
         End If
         page_no += 1
+        ' A page before fromPage is not sent: the next page is drawn on the same sheet.
+        If printRange = Drawing.Printing.PrintRange.SomePages And page_no <= fromPage Then
+            e.Graphics.Clear(Color.White)
+            If e.HasMorePages Then GoTo L_NEXTPAGE
+        End If
     End Sub
 End Class

@@ -467,11 +467,12 @@ Public Class DialogForm5604
             demoBrush = New System.Drawing.SolidBrush(System.Drawing.Color.LightGray)
         End If
 
+다음페이지:
         e.Graphics.Clear(System.Drawing.Color.White)
 
         Dim start_row As Integer = current_row
         With Me.spread매입매출집계표.ActiveSheet
-            b_print_page = (h_range = PrintRange.AllPages Or (h_range = PrintRange.SomePages And page_no >= p_from And page_no <= p_to))
+            b_print_page = (h_range = PrintRange.AllPages Or (h_range = PrintRange.SomePages And page_no <= p_to))
             If b_print_page = True And start_row < .RowCount Then
 
                 n_col = 188
@@ -729,6 +730,12 @@ Public Class DialogForm5604
             End If
 
             page_no += 1
+            ' A page before p_from is laid out only to use up its rows; it is cleared and the next
+            ' page is drawn on the same sheet.
+            If h_range = PrintRange.SomePages And page_no <= p_from Then
+                e.Graphics.Clear(System.Drawing.Color.White)
+                If e.HasMorePages Then GoTo 다음페이지
+            End If
         End With
 
     End Sub

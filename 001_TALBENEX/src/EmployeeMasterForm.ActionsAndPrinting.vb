@@ -256,14 +256,15 @@ Partial Public Class EmployeeMasterForm
             demoBrush.Dispose()
             demoBrush = New SolidBrush(Color.LightGray)
         End If
+nextPage_:
         e.Graphics.Clear(Color.White)
 
         Dim nRow As Integer = current_row
 
         With spread직원마스터.ActiveSheet
-            ' PrintRange 0 prints every page; 2 prints only pages nPFrom through nPTo. Any other
-            ' page draws nothing and consumes no rows.
-            If ((nRange = 0 Or (nRange = 2 And page_no >= nPFrom And page_no <= nPTo)) And nRow < .RowCount) Then
+            ' PrintRange 0 prints every page; 2 prints only pages nPFrom through nPTo. A page before
+            ' nPFrom is laid out to consume its rows and then cleared; a page after nPTo is not reached.
+            If ((nRange = 0 Or (nRange = 2 And page_no <= nPTo)) And nRow < .RowCount) Then
 
                 Dim width As Double = 195
                 Dim height As Double = 263
@@ -570,8 +571,13 @@ checkText_:
                 End If
             End If
 
-            ' Incremented on every call, including pages outside the requested range.
+            ' Incremented for every page, including pages before the requested range.
             page_no += 1
+            ' A page before nPFrom is not sent: the next page is drawn on the same sheet.
+            If nRange = 2 And page_no <= nPFrom Then
+                e.Graphics.Clear(Color.White)
+                If e.HasMorePages Then GoTo nextPage_
+            End If
         End With
 
     End Sub

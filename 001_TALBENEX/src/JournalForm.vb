@@ -520,10 +520,11 @@ Public Class JournalForm
         If Not e.PageSettings.Color Then
             demoBrush = New SolidBrush(Color.LightGray)
         End If
+NEXT_PAGE:
         e.Graphics.Clear(Color.White)
         With spread분개장.ActiveSheet
             If (print_range = System.Drawing.Printing.PrintRange.AllPages _
-                Or print_range = System.Drawing.Printing.PrintRange.SomePages And page_no >= start_page And page_no <= end_page) _
+                Or print_range = System.Drawing.Printing.PrintRange.SomePages And page_no <= end_page) _
                 And current_row < .RowCount Then
                 Dim 출력가능넓이, 출력가능높이 As Double
                 Dim sz As SizeF
@@ -774,6 +775,12 @@ Public Class JournalForm
                 End If
             End If
             page_no += 1
+            ' A page before start_page is laid out only to use up its rows; it is cleared and the next
+            ' page is drawn on the same sheet.
+            If print_range = System.Drawing.Printing.PrintRange.SomePages And page_no <= start_page Then
+                e.Graphics.Clear(Color.White)
+                If e.HasMorePages Then GoTo NEXT_PAGE
+            End If
         End With
     End Sub
     Private Sub process인쇄(Optional ByVal b미리보기 As Boolean = False)

@@ -393,11 +393,12 @@ Public Class ProductAsSummaryForm
             demoBrush = New SolidBrush(System.Drawing.Color.LightGray)
         End If
 
+다음페이지:
         e.Graphics.Clear(System.Drawing.Color.White)
 
         Dim Index As Integer = current_row
         With spread기간별입출고집계표.ActiveSheet
-            If ((출력모드 = PrintRange.AllPages) Or ((출력모드 = PrintRange.SomePages) And (page_no >= 시작페이지) And (page_no <= 마지막페이지))) And _
+            If ((출력모드 = PrintRange.AllPages) Or ((출력모드 = PrintRange.SomePages) And (page_no <= 마지막페이지))) And _
                 (Index < .RowCount) Then
                 Dim 용지폭, 용지높이 As Double
                 Dim sf As SizeF
@@ -614,6 +615,12 @@ Label1:
 
             page_no = page_no + 1
 
+            ' A page before 시작페이지 is laid out only to use up its rows; it is cleared and the next page
+            ' is drawn on the same sheet.
+            If 출력모드 = PrintRange.SomePages And page_no <= 시작페이지 Then
+                e.Graphics.Clear(System.Drawing.Color.White)
+                If e.HasMorePages Then GoTo 다음페이지
+            End If
         End With
     End Sub
     Private Sub process인쇄(Optional ByVal b미리보기 As Boolean = False)

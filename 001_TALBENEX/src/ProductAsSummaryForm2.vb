@@ -467,12 +467,12 @@ Public Class ProductAsSummaryForm2
 
         Dim str As String
         Dim size As SizeF
+다음페이지:
         e.Graphics.Clear(Color.White)
 
         With spread기간별입출고집계표.ActiveSheet
             If (current_page = prn.PrintRange.AllPages Or _
                 current_page = prn.PrintRange.SomePages And _
-                page_no >= from_page And _
                 page_no <= to_page) And _
                 current_row < .RowCount Then
 
@@ -702,6 +702,12 @@ Public Class ProductAsSummaryForm2
                 End If
             End If
             page_no = page_no + 1
+            ' A page before from_page is laid out only to use up its rows; it is cleared and the next
+            ' page is drawn on the same sheet.
+            If current_page = prn.PrintRange.SomePages And page_no <= from_page Then
+                e.Graphics.Clear(Color.White)
+                If e.HasMorePages Then GoTo 다음페이지
+            End If
         End With
 
 

@@ -302,6 +302,43 @@ Public Class SpreadPrintTests
         Assert.Equal(150, row)
         Assert.True(pages > 1)
     End Sub
+
+    ''' <summary>A page range from page 2 prints page 2's rows on its first sheet, as an all-pages job does.</summary>
+    <Theory>
+    <InlineData(GetType(ProductAsSummaryForm), "spread기간별입출고집계표")>
+    <InlineData(GetType(ProductAsSummaryForm2), "spread기간별입출고집계표")>
+    <InlineData(GetType(BankBalanceForm), "spread은행계좌")>
+    <InlineData(GetType(ClientMasterForm), "spread거래처마스터")>
+    <InlineData(GetType(DialogForm5604), "spread매입매출집계표")>
+    <InlineData(GetType(EmployeeMasterForm), "spread직원마스터")>
+    <InlineData(GetType(JournalForm), "spread분개장")>
+    Public Sub PageRangeFromPageTwoStartsAtPageTwosRows(ByVal t As Type, ByVal spreadName As String)
+        Using frm As Form = CType(Activator.CreateInstance(t), Form), bmp As New Drawing.Bitmap(850, 1100), g As Drawing.Graphics = Drawing.Graphics.FromImage(bmp)
+            With 시트(frm, spreadName)
+                .RowCount = 200
+                For r As Integer = 0 To .RowCount - 1
+                    .Cells(r, 1).Text = "행" & r
+                Next
+            End With
+            Dim 쪽 = Function(ByVal range As Drawing.Printing.PrintRange) As Drawing.Printing.PrintPageEventArgs
+                         Dim ps As New Drawing.Printing.PageSettings()
+                         ps.PrinterSettings.PrintRange = range : ps.PrinterSettings.FromPage = 2 : ps.PrinterSettings.ToPage = 2
+                         Dim e As New Drawing.Printing.PrintPageEventArgs(g, New Drawing.Rectangle(50, 50, 750, 1000), New Drawing.Rectangle(0, 0, 850, 1100), ps)
+                         호출(frm, "pd1_PrintPage", Nothing, e)
+                         Return e
+                     End Function
+            호출(frm, "pd1_BeginPrint", Nothing, New Drawing.Printing.PrintEventArgs())
+            쪽(Drawing.Printing.PrintRange.AllPages)
+            Dim 첫쪽끝 As Integer = CInt(필드(frm, "current_row"))
+            쪽(Drawing.Printing.PrintRange.AllPages)
+            Dim 둘째쪽끝 As Integer = CInt(필드(frm, "current_row"))
+            Assert.InRange(첫쪽끝, 1, 둘째쪽끝 - 1)
+
+            호출(frm, "pd1_BeginPrint", Nothing, New Drawing.Printing.PrintEventArgs())
+            Assert.False(쪽(Drawing.Printing.PrintRange.SomePages).HasMorePages)
+            Assert.Equal(둘째쪽끝, CInt(필드(frm, "current_row")))
+        End Using
+    End Sub
 End Class
 
 ''' <summary>
