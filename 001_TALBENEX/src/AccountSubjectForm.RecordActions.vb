@@ -346,15 +346,15 @@ ENDPROC:
         ' On printers that are not colour, the watermark brush is replaced with light gray.
         If e.PageSettings.Color = False Then demoBrush = New SolidBrush(Color.LightGray)
 
+NEXT_PAGE:
         e.Graphics.Clear(Color.White)
         irow = current_row
         Try
             With Me.spread계정과목.ActiveSheet
-                ' Outside the chosen page range the body is skipped, so the page stays blank and
-                ' current_row does not move. page_no still advances below, so the range check
-                ' counts pages, not rows.
+                ' A page before the chosen range is laid out to use up its rows and then cleared
+                ' below, so the range check counts pages as an all-pages print does.
                 If ((i_range = Printing.PrintRange.AllPages) _
-                    Or (i_range = Printing.PrintRange.SomePages And page_no >= i_from And page_no <= i_to)) _
+                    Or (i_range = Printing.PrintRange.SomePages And page_no <= i_to)) _
                     And (irow < .RowCount) Then
 
                     ' The layout uses a 195 mm printable width and a body height of 263 mm,
@@ -650,6 +650,11 @@ CONTINUED1:
                 End If
 
                 page_no = page_no + 1
+                ' A page before i_from is not sent: the next page is drawn on the same sheet.
+                If i_range = Printing.PrintRange.SomePages And page_no <= i_from Then
+                    e.Graphics.Clear(Color.White)
+                    If e.HasMorePages Then GoTo NEXT_PAGE
+                End If
             End With
 
         Catch ex As Exception

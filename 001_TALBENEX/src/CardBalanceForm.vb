@@ -532,6 +532,7 @@ Public Class CardBalanceForm
       End If
 
       ' 화면클리어 
+NEXT_PAGE:
       e.Graphics.Clear(Color.White)
 
       row = current_row
@@ -543,7 +544,7 @@ Public Class CardBalanceForm
       Dim szF As SizeF     '문자열이 표시되는 크기
 
       ' row count check할 것 
-      If Not ((printRange = 0 Or (printRange = 2 And page_no >= fromPage And page_no <= toPage)) And row < sh.RowCount) Then
+      If Not ((printRange = 0 Or (printRange = 2 And page_no <= toPage)) And row < sh.RowCount) Then
          If row >= sh.RowCount Then
             e.HasMorePages = False
          Else
@@ -915,6 +916,12 @@ Public Class CardBalanceForm
       End If
 
       page_no = page_no + 1
+      ' A page before fromPage is laid out only to use up its rows; it is cleared and the next
+      ' page is drawn on the same sheet.
+      If printRange = 2 And page_no <= fromPage Then
+         e.Graphics.Clear(Color.White)
+         If e.HasMorePages Then GoTo NEXT_PAGE
+      End If
 
       sh = Nothing
 

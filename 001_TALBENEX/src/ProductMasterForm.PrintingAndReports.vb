@@ -178,6 +178,7 @@ Partial Public Class ProductMasterForm
             demoBrush = New System.Drawing.SolidBrush(Color.LightGray)
         End If
 
+NEXT_PAGE:
         e.Graphics.Clear(System.Drawing.Color.White)
 
         n현재쪽 = current_row
@@ -185,7 +186,7 @@ Partial Public Class ProductMasterForm
         '----------------------------------------------------------------------------------------------------------------------------
         'page header 출력::그림 먹이기
         '----------------------------------------------------------------------------------------------------------------------------
-        If (n인쇄옵션 = 0 Or (n인쇄옵션 = 2 And page_no >= n출력시작일 And page_no <= n출력종료일)) And _
+        If (n인쇄옵션 = 0 Or (n인쇄옵션 = 2 And page_no <= n출력종료일)) And _
             n현재쪽 < n대상시트.RowCount Then
 
             ' Printable width (rev) and body bottom (dbl본문하단) are in millimetres from the page
@@ -521,6 +522,12 @@ LOOP_LABEL_출력완료:
         End If
 
         page_no = page_no + 1
+        ' A page before n출력시작일 is laid out only to use up its rows; it is cleared and the next
+        ' page is drawn on the same sheet.
+        If n인쇄옵션 = 2 And page_no <= n출력시작일 Then
+            e.Graphics.Clear(System.Drawing.Color.White)
+            If e.HasMorePages Then GoTo NEXT_PAGE
+        End If
 
         n대상시트 = Nothing
     End Sub

@@ -411,6 +411,7 @@ Public Class ProductServiceHistoryForm
                 demoBrush = New SolidBrush(Color.LightGray)
             End If
 
+next_page:
             e.Graphics.Clear(Color.White)
 
             Dim x, y As Single
@@ -430,7 +431,7 @@ Public Class ProductServiceHistoryForm
             save_row = current_row
 
             With spread상품별입출고현황.ActiveSheet
-                If (printRange = 0 Or printRange = 2 And page_no >= fromPage And page_no <= toPage) _
+                If (printRange = 0 Or printRange = 2 And page_no <= toPage) _
                         And save_row < .RowCount Then
                     mm_width = 194
                     mm_height = 263
@@ -633,6 +634,12 @@ Public Class ProductServiceHistoryForm
             End With
 
             page_no += 1
+            ' A page before fromPage is laid out only to use up its rows; it is cleared and the next
+            ' page is drawn on the same sheet.
+            If printRange = 2 And page_no <= fromPage Then
+                e.Graphics.Clear(Color.White)
+                If e.HasMorePages Then GoTo next_page
+            End If
         Catch ex As System.Exception
             Call disErrMsg(SCR_ID, "", ex, 0)
         End Try

@@ -225,15 +225,16 @@ Partial Public Class ProductStockLedgerForm
             demoBrush = New SolidBrush(Color.LightGray)
         End If
 
+NextPage:
         e.Graphics.Clear(Color.White)
 
         Dim i_first_row_of_this_page As Integer
         i_first_row_of_this_page = current_row
 
         With spread상품재고장.ActiveSheet
-            ' Outside the requested page range, or with no rows left, nothing is drawn. The page
-            ' still counts, because page_no is increased at the end.
-            If Not (((ranges = PrintRange.AllPages) Or ((ranges = PrintRange.SomePages) And (page_no >= i_from_page And page_no <= i_to_page))) And i_first_row_of_this_page < .RowCount) Then
+            ' After the requested page range, or with no rows left, nothing is drawn. A page before
+            ' the range is laid out to use up its rows and then cleared at the end.
+            If Not (((ranges = PrintRange.AllPages) Or ((ranges = PrintRange.SomePages) And (page_no <= i_to_page))) And i_first_row_of_this_page < .RowCount) Then
                 GoTo CloseDocument
             End If
 
@@ -654,6 +655,11 @@ CloseDocument:
         End If
 
         page_no = page_no + 1
+        ' A page before i_from_page is not sent: the next page is drawn on the same sheet.
+        If ranges = PrintRange.SomePages And page_no <= i_from_page Then
+            e.Graphics.Clear(Color.White)
+            If e.HasMorePages Then GoTo NextPage
+        End If
 
     End Sub
 

@@ -105,6 +105,7 @@ Partial Public Class StockComparisonForm
             demoBrush = New SolidBrush(Color.LightGray)
         End If
 
+next_page:
         e.Graphics.Clear(Color.White)
 
         '현재 행
@@ -112,10 +113,10 @@ Partial Public Class StockComparisonForm
 
         Dim spOBJ As FarPoint.Win.Spread.SheetView = spread상품재고장.ActiveSheet
 
-        ' Only pages inside the chosen range, with rows still left, are drawn. Pages outside it
-        ' are laid out under an empty clip so the rows still advance. page_no still
-        ' advances at the end for skipped pages.
-        If Not (print_range = PrintRange.AllPages Or (print_range = PrintRange.SomePages And page_no >= page_from And page_no <= page_to)) Then
+        ' Only pages up to the end of the chosen range are drawn; any other page is laid out
+        ' under an empty clip so the rows still advance. A page before page_from is drawn to use
+        ' up its rows and cleared at the end.
+        If Not (print_range = PrintRange.AllPages Or (print_range = PrintRange.SomePages And page_no <= page_to)) Then
             e.Graphics.SetClip(New Rectangle(0, 0, 0, 0))
         End If
         If r_idx < spOBJ.RowCount Then
@@ -494,6 +495,11 @@ get_next_word:
         End If
 
         page_no += 1
+        ' A page before page_from is not sent: the next page is drawn on the same sheet.
+        If print_range = PrintRange.SomePages And page_no <= page_from Then
+            e.Graphics.Clear(Color.White)
+            If e.HasMorePages Then GoTo next_page
+        End If
         spOBJ = Nothing
     End Sub
 

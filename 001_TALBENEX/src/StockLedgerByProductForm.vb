@@ -593,6 +593,7 @@ Public Class StockLedgerByProductForm
             demoBrush = New SolidBrush(Color.LightGray)
         End If
 
+NEXT_PAGE:
         e.Graphics.Clear(Color.White)
 
         Dim spdRow As Integer = current_row
@@ -601,7 +602,7 @@ Public Class StockLedgerByProductForm
 
         If (PrintRange = System.Drawing.Printing.PrintRange.AllPages Or _
                 PrintRange = System.Drawing.Printing.PrintRange.SomePages And _
-                page_no >= FromPage And page_no <= ToPage) And _
+                page_no <= ToPage) And _
                 spdRow < sheet.RowCount Then
             page_width = 194
             page_height = 263
@@ -866,6 +867,12 @@ GET_SIZE_C1:
             e.HasMorePages = True
         End If
         page_no = page_no + 1
+        ' A page before FromPage is laid out only to use up its rows; it is cleared and the next
+        ' page is drawn on the same sheet.
+        If PrintRange = System.Drawing.Printing.PrintRange.SomePages And page_no <= FromPage Then
+            e.Graphics.Clear(Color.White)
+            If e.HasMorePages Then GoTo NEXT_PAGE
+        End If
     End Sub
 #End Region
 

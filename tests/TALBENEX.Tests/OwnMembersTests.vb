@@ -312,6 +312,13 @@ Public Class SpreadPrintTests
     <InlineData(GetType(DialogForm5604), "spread매입매출집계표")>
     <InlineData(GetType(EmployeeMasterForm), "spread직원마스터")>
     <InlineData(GetType(JournalForm), "spread분개장")>
+    <InlineData(GetType(AccountSubjectForm), "spread계정과목")>
+    <InlineData(GetType(CardBalanceForm), "spread신용카드")>
+    <InlineData(GetType(ProductMasterForm), "spread상품마스터")>
+    <InlineData(GetType(ProductServiceHistoryForm), "spread상품별입출고현황")>
+    <InlineData(GetType(ProductStockLedgerForm), "spread상품재고장")>
+    <InlineData(GetType(StockComparisonForm), "spread상품재고장")>
+    <InlineData(GetType(StockLedgerByProductForm), "spread상품별재고장")>
     Public Sub PageRangeFromPageTwoStartsAtPageTwosRows(ByVal t As Type, ByVal spreadName As String)
         Using frm As Form = CType(Activator.CreateInstance(t), Form), bmp As New Drawing.Bitmap(850, 1100), g As Drawing.Graphics = Drawing.Graphics.FromImage(bmp)
             With 시트(frm, spreadName)
