@@ -61,8 +61,10 @@ Partial Public Class cls오픈마켓매출주문서
             Call DatabaseManager.setodbcCmd(cmd, dr)
             '해당 레코드 Query
             strSQL = "SELECT * FROM " & TBLNAME_오픈마켓매출주문서
-            strSQL &= " WHERE 오픈마켓번호='" & 오픈마켓번호 & "'"
-            strSQL &= " AND 주문번호='" & 주문번호 & "'"
+            strSQL &= " WHERE 오픈마켓번호=?"
+            cmd.Parameters.AddWithValue("오픈마켓번호", If(오픈마켓번호, ""))
+            strSQL &= " AND 주문번호=?"
+            cmd.Parameters.AddWithValue("주문번호", If(주문번호, ""))
             cmd.CommandText = strSQL
             dr = cmd.ExecuteReader()
             mflag = True
@@ -83,6 +85,7 @@ Partial Public Class cls오픈마켓매출주문서
                 End If
             End If
             dr.Close()
+            cmd.Parameters.Clear()
 
             If str기록방법 = DatabaseManager.cls기록종류.추가 And mflag = False Then
                 If b중복오류표시 Then
@@ -121,28 +124,48 @@ Partial Public Class cls오픈마켓매출주문서
                 strSQL &= " VALUES ("
                 strSQL &= "'" & "N" & "'"
                 strSQL &= ",'" & "N" & "'"
-                strSQL &= ",'" & 오픈마켓번호 & "'"
-                strSQL &= ",'" & 주문번호 & "'"
+                strSQL &= ",?"
+                cmd.Parameters.AddWithValue("오픈마켓번호", If(오픈마켓번호, ""))
+                strSQL &= ",?"
+                cmd.Parameters.AddWithValue("주문번호", If(주문번호, ""))
                 If 주문일자.Year <> 1 Then strSQL &= "," & DatabaseManager.DATE_QT & 주문일자.ToShortDateString & DatabaseManager.DATE_QT
                 strSQL &= "," & CStr(주문금액)
-                strSQL &= ",'" & 주문상태 & "'"
-                strSQL &= ",'" & 주문자명 & "'"
-                strSQL &= ",'" & 주문자아이디 & "'"
-                strSQL &= ",'" & 주문자이메일 & "'"
-                strSQL &= ",'" & 주문자전화번호 & "'"
-                strSQL &= ",'" & 주문자휴대폰 & "'"
-                strSQL &= ",'" & 주문자우편번호 & "'"
-                strSQL &= ",'" & 주문자주소 & "'"
-                strSQL &= ",'" & 주문자상호 & "'"
-                strSQL &= ",'" & 주문자사업자번호 & "'"
-                strSQL &= ",'" & 주문자대표자명 & "'"
-                strSQL &= ",'" & 주문자업태 & "'"
-                strSQL &= ",'" & 주문자종목 & "'"
-                strSQL &= ",'" & 수령인명 & "'"
-                strSQL &= ",'" & 수령인전화번호 & "'"
-                strSQL &= ",'" & 수령인휴대폰 & "'"
-                strSQL &= ",'" & 수령인우편번호 & "'"
-                strSQL &= ",'" & 수령인주소 & "'"
+                strSQL &= ",?"
+                cmd.Parameters.AddWithValue("주문상태", If(주문상태, ""))
+                strSQL &= ",?"
+                cmd.Parameters.AddWithValue("주문자명", If(주문자명, ""))
+                strSQL &= ",?"
+                cmd.Parameters.AddWithValue("주문자아이디", If(주문자아이디, ""))
+                strSQL &= ",?"
+                cmd.Parameters.AddWithValue("주문자이메일", If(주문자이메일, ""))
+                strSQL &= ",?"
+                cmd.Parameters.AddWithValue("주문자전화번호", If(주문자전화번호, ""))
+                strSQL &= ",?"
+                cmd.Parameters.AddWithValue("주문자휴대폰", If(주문자휴대폰, ""))
+                strSQL &= ",?"
+                cmd.Parameters.AddWithValue("주문자우편번호", If(주문자우편번호, ""))
+                strSQL &= ",?"
+                cmd.Parameters.AddWithValue("주문자주소", If(주문자주소, ""))
+                strSQL &= ",?"
+                cmd.Parameters.AddWithValue("주문자상호", If(주문자상호, ""))
+                strSQL &= ",?"
+                cmd.Parameters.AddWithValue("주문자사업자번호", If(주문자사업자번호, ""))
+                strSQL &= ",?"
+                cmd.Parameters.AddWithValue("주문자대표자명", If(주문자대표자명, ""))
+                strSQL &= ",?"
+                cmd.Parameters.AddWithValue("주문자업태", If(주문자업태, ""))
+                strSQL &= ",?"
+                cmd.Parameters.AddWithValue("주문자종목", If(주문자종목, ""))
+                strSQL &= ",?"
+                cmd.Parameters.AddWithValue("수령인명", If(수령인명, ""))
+                strSQL &= ",?"
+                cmd.Parameters.AddWithValue("수령인전화번호", If(수령인전화번호, ""))
+                strSQL &= ",?"
+                cmd.Parameters.AddWithValue("수령인휴대폰", If(수령인휴대폰, ""))
+                strSQL &= ",?"
+                cmd.Parameters.AddWithValue("수령인우편번호", If(수령인우편번호, ""))
+                strSQL &= ",?"
+                cmd.Parameters.AddWithValue("수령인주소", If(수령인주소, ""))
                 strSQL &= "," & CStr(사용적립금)
                 strSQL &= "," & CStr(사용이머니)
                 strSQL &= "," & CStr(사용쿠폰금액)
@@ -151,22 +174,34 @@ Partial Public Class cls오픈마켓매출주문서
                 If Common.g_작업환경.오픈마켓매출관리_서비스이용료_적용여부 Then
                     strSQL &= "," & CStr(서비스이용료)
                     strSQL &= "," & CStr(후불광고비)
-                    strSQL &= ",'" & 금액변동여부 & "'"
+                    strSQL &= ",?"
+                    cmd.Parameters.AddWithValue("금액변동여부", If(금액변동여부, ""))
                 End If
-                strSQL &= ",'" & 결제방법 & "'"
-                strSQL &= ",'" & 결제카드계좌 & "'"
-                strSQL &= ",'" & 결제상태 & "'"
+                strSQL &= ",?"
+                cmd.Parameters.AddWithValue("결제방법", If(결제방법, ""))
+                strSQL &= ",?"
+                cmd.Parameters.AddWithValue("결제카드계좌", If(결제카드계좌, ""))
+                strSQL &= ",?"
+                cmd.Parameters.AddWithValue("결제상태", If(결제상태, ""))
                 If 결제일자.Year <> 1 Then strSQL &= "," & DatabaseManager.DATE_QT & 결제일자.ToShortDateString & DatabaseManager.DATE_QT
-                strSQL &= ",'" & 입금예정자 & "'"
-                strSQL &= ",'" & 영수증발행 & "'"
-                strSQL &= ",'" & 배송방법 & "'"
+                strSQL &= ",?"
+                cmd.Parameters.AddWithValue("입금예정자", If(입금예정자, ""))
+                strSQL &= ",?"
+                cmd.Parameters.AddWithValue("영수증발행", If(영수증발행, ""))
+                strSQL &= ",?"
+                cmd.Parameters.AddWithValue("배송방법", If(배송방법, ""))
                 strSQL &= "," & CStr(배송비)
-                strSQL &= ",'" & 배송상태 & "'"
+                strSQL &= ",?"
+                cmd.Parameters.AddWithValue("배송상태", If(배송상태, ""))
                 If 배송일자.Year <> 1 Then strSQL &= "," & DatabaseManager.DATE_QT & 배송일자.ToShortDateString & DatabaseManager.DATE_QT
-                strSQL &= ",'" & 배송회사 & "'"
-                strSQL &= ",'" & 송장번호 & "'"
-                strSQL &= ",'" & 판매자메모 & "'"
-                strSQL &= ",'" & 배송메모 & "'"
+                strSQL &= ",?"
+                cmd.Parameters.AddWithValue("배송회사", If(배송회사, ""))
+                strSQL &= ",?"
+                cmd.Parameters.AddWithValue("송장번호", If(송장번호, ""))
+                strSQL &= ",?"
+                cmd.Parameters.AddWithValue("판매자메모", If(판매자메모, ""))
+                strSQL &= ",?"
+                cmd.Parameters.AddWithValue("배송메모", If(배송메모, ""))
                 strSQL &= ",0,0"
                 If Common.g_작업환경.오픈마켓매출관리_서비스이용료_적용여부 Then
                     strSQL &= ",0"
@@ -176,27 +211,46 @@ Partial Public Class cls오픈마켓매출주문서
                 '주문정보 갱신
                 strSQL = "UPDATE " & TBLNAME_오픈마켓매출주문서
                 strSQL &= " SET "
-                strSQL &= " 주문번호='" & 주문번호 & "'"
+                strSQL &= " 주문번호=?"
+                cmd.Parameters.AddWithValue("주문번호", If(주문번호, ""))
                 If 주문일자.Year <> 1 Then strSQL &= ",주문일자=" & DatabaseManager.DATE_QT & 주문일자.ToShortDateString & DatabaseManager.DATE_QT
                 strSQL &= ",주문금액=" & CStr(주문금액)
-                strSQL &= ",주문상태='" & 주문상태 & "'"
-                strSQL &= ",주문자명='" & 주문자명 & "'"
-                strSQL &= ",주문자아이디='" & 주문자아이디 & "'"
-                strSQL &= ",주문자이메일='" & 주문자이메일 & "'"
-                strSQL &= ",주문자전화번호='" & 주문자전화번호 & "'"
-                strSQL &= ",주문자휴대폰='" & 주문자휴대폰 & "'"
-                strSQL &= ",주문자우편번호='" & 주문자우편번호 & "'"
-                strSQL &= ",주문자주소='" & 주문자주소 & "'"
-                strSQL &= ",주문자상호='" & 주문자상호 & "'"
-                strSQL &= ",주문자사업자번호='" & 주문자사업자번호 & "'"
-                strSQL &= ",주문자대표자명='" & 주문자대표자명 & "'"
-                strSQL &= ",주문자업태='" & 주문자업태 & "'"
-                strSQL &= ",주문자종목='" & 주문자종목 & "'"
-                strSQL &= ",수령인명='" & 수령인명 & "'"
-                strSQL &= ",수령인전화번호='" & 수령인전화번호 & "'"
-                strSQL &= ",수령인휴대폰='" & 수령인휴대폰 & "'"
-                strSQL &= ",수령인우편번호='" & 수령인우편번호 & "'"
-                strSQL &= ",수령인주소='" & 수령인주소 & "'"
+                strSQL &= ",주문상태=?"
+                cmd.Parameters.AddWithValue("주문상태", If(주문상태, ""))
+                strSQL &= ",주문자명=?"
+                cmd.Parameters.AddWithValue("주문자명", If(주문자명, ""))
+                strSQL &= ",주문자아이디=?"
+                cmd.Parameters.AddWithValue("주문자아이디", If(주문자아이디, ""))
+                strSQL &= ",주문자이메일=?"
+                cmd.Parameters.AddWithValue("주문자이메일", If(주문자이메일, ""))
+                strSQL &= ",주문자전화번호=?"
+                cmd.Parameters.AddWithValue("주문자전화번호", If(주문자전화번호, ""))
+                strSQL &= ",주문자휴대폰=?"
+                cmd.Parameters.AddWithValue("주문자휴대폰", If(주문자휴대폰, ""))
+                strSQL &= ",주문자우편번호=?"
+                cmd.Parameters.AddWithValue("주문자우편번호", If(주문자우편번호, ""))
+                strSQL &= ",주문자주소=?"
+                cmd.Parameters.AddWithValue("주문자주소", If(주문자주소, ""))
+                strSQL &= ",주문자상호=?"
+                cmd.Parameters.AddWithValue("주문자상호", If(주문자상호, ""))
+                strSQL &= ",주문자사업자번호=?"
+                cmd.Parameters.AddWithValue("주문자사업자번호", If(주문자사업자번호, ""))
+                strSQL &= ",주문자대표자명=?"
+                cmd.Parameters.AddWithValue("주문자대표자명", If(주문자대표자명, ""))
+                strSQL &= ",주문자업태=?"
+                cmd.Parameters.AddWithValue("주문자업태", If(주문자업태, ""))
+                strSQL &= ",주문자종목=?"
+                cmd.Parameters.AddWithValue("주문자종목", If(주문자종목, ""))
+                strSQL &= ",수령인명=?"
+                cmd.Parameters.AddWithValue("수령인명", If(수령인명, ""))
+                strSQL &= ",수령인전화번호=?"
+                cmd.Parameters.AddWithValue("수령인전화번호", If(수령인전화번호, ""))
+                strSQL &= ",수령인휴대폰=?"
+                cmd.Parameters.AddWithValue("수령인휴대폰", If(수령인휴대폰, ""))
+                strSQL &= ",수령인우편번호=?"
+                cmd.Parameters.AddWithValue("수령인우편번호", If(수령인우편번호, ""))
+                strSQL &= ",수령인주소=?"
+                cmd.Parameters.AddWithValue("수령인주소", If(수령인주소, ""))
                 strSQL &= ",사용적립금=" & CStr(사용적립금)
                 strSQL &= ",사용이머니=" & CStr(사용이머니)
                 strSQL &= ",사용쿠폰금액=" & CStr(사용쿠폰금액)
@@ -205,24 +259,38 @@ Partial Public Class cls오픈마켓매출주문서
                 If Common.g_작업환경.오픈마켓매출관리_서비스이용료_적용여부 Then
                     strSQL &= ",서비스이용료=" & CStr(서비스이용료)
                     strSQL &= ",후불광고비=" & CStr(후불광고비)
-                    strSQL &= ",금액변동여부='" & 금액변동여부 & "'"
+                    strSQL &= ",금액변동여부=?"
+                    cmd.Parameters.AddWithValue("금액변동여부", If(금액변동여부, ""))
                 End If
-                strSQL &= ",결제방법='" & 결제방법 & "'"
-                strSQL &= ",결제카드계좌='" & 결제카드계좌 & "'"
-                strSQL &= ",결제상태='" & 결제상태 & "'"
+                strSQL &= ",결제방법=?"
+                cmd.Parameters.AddWithValue("결제방법", If(결제방법, ""))
+                strSQL &= ",결제카드계좌=?"
+                cmd.Parameters.AddWithValue("결제카드계좌", If(결제카드계좌, ""))
+                strSQL &= ",결제상태=?"
+                cmd.Parameters.AddWithValue("결제상태", If(결제상태, ""))
                 If 결제일자.Year <> 1 Then strSQL &= ",결제일자=" & DatabaseManager.DATE_QT & 결제일자.ToShortDateString & DatabaseManager.DATE_QT
-                strSQL &= ",입금예정자='" & 입금예정자 & "'"
-                strSQL &= ",영수증발행='" & 영수증발행 & "'"
-                strSQL &= ",배송방법='" & 배송방법 & "'"
+                strSQL &= ",입금예정자=?"
+                cmd.Parameters.AddWithValue("입금예정자", If(입금예정자, ""))
+                strSQL &= ",영수증발행=?"
+                cmd.Parameters.AddWithValue("영수증발행", If(영수증발행, ""))
+                strSQL &= ",배송방법=?"
+                cmd.Parameters.AddWithValue("배송방법", If(배송방법, ""))
                 strSQL &= ",배송비=" & CStr(배송비)
-                strSQL &= ",배송상태='" & 배송상태 & "'"
+                strSQL &= ",배송상태=?"
+                cmd.Parameters.AddWithValue("배송상태", If(배송상태, ""))
                 If 배송일자.Year <> 1 Then strSQL &= ",배송일자=" & DatabaseManager.DATE_QT & 배송일자.ToShortDateString & DatabaseManager.DATE_QT
-                strSQL &= ",배송회사='" & 배송회사 & "'"
-                strSQL &= ",송장번호='" & 송장번호 & "'"
-                strSQL &= ",배송메모='" & 배송메모 & "'"
-                strSQL &= ",판매자메모='" & 판매자메모 & "'"
-                strSQL &= " WHERE 오픈마켓번호='" & 오픈마켓번호 & "'"
-                strSQL &= " AND 주문번호='" & 주문번호 & "'"
+                strSQL &= ",배송회사=?"
+                cmd.Parameters.AddWithValue("배송회사", If(배송회사, ""))
+                strSQL &= ",송장번호=?"
+                cmd.Parameters.AddWithValue("송장번호", If(송장번호, ""))
+                strSQL &= ",배송메모=?"
+                cmd.Parameters.AddWithValue("배송메모", If(배송메모, ""))
+                strSQL &= ",판매자메모=?"
+                cmd.Parameters.AddWithValue("판매자메모", If(판매자메모, ""))
+                strSQL &= " WHERE 오픈마켓번호=?"
+                cmd.Parameters.AddWithValue("오픈마켓번호", If(오픈마켓번호, ""))
+                strSQL &= " AND 주문번호=?"
+                cmd.Parameters.AddWithValue("주문번호", If(주문번호, ""))
             Else
                 strSQL = "UPDATE " & TBLNAME_오픈마켓매출주문서
                 strSQL &= " SET "
@@ -237,8 +305,10 @@ Partial Public Class cls오픈마켓매출주문서
                     strSQL &= ",후불광고비=후불광고비+" & CStr(후불광고비)
                 End If
                 strSQL &= ",배송비=배송비+" & CStr(배송비)
-                strSQL &= " WHERE 오픈마켓번호='" & 오픈마켓번호 & "'"
-                strSQL &= " AND 주문번호='" & 주문번호 & "'"
+                strSQL &= " WHERE 오픈마켓번호=?"
+                cmd.Parameters.AddWithValue("오픈마켓번호", If(오픈마켓번호, ""))
+                strSQL &= " AND 주문번호=?"
+                cmd.Parameters.AddWithValue("주문번호", If(주문번호, ""))
             End If
             cmd.CommandText = strSQL
             cmd.ExecuteNonQuery()

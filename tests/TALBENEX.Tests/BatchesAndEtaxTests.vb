@@ -195,6 +195,21 @@ Public Class BatchesAndEtaxTests
     End Sub
 
     <Fact>
+    Public Sub OpenMarketImport2720_KeepsABackslashInTheNameOnAddAndUpdate()
+        ' A 사용자 sheet whose 거래처명 is typed "A\S", imported once, then again with 기존자료갱신.
+        Dim 제목 As String() = {"주문번호", "거래일자", "거래처명", "결제카드계좌", "결제금액", "상품명", "수량", "단가", "합계금액"}
+        Dim 주문 As New cls오픈마켓매출주문서("") With {.오픈마켓번호 = cls오픈마켓종류.사용자}
+        For Each 거래처명 As String In {"한빛 A\S센터", "한빛 A\S지점"}
+            Dim path As String = 시트저장("역슬래시주문", 제목, {"Q-1", "2024-03-05", 거래처명, "", "11000", "볼펜", "1", "11000", "11000"})
+            Using dlg As New Form, sb As New StatusBar
+                sb.Panels.Add("")
+                Assert.True(주문.importHTML_사용자(dlg, sb, New FarPoint.Win.Spread.FpSpread, path, False, Today, 거래처명.EndsWith("지점")))
+            End Using
+            Assert.Equal(거래처명, StartDatabaseFixture.값("select 주문자명 from " & cls오픈마켓매출주문서.TBLNAME_오픈마켓매출주문서 & " where 주문번호='Q-1'"))
+        Next
+    End Sub
+
+    <Fact>
     Public Sub OpenMarketImport2720_11번가RowWithoutQuantityImportsWithAZeroUnitPrice()
         ' An 11번가 sheet whose order row leaves 수량 empty.
         Dim 제목 As String() = {"번호", "주문번호", "주문일시", "결제일시", "상품번호", "상품명", "수량", "주문금액"}
