@@ -186,6 +186,7 @@ Public Class ClientQuickRegisterForm
                 If bRet = False Then Exit Try
 
                 If m_bTrans = True Then bRet = commitTrans()
+                If bRet = False Then Exit Try
 
                 m_bSelected = True
                 m_str거래처코드 = .거래처코드
