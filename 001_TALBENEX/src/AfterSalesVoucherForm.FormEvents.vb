@@ -417,6 +417,7 @@ Partial Public Class AfterSalesVoucherForm
 
             dbl합계금액 = CType(cls공통.checknull(Me.ed합계금액.Text, "D"), Double)
             dbl공급가액 = dbl합계금액
+            If chk부가세계산.Checked Then dbl공급가액 = cls작업환경.round_internal(dbl합계금액 / ((g_작업환경.d부가세율 + 100) / 100))
 
             dbl현금금액 = CType(cls공통.checknull(Me.ed현금금액.Text, "D"), Double)
             dbl은행금액 = CType(cls공통.checknull(Me.ed은행금액.Text, "D"), Double)
@@ -430,6 +431,7 @@ Partial Public Class AfterSalesVoucherForm
             m_bDoEvents = False
 
             Me.ed공급가액.Text = cls작업환경.format_internal(dbl공급가액)
+            Me.ed부가세.Text = cls작업환경.format_internal(dbl합계금액 - dbl공급가액)
 
             '금액을 자동으로 설정
             If dbl은행금액 <> 0 Then

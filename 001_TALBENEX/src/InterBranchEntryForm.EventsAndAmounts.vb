@@ -317,6 +317,7 @@ Partial Public Class InterBranchEntryForm
 			d합계금액 = CDbl(cls공통.checknull(ed합계금액.Text, "D"))
 
 			d공급가액 = d합계금액
+			If chk부가세계산.Checked Then d공급가액 = cls작업환경.round_internal(d합계금액 / ((g_작업환경.d부가세율 + 100) / 100.0#))
 			d운반비 = CDbl(cls공통.checknull(ed운반비.Text, "D"))
 
 			' '사업장부담' 이면 계산상 의미 없음.
@@ -325,6 +326,7 @@ Partial Public Class InterBranchEntryForm
 			m_bDoEvents = False
 
 			ed공급가액.Text = cls작업환경.format_internal(d공급가액)
+			ed부가세.Text = cls작업환경.format_internal(d합계금액 - d공급가액)
 
 		Catch ex As Exception
 			disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)

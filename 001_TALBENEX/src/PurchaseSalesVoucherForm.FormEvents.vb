@@ -216,12 +216,14 @@ Partial Public Class PurchaseSalesVoucherForm
 			If Trim(ed합계금액.Text) = "" Then Exit Sub
 			d합계금액 = CDbl(cls공통.checknull(ed합계금액.Text, "D"))
 			d공급가액 = d합계금액
-			d부가세 = 0
+			If chk부가세계산.Checked Then d공급가액 = cls작업환경.round_internal(d합계금액 / ((g_작업환경.d부가세율 + 100) / 100.0#))
+			d부가세 = d합계금액 - d공급가액
 			d입금액 = 0
 			d원금 = 0
 			d이자 = 0
 			m_bDoEvents = False
 			ed공급가액.Text = cls작업환경.format_internal(d공급가액)
+			ed부가세.Text = cls작업환경.format_internal(d부가세)
 		Catch ex As Exception
 			disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
 		End Try

@@ -223,6 +223,7 @@ Partial Public Class PurchaseSalesVoucherForm2
             If Trim(ed합계금액.Text) = "" Then Exit Sub
             total = CDbl(checknull(ed합계금액.Text, "D")) ' 합계금액
             amt = total
+            If chk부가세계산.Checked Then amt = round_internal(total / ((g_작업환경.d부가세율 + 100) / 100))
             cash = CDbl(checknull(ed현금금액.Text, "D"))
             tran = CDbl(checknull(ed은행금액.Text, "D"))
             card = CDbl(checknull(ed카드금액.Text, "D"))
@@ -232,6 +233,7 @@ Partial Public Class PurchaseSalesVoucherForm2
 
             m_bDoEvents = False
             ed공급가액.Text = format_internal(amt)
+            ed부가세.Text = format_internal(total - amt)
             If tran <> 0 Then
                 ed은행금액.Text = format_internal(total + unshipmentfee - (cash + card))
             ElseIf card <> 0 Then

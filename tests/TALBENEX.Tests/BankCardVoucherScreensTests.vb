@@ -53,7 +53,7 @@ Public Class BankCardVoucherScreensTests
         Assert.True(New frmLogin().login("tester", "pw"))
         g_작업환경.set작업일자(Today)
         g_작업환경.b단일계좌사용 = False
-        For Each 화면번호 As String In New String() {"2010", "2100", "2310", "2330", "3020", "6200", "6300", "6310", "6400"}
+        For Each 화면번호 As String In New String() {"2010", "2100", "2120", "2140", "2310", "2330", "3020", "6200", "6300", "6310", "6400"}
             If 권한화면.Add(화면번호) Then
                 Dim 권한 As New cls사용권한("") With {.화면번호 = 화면번호, .사용자아이디 = "tester", .사용권한모든권한 = "Y",
                     .사용권한추가 = "Y", .사용권한수정 = "Y", .사용권한폐기 = "Y", .사용권한조회 = "Y", .사용권한인쇄 = "Y", .사용거부 = "N"}
@@ -301,6 +301,24 @@ Public Class BankCardVoucherScreensTests
         Assert.Equal("1", StartDatabaseFixture.값("select count(*) from " & cls전표.TBLNAME_전표 & " where 전표종류='22' and 계좌번호='400-1' and 어음번호='400-2' and 은행금액=30000"))
         Assert.Equal(30500.0, CDbl(StartDatabaseFixture.값("select sum(출금액) from " & cls은행계좌내역.TBLNAME_계좌내역 & " where 계좌번호='400-1' and 자료종류='0'")))
         Assert.Equal(30000.0, CDbl(StartDatabaseFixture.값("select sum(입금액) from " & cls은행계좌내역.TBLNAME_계좌내역 & " where 계좌번호='400-2' and 자료종류='0'")))
+        Dialog2100.Close()
+        frm.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub VoucherForms2120And2140_SplitATypedTotalIntoSupplyAndVat()
+        Dim frm As New frmMain
+        frm.launch화면("2100")
+        For Each 종류 As String In New String() {cls전표종류.매출, cls전표종류.사업장출고}
+            호출(Dialog2100, "process전표", 종류, DatabaseManager.cls작업종류.추가)
+            Dim f As Form = If(종류 = cls전표종류.매출, CType(열린화면(Of PurchaseSalesVoucherForm2)(), Form), 열린화면(Of InterBranchEntryForm)())
+            Application.DoEvents()
+            ctl(Of CheckBox)(f, "chk부가세계산").Checked = True
+            ctl(Of TextBox)(f, "ed합계금액").Text = "11,000"
+            Assert.Equal("10,000|1,000", ctl(Of TextBox)(f, "ed공급가액").Text & "|" & ctl(Of TextBox)(f, "ed부가세").Text)
+            If 종류 = cls전표종류.매출 Then 예() ' 2120 asks before it drops the typed amounts
+            f.Close()
+        Next
         Dialog2100.Close()
         frm.Dispose()
     End Sub
