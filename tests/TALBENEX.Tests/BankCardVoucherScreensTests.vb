@@ -264,6 +264,8 @@ Public Class BankCardVoucherScreensTests
                                     ctl(Of TextBox)(f, "ed카드번호").Text = "9410-0001"
                                     ctl(Of TextBox)(f, "ed카드명").Text = "법인카드"
                                     ctl(Of TextBox)(f, "ed기초잔액").Text = "30000"
+                                    ctl(Of TextBox)(f, "ed승인전화번호").Text = "1544-0000"
+                                    ctl(Of TextBox)(f, "ed가맹점번호").Text = "77001"
                                     ctl(Of Control)(f, "btnAppend").Select()
                                     CType(ctl(Of Control)(f, "btnAppend"), Button).PerformClick()
                                     CType(ctl(Of Control)(f, "btnCancel"), Button).PerformClick()
@@ -271,6 +273,7 @@ Public Class BankCardVoucherScreensTests
         툴클릭(Dialog6300, "추가")
         Dim cards = sheet(Dialog6300, "spread신용카드")
         Assert.True(행있음(cards, 2, "9410-0001"))
+        Assert.True(행있음(cards, 12, "77001"))
         Assert.Equal("N", StartDatabaseFixture.값("select 폐기여부 from " & cls신용카드.TBLNAME_신용카드 & " where 카드번호='9410-0001'"))
         Assert.Equal(30000.0, CDbl(StartDatabaseFixture.값("select 거래금액 from " & cls카드내역.TBLNAME_카드내역 & " where 카드번호='9410-0001' and 자료종류='1'")))
 
