@@ -1022,7 +1022,7 @@ NEXT_PAGE:
 
          bRtn = m_cls신용카드.loadSpread신용카드(spread신용카드, strFieldsArray, COL_COUNT, m_n카드개수, _
                                              m_d총카드기초잔액, m_d총카드잔액, False)
-         If Not bRtn Then Exit Sub
+         If Not bRtn Then Exit Try
 
          If spread신용카드.ActiveSheet.RowCount > 0 Then
             spread신용카드.Focus()
