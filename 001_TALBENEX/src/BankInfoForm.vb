@@ -516,7 +516,7 @@ Public Class BankInfoForm
                         Call getValueSpread(i)
                         sql_message = sql_message & "[" & m_cls은행.은행명 & "," & m_cls은행.은행코드 & "] "
                         If m_cls은행.write레코드(ScreenId, DatabaseManager.cls기록종류.갱신, False) = False Then
-                            Exit For
+                            Throw New Exception("은행정보를 기록하지 못했습니다.")
                         End If
                         .Cells(i, 3).Text = ""
 
