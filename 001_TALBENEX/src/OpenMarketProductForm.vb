@@ -76,6 +76,7 @@ Partial Public Class OpenMarketProductForm
         With ToolbarsManager
             .Tools("만상상품찾기").SharedProps.Enabled = bVal
             .Tools("만상상품으로등록하기").SharedProps.Enabled = bVal
+            .Tools("만상상품으로등록하기품번기준").SharedProps.Enabled = bVal
             .Tools("품명정리").SharedProps.Enabled = bVal
             .Tools("매칭해제").SharedProps.Enabled = bVal
             .Tools("비매칭상품삭제").SharedProps.Enabled = bVal
