@@ -961,7 +961,8 @@ Fail:
                                             If Not bOK Then GoTo ExitHandler
 
                                         Case Else  '전표로 직접등록
-                                            do전표직접등록("승인", clsSale, clsSaleItem)
+                                            bOK = do전표직접등록("승인", clsSale, clsSaleItem)
+                                            If Not bOK Then GoTo ExitHandler
 
                                             .전표일자 = m_전표.거래일자
                                             .전표번호 = m_전표.전표번호
@@ -987,7 +988,8 @@ Fail:
                                         clsSale.finance_date = m_clsSale.finance_date
                                         clsSale.slip_no = m_clsSale.slip_no
 
-                                        do전표직접등록("승인해지", clsSale, clsSaleItem)
+                                        bOK = do전표직접등록("승인해지", clsSale, clsSaleItem)
+                                        If Not bOK Then GoTo ExitHandler
 
                                     End If
 PASS01:
@@ -1028,7 +1030,8 @@ PASS01:
                                             If Not bOK Then GoTo ExitHandler
 
                                         Case Else  '전표로 직접등록
-                                            do전표직접등록("승인해지", clsSale, clsSaleItem)
+                                            bOK = do전표직접등록("승인해지", clsSale, clsSaleItem)
+                                            If Not bOK Then GoTo ExitHandler
 
                                     End Select
 

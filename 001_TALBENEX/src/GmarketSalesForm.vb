@@ -1130,7 +1130,8 @@ exit_function:
                                         Case Else
                                             '
                                             'do전표직접등록 호출
-                                            Call do전표직접등록("승인", sale_tax, sale_item_tax)
+                                            b_ret = do전표직접등록("승인", sale_tax, sale_item_tax)
+                                            If b_ret = False Then GoTo exit_routine
                                             .전표일자 = m_전표.거래일자
                                             .전표번호 = m_전표.전표번호
                                             '
@@ -1150,7 +1151,8 @@ exit_function:
                                             sale_tax.finance_date = m_clsSale.finance_date
                                             sale_tax.slip_no = m_clsSale.slip_no
                                             'do전표직접등록 호출
-                                            Call do전표직접등록("승인해지", sale_tax, sale_item_tax)
+                                            b_ret = do전표직접등록("승인해지", sale_tax, sale_item_tax)
+                                            If b_ret = False Then GoTo exit_routine
                                         End If
                                     End If
                                     '
@@ -1197,7 +1199,8 @@ exit_function:
                                         Case Else
                                             '
                                             'do전표직접등록 호출
-                                            Call do전표직접등록("승인해지", sale_tax, sale_item_tax)
+                                            b_ret = do전표직접등록("승인해지", sale_tax, sale_item_tax)
+                                            If b_ret = False Then GoTo exit_routine
                                             '
                                     End Select
                                     '

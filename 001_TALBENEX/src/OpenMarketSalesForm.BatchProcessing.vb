@@ -302,9 +302,11 @@ Partial Public Class OpenMarketSalesForm
                                         Select Case .오픈마켓번호
 
                                             Case cls오픈마켓종류.사용자_매입
-                                                do전표직접등록("승인", clsBuy_S, itemBuy_S, False, b재승인)
+                                                bReturn = do전표직접등록("승인", clsBuy_S, itemBuy_S, False, b재승인)
+                                                If bReturn = False Then GoTo END_LOOP
                                             Case Else
-                                                do전표직접등록("승인", clsSale_S, itemsale_s, b재승인)
+                                                bReturn = do전표직접등록("승인", clsSale_S, itemsale_s, b재승인)
+                                                If bReturn = False Then GoTo END_LOOP
                                         End Select
                                         ' The sale voucher's date and number are read from m_전표
                                         ' here, before the purchase voucher call below uses m_전표
@@ -313,7 +315,8 @@ Partial Public Class OpenMarketSalesForm
                                         .전표번호 = m_전표.전표번호
 
                                         If .서비스이용료 <> 0 Or .후불광고비 <> 0 Then
-                                            do전표직접등록("승인", clsBuy_S, itemBuy_S, True, b재승인)
+                                            bReturn = do전표직접등록("승인", clsBuy_S, itemBuy_S, True, b재승인)
+                                            If bReturn = False Then GoTo END_LOOP
                                             .매입전표일자 = m_전표.거래일자
                                             .매입전표번호 = m_전표.전표번호
                                         End If
@@ -343,12 +346,14 @@ Partial Public Class OpenMarketSalesForm
                                         If m_clsSale.slip_no <> 0 Then
                                             clsSale_S.finance_date = m_clsSale.finance_date
                                             clsSale_S.slip_no = m_clsSale.slip_no
-                                            do전표직접등록("승인해지", clsSale_S, itemsale_s, b재승인)
+                                            bReturn = do전표직접등록("승인해지", clsSale_S, itemsale_s, b재승인)
+                                            If bReturn = False Then GoTo END_LOOP
 
                                             If .서비스이용료 <> 0 Or .후불광고비 <> 0 Then
                                                 clsSale_S.finance_date = m_clsBuy.finance_date
                                                 clsSale_S.slip_no = m_clsBuy.slip_no
-                                                do전표직접등록("승인해지", clsSale_S, itemsale_s, b재승인)
+                                                bReturn = do전표직접등록("승인해지", clsSale_S, itemsale_s, b재승인)
+                                                If bReturn = False Then GoTo END_LOOP
                                             End If
                                         End If
 
@@ -401,12 +406,14 @@ Partial Public Class OpenMarketSalesForm
 
                                         clsSale_S.finance_date = m_clsSale.finance_date
                                         clsSale_S.slip_no = m_clsSale.slip_no
-                                        do전표직접등록("승인해지", clsSale_S, itemsale_s, b재승인)
+                                        bReturn = do전표직접등록("승인해지", clsSale_S, itemsale_s, b재승인)
+                                        If bReturn = False Then GoTo END_LOOP
 
                                         If .서비스이용료 <> 0 Or .후불광고비 <> 0 Then
                                             clsSale_S.finance_date = m_clsBuy.finance_date
                                             clsSale_S.slip_no = m_clsBuy.slip_no
-                                            do전표직접등록("승인해지", clsSale_S, itemsale_s, b재승인)
+                                            bReturn = do전표직접등록("승인해지", clsSale_S, itemsale_s, b재승인)
+                                            If bReturn = False Then GoTo END_LOOP
                                         End If
                                     End If
 

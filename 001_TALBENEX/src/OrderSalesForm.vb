@@ -1005,7 +1005,10 @@ Public Class OrderSalesForm
                                         End If
                                     Case Else
                                         'do전표 --> 전표번호 설정
-                                        do전표직접등록(str승인처리방법, cls매출, cls매출상품)
+                                        bExist = do전표직접등록(str승인처리방법, cls매출, cls매출상품)
+                                        If bExist = False Then
+                                            Exit Try
+                                        End If
                                         m_cls매출주문서.전표일자 = m_전표.거래일자
                                         m_cls매출주문서.전표번호 = m_전표.전표번호
                                 End Select
@@ -1026,7 +1029,10 @@ Public Class OrderSalesForm
                                 ElseIf m_clsSale.slip_no <> 0 Then
                                     cls매출.finance_date = m_clsSale.finance_date
                                     cls매출.slip_no = m_clsSale.slip_no
-                                    do전표직접등록("승인해지", cls매출, cls매출상품)
+                                    bExist = do전표직접등록("승인해지", cls매출, cls매출상품)
+                                    If bExist = False Then
+                                        Exit Try
+                                    End If
                                 End If
 
                                 m_cls매출주문서.승인여부 = "N"
@@ -1073,7 +1079,10 @@ Public Class OrderSalesForm
                                         End If
                                     Case Else
                                         '승인해지 (매출처리에서는 해지가능)
-                                        do전표직접등록("승인해지", cls매출, cls매출상품)
+                                        bExist = do전표직접등록("승인해지", cls매출, cls매출상품)
+                                        If bExist = False Then
+                                            Exit Try
+                                        End If
                                 End Select
 
                                 '취소처리
