@@ -1685,6 +1685,7 @@ ExitHandler:
         With spread매출주문서.ActiveSheet
             For i = 0 To .RowCount - 1
                 .ActiveRowIndex = i
+                display매출상품목록(i)
 
                 col = 10
                 str승인여부 = Trim(.Cells(i, col).Text).ToLower

@@ -181,6 +181,7 @@ Partial Public Class DearMallSalesForm
         With spread매출주문서.ActiveSheet
             For row As Integer = 0 To .RowCount - 1
                 .ActiveRowIndex = row
+                Call display매출상품목록(row)
                 Dim col승인 As Int32 = 19
                 sRest = Trim(.Cells(row, col승인).Text).ToLower
                 sDel = Trim(.Cells(row, 20).Text).ToLower

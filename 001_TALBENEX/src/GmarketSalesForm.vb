@@ -1879,6 +1879,7 @@ exit_routine:
             For i = 0 To .RowCount - 1
                 '
                 .ActiveRowIndex = i
+                Call display매출상품목록(i)
                 col_index = 11
                 str배송취소 = Trim(.Cells(i, col_index).Text).ToLower
                 value = Trim(.Cells(i, 12).Text).ToLower

@@ -266,6 +266,7 @@ Partial Public Class OpenMarketSalesForm
 
             For i = 0 To .RowCount - 1
                 .ActiveRowIndex = i
+                display매출상품목록(i)
 
                 iCol = 24
                 sChk승인 = Trim$(.Cells(i, iCol).Text).ToLower

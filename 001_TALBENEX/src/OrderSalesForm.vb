@@ -1678,6 +1678,7 @@ Public Class OrderSalesForm
         With spread매출주문서.ActiveSheet
             For i = 0 To .RowCount - 1
                 .ActiveRowIndex = i
+                display매출상품목록(i)
                 col = 10
                 str값승인 = Trim(.Cells(i, col).Text).ToLower
                 str값취소 = Trim(.Cells(i, 11).Text).ToLower

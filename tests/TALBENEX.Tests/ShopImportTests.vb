@@ -129,6 +129,30 @@ Public Class ShopImportTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub SelectAllApproval2920_ChecksEachOrdersOwnProducts()
+        ' Two paid orders of today on a matched account: D-1 (listed first, its products shown)
+        ' sells a matched product, D-2 one that is not matched yet.
+        Dim d As String = "'" & Today.ToString("yyyy-MM-dd") & "'"
+        StartDatabaseFixture.execute("insert into " & cls다나와은행계좌.TBLNAME_다나와은행계좌 & " (은행명, 계좌번호, 매칭여부, 만상_은행코드, 만상_개설번호) values ('국민', '111', 'Y', '04', '01')")
+        StartDatabaseFixture.execute("insert into " & cls다나와상품정보.TBLNAME_다나와상품정보 & " (상품명, 상품코드, 매칭여부) values ('볼펜', 'P-100', 'Y')")
+        For Each 주문 As String() In {New String() {"D-2", "공책"}, New String() {"D-1", "볼펜"}}
+            StartDatabaseFixture.execute("insert into " & cls다나와매출주문서.TBLNAME_다나와매출주문서 & " (주문번호, 주문일자, 주문가격, 주문상태, 결제방법, 입금일자) values ('" & 주문(0) & "', " & d & ", 1000, '입금확인', '국민 111', " & d & ")")
+            StartDatabaseFixture.execute("insert into " & cls다나와매출주문상품.TBLNAME_다나와매출주문상품 & " (주문번호, 상품명, 수량, 단가, 금액) values ('" & 주문(0) & "', '" & 주문(1) & "', 1, 1000, 1000)")
+        Next
+        권한("2920")
+        Dim f As New OrderSalesForm
+        f.Show() : 대기()
+        With f.spread매출주문서.ActiveSheet
+            Assert.Equal("D-1", .Cells(0, 1).Text)
+            ' 전체승인 ticks D-1 and stops at D-2, whose own product is not matched.
+            f.chk전체승인.Checked = True
+            Assert.Equal("Y", .Cells(0, 25).Text)
+            Assert.NotEqual("Y", .Cells(1, 25).Text)
+        End With
+        f.Close()
+    End Sub
+
     ''' <summary>A file of the shop's folder: tab-separated ("|" here), the first line the column labels.</summary>
     Private Shared Sub 파일(ByVal strShop As String, ByVal name As String, ParamArray lines As String())
         File.WriteAllLines(Path.Combine(strShop, name), lines.Select(Function(l) l.Replace("|", vbTab)))
