@@ -322,9 +322,12 @@ Partial Public Class OrderSettlementForm
                                             End Select
                                         Case Else   '전표등록
                                             'selvitia 및 은행연동을 이용하는 자료에 대한 전표자료 직접 등록
-                                            Call do전표직접등록("승인", h_Sale, i_Sale, h_Buy, i_Buy)
+                                            bRtn = do전표직접등록("승인", h_Sale, i_Sale, h_Buy, i_Buy)
+                                            If bRtn = False Then
+                                                GoTo PROC_EXIT
+                                            End If
                                             ' The voucher date and number are read from m_전표 after
-                                            ' the call. The call's result is not checked here.
+                                            ' the call.
                                             .전표일자 = m_전표.거래일자
                                             .전표번호 = m_전표.전표번호
                                     End Select
@@ -356,7 +359,10 @@ Partial Public Class OrderSettlementForm
                                                 If m_Sale.slip_no <> 0 Then
                                                     h_Sale.finance_date = m_Sale.finance_date
                                                     h_Sale.slip_no = m_Sale.slip_no
-                                                    Call do전표직접등록("승인해지", h_Sale, i_Sale, h_Buy, i_Buy)
+                                                    bRtn = do전표직접등록("승인해지", h_Sale, i_Sale, h_Buy, i_Buy)
+                                                    If bRtn = False Then
+                                                        GoTo PROC_EXIT
+                                                    End If
                                                 End If
                                             End If
                                         Case cls허브메카주문서.cls정산자료종류.대리점정산, cls허브메카주문서.cls정산자료종류.대리점해지정산
@@ -372,7 +378,10 @@ Partial Public Class OrderSettlementForm
                                                 If m_Buy.slip_no <> 0 Then
                                                     h_Buy.finance_date = m_Buy.finance_date
                                                     h_Buy.slip_no = m_Buy.slip_no
-                                                    Call do전표직접등록("승인해지", h_Sale, i_Sale, h_Buy, i_Buy)
+                                                    bRtn = do전표직접등록("승인해지", h_Sale, i_Sale, h_Buy, i_Buy)
+                                                    If bRtn = False Then
+                                                        GoTo PROC_EXIT
+                                                    End If
                                                 End If
                                             End If
                                         Case cls허브메카주문서.cls정산자료종류.가입자정산
@@ -388,7 +397,10 @@ Partial Public Class OrderSettlementForm
                                                 If m_Buy.slip_no <> 0 Then
                                                     h_Buy.finance_date = m_Buy.finance_date
                                                     h_Buy.slip_no = m_Buy.slip_no
-                                                    Call do전표직접등록("승인해지", h_Sale, i_Sale, h_Buy, i_Buy)
+                                                    bRtn = do전표직접등록("승인해지", h_Sale, i_Sale, h_Buy, i_Buy)
+                                                    If bRtn = False Then
+                                                        GoTo PROC_EXIT
+                                                    End If
                                                 End If
                                             End If
                                         Case Else
@@ -463,7 +475,10 @@ Partial Public Class OrderSettlementForm
                                                     h_Buy.finance_date = m_Buy.finance_date
                                                     h_Buy.slip_no = m_Buy.slip_no
                                             End Select
-                                            Call do전표직접등록("승인해지", h_Sale, i_Sale, h_Buy, i_Buy)
+                                            bRtn = do전표직접등록("승인해지", h_Sale, i_Sale, h_Buy, i_Buy)
+                                            If bRtn = False Then
+                                                GoTo PROC_EXIT
+                                            End If
                                     End Select
 
                                     ' The cancel flag is written last, after the approval has been

@@ -222,6 +222,7 @@ Partial Public Class OrderSettlementForm
         With spread주문서.ActiveSheet
             For r = 0 To .RowCount - 1
                 .ActiveRowIndex = r
+                Call display주문상품목록(r)
                 c = cls허브메카주문서.COL_LIST.승인여부
                 s승인 = Trim(.Cells.Item(r, c).Text).ToLower
                 s취소 = Trim(.Cells.Item(r, cls허브메카주문서.COL_LIST.취소여부).Text).ToLower
