@@ -1198,6 +1198,8 @@ exit_function:
                                             '
                                         Case Else
                                             '
+                                            sale_tax.finance_date = m_clsSale.finance_date
+                                            sale_tax.slip_no = m_clsSale.slip_no
                                             'do전표직접등록 호출
                                             b_ret = do전표직접등록("승인해지", sale_tax, sale_item_tax)
                                             If b_ret = False Then GoTo exit_routine
