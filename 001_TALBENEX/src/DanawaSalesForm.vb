@@ -1030,6 +1030,7 @@ PASS01:
                                             If Not bOK Then GoTo ExitHandler
 
                                         Case Else  '전표로 직접등록
+                                            .assignToSale(clsSale, b전표일괄처리)
                                             clsSale.finance_date = m_clsSale.finance_date
                                             clsSale.slip_no = m_clsSale.slip_no
                                             bOK = do전표직접등록("승인해지", clsSale, clsSaleItem)

@@ -1198,6 +1198,7 @@ exit_function:
                                             '
                                         Case Else
                                             '
+                                            Call .assignToSale(sale_tax, b_승인)
                                             sale_tax.finance_date = m_clsSale.finance_date
                                             sale_tax.slip_no = m_clsSale.slip_no
                                             'do전표직접등록 호출

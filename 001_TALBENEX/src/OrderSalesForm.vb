@@ -1079,6 +1079,7 @@ Public Class OrderSalesForm
                                         End If
                                     Case Else
                                         '승인해지 (매출처리에서는 해지가능)
+                                        m_cls매출주문서.assignToSale(cls매출, b전체승인)
                                         cls매출.finance_date = m_clsSale.finance_date
                                         cls매출.slip_no = m_clsSale.slip_no
                                         bExist = do전표직접등록("승인해지", cls매출, cls매출상품)

@@ -680,6 +680,7 @@ Partial Public Class SalesOrderForm
                                             Exit Try
                                         End If
                                     Case Else
+                                        매출주문서.assignToSale(Me.spreadProducts, sale, b부가세포함)
                                         sale.finance_date = Me.m_Sale.finance_date
                                         sale.slip_no = Me.m_Sale.slip_no
                                         rtn_val = do전표직접등록("승인해지", sale, sale_item)

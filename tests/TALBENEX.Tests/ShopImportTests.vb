@@ -153,6 +153,39 @@ Public Class ShopImportTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub WithdrawAndCancel2920_RemovesTheOrdersOwnSlip()
+        ' Slips written directly: a paid order of yesterday, approved in one batch, then cancelled
+        ' (the cancel tick withdraws its approval) in the next.
+        Dim n방법 As Integer = g_작업환경.다나와매출관리_승인처리방법
+        g_작업환경.다나와매출관리_승인처리방법 = cls작업환경.연동몰승인처리방법_전표에직접등록
+        g_작업환경.set작업일자(Today.AddDays(-1))
+        Dim d As String = "'" & Today.AddDays(-1).ToString("yyyy-MM-dd") & "'"
+        StartDatabaseFixture.execute("insert into " & cls다나와은행계좌.TBLNAME_다나와은행계좌 & " (은행명, 계좌번호, 매칭여부, 만상_은행코드, 만상_개설번호) values ('국민', '222', 'Y', '04', '02')")
+        StartDatabaseFixture.execute("insert into " & cls다나와상품정보.TBLNAME_다나와상품정보 & " (상품명, 상품코드, 매칭여부) values ('연필', 'P-300', 'Y')")
+        StartDatabaseFixture.execute("insert into " & cls다나와매출주문서.TBLNAME_다나와매출주문서 & " (주문번호, 주문일자, 주문가격, 주문상태, 결제방법, 입금일자) values ('D-3', " & d & ", 1000, '입금확인', '국민 222', " & d & ")")
+        StartDatabaseFixture.execute("insert into " & cls다나와매출주문상품.TBLNAME_다나와매출주문상품 & " (주문번호, 상품명, 수량, 단가, 금액) values ('D-3', '연필', 1, 1000, 1000)")
+        Dim 전표 As String = "select 폐기여부 from " & cls전표.TBLNAME_전표 & " where 거래일자=" & d
+        권한("2920")
+        Dim f As New OrderSalesForm
+        Try
+            f.Show() : 대기()
+            f.chk전체승인.Checked = True
+            호출(f, "process일괄처리")
+            Assert.Equal("N", StartDatabaseFixture.값(전표))
+            f.spread매출주문서.ActiveSheet.Cells(0, 11).Formula = "True"
+            호출(f, "process승인취소", 0, 11)
+            호출(f, "process일괄처리")
+            ' Its own slip is voided.
+            Assert.Equal("Y", StartDatabaseFixture.값(전표))
+            Assert.Equal("N/Y", StartDatabaseFixture.값("select concat(승인여부, '/', 취소여부) from " & cls다나와매출주문서.TBLNAME_다나와매출주문서 & " where 주문번호='D-3'"))
+        Finally
+            f.Close()
+            g_작업환경.다나와매출관리_승인처리방법 = n방법
+            g_작업환경.set작업일자(Today)
+        End Try
+    End Sub
+
     ''' <summary>A file of the shop's folder: tab-separated ("|" here), the first line the column labels.</summary>
     Private Shared Sub 파일(ByVal strShop As String, ByVal name As String, ParamArray lines As String())
         File.WriteAllLines(Path.Combine(strShop, name), lines.Select(Function(l) l.Replace("|", vbTab)))
