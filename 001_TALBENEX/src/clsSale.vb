@@ -835,21 +835,25 @@ Public Class clsSale
                     strjoin = strjoin & " left join " & cls거래처여신한도.TBLNAME_거래처여신한도 & " as 여신한도 on 전표.cust_code=여신한도.거래처코드"
 
                 End With
-                If 검색조건.제약_b독립몰인증여부 = False Then
-                    ' A limit of zero or less is raised to 5 and written back into 검색조건. MSSQL
-                    ' takes TOP after SELECT; other databases take LIMIT at the end.
-                    If 검색조건.제약_n자료최대개수 <= 0 Then
-                        검색조건.제약_n자료최대개수 = 5
-                    End If
-
-                    If Common.g_작업환경.DB종류 = "MSSQL" Then
-                        strLmt = " top " & CStr(검색조건.제약_n자료최대개수)
-                    Else
-                        strLmt2 = " limit " & CStr(검색조건.제약_n자료최대개수)
-                    End If
-                End If
-                sqlCmd1.CommandText = "select " & strLmt & " 전표.*, 계좌.계좌명, 계좌.계좌번호, 은행.은행명" & " , 카드.카드구분, 카드.카드번호, 카드.카드명" & str검색어조건_거래처추가 & " from " & str검색시작일자 & " 전표" & " left join " & cls은행계좌.TBLNAME_은행계좌 & " as 계좌 on 전표.bank_code=계좌.은행코드 and 전표.open_no=계좌.개설번호" & " left join " & cls은행.TBLNAME_은행 & " 은행 on 전표.bank_code=은행.은행코드" & " left join " & cls신용카드.TBLNAME_신용카드 & " as 카드 on 전표.card_type=카드.카드구분 and 전표.card_code=카드.카드번호" & strjoin & strWheresub & " order by 전표.sale_date, 전표.sale_no" & strLmt2
+            Else
+                str검색어조건_거래처추가 = ", 거래처.거래처명, 거래처.고객담당자, 여신한도.고객담당자 as 고객담당자2"
+                strjoin = " left join " & cls거래처마스터.TBLNAME_거래처마스터 & " as 거래처 on 전표.cust_code=거래처.거래처코드"
+                strjoin = strjoin & " left join " & cls거래처여신한도.TBLNAME_거래처여신한도 & " as 여신한도 on 전표.cust_code=여신한도.거래처코드"
             End If
+            If 검색조건.제약_b독립몰인증여부 = False Then
+                ' A limit of zero or less is raised to 5 and written back into 검색조건. MSSQL
+                ' takes TOP after SELECT; other databases take LIMIT at the end.
+                If 검색조건.제약_n자료최대개수 <= 0 Then
+                    검색조건.제약_n자료최대개수 = 5
+                End If
+
+                If Common.g_작업환경.DB종류 = "MSSQL" Then
+                    strLmt = " top " & CStr(검색조건.제약_n자료최대개수)
+                Else
+                    strLmt2 = " limit " & CStr(검색조건.제약_n자료최대개수)
+                End If
+            End If
+            sqlCmd1.CommandText = "select " & strLmt & " 전표.*, 계좌.계좌명, 계좌.계좌번호, 은행.은행명" & " , 카드.카드구분, 카드.카드번호, 카드.카드명" & str검색어조건_거래처추가 & " from " & str검색시작일자 & " 전표" & " left join " & cls은행계좌.TBLNAME_은행계좌 & " as 계좌 on 전표.bank_code=계좌.은행코드 and 전표.open_no=계좌.개설번호" & " left join " & cls은행.TBLNAME_은행 & " 은행 on 전표.bank_code=은행.은행코드" & " left join " & cls신용카드.TBLNAME_신용카드 & " as 카드 on 전표.card_type=카드.카드구분 and 전표.card_code=카드.카드번호" & strjoin & strWheresub & " order by 전표.sale_date, 전표.sale_no" & strLmt2
 
 			dataAdapter1.SelectCommand = sqlCmd1
 			DtSet.Clear()

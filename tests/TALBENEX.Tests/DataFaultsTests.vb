@@ -73,4 +73,25 @@ Public Class DataFaultsTests
         End Try
         Assert.Equal("1", StartDatabaseFixture.값(str컬럼))
     End Sub
+
+    <Fact>
+    Public Sub TheSaleSlipListLoadsWithTheCustomerMasterInTheCompanyDatabase()
+        ' The usual setting: the customer master in the company database. One slip of 라마상사 today.
+        Dim 거래처 As New cls거래처마스터("") With {.거래처코드 = "C2020", .거래처명 = "라마상사", .상호 = "라마상사", .거래처구분 = "3"}
+        Assert.True(거래처.write거래처마스터레코드(거래처, DatabaseManager.cls기록종류.추가))
+        StartDatabaseFixture.execute("insert into " & clsSale.TBLNAME_sale & " (sale_date, sale_no, cust_code) values ('" & Today.ToString("yyyyMMdd") & "', 1, 'C2020')")
+        Dim spread As New FarPoint.Win.Spread.FpSpread
+        spread.Sheets.Add(New FarPoint.Win.Spread.SheetView With {.ColumnCount = 7})
+        Dim b분리 As Boolean = g_작업환경.DB분리여부_거래처마스터
+        g_작업환경.DB분리여부_거래처마스터 = False
+        Try
+            Assert.True(New clsSale("").loadspread매출전표리스트(spread, {"", "", "sale_date", "sale_no", "", "", ""}, 7,
+                New cls전표검색조건 With {.거래일자 = Today, .종료일자 = Today, .str검색어 = ""}, True, False, False, False))
+        Finally
+            g_작업환경.DB분리여부_거래처마스터 = b분리
+            StartDatabaseFixture.execute("delete from " & clsSale.TBLNAME_sale & " where cust_code='C2020'")
+            StartDatabaseFixture.execute("delete from " & cls거래처마스터.TBLNAME_거래처마스터 & " where 거래처코드='C2020'")
+        End Try
+        Assert.Equal("라마상사", spread.ActiveSheet.Cells(0, 4).Text)
+    End Sub
 End Class
