@@ -52,21 +52,8 @@ Partial Public Class cls자동분개
                         Select Case 전표.get입출금구분()
                             Case 1 '입금
                                 거래처원장.외상매입대변 = 전표.합계금액
-
-                                ' The counterpart uses += on the same row, so one row can hold
-                                ' both sides. Example: 입금 with 합계 100 and counterpart 외상매입금 30
-                                ' gives 외상매입대변 100 and 외상매입차변 30.
-                                Select Case 전표.상대계정코드
-                                    Case cls계정코드.외상매출금 : 거래처원장.외상매출차변 += 전표.상대계정금액
-                                    Case cls계정코드.외상매입금 : 거래처원장.외상매입차변 += 전표.상대계정금액
-                                End Select
                             Case 2 '출금
                                 거래처원장.외상매입차변 = 전표.합계금액
-
-                                Select Case 전표.상대계정코드
-                                    Case cls계정코드.외상매출금 : 거래처원장.외상매출대변 += 전표.상대계정금액
-                                    Case cls계정코드.외상매입금 : 거래처원장.외상매입대변 += 전표.상대계정금액
-                                End Select
                         End Select
                     Case cls계정코드.외상매출금
                         Select Case 전표.get입출금구분()
@@ -81,11 +68,6 @@ Partial Public Class cls자동분개
                                 Else
                                     거래처원장.외상매출대변 = 전표.합계금액
                                 End If
-
-                                Select Case 전표.상대계정코드
-                                    Case cls계정코드.외상매출금 : 거래처원장.외상매출차변 += 전표.상대계정금액
-                                    Case cls계정코드.외상매입금 : 거래처원장.외상매입차변 += 전표.상대계정금액
-                                End Select
                             Case 2
                                 ' On 출금, a card voucher that is not a plain 거래 books 은행금액 +
                                 ' 카드수수료 to the card receivable debit. Example: 9,700 plus fee
@@ -100,11 +82,6 @@ Partial Public Class cls자동분개
                                 Else
                                     거래처원장.외상매출차변 = 전표.합계금액
                                 End If
-
-                                Select Case 전표.상대계정코드
-                                    Case cls계정코드.외상매출금 : 거래처원장.외상매출대변 += 전표.상대계정금액
-                                    Case cls계정코드.외상매입금 : 거래처원장.외상매입대변 += 전표.상대계정금액
-                                End Select
                         End Select
                     ' When the voucher account is neither receivable nor payable, the row is
                     ' written under the counterpart code, and only if that code is 외상매입금 or

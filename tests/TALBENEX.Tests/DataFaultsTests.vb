@@ -94,4 +94,21 @@ Public Class DataFaultsTests
         End Try
         Assert.Equal("라마상사", spread.ActiveSheet.Cells(0, 4).Text)
     End Sub
+
+    <Fact>
+    Public Sub AReceiptSetAgainstThePayableBooksTheOffsetOnce()
+        ' 입금 of 1,000 on 마바상사's receivable: 700 in cash, 300 set against what is owed to it.
+        Dim 전표 As New cls전표("") With {.거래일자 = Today, .전표종류 = cls전표종류.입금, .전표종류명 = cls전표종류명.입금, .전표보조종류 = "1",
+            .거래처코드 = "C5310", .계정코드 = cls계정코드.외상매출금, .합계금액 = 1000, .현금금액 = 700,
+            .상대계정코드 = cls계정코드.외상매입금, .상대계정금액 = 300, .폐기여부 = "N"}
+        Dim str원장 As String = " from " & cls거래처원장.TBLNAME_거래처원장 & " where 거래처코드='C5310'"
+        Try
+            Assert.True(New cls자동분개().거래처관련자료기록("", 전표))
+            ' The ledger and the customer's balance hold the 300 once.
+            Assert.Equal(300.0, CDbl(StartDatabaseFixture.값("select sum(외상매입차변)" & str원장 & " and 자료종류='0'")))
+            Assert.Equal(300.0, CDbl(StartDatabaseFixture.값("select 외상매입차변" & str원장 & " and 자료종류='4'")))
+        Finally
+            StartDatabaseFixture.execute("delete" & str원장)
+        End Try
+    End Sub
 End Class
