@@ -632,6 +632,8 @@ Public Class ProductSelectForm
             .ShowDialog()
             If .m_bSelected Then
                 m_선택된상품코드 = .m_str상품코드
+                m_cls상품마스터.상품코드 = .m_str상품코드
+                m_cls상품마스터.read레코드(False)
                 Me.Close()
                 Exit Sub
             End If

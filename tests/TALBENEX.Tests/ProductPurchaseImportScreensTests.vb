@@ -505,4 +505,26 @@ Public Class ProductPurchaseImportScreensTests
         Assert.Equal("Y", 확인.주문여부)
         f.Close()
     End Sub
+
+    <Fact>
+    Public Sub ProductSelectForm_HandsBackTheProductAddedWithCtrlN()
+        ' The voucher screens hand their product object to 6130 and fill the line from it.
+        LoggedInScreenTests.권한("6140")
+        Dim 상품 As New cls상품마스터("")
+        Dim f As New ProductSelectForm With {.m_str검색어 = "", .m_cls상품마스터 = 상품}
+        f.Show()
+        Application.DoEvents()
+        Dim s = sheet(f, "spread상품선택")
+        호출(f, "spread상품선택_LeaveCellEvent", Nothing, New FarPoint.Win.Spread.LeaveCellEventArgs(0, 0, 행(s, ProductSelectForm.COL_LIST.상품코드, "P100"), 0))
+        Assert.Equal("연필", 상품.상품명)
+        처리(Of QuickProductEntryForm)(Sub(q)
+                                           ctl(Of TextBox)(q, "ed상품명").Text = "볼펜"
+                                           ctl(Of Infragistics.Win.Misc.UltraButton)(q, "btnAppend").PerformClick()
+                                       End Sub)
+        ' Ctrl+N's step (Mono's KeyValue keeps the Control bit, so the key itself does not reach it here).
+        호출(f, "process신규추가")
+        Assert.NotEqual("", f.m_선택된상품코드)
+        Assert.Equal(f.m_선택된상품코드, 상품.상품코드)
+        Assert.Equal("볼펜", 상품.상품명)
+    End Sub
 End Class
