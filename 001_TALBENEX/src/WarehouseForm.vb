@@ -386,6 +386,7 @@ Public Class WarehouseForm
     Private Sub pm폐기된자료_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pm폐기된자료.Click
         If m_bDoEvents = False Then Exit Sub
         pm폐기된자료.Checked = Not pm폐기된자료.Checked
+        chk폐기자료.Checked = pm폐기된자료.Checked
         process검색()
 
         With ToolbarsManager.Tools("폐기").SharedProps

@@ -49,4 +49,21 @@ Public Class BaseInfoScreensTests
         Assert.Empty(m_대화상자)
         f.Close()
     End Sub
+
+    <Fact>
+    Public Sub WarehouseForm_ListsTheDiscardedWarehousesFromItsContextMenu()
+        Dim 창고 As New cls창고정보("") With {.창고명 = "폐기창고"}
+        Assert.True(창고.write레코드(DatabaseManager.cls기록종류.추가))
+        Assert.True(창고.update폐기여부("Y"))
+        Dim f As WarehouseForm = CType(메뉴("6012"), WarehouseForm)
+        ' The grid's context menu item shows the discarded warehouses, as the check box does, and
+        ' turns the discard tool into restore.
+        f.pm폐기된자료.PerformClick()
+        대기()
+        Dim s = f.spread창고.ActiveSheet
+        Assert.Equal(1, s.RowCount)
+        Assert.Equal("폐기창고", s.Cells(0, 2).Text)
+        Assert.Equal("복원", MenuScreensTests.툴(f, "폐기").Text)
+        f.Close()
+    End Sub
 End Class
