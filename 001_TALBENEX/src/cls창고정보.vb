@@ -477,7 +477,7 @@ Exit_Function:
                                 ' Year 1 is the 0001-01-01 value that initData uses for "no date",
                                 ' so it is shown as a blank cell.
                                 If dDate.Year <> 1 Then
-                                    vot = cls공통.getStrDateFull(DateTime.Parse(vot), True)
+                                    vot = cls공통.getStrDateFull(DateTime.Parse(vot), False)
                                 Else
                                     vot = ""
                                 End If
@@ -493,7 +493,7 @@ Exit_Function:
                             If vot <> "" Then
                                 dDate = DateTime.Parse(vot)
                                 If dDate.Year <> 1 Then
-                                    vot = cls공통.getStrDateFull(DateTime.Parse(vot), True)
+                                    vot = cls공통.getStrDateFull(DateTime.Parse(vot), False)
                                 Else
                                     vot = ""
                                 End If
@@ -508,7 +508,7 @@ Exit_Function:
                             If vot <> "" Then
                                 dDate = DateTime.Parse(vot)
                                 If dDate.Year <> 1 Then
-                                    vot = cls공통.getStrDateFull(DateTime.Parse(vot), True)
+                                    vot = cls공통.getStrDateFull(DateTime.Parse(vot), False)
                                 Else
                                     vot = ""
                                 End If

@@ -64,6 +64,10 @@ Public Class BaseInfoScreensTests
         Assert.Equal(1, s.RowCount)
         Assert.Equal("폐기창고", s.Cells(0, 2).Text)
         Assert.Equal("복원", MenuScreensTests.툴(f, "폐기").Text)
+        ' Restore reads the row's dates back from the grid.
+        툴클릭(f, "폐기")
+        Assert.Equal("N", StartDatabaseFixture.값("select 폐기여부 from " & cls창고정보.TBLNAME_창고정보 & " where 창고명='폐기창고'"))
+        Assert.Empty(m_대화상자)
         f.Close()
     End Sub
 End Class
