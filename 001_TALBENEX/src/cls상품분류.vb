@@ -1788,12 +1788,14 @@ lb_exit:
                 cls_fd2 = Nothing
 
 
-                sql_al = sql_al & "SELECT C.분류코드, C.상품분류명, C.상품분류단계"
+                sql_al = sql_al & "SELECT C.분류코드, C.가져온분류명, C.가져온분류단계"
                 sql_al = sql_al & " FROM "
                 ' Inside this With, the names refer to the import mapping, so A.분류코드 uses the
-                ' source table's column. A null source code becomes an empty string.
+                ' source table's column. A null source code becomes an empty string. The name and
+                ' level inserted come from the source table too; the local ones below only test
+                ' whether the code is there already.
                 sql_al = sql_al & " (SELECT cast(case when A." & .분류코드 & " is null then '' else A." & .분류코드 & " end  as char) as 분류코드"
-                sql_al = sql_al & ", A.*"
+                sql_al = sql_al & ", A." & .분류명 & " as 가져온분류명, A." & .분류단계 & " as 가져온분류단계"
 
                 cls_fd2 = g_작업환경.m_cls상품분류_필드정보
                 With cls_fd2

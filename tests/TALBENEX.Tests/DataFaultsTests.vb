@@ -111,4 +111,23 @@ Public Class DataFaultsTests
             StartDatabaseFixture.execute("delete" & str원장)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub ImportedCategoriesKeepTheirNamesAndLevels()
+        ' A source table in the same database, under its own name, mapped with the local column names.
+        StartDatabaseFixture.execute("CREATE TABLE 분류가져오기(상품분류코드 VARCHAR(32), 상품분류명 VARCHAR(128), 상품분류단계 INTEGER)" & DatabaseManager.g_strCHARSET)
+        StartDatabaseFixture.execute("INSERT INTO 분류가져오기 VALUES ('T40', '가져온분류', 2)")
+        Dim old As cls상품분류_필드정보_가져오기 = g_작업환경.m_cls상품분류_필드정보_가져오기
+        Dim old테이블 As String = cls상품분류_필드정보_가져오기.TBLNAME_상품분류_가져오기
+        g_작업환경.m_cls상품분류_필드정보_가져오기 = New cls상품분류_필드정보_가져오기("") With {.DB명 = StartDatabaseFixture.DB명, .테이블명 = "분류가져오기",
+            .분류코드 = "상품분류코드", .분류명 = "상품분류명", .분류단계 = "상품분류단계"}
+        cls상품분류_필드정보_가져오기.TBLNAME_상품분류_가져오기 = StartDatabaseFixture.DB명 & ".분류가져오기"
+        Try
+            Assert.True(New cls상품분류("").getNewDataFromExternalDB(False))
+        Finally
+            g_작업환경.m_cls상품분류_필드정보_가져오기 = old
+            cls상품분류_필드정보_가져오기.TBLNAME_상품분류_가져오기 = old테이블
+        End Try
+        Assert.Equal("가져온분류/2", StartDatabaseFixture.값("SELECT CONCAT(상품분류명, '/', 상품분류단계) FROM " & cls상품분류.TBLNAME_상품분류 & " WHERE 상품분류코드='T40'"))
+    End Sub
 End Class
