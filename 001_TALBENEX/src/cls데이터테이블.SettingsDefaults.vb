@@ -737,12 +737,12 @@ getend:
             bNeedRollback = True
             setodbcCmd(cmd1, rd1)
 
-            bSuccess = writeDefaultData_환경설정(scrid, True, True, False, False, True)
+            bSuccess = writeDefaultData_환경설정(scrid, True, True, False, True, False)
             If Not bSuccess Then
                 Exit Try
             End If
 
-            bSuccess = cls환경설정.write공용변수값(scrid, "", str지역패치ID) '전사적으로 공유되므로 사업장코드는 항상 빈문자열
+            bSuccess = cls환경설정.write공용변수값(scrid, "패치_ID", str지역패치ID)
             If Not bSuccess Then
                 Exit Try
             End If

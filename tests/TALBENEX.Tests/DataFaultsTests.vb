@@ -130,4 +130,17 @@ Public Class DataFaultsTests
         End Try
         Assert.Equal("가져온분류/2", StartDatabaseFixture.값("SELECT CONCAT(상품분류명, '/', 상품분류단계) FROM " & cls상품분류.TBLNAME_상품분류 & " WHERE 상품분류코드='T40'"))
     End Sub
+
+    <Fact>
+    Public Sub AddingSettingsRefreshesTheirDefaultValues()
+        ' A base data patch newer than the database's makes the start add settings and refresh their defaults.
+        StartDatabaseFixture.execute("UPDATE " & cls환경설정.TBLNAME_환경설정 & " SET var_value_default='7' WHERE var_name='로그내용_보관일수'")
+        StartDatabaseFixture.execute("UPDATE " & cls환경설정.TBLNAME_환경설정 & " SET var_value='0' WHERE var_name='패치_ID'")
+        Try
+            Assert.True(New cls데이터테이블("").기본환경설정추가및기본값갱신(""), String.Join(" | ", m_대화상자.ToArray()))
+        Finally
+            StartDatabaseFixture.execute("UPDATE " & cls환경설정.TBLNAME_환경설정 & " SET var_value='1' WHERE var_name='패치_ID'")
+        End Try
+        Assert.Equal("30", StartDatabaseFixture.값("SELECT var_value_default FROM " & cls환경설정.TBLNAME_환경설정 & " WHERE var_name='로그내용_보관일수'"))
+    End Sub
 End Class
