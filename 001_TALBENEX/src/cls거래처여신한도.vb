@@ -111,6 +111,7 @@ Public Class cls거래처여신한도
             strSQL = strSQL & "결제일자        INTEGER         NULL DEFAULT  0,"
             strSQL = strSQL & "약정결제일      VARCHAR(32)     NULL DEFAULT  '',"
             strSQL = strSQL & "이메일전송여부  CHAR(1)         NULL DEFAULT  '0',"
+            strSQL = strSQL & "발주SMS발송여부 CHAR(1)         NULL DEFAULT  '0',"
             '군(기본키,논리적 unique) - (20031128)
             strSQL = strSQL & "CONSTRAINT customer_credit_limit_PK PRIMARY KEY (거래처코드),"
             strSQL = strSQL & "CONSTRAINT customer_credit_limit_U1 UNIQUE (ID)"

@@ -143,4 +143,12 @@ Public Class DataFaultsTests
         End Try
         Assert.Equal("30", StartDatabaseFixture.값("SELECT var_value_default FROM " & cls환경설정.TBLNAME_환경설정 & " WHERE var_name='로그내용_보관일수'"))
     End Sub
+
+    <Fact>
+    Public Sub TheCreditLimitTableKeepsTheOrderSmsFlag()
+        Dim 여신 As New cls거래처여신한도("") With {.거래처코드 = "C47"}
+        Assert.True(여신.update발주SMS발송여부("1"))
+        Assert.True(여신.update발주SMS발송여부("0"))
+        Assert.Equal("0", StartDatabaseFixture.값("SELECT 발주SMS발송여부 FROM " & cls거래처여신한도.TBLNAME_거래처여신한도 & " WHERE 거래처코드='C47'"))
+    End Sub
 End Class
