@@ -2976,14 +2976,14 @@ LABEL_EXIT:
                         " and 주문.작업번호=buy.buy_no"
 
                         Query = Query & " LEFT JOIN"
-                        Query = Query & " (SELECT A.작업일자,A.작업번호,A.개별작업일자,A.개별작업번호,"
+                        Query = Query & " (SELECT A.작업일자,A.작업번호,"
                         Query = Query & " SUM(CASE WHEN B.매입종류='" & cls주문서매입종류.on_line & "' THEN 수량 ELSE 0 END) AS 온라인수량,"
                         Query = Query & " SUM(CASE WHEN B.매입종류='" & cls주문서매입종류.off_line & "' THEN 수량 ELSE 0 END) AS 매장수량,"
                         Query = Query & " SUM(CASE WHEN B.당일배송여부='Y' THEN 수량 ELSE 0 END) AS 당일배송수량,"
                         Query = Query & " SUM(CASE WHEN B.두시간배송여부='Y' THEN 수량 ELSE 0 END) AS 두시간배송수량"
                         Query = Query & " FROM " & DatabaseManager.TBLNAME_주문서_관계 & " A"
                         Query = Query & " LEFT JOIN " & DatabaseManager.TBLNAME_주문서_개별 & " B ON A.개별작업일자=B.작업일자 AND A.개별작업번호=B.작업번호"
-                        Query = Query & " GROUP BY A.작업일자,A.작업번호,A.개별작업일자,A.개별작업번호) 분수"
+                        Query = Query & " GROUP BY A.작업일자,A.작업번호) 분수"
                         Query = Query & " ON 주문.작업일자=분수.작업일자 AND 주문.작업번호=분수.작업번호"
 
                         If str조건 <> "" Then

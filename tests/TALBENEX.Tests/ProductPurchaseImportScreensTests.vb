@@ -527,4 +527,25 @@ Public Class ProductPurchaseImportScreensTests
         Assert.Equal(f.m_선택된상품코드, 상품.상품코드)
         Assert.Equal("볼펜", 상품.상품명)
     End Sub
+
+    <Fact>
+    Public Sub PurchaseOrderForm_TimerAddsAnAggregateOfTwoLinesOnce()
+        Dim f = 메뉴(Of PurchaseOrderForm)("1200", "Dialog1200")
+        ctl(Of Infragistics.Win.Misc.UltraButton)(f, "btn검색").PerformClick()
+        ' Two online lines of one product come in after the search; the timer merges them into one
+        ' aggregate line with two relation rows, then appends the new aggregate line.
+        For Each 번호 As Integer In New Integer() {901, 902}
+            StartDatabaseFixture.execute("INSERT INTO " & DatabaseManager.TBLNAME_주문서_개별 & " (작업일자, 작업번호, 상품코드, 수량, 매입종류) VALUES ('" &
+                Today.ToString("yyyy-MM-dd") & "', " & 번호 & ", 'P35', 2, '" & cls주문서매입종류.on_line & "')")
+        Next
+        호출(f, "tmr갱신_Tick", f, EventArgs.Empty)
+        Dim s = sheet(f, "spread매입주문서")
+        Dim n As Integer = 0
+        For row As Integer = 0 To s.RowCount - 1
+            If s.Cells(row, cls주문서.COL_LIST.COL_상품코드).Text = "P35" Then n += 1
+        Next
+        Assert.Equal(1, n)
+        Assert.Equal(4.0, CDbl(s.Cells(행(s, cls주문서.COL_LIST.COL_상품코드, "P35"), cls주문서.COL_LIST.COL_온라인수량).Text))
+        f.Close()
+    End Sub
 End Class
