@@ -1315,8 +1315,7 @@ Public Class clsG마켓매출주문서
                                                 td_end = InStr(strLine, "<td>")
                                                 If td_end > 0 Then
                                                     strTDdata &= Mid(strLine, 1, td_end - 1)
-                                                    strLine = "</td>"
-                                                    strLine &= Mid(strLine, td_end)
+                                                    strLine = "</td>" & Mid(strLine, td_end)
                                                     Exit Do
                                                 End If
 

@@ -186,6 +186,22 @@ Public Class ShopImportTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub GmarketLoadHTML_KeepsTheCellThatOpensOnACellsContinuationLine()
+        ' The first cell of the order runs on to the next line, where the second cell opens.
+        Dim strFile As String = Path.Combine(Path.GetTempPath(), "g마켓주문-" & Process.GetCurrentProcess().Id & ".html")
+        File.WriteAllLines(strFile, {"<table>", "<tr><td>주문번호</td><td>상품명</td></tr>", "<tr><td>G-", "1<td>볼펜</td></tr>", "</table>"})
+        Try
+            Dim spread As New FarPoint.Win.Spread.FpSpread
+            spread.Sheets.Add(New FarPoint.Win.Spread.SheetView With {.ColumnCount = 2})
+            Assert.True(New clsG마켓매출주문서("").loadHTML(spread, strFile))
+            Assert.Equal("G-1", spread.ActiveSheet.Cells(1, 0).Text)
+            Assert.Equal("볼펜", spread.ActiveSheet.Cells(1, 1).Text)
+        Finally
+            File.Delete(strFile)
+        End Try
+    End Sub
+
     ''' <summary>A file of the shop's folder: tab-separated ("|" here), the first line the column labels.</summary>
     Private Shared Sub 파일(ByVal strShop As String, ByVal name As String, ParamArray lines As String())
         File.WriteAllLines(Path.Combine(strShop, name), lines.Select(Function(l) l.Replace("|", vbTab)))
