@@ -967,6 +967,9 @@ Public Class clsG마켓매출주문서
 
                 strValue = cls공통.checknull(r("입금일자"), "S")
                 strValue = strValue.Replace("/", "-")
+                If strValue = "" Then
+                    strValue = "0001-01-01"
+                End If
 
                 입금일자 = Date.Parse(strValue)
 

@@ -1023,6 +1023,9 @@ Public Class cls다나와매출주문서
 
                     strDate = checknull(oledtrow("입금일자"), "S")
                     strDate = strDate.Replace("/", "-")
+                    If (strDate = "") Then
+                        strDate = "0001-01-01"
+                    End If
                     .입금일자 = Date.Parse(strDate)
 
                     .주문상태 = checknull(oledtrow("주문상태"), "S")

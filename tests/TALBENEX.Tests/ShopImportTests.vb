@@ -202,6 +202,25 @@ Public Class ShopImportTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub DanawaImportExcel_TakesAnOrderNotPaidYet()
+        ' A 다나와 order sheet whose one order has no 입금일자 yet.
+        Dim 제목 As String() = {"주문번호", "주문일자", "주문자", "입금자명", "아이디", "결제방법", "주문가격", "입금일자", "주문상태", "배송방법",
+            "주문자이메일", "주문자전화", "주문자핸드폰", "수령인성명", "수령인전화", "수령인핸드폰", "우편번호", "수령인주소", "배송시요청사항", "메모사항"}
+        Dim 행 As String() = {"D-48", Today.ToString("yyyy-MM-dd"), "김철수", "김철수", "kim01", "국민 333", "1000", "", "입금대기", "택배",
+            "", "", "", "김철수", "", "", "", "", "", ""}
+        Dim strFile As String = Path.Combine(Path.GetTempPath(), "다나와주문48.xls")
+        Dim spread As New FarPoint.Win.Spread.FpSpread
+        spread.Sheets.Add(New FarPoint.Win.Spread.SheetView With {.SheetName = "다나와주문48", .ColumnCount = 제목.Length, .RowCount = 2})
+        For c As Integer = 0 To 제목.Length - 1
+            spread.ActiveSheet.Cells(0, c).Text = 제목(c)
+            spread.ActiveSheet.Cells(1, c).Text = 행(c)
+        Next
+        spread.SaveExcel(strFile)
+        Assert.True(New cls다나와매출주문서("").importExcel(strFile), String.Join(" | ", m_대화상자.ToArray()))
+        Assert.Equal("1", StartDatabaseFixture.값("select count(*) from " & cls다나와매출주문서.TBLNAME_다나와매출주문서 & " where 주문번호='D-48' and 입금일자 is null"))
+    End Sub
+
     ''' <summary>A file of the shop's folder: tab-separated ("|" here), the first line the column labels.</summary>
     Private Shared Sub 파일(ByVal strShop As String, ByVal name As String, ParamArray lines As String())
         File.WriteAllLines(Path.Combine(strShop, name), lines.Select(Function(l) l.Replace("|", vbTab)))
