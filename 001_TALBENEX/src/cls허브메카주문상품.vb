@@ -161,9 +161,11 @@ Public Class cls허브메카주문상품
             strSQL = strSQL & "단가               " & g_strFloat
             strSQL = strSQL & "금액               " & g_strFloat
             strSQL = strSQL & "부가세포함여부     char(1) null default 'Y',"
+            ' ID is in the key so that lines with an empty 상품코드, which write레코드 tells apart by
+            ' maker, name, contract and option, each get a row.
             ' The key is composite, so ID gets its own unique constraint; loadSpread orders by it
             ' to show lines in the order they were added.
-            strSQL = strSQL & "constraint p1_허브메카주문상품 primary key (사업장코드, 자료종류,주문번호,상품코드),"
+            strSQL = strSQL & "constraint p1_허브메카주문상품 primary key (사업장코드, 자료종류,주문번호,상품코드, ID),"
             strSQL = strSQL & "constraint u1_허브메카주문상품 unique (id)"
             strSQL = strSQL & ") " & g_strCHARSET
 

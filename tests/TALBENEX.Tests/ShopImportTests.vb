@@ -221,6 +221,15 @@ Public Class ShopImportTests
         Assert.Equal("1", StartDatabaseFixture.값("select count(*) from " & cls다나와매출주문서.TBLNAME_다나와매출주문서 & " where 주문번호='D-48' and 입금일자 is null"))
     End Sub
 
+    <Fact>
+    Public Sub HubmecaOrderLines_TwoLinesWithoutAProductCodeAreBothKept()
+        Dim 상품 As New cls허브메카주문상품("") With {.자료종류 = "01", .주문번호 = "H-50", .상품코드 = "", .상품명 = "요금제A"}
+        Assert.True(상품.write레코드(DatabaseManager.cls기록종류.추가))
+        상품.상품명 = "요금제B"
+        Assert.True(상품.write레코드(DatabaseManager.cls기록종류.추가), String.Join(" | ", m_대화상자.ToArray()))
+        Assert.Equal("2", StartDatabaseFixture.값("select count(*) from " & cls허브메카주문상품.TBLNAME_허브메카주문상품 & " where 주문번호='H-50'"))
+    End Sub
+
     ''' <summary>A file of the shop's folder: tab-separated ("|" here), the first line the column labels.</summary>
     Private Shared Sub 파일(ByVal strShop As String, ByVal name As String, ParamArray lines As String())
         File.WriteAllLines(Path.Combine(strShop, name), lines.Select(Function(l) l.Replace("|", vbTab)))
