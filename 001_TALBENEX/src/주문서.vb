@@ -981,18 +981,31 @@ LABEL_EXIT:
                         End If
                     Case Else
                         com_Query = "select "
-                        str조건 = " 작업일자=" & _
+                        str조건 = " 주문.작업일자=" & _
                             str날짜문자 & 작업일자.ToShortDateString & str날짜문자 & _
-                            " and 작업번호=" & 작업번호
+                            " and 주문.작업번호=" & 작업번호
                         Query = com_Query & _
                         " 주문.*" & _
                         ", case when buy.approve_def  is null then '0' else buy.approve_def end as approve_def" & _
                         ", case when buy.cancel_def  is null then '0' else buy.cancel_def end as cancel_def"
+                        Query = Query & ", 분수.온라인수량, 분수.두시간배송수량, 분수.당일배송수량, 분수.매장수량"
                         Query = Query & _
                         " from " & DatabaseManager.TBLNAME_주문서_집계 & " as 주문" & _
                         " left join " & clsBuy.TBLNAME_buy & " as buy on " & _
                         " " & buy일자식() & "=buy.buy_date" & _
                         " and 주문.작업번호=buy.buy_no"
+
+                        ' The 분수 sums, as read주문서레코드 joins them.
+                        Query = Query & " LEFT JOIN"
+                        Query = Query & " (SELECT 관계.작업일자,관계.작업번호,"
+                        Query = Query & " SUM(CASE WHEN 개별.매입종류='" & cls주문서매입종류.on_line & "' THEN 개별.수량 ELSE 0 END) AS 온라인수량,"
+                        Query = Query & " SUM(CASE WHEN 개별.매입종류='" & cls주문서매입종류.off_line & "' THEN 개별.수량 ELSE 0 END) AS 매장수량,"
+                        Query = Query & " SUM(CASE WHEN 개별.당일배송여부='Y' THEN 개별.수량 ELSE 0 END) AS 당일배송수량,"
+                        Query = Query & " SUM(CASE WHEN 개별.두시간배송여부='Y' THEN 개별.수량 ELSE 0 END) AS 두시간배송수량"
+                        Query = Query & " FROM " & DatabaseManager.TBLNAME_주문서_관계 & " 관계"
+                        Query = Query & " LEFT JOIN " & DatabaseManager.TBLNAME_주문서_개별 & " 개별 ON 관계.개별작업일자=개별.작업일자 AND 관계.개별작업번호=개별.작업번호"
+                        Query = Query & " GROUP BY 관계.작업일자, 관계.작업번호) 분수"
+                        Query = Query & " ON 주문.작업일자=분수.작업일자 AND 주문.작업번호=분수.작업번호"
 
                         If str조건 <> "" Then
                             Query = Query & " where " & str조건

@@ -548,4 +548,16 @@ Public Class ProductPurchaseImportScreensTests
         Assert.Equal(4.0, CDbl(s.Cells(행(s, cls주문서.COL_LIST.COL_상품코드, "P35"), cls주문서.COL_LIST.COL_온라인수량).Text))
         f.Close()
     End Sub
+
+    <Fact>
+    Public Sub PurchaseOrderForm_AutoRefreshReadsAListedLineAgain()
+        ' The timer's check of a listed line reads it again with read주문서레코드2, 분수 sums included.
+        Dim 주문 As New cls주문서 With {.주문서종류 = cls주문서종류.매입, .작업일자 = Today, .등록일시 = Now, .거래처코드 = "C9", .상품코드 = "P36",
+            .단가 = 300, .수량 = 2, .수량수정여부 = "N", .부가세포함단가 = "N", .금액 = 600, .부가세 = 60, .주문처리 = "N", .주문여부 = "N",
+            .취소여부 = "N", .폐기여부 = "N", .비고 = ""}
+        Assert.True(주문.write주문서레코드(DatabaseManager.cls기록종류.추가))
+        Dim 확인 As New cls주문서
+        Assert.True(확인.read주문서레코드2(g_odbcConnection, Nothing, "", Today, 주문.작업번호))
+        Assert.Equal("P36", 확인.상품코드)
+    End Sub
 End Class
