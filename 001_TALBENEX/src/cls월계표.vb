@@ -412,10 +412,10 @@ Public Class cls월계표
                             "-" & Format(dtemp1_month, "00") & _
                             "-" & Format(DateTime.DaysInMonth(dtemp1_year, dtemp1_month), "00"))
 
-        ' Dates are inserted into the SQL as literals. Their text follows the current culture's
-        ' short date pattern.
-        str시작일자 = Common.g_작업환경.str날짜구분문자 & dtemp1.ToShortDateString & DatabaseManager.DATE_QT
-        str종료일자 = Common.g_작업환경.str날짜구분문자 & dtemp2.ToShortDateString & DatabaseManager.DATE_QT
+        ' Dates are inserted into the SQL as literals, as year-month-day text whatever the current
+        ' culture's short date pattern.
+        str시작일자 = Common.g_작업환경.str날짜구분문자 & Format(dtemp1, "yyyy-MM-dd") & DatabaseManager.DATE_QT
+        str종료일자 = Common.g_작업환경.str날짜구분문자 & Format(dtemp2, "yyyy-MM-dd") & DatabaseManager.DATE_QT
 
 
         ' m_spread월계표 must be assigned before initFirst, which clears that spread. It is cleared

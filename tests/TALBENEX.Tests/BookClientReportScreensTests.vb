@@ -359,4 +359,18 @@ Public Class BookClientReportScreensTests
         f.Close()
     End Sub
 #End Region
+
+    ''' <summary>3006 searched for a month two years back on a machine whose short date is month/day/year.</summary>
+    <Fact>
+    Public Sub MonthClose3006_FindsTheMonthUnderAnotherDatePattern()
+        Dim 월초 As New Date(Today.Year - 2, Today.Month, 1)
+        조회("INSERT INTO " & cls계정일계.TBLNAME_계정일계 & " (계정코드, 거래일자, 자료종류, 차변금액, 대변금액, 잔액)" &
+            " VALUES ('" & cls계정코드.현금 & "', '" & Format(월초, "yyyy-MM-dd") & "', '2', 700, 0, 700)")
+        Dim f = 메뉴(Of DialogForm3006)("3006", False)
+        ctl(Of DateTimePicker)(f, "dt처리연월").Value = 월초
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+        호출(f, "process검색")
+        Assert.NotNull(행(f, "spread월계표", "현금", "700"))
+        f.Close()
+    End Sub
 End Class
