@@ -196,9 +196,9 @@ Public Class cls디어몰상품분류
             strQuery = strQuery & "매칭여부            char(1) NULL default 'N',"
             strQuery = strQuery & "만상등록여부        char(1) NULL default 'N',"
 
-            ' The key is (상점명, 분류코드), and 분류코드 defaults to ''. A shop can therefore hold only one
-            ' row with an empty code, even though such rows are looked up by 분류명.
-            strQuery = strQuery & "constraint p1_디어몰상품분류 primary key (상점명, 분류코드),"
+            ' ID is in the key so that categories with an empty 분류코드, which are looked up by 분류명,
+            ' each get a row.
+            strQuery = strQuery & "constraint p1_디어몰상품분류 primary key (상점명, 분류코드, ID),"
             strQuery = strQuery & "constraint u1_디어몰상품분류 unique (ID)"
             strQuery = strQuery & ") " & g_strCHARSET
 

@@ -141,7 +141,7 @@ Public Class cls종합쇼핑몰상품분류
             sql = sql & "("
 
             ' MySQL numbers rows with AUTO_INCREMENT, and other databases use IDENTITY(1,1). ID is
-            ' only unique, not the key.
+            ' unique on its own and ends the key.
             If Common.g_작업환경.DB종류 = "MYSQL" Then
                 sql = sql & "ID     INTEGER NOT NULL AUTO_INCREMENT,"   ' 자동번호
             Else
@@ -165,9 +165,9 @@ Public Class cls종합쇼핑몰상품분류
             sql = sql & "만상등록여부        char(1) NULL default 'N',"
 
 
-            ' The key is (상점명, 분류코드), and 분류코드 defaults to '', so each shop can hold only one row
-            ' with an empty code.
-            sql = sql & "constraint p1_종합쇼핑몰상품분류 primary key (상점명, 분류코드),"
+            ' ID is in the key so that categories with an empty 분류코드, which write레코드 tells apart by
+            ' 분류명, each get a row.
+            sql = sql & "constraint p1_종합쇼핑몰상품분류 primary key (상점명, 분류코드, ID),"
             sql = sql & "constraint u1_종합쇼핑몰상품분류 unique (ID)"
             sql = sql & ") " & DatabaseManager.g_strCHARSET
 

@@ -163,9 +163,9 @@ Public Class cls허브메카상품분류
             strSQL += "매칭여부            char(1) NULL default 'N',"
             strSQL += "만상등록여부        char(1) NULL default 'N',"
 
-            ' The key is 분류코드 NOT NULL default '', so at most one row can have an empty code.
-            ' Lookups fall back to 분류명 only when 분류코드 is "".
-            strSQL += "constraint p1_허브메카상품분류 primary key (분류코드),"
+            ' ID is in the key so that categories with an empty 분류코드 each get a row. Lookups fall
+            ' back to 분류명 only when 분류코드 is "".
+            strSQL += "constraint p1_허브메카상품분류 primary key (분류코드, ID),"
             strSQL += "constraint u1_허브메카상품분류 unique (ID)"
 
             strSQL += ") " & DatabaseManager.g_strCHARSET

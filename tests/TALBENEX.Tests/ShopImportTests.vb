@@ -230,6 +230,22 @@ Public Class ShopImportTests
         Assert.Equal("2", StartDatabaseFixture.값("select count(*) from " & cls허브메카주문상품.TBLNAME_허브메카주문상품 & " where 주문번호='H-50'"))
     End Sub
 
+    <Fact>
+    Public Sub ShopCategories_TwoCategoriesWithoutACodeAreBothKept()
+        ' Each shop's category table: two categories of one shop without a code, told apart by name.
+        Dim 종합 As New cls종합쇼핑몰상품분류("") With {.상점명 = "분류샵", .분류명 = "문구"}
+        Dim 디어몰 As New cls디어몰상품분류("") With {.상점명 = "분류샵", .분류코드 = "", .분류명 = "문구"}
+        Dim 허브메카 As New cls허브메카상품분류("") With {.분류명 = "문구"}
+        Assert.True(종합.write레코드(DatabaseManager.cls기록종류.추가) And 디어몰.write레코드(DatabaseManager.cls기록종류.추가) And 허브메카.write레코드(DatabaseManager.cls기록종류.추가))
+        종합.분류명 = "완구" : 디어몰.분류명 = "완구" : 허브메카.분류명 = "완구"
+        Assert.True(종합.write레코드(DatabaseManager.cls기록종류.추가), String.Join(" | ", m_대화상자.ToArray()))
+        Assert.True(디어몰.write레코드(DatabaseManager.cls기록종류.추가), String.Join(" | ", m_대화상자.ToArray()))
+        Assert.True(허브메카.write레코드(DatabaseManager.cls기록종류.추가), String.Join(" | ", m_대화상자.ToArray()))
+        Assert.Equal("2", StartDatabaseFixture.값("select count(*) from " & cls종합쇼핑몰상품분류.TBLNAME_종합쇼핑몰상품분류 & " where 상점명='분류샵'"))
+        Assert.Equal("2", StartDatabaseFixture.값("select count(*) from " & cls디어몰상품분류.TBLNAME_디어몰상품분류 & " where 상점명='분류샵'"))
+        Assert.Equal("2", StartDatabaseFixture.값("select count(*) from " & cls허브메카상품분류.TBLNAME_허브메카상품분류 & " where 분류코드=''"))
+    End Sub
+
     ''' <summary>A file of the shop's folder: tab-separated ("|" here), the first line the column labels.</summary>
     Private Shared Sub 파일(ByVal strShop As String, ByVal name As String, ParamArray lines As String())
         File.WriteAllLines(Path.Combine(strShop, name), lines.Select(Function(l) l.Replace("|", vbTab)))
