@@ -371,7 +371,7 @@ Public Class clsG마켓매출주문서
             strSQL &= "입금자명           varchar(64) NULL ,"
             strSQL &= "배송방법           varchar(32) NULL ,"
             strSQL &= "배송비             " & g_strFloat
-            strSQL &= "배송일자           datetime not NULL ,"
+            strSQL &= "배송일자           datetime NULL ,"
             strSQL &= "적립금사용금액         " & g_strFloat
             strSQL &= "체결금액           " & g_strFloat
             strSQL &= "수령인성명         varchar(64) NULL ,"

@@ -246,6 +246,14 @@ Public Class ShopImportTests
         Assert.Equal("2", StartDatabaseFixture.값("select count(*) from " & cls허브메카상품분류.TBLNAME_허브메카상품분류 & " where 분류코드=''"))
     End Sub
 
+    <Fact>
+    Public Sub GmarketOrder_IsSavedWithoutAShippingDate()
+        clsG마켓매출주문서.createDB테이블("")
+        Dim 주문서 As New clsG마켓매출주문서("") With {.주문번호 = "G-66", .주문일자 = Today}
+        Assert.True(주문서.write레코드(DatabaseManager.cls기록종류.추가), String.Join(" | ", m_대화상자.ToArray()))
+        Assert.Equal("1", StartDatabaseFixture.값("select count(*) from " & clsG마켓매출주문서.TBLNAME_G마켓매출주문서 & " where 주문번호='G-66' and 배송일자 is null"))
+    End Sub
+
     ''' <summary>A file of the shop's folder: tab-separated ("|" here), the first line the column labels.</summary>
     Private Shared Sub 파일(ByVal strShop As String, ByVal name As String, ParamArray lines As String())
         File.WriteAllLines(Path.Combine(strShop, name), lines.Select(Function(l) l.Replace("|", vbTab)))
