@@ -355,6 +355,12 @@ Partial Public Class cls오픈마켓매출주문서
 				End If
 
 				합계금액 = 결제금액
+				' A row without an order number is another line of the order: its amount is its own
+				' 매출금액 cell, not the order's.
+				If (str오픈마켓결재번호 = "") And (EXCEL_COL_LIST_오픈마켓사용자.매출금액 <> -1) Then
+					strDate = cls공통.checknull(spread.ActiveSheet.GetValue(i_row, EXCEL_COL_LIST_오픈마켓사용자.매출금액), "S").Replace("&nbsp;", "")
+					합계금액 = cls공통.checknull(strDate, "D")
+				End If
 
 				If 수량 <> 0 Then 단가 = 합계금액 / 수량
 

@@ -254,6 +254,27 @@ Public Class ShopImportTests
         Assert.Equal("1", StartDatabaseFixture.값("select count(*) from " & clsG마켓매출주문서.TBLNAME_G마켓매출주문서 & " where 주문번호='G-66' and 배송일자 is null"))
     End Sub
 
+    <Fact>
+    Public Sub OpenMarketUserImport_EachLineOfAnOrderTakesItsOwnAmount()
+        ' An order of two rows: the second carries no order number, only its product and amount.
+        Dim 행 As String()() = {New String() {"거래처명", "주문번호", "거래일자", "상품명", "수량", "매출금액"},
+            New String() {"김철수", "O-69", Today.ToString("yyyy-MM-dd"), "볼펜", "1", "10000"},
+            New String() {"", "", "", "공책", "1", "5000"}}
+        Dim strFile As String = Path.Combine(Path.GetTempPath(), "오픈마켓사용자69.xls")
+        Dim spread As New FarPoint.Win.Spread.FpSpread
+        spread.Sheets.Add(New FarPoint.Win.Spread.SheetView With {.ColumnCount = 6, .RowCount = 3})
+        For r As Integer = 0 To 2
+            For c As Integer = 0 To 5
+                spread.ActiveSheet.Cells(r, c).Text = 행(r)(c)
+            Next
+        Next
+        spread.SaveExcel(strFile)
+        Dim sb As New StatusBar : sb.Panels.Add("")
+        Dim 주문서 As New cls오픈마켓매출주문서("") With {.오픈마켓번호 = cls오픈마켓종류.오픈마켓사용자}
+        Assert.True(주문서.importHTML_오픈마켓사용자(New Form, sb, New FarPoint.Win.Spread.FpSpread, strFile, False, Today))
+        Assert.Equal("15000", StartDatabaseFixture.값("select cast(sum(합계금액) as signed) from " & cls오픈마켓매출주문상품.TBLNAME_오픈마켓매출주문상품 & " where 주문번호='O-69'"))
+    End Sub
+
     ''' <summary>A file of the shop's folder: tab-separated ("|" here), the first line the column labels.</summary>
     Private Shared Sub 파일(ByVal strShop As String, ByVal name As String, ParamArray lines As String())
         File.WriteAllLines(Path.Combine(strShop, name), lines.Select(Function(l) l.Replace("|", vbTab)))
