@@ -844,7 +844,7 @@ Fail:
                         With m_cls매출주문서
                             cls매출주문서_임시.주문번호 = .주문번호
                             bOK = cls매출주문서_임시.read레코드()
-                            If Not bOK Then Exit For
+                            If Not bOK Then GoTo ExitHandler
 
                             'read_immediate
                             m_clsSale.sale_no = 0
@@ -856,7 +856,7 @@ Fail:
                                     m_clsSale.sale_no = cls매출주문서_임시.승인번호
 
                                     bOK = m_clsSale.read레코드
-                                    If Not bOK Then Exit For
+                                    If Not bOK Then GoTo ExitHandler
                                 End If
                             ElseIf cls매출주문서_임시.전표번호 <> 0 Then
                                 m_clsSale.finance_date = Format(cls매출주문서_임시.전표일자.Year, "0000") & Format(cls매출주문서_임시.전표일자.Month, "00") & Format(cls매출주문서_임시.전표일자.Day, "00")

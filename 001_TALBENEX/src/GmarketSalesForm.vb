@@ -980,7 +980,7 @@ exit_function:
                             '
                             .주문번호 = m_cls매출주문서.주문번호
                             b_ret = .read레코드()
-                            If b_ret = False Then Exit For
+                            If b_ret = False Then GoTo exit_routine
                             '
                             m_clsSale.sale_no = 0
                             m_clsSale.slip_no = 0
@@ -991,7 +991,7 @@ exit_function:
                                         Format(.승인일자.Day, "00")
                                     m_clsSale.sale_no = .승인번호
                                     b_ret = m_clsSale.read레코드()
-                                    If b_ret = False Then Exit For
+                                    If b_ret = False Then GoTo exit_routine
                                 End If
                             Else
                                 If .전표번호 <> 0 Then

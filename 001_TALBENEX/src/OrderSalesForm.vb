@@ -865,7 +865,7 @@ Public Class OrderSalesForm
                             .주문번호 = m_cls매출주문서.주문번호
                             bExist = .read레코드()
                             If bExist = False Then
-                                Exit For
+                                Exit Try
                             End If
 
                             m_clsSale.sale_no = 0
@@ -879,7 +879,7 @@ Public Class OrderSalesForm
                                     m_clsSale.sale_no = .승인번호
                                     bExist = m_clsSale.read레코드()
                                     If bExist = False Then
-                                        Exit For
+                                        Exit Try
                                     End If
                                 End If
                             ElseIf .전표번호 <> 0 Then

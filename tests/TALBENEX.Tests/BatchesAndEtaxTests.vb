@@ -363,4 +363,36 @@ Public Class BatchesAndEtaxTests
             StartDatabaseFixture.execute("delete" & str원장)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub DanawaBatch2400_AnOrderThatCannotBeReadIsNotReportedDone()
+        ' A paid order of today, ticked by select-all; its stored order then cannot be read (its table is renamed away).
+        Dim d As String = "'" & Today.ToString("yyyy-MM-dd") & "'"
+        StartDatabaseFixture.execute("insert into " & cls다나와은행계좌.TBLNAME_다나와은행계좌 & " (은행명, 계좌번호, 매칭여부, 만상_은행코드, 만상_개설번호) values ('국민', '7300', 'Y', '04', '02')")
+        StartDatabaseFixture.execute("insert into " & cls다나와상품정보.TBLNAME_다나와상품정보 & " (상품명, 상품코드, 매칭여부) values ('지우개', 'P-73', 'Y')")
+        StartDatabaseFixture.execute("insert into " & cls다나와매출주문서.TBLNAME_다나와매출주문서 & " (주문번호, 주문일자, 주문가격, 주문상태, 결제방법, 입금일자) values ('D-73', " & d & ", 500, '입금확인', '국민 7300', " & d & ")")
+        StartDatabaseFixture.execute("insert into " & cls다나와매출주문상품.TBLNAME_다나와매출주문상품 & " (주문번호, 상품명, 수량, 단가, 금액) values ('D-73', '지우개', 1, 500, 500)")
+        LoggedInScreenTests.권한("2400")
+        Dim 기록 As New List(Of String)
+        Dim 응답 As EventHandler = 대화상자응답(기록)
+        AddHandler Application.Idle, 응답
+        Dim f As New DanawaSalesForm
+        Dim str주문서 As String = cls다나와매출주문서.TBLNAME_다나와매출주문서
+        Try
+            f.Show()
+            f.chk전체승인.Checked = True
+            Assert.Equal("Y", f.spread매출주문서.ActiveSheet.Cells(0, 25).Text)
+            StartDatabaseFixture.execute("rename table " & str주문서 & " to 주문서_치움")
+            Try
+                호출(f, "process일괄처리")
+            Finally
+                StartDatabaseFixture.execute("rename table 주문서_치움 to " & str주문서)
+            End Try
+            Assert.DoesNotContain("일괄처리가 정상적으로 수행되었습니다.", 기록)
+        Finally
+            f.spread매출주문서.ActiveSheet.Cells(0, 25).Text = "" ' closes without asking to run the batch
+            f.Close()
+            RemoveHandler Application.Idle, 응답
+        End Try
+    End Sub
 End Class
