@@ -367,6 +367,8 @@ Public Class ProductInfoForm
         End If
         If b_success = True Then
             process검색()
+        Else
+            m_b오류발생 = True
         End If
     End Sub
 

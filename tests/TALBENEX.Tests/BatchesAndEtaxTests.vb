@@ -395,4 +395,24 @@ Public Class BatchesAndEtaxTests
             RemoveHandler Application.Idle, 응답
         End Try
     End Sub
+
+    <Fact>
+    Public Sub HubmecaAutoRegistration2711_AFailedRegistrationSetsTheErrorFlag()
+        ' An unmapped 허브메카 product whose code an own product already has: adding it to the master fails.
+        StartDatabaseFixture.execute("insert into " & cls허브메카상품정보.TBLNAME_허브메카상품정보 & " (상품코드, 상품제조사, 상품명, 매핑여부) values ('H-70', '삼성', '공유기', 'N')")
+        Dim 상품 As New cls상품마스터("") With {.상품코드 = "H-70", .상품명 = "기존상품", .창고번호 = 1}
+        Assert.True(상품.write상품마스터레코드(상품, DatabaseManager.cls기록종류.추가, False, False, False, False))
+        LoggedInScreenTests.권한("2711")
+        Dim 기록 As New List(Of String)
+        Dim 응답 As EventHandler = 대화상자응답(기록)
+        AddHandler Application.Idle, 응답
+        Dim f As New ProductInfoForm With {.m_b자동등록 = True}
+        Try
+            f.Show()
+        Finally
+            RemoveHandler Application.Idle, 응답
+            f.Dispose()
+        End Try
+        Assert.True(f.m_b오류발생, String.Join(" | ", 기록))
+    End Sub
 End Class
