@@ -593,7 +593,8 @@ exit_routine:
                 '
                 For i = 0 To .RowCount - 1
                     '
-                    If get매출품목정보(sale_item, i) = False Then
+                    b_ret = get매출품목정보(sale_item, i)
+                    If b_ret = False Then
                         GoTo exit_function
                     End If
                     b_ret = sale_item.write레코드(SCR_ID)

@@ -481,7 +481,8 @@ Public Class OrderSalesForm
 
             With spread매출상품.ActiveSheet
                 For row = 0 To .RowCount - 1
-                    If get매출품목정보(sale_item, row) = False Then
+                    bExist = get매출품목정보(sale_item, row)
+                    If bExist = False Then
                         Exit Try
                     End If
                     bExist = sale_item.write레코드(ScreenId)
