@@ -415,4 +415,40 @@ Public Class BatchesAndEtaxTests
         End Try
         Assert.True(f.m_b오류발생, String.Join(" | ", 기록))
     End Sub
+
+    <Fact>
+    Public Sub WithdrawAndCancel2400_RemovesTheOrdersOwnSlip()
+        ' Slips written directly: a paid order of yesterday, approved in one batch, then cancelled
+        ' (the cancel tick withdraws its approval) in the next.
+        Dim n방법 As Integer = g_작업환경.다나와매출관리_승인처리방법
+        g_작업환경.다나와매출관리_승인처리방법 = cls작업환경.연동몰승인처리방법_전표에직접등록
+        g_작업환경.set작업일자(Today.AddDays(-1))
+        Dim d As String = "'" & Today.AddDays(-1).ToString("yyyy-MM-dd") & "'"
+        StartDatabaseFixture.execute("insert into " & cls다나와은행계좌.TBLNAME_다나와은행계좌 & " (은행명, 계좌번호, 매칭여부, 만상_은행코드, 만상_개설번호) values ('국민', '5900', 'Y', '04', '02')")
+        StartDatabaseFixture.execute("insert into " & cls다나와상품정보.TBLNAME_다나와상품정보 & " (상품명, 상품코드, 매칭여부) values ('연필', 'P-59', 'Y')")
+        StartDatabaseFixture.execute("insert into " & cls다나와매출주문서.TBLNAME_다나와매출주문서 & " (주문번호, 주문일자, 주문가격, 주문상태, 결제방법, 입금일자) values ('D-59', " & d & ", 1000, '입금확인', '국민 5900', " & d & ")")
+        StartDatabaseFixture.execute("insert into " & cls다나와매출주문상품.TBLNAME_다나와매출주문상품 & " (주문번호, 상품명, 수량, 단가, 금액) values ('D-59', '연필', 1, 1000, 1000)")
+        Dim 전표 As String = "select 폐기여부 from " & cls전표.TBLNAME_전표 & " where 거래일자=" & d
+        LoggedInScreenTests.권한("2400")
+        Dim 응답 As EventHandler = 대화상자응답(New List(Of String))
+        AddHandler Application.Idle, 응답
+        Dim f As New DanawaSalesForm
+        Try
+            f.Show()
+            f.chk전체승인.Checked = True
+            호출(f, "process일괄처리")
+            Assert.Equal("N", StartDatabaseFixture.값(전표))
+            f.spread매출주문서.ActiveSheet.Cells(0, 11).Formula = "True"
+            호출(f, "process승인취소", 0, 11)
+            호출(f, "process일괄처리")
+            ' Its own slip is voided.
+            Assert.Equal("Y", StartDatabaseFixture.값(전표))
+            Assert.Equal("N/Y", StartDatabaseFixture.값("select concat(승인여부, '/', 취소여부) from " & cls다나와매출주문서.TBLNAME_다나와매출주문서 & " where 주문번호='D-59'"))
+        Finally
+            f.Close()
+            RemoveHandler Application.Idle, 응답
+            g_작업환경.다나와매출관리_승인처리방법 = n방법
+            g_작업환경.set작업일자(Today)
+        End Try
+    End Sub
 End Class
