@@ -151,14 +151,25 @@ Public Class cls유형자산관리대장
             sql += "전표번호       integer         not null,"
             sql += "전표종류       VARCHAR (2)     not null,"
             sql += "계정코드       VARCHAR (24)    not null,"
+            sql += "계정분류       VARCHAR (2)     NULL ,"
             sql += "유형자산종류   VARCHAR (32)    NULL ,"
             sql += "유형자산명칭   VARCHAR (128)   NULL ,"
-            ' g_strFloat is appended with no separator, so it must supply the column type and the
-            ' trailing comma.
+            sql += "관리번호       VARCHAR (32)    NULL ,"
+            sql += "명칭           VARCHAR (128)   NULL ,"
+            ' g_strFloat and g_strFloatQty are appended with no separator, so they must supply the
+            ' column type and the trailing comma.
+            sql += "수량           " + DatabaseManager.g_strFloatQty
             sql += "구입원가       " + DatabaseManager.g_strFloat
             sql += "연가치하락율   " + DatabaseManager.g_strFloat
             sql += "현재가격       " + DatabaseManager.g_strFloat
+            sql += "잔존가액       " + DatabaseManager.g_strFloat
+            sql += "내용연한       int             NULL DEFAULT 0,"
+            sql += "감가상각률     " + DatabaseManager.g_strFloat
             sql += "비고           VARCHAR (128)   NULL ,"
+            sql += "처분여부       VARCHAR (1)     NULL DEFAULT 'N',"
+            sql += "처분금액       " + DatabaseManager.g_strFloat
+            sql += "처분일자       datetime        NULL ,"
+            sql += "처분전표번호   int             NULL DEFAULT 0,"
             sql += "폐기여부       VARCHAR (1)     NULL DEFAULT 'N',"
             ' ID is part of the composite key and is also kept unique on its own.
             sql += "CONSTRAINT PK_유형자산관리대장 PRIMARY KEY (구입일자,전표번호,전표종류,계정코드,ID),"

@@ -1,6 +1,7 @@
 ''' <summary>
 ''' The base-info screens 6010 and 6170 save what their 추가/수정 buttons are given, and
-''' answer 엑셀파일로저장 behind the licence gate with the gate's own message.
+''' answer 엑셀파일로저장 behind the licence gate with the gate's own message. The asset register
+''' (3110) and the product category levels (6120) work from the row that their grid holds.
 ''' </summary>
 Public Class BaseInfoScreensTests
     Inherits LoggedInScreenTests
@@ -69,5 +70,20 @@ Public Class BaseInfoScreensTests
         Assert.Equal("N", StartDatabaseFixture.값("select 폐기여부 from " & cls창고정보.TBLNAME_창고정보 & " where 창고명='폐기창고'"))
         Assert.Empty(m_대화상자)
         f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AssetRegister_WritesAndUpdatesARowInTheTableItsCreateMakes()
+        Dim 자산 As New cls유형자산관리대장
+        자산.initAll()
+        With 자산
+            .구입일자 = Today : .전표번호 = 1 : .전표종류 = cls전표종류.매입 : .계정코드 = "212" : .계정분류 = "15"
+            .관리번호 = "A-1" : .명칭 = "복합기" : .수량 = 1 : .구입원가 = 500000
+        End With
+        Assert.True(자산.write레코드("", DatabaseManager.cls기록종류.추가))
+        자산.처분여부 = "Y" : 자산.처분금액 = "100000" : 자산.처분일자 = Today : 자산.처분전표번호 = 2
+        Assert.True(자산.write레코드("", DatabaseManager.cls기록종류.갱신))
+        Assert.Equal("Y", StartDatabaseFixture.값("select 처분여부 from " & cls유형자산관리대장.TBLNAME_유형자산관리대장 & " where 관리번호='A-1'"))
+        Assert.Empty(m_대화상자)
     End Sub
 End Class
