@@ -528,7 +528,8 @@ Public Class AssetLedgerForm
 
 
     ''' <summary>
-    ''' Reads only the purchase date (column 0) of the given row into m_유형자산관리대장.
+    ''' Reads the given row into m_유형자산관리대장, its columns as cls유형자산관리대장's COL_ indexes name
+    ''' them. 전표종류 and 계정과목 are held as name=code.
     ''' </summary>
     Private Sub getValuespread비유동자산(ByVal row As Integer)
         '------------------------------------------------------------------------------------
@@ -556,6 +557,29 @@ Public Class AssetLedgerForm
                 str거래일자 = "0001-01-01"
             End If
             m_유형자산관리대장.구입일자 = Date.Parse(str거래일자)
+            m_유형자산관리대장.전표번호 = cls공통.checknull(.Cells(row, cls유형자산관리대장.COL_전표번호).Text, "N")
+            m_유형자산관리대장.전표종류명 = cls공통.getSplitValue(Trim(.Cells(row, cls유형자산관리대장.COL_전표종류).Text), 0)
+            m_유형자산관리대장.전표종류 = cls공통.getSplitValue(Trim(.Cells(row, cls유형자산관리대장.COL_전표종류).Text), 1)
+            m_유형자산관리대장.계정명 = cls공통.getSplitValue(Trim(.Cells(row, cls유형자산관리대장.COL_계정과목).Text), 0)
+            m_유형자산관리대장.계정코드 = cls공통.getSplitValue(Trim(.Cells(row, cls유형자산관리대장.COL_계정과목).Text), 1)
+            m_유형자산관리대장.관리번호 = Trim(.Cells(row, cls유형자산관리대장.COL_관리번호).Text)
+            m_유형자산관리대장.명칭 = Trim(.Cells(row, cls유형자산관리대장.COL_명칭).Text)
+            m_유형자산관리대장.수량 = cls공통.checknull(.Cells(row, cls유형자산관리대장.COL_수량).Text, "D")
+            m_유형자산관리대장.구입원가 = cls공통.checknull(.Cells(row, cls유형자산관리대장.COL_구입원가).Text, "D")
+            m_유형자산관리대장.잔존가액 = cls공통.checknull(.Cells(row, cls유형자산관리대장.COL_잔존가액).Text, "D")
+            m_유형자산관리대장.내용연한 = CInt(CDbl(cls공통.checknull(.Cells(row, cls유형자산관리대장.COL_내용연한).Text, "D")))
+            m_유형자산관리대장.감가상각률 = cls공통.checknull(.Cells(row, cls유형자산관리대장.COL_상각률).Text, "D")
+            m_유형자산관리대장.처분여부 = Trim(.Cells(row, cls유형자산관리대장.COL_처분여부).Text)
+            m_유형자산관리대장.비고 = Trim(.Cells(row, cls유형자산관리대장.COL_비고).Text)
+            m_유형자산관리대장.처분금액 = cls공통.checknull(.Cells(row, cls유형자산관리대장.COL_처분금액).Text, "D")
+            str거래일자 = Trim(.Cells(row, cls유형자산관리대장.COL_처분일자).Text)
+            If str거래일자 = "" Then
+                str거래일자 = "0001-01-01"
+            End If
+            m_유형자산관리대장.처분일자 = Date.Parse(str거래일자)
+            m_유형자산관리대장.처분전표번호 = cls공통.checknull(.Cells(row, cls유형자산관리대장.COL_처분전표).Text, "N")
+            m_유형자산관리대장.폐기여부 = Trim(.Cells(row, cls유형자산관리대장.COL_폐기여부).Text)
+            m_유형자산관리대장.ID = cls공통.checknull(.Cells(row, cls유형자산관리대장.COL_ID).Text, "N")
         End With
 
     End Sub
@@ -584,13 +608,13 @@ Public Class AssetLedgerForm
             Exit Sub
         End If
 
-        If m_유형자산관리대장.전표번호 = 0 Then
-            Exit Sub
-        End If
-
         row = spread비유동자산.ActiveSheet.ActiveRowIndex
 
         Call getValuespread비유동자산(row)
+
+        If m_유형자산관리대장.전표번호 = 0 Then
+            Exit Sub
+        End If
 
         '전표종류에 따라서 처리를 분기한다.
         Select Case m_유형자산관리대장.전표종류

@@ -73,6 +73,42 @@ Public Class BaseInfoScreensTests
     End Sub
 
     <Fact>
+    Public Sub AssetLedgerForm_ShowsAndOpensTheVoucherOfTheRowMovedTo()
+        권한("3110") : 권한("2110")
+        ' The screen lists the account classes under 15; write계정대분류레코드 writes no 상위분류.
+        StartDatabaseFixture.execute("insert into " & cls계정대분류.TBLNAME_계정대분류 & " (계정대분류, 계정대분류명, 상위분류) values ('19', '유형자산', '15')")
+        Dim f As New AssetLedgerForm
+        f.Show()
+        대기()
+        Dim s = f.spread비유동자산.ActiveSheet
+        s.RowCount = 2
+        For r As Integer = 0 To 1
+            s.Cells(r, cls유형자산관리대장.COL_구입일자).Text = Today.ToShortDateString()
+            s.Cells(r, cls유형자산관리대장.COL_전표번호).Text = CStr(31 + r)
+            s.Cells(r, cls유형자산관리대장.COL_전표종류).Text = cls전표종류명.입금 & "=" & cls전표종류.입금
+            s.Cells(r, cls유형자산관리대장.COL_명칭).Text = "자산" & r
+        Next
+        f.spread비유동자산.GetType().GetMethod("UserMovedTo", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f.spread비유동자산, New Object() {1, 0})
+        Assert.Equal("자산1", f.ed명칭.Text)
+        Assert.Equal("32", f.ed전표번호.Text)
+        ' Space opens the row's voucher.
+        Dim 전표번호 As Integer = 0
+        Dim h As EventHandler = Sub(o As Object, e As EventArgs)
+                                   For Each v As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
+                                       If TypeOf v Is VoucherEntryForm Then 전표번호 = CType(v, VoucherEntryForm).m_전표번호 : v.Close()
+                                   Next
+                               End Sub
+        AddHandler Application.Idle, h
+        Try
+            f.GetType().GetMethod("spread비유동자산_keydown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, New Object() {Nothing, New KeyEventArgs(Keys.Space)})
+        Finally
+            RemoveHandler Application.Idle, h
+        End Try
+        Assert.Equal(32, 전표번호)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub AssetRegister_WritesAndUpdatesARowInTheTableItsCreateMakes()
         Dim 자산 As New cls유형자산관리대장
         자산.initAll()
