@@ -293,7 +293,7 @@ Partial Public Class DepartmentLevelForm
                 n = 1
                 For i = 0 To .RowCount - 1
                     j = CInt(cls공통.checknull(.Cells(i, COL_부서단계).Text, "N"))
-                    If j <> 0 Then
+                    If j >= n Then
                         n = j + 1
                     End If
                 Next

@@ -312,7 +312,7 @@ Public Class ProductCategoryLevelForm
                 idxNew = 1
                 For idx = 0 To .RowCount - 1
                     ReadItem = cls공통.checknull(.Cells(idx, COL_상품분류단계).Text, "N")
-                    If ReadItem <> 0 Then
+                    If ReadItem >= idxNew Then
                         idxNew = ReadItem + 1
                     End If
                 Next

@@ -122,4 +122,18 @@ Public Class BaseInfoScreensTests
         Assert.Equal("Y", StartDatabaseFixture.값("select 처분여부 from " & cls유형자산관리대장.TBLNAME_유형자산관리대장 & " where 관리번호='A-1'"))
         Assert.Empty(m_대화상자)
     End Sub
+
+    <Fact>
+    Public Sub ProductCategoryLevelForm_NumbersANewLevelPastTheHighestWhenSortedDescending()
+        Assert.True(New cls상품분류단계().writeDefault상품분류단계())
+        Dim f As New ProductCategoryLevelForm
+        f.Show()
+        대기()
+        Dim s = f.spread상품분류단계.ActiveSheet
+        Assert.Equal(3, s.RowCount)
+        s.SortRows(ProductCategoryLevelForm.COL_상품분류단계, False, True)
+        툴클릭(f, "추가")
+        Assert.Equal("4", s.Cells(3, ProductCategoryLevelForm.COL_상품분류단계).Text)
+        f.Close()
+    End Sub
 End Class
