@@ -317,6 +317,8 @@ bye:
             End With
 
             검사및기록()
+            ' 검사및기록 reads every row into m_cls카드내역, so the chosen row is read back for its ID.
+            getValueSpread(row)
             process거래내역에복사()
 
             If Common.g_작업환경.b로그기록여부_폐기 Then

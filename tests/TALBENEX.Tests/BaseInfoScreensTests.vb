@@ -137,3 +137,53 @@ Public Class BaseInfoScreensTests
         f.Close()
     End Sub
 End Class
+
+''' <summary>
+''' 6320, opened from 3030's 기초잔액등록 for a card, discards the row chosen. Its question is answered
+''' Yes here, without LoggedInScreenTests' timer, which closes a message box unanswered.
+''' </summary>
+Public Class CardOpeningBalanceTests
+    Implements IClassFixture(Of StartDatabaseFixture)
+
+    Public Sub New(ByVal fixture As StartDatabaseFixture)
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ko-KR")
+        g_작업환경.DB명 = StartDatabaseFixture.DB명
+        DatabaseManager.openDB도소매관리(g_odbcConnection, Now, False)
+        Assert.True(New frmLogin().login("tester", "pw"))
+        g_작업환경.set작업일자(Today)
+    End Sub
+
+    <Fact>
+    Public Sub Frm6320_DiscardsTheChosenOpeningRowNotTheLastOne()
+        Dim 카드 As New cls신용카드("") With {.카드구분 = cls카드구분.판매, .카드번호 = "9410-6320", .카드명 = "법인카드", .카드소유자 = "", .거래은행코드 = "",
+                                             .거래개설번호 = "", .승인전화번호 = "", .가맹점번호 = "", .비고 = "", .폐기여부 = "N"}
+        Assert.True(카드.write신용카드레코드(카드, DatabaseManager.cls기록종류.추가))
+        For n As Integer = 1 To 2
+            Dim 내역 As New cls카드내역("") With {.거래일자 = Today, .전표번호 = 6320 + n, .전표종류 = cls전표종류.매출, .거래처코드 = "C" & n,
+                .카드구분 = cls카드구분.판매, .카드번호 = "9410-6320", .적요 = "기초", .거래금액 = 1000 * n, .비고 = ""}
+            Assert.True(내역.write기초잔액2(""))
+        Next
+        Dim f As New frm6320 With {.m_카드구분 = cls카드구분.판매, .m_카드번호 = "9410-6320", .m_카드명 = "법인카드", .m_은행명 = ""}
+        f.Show()
+        Application.DoEvents()
+        Dim s = f.spread기초카드미입금내역.ActiveSheet
+        Assert.Equal(2, s.RowCount)
+        s.ActiveRowIndex = 0
+        Dim id As String = s.Cells(0, frm6320.COL_ID).Text
+        ' The question "폐기 하시겠습니까?" is answered Yes.
+        Dim 예 As EventHandler = Sub(o As Object, e As EventArgs)
+                                    For Each mb As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
+                                        If mb.Visible AndAlso mb.GetType().Name = "MessageBoxForm" Then mb.DialogResult = DialogResult.Yes : mb.Close()
+                                    Next
+                                End Sub
+        AddHandler Application.Idle, 예
+        Try
+            MenuScreensTests.툴(f, "폐기").PerformClick()
+        Finally
+            RemoveHandler Application.Idle, 예
+        End Try
+        Assert.Equal("Y", StartDatabaseFixture.값("select 폐기여부 from " & cls카드내역.TBLNAME_카드내역 & " where ID=" & id))
+        Assert.Equal("1", StartDatabaseFixture.값("select count(*) from " & cls카드내역.TBLNAME_카드내역 & " where 카드번호='9410-6320' and 폐기여부='Y'"))
+        f.Close()
+    End Sub
+End Class
