@@ -180,6 +180,9 @@ Public Class frmUpdate
                 nDnCount = 0
 ' A failed download jumps straight back here and retries at once, with no delay between attempts.
 L_다시받기:
+                ' A stop or close (the Closing handler sets m_bClosing) ends the loop before the next
+                ' request; files already downloaded stay in the update folder for the next run.
+                If clsPacket.m_bClosing Then Exit Function
                 bResult = upd.downloadFile(upd)
                 If bResult = False Then
                     nDnCount += 1

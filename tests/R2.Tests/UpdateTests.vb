@@ -89,4 +89,33 @@ Public Class UpdateTests
         f.m_upd.deleteFileFromUpdateDir()
         Assert.Equal(f.m_bytesData, File.ReadAllBytes(Path.Combine(f.m_strInstall, "data.bin")))
     End Sub
+
+    <Fact>
+    Public Sub StopDuringADownloadEndsIt()
+        ' processUpdate (the update button's work) in a second updater window on the session; its stop
+        ' click comes in through the log's DoEvents as the first file's download starts. The timer stands
+        ' in for the form's get-file timeout (timerGetFile) and answers dialogs.
+        File.Delete(Path.Combine(f.m_strInstall, "data.bin"))
+        Dim frm As New frmUpdate : frmUpdate.dlgMain = frm : frm.CreateControl()
+        Dim h = frm.Handle
+        Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+        GetType(frmUpdate).GetField("m_update", flags).SetValue(frm, f.m_upd)
+        AddHandler frm.Controls("txtBox").TextChanged, Sub() If frm.Controls("txtBox").Text.EndsWith("다운로드 중...") Then frm.Close()
+        Dim dialogs As New List(Of String)
+        Dim t As New Timer With {.Interval = 2000}
+        AddHandler t.Tick, Sub()
+                               clsPacket.m_bUpdateError = True
+                               For Each m As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
+                                   dialogs.Add(m.Text) : m.Close()
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            GetType(frmUpdate).GetMethod("processUpdate", flags).Invoke(frm, New Object() {f.m_upd, True})
+            Assert.Empty(dialogs)
+            Assert.False(File.Exists(Path.Combine(f.m_strInstall, "data.bin")))
+        Finally
+            t.Dispose() : clsPacket.m_bClosing = False : frmUpdate.dlgMain = f.m_frm
+        End Try
+    End Sub
 End Class
