@@ -33,8 +33,8 @@ Public Class AdminPasswordRegistrationForm
     Private Sub AdminPasswordRegistrationForm_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
 
         ' Blocks every close, including Me.Close(), until a save has been attempted; the form also
-        ' has no control box.
-        If Not m_b암호등록완료 Then
+        ' has no control box. Only Load's Me.Close() after a failed initForms goes through.
+        If Not m_b암호등록완료 And Not m_b오류발생 Then
             MsgBox("관리자 암호를 등록하지 않은 상태로 등록화면을 종료하려고 하였습니다." & vbCrLf & _
                     "관리자 암호를 입력한 후 <확인> 버튼을 클릭하여주십시오.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly)
             e.Cancel = True
