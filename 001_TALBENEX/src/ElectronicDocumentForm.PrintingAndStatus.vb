@@ -590,8 +590,9 @@ REDO:
         objEB = New EB_CONNECTORLib.EB_Connector
 
         frm.setMsg("전자세금계산서 상태 수신 중...", False, False)
-        frm.setRightPostion(_instance.Left, _instance.Top, _instance.Width)
-        frm.Show()
+        ' The form is read and the window shown on the form's thread, which then pumps the window.
+        _instance.Invoke(New MethodInvoker(Sub() frm.setRightPostion(_instance.Left, _instance.Top, _instance.Width)))
+        _instance.Invoke(New MethodInvoker(AddressOf frm.Show))
         System.Windows.Forms.Application.DoEvents()
 
         sBizNo = cls공통.checknull(g_작업환경.회사정보.사업자번호, "S").Replace("-", "")
@@ -678,9 +679,16 @@ REDO:
         Catch ex As Exception
             Common.disErrMsg(ScreenId, "전자세금계산서 상태 수신중 오류가 발생하였습니다.", ex, 0)
         Finally
-            frm.Hide()
-            frm.Close()
-            frm.Dispose()
+            ' A window shown on the form's thread is closed there too.
+            If frm.IsHandleCreated Then
+                frm.BeginInvoke(New MethodInvoker(Sub()
+                                                      frm.Hide()
+                                                      frm.Close()
+                                                      frm.Dispose()
+                                                  End Sub))
+            Else
+                frm.Dispose()
+            End If
             m_bRunEBStatusCheckThread = False
         End Try
     End Sub
