@@ -164,10 +164,10 @@ Partial Public Class VoucherForm
         Try
         m_bRunEBStatusCheckThread = True
         v_frm0092.setMsg("전자세금계산서 상태 수신 중...", False, False)
-        ' The progress form is placed relative to the voucher form, which is read from the worker
-        ' thread.
-        v_frm0092.setRightPostion(_selfForm.Left, _selfForm.Top, _selfForm.Width)
-        v_frm0092.Show()
+        ' The progress form is placed relative to the voucher form and shown on the voucher form's
+        ' thread, which reads the form and then pumps the window.
+        _selfForm.Invoke(New MethodInvoker(Sub() v_frm0092.setRightPostion(_selfForm.Left, _selfForm.Top, _selfForm.Width)))
+        _selfForm.Invoke(New MethodInvoker(AddressOf v_frm0092.Show))
         Application.DoEvents()
 
         Dim i As Integer, v_result As Boolean
@@ -258,8 +258,15 @@ Partial Public Class VoucherForm
         Catch ex As Exception
             Debug.WriteLine(ex.ToString())
         Finally
-            v_frm0092.Close()
-            v_frm0092.Dispose()
+            ' A window shown on the voucher form's thread is closed there too.
+            If v_frm0092.IsHandleCreated Then
+                v_frm0092.BeginInvoke(New MethodInvoker(Sub()
+                                                            v_frm0092.Close()
+                                                            v_frm0092.Dispose()
+                                                        End Sub))
+            Else
+                v_frm0092.Dispose()
+            End If
             m_bRunEBStatusCheckThread = False
             _selfForm.m_ev문서상태수신.Set()   '이벤트 신호상태로 설정 - 일단의 처리가 완료되었음
         End Try
