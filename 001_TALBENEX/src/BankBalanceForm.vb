@@ -417,7 +417,7 @@ next_page:
                 text = text + ", 총예금잔액: " + lb총예금잔액.Text + g_작업환경.화폐단위
                 e.Graphics.DrawString(text, font거래처, brush, x1, y1)
 
-                text = "기준일: " + g_작업환경.작업일자.ToShortDateString
+                text = "기준일: " + dt기준일자.Value.ToShortDateString
                 sz = e.Graphics.MeasureString(text, font거래처)
                 x1 = base_x + mm2unit(HorizontalMargin) - sz.Width
                 e.Graphics.DrawString(text, font거래처, brush, x1, y1)
