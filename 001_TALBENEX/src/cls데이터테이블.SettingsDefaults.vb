@@ -220,6 +220,7 @@ Partial Public Class cls데이터테이블
             _oleDbReader.Close()
 
         Catch ex As Exception
+            writeDefaultData_화면정보 = False
         End Try
 
         resetcmd()
@@ -552,6 +553,7 @@ Partial Public Class cls데이터테이블
             _oleDbReader.Close()
 
         Catch ex As Exception
+            writeDefaultData_환경설정 = False
         End Try
 
 getend:

@@ -145,6 +145,20 @@ Public Class DataFaultsTests
     End Sub
 
     <Fact>
+    Public Sub AFailedScreenInfoCopyLeavesTheScreenTableAsItWas()
+        ' The copy empties the table first; a row it cannot write rolls the whole copy back.
+        Dim str건수 As String = "SELECT COUNT(*) FROM " & cls화면정보.TBLNAME_화면정보
+        Dim n As String = StartDatabaseFixture.값(str건수)
+        StartDatabaseFixture.execute("ALTER TABLE " & cls화면정보.TBLNAME_화면정보 & " CHANGE 비고 비고x varchar(128) NULL")
+        Try
+            Assert.False(New cls데이터테이블("").기본화면정보복사(""))
+        Finally
+            StartDatabaseFixture.execute("ALTER TABLE " & cls화면정보.TBLNAME_화면정보 & " CHANGE 비고x 비고 varchar(128) NULL")
+        End Try
+        Assert.Equal(n, StartDatabaseFixture.값(str건수))
+    End Sub
+
+    <Fact>
     Public Sub TheCreditLimitTableKeepsTheOrderSmsFlag()
         Dim 여신 As New cls거래처여신한도("") With {.거래처코드 = "C47"}
         Assert.True(여신.update발주SMS발송여부("1"))
