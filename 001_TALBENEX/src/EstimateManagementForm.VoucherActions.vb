@@ -315,22 +315,24 @@ Partial Public Class EstimateManagementForm
                 Me.m_전표.전표번호 = Me.m_전표.타사업장전표번호
 
                 '//타사업장의 매출전표 조회
-                If Me.m_전표.read레코드 AndAlso Me.m_전표.delete전표(ScreenId, False) = True Then
-                    Select Case Me.m_전표.전표종류
-                        ' Tax invoice ledger rows exist only for purchase and sales vouchers.
-                        ' For other types only the voucher itself is deleted.
-                        Case cls전표종류.매입, cls전표종류.매출
-                            dba.DB명 = Me.m_전표.DB명
-                            dba.DB소유자 = Me.m_전표.DB소유자
-                            Call dba.delete레코드BY전표번호(Me.m_전표.거래일자, Me.m_전표.전표번호)
-                    End Select
-                Else
-                    ' A partner voucher that is not deleted rolls this branch's delete back too,
-                    ' and the row stays.
-                    m_폐기전표.copyTo(Me.m_전표)
-                    rollbackTrans()
-                    b계산서대장삭제 = False
-                    GoTo endsub
+                If Me.m_전표.read레코드 Then
+                    If Me.m_전표.delete전표(ScreenId, False) = True Then
+                        Select Case Me.m_전표.전표종류
+                            ' Tax invoice ledger rows exist only for purchase and sales vouchers.
+                            ' For other types only the voucher itself is deleted.
+                            Case cls전표종류.매입, cls전표종류.매출
+                                dba.DB명 = Me.m_전표.DB명
+                                dba.DB소유자 = Me.m_전표.DB소유자
+                                Call dba.delete레코드BY전표번호(Me.m_전표.거래일자, Me.m_전표.전표번호)
+                        End Select
+                    Else
+                        ' A partner voucher that is not deleted rolls this branch's delete back too,
+                        ' and the row stays.
+                        m_폐기전표.copyTo(Me.m_전표)
+                        rollbackTrans()
+                        b계산서대장삭제 = False
+                        GoTo endsub
+                    End If
                 End If
 
                 ' This puts this branch's voucher back into m_전표, so the screen and later actions
