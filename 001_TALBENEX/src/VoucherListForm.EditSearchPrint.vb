@@ -282,8 +282,8 @@ Partial Public Class VoucherListForm
                                 .비고 += "/" + dlg폐기사유.ed폐기사유.Text
                                 .update비고("")
                             End With
-                            ' A failed partner read or delete does not abort; the own-site discard
-                            ' still commits.
+                            ' A failed partner delete skips the commit, and the rollback after End
+                            ' Try takes back the own-site discard too.
                             If Me.m_전표.delete전표(SCR_ID, False) Then
                                 Select Case Me.m_전표.전표종류
                                     Case cls전표종류.매입, cls전표종류.매출
@@ -292,6 +292,9 @@ Partial Public Class VoucherListForm
                                         cls계산서.delete레코드BY전표번호(Me.m_전표.거래일자, Me.m_전표.전표번호)
 
                                 End Select
+                            Else
+                                m_전표copy.copyTo(Me.m_전표)
+                                Exit Try
                             End If
                         End If
                         m_전표copy.copyTo(Me.m_전표)
