@@ -26,7 +26,8 @@ Public Class PasswordSetupForm
     End Sub
 
     Private Sub PasswordSetupForm_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        If m_b암호등록완료 = False Then
+        ' Only Load's Me.Close() after a failed initForms goes through before a save.
+        If m_b암호등록완료 = False And m_b오류발생 = False Then
             MsgBox("DB서버 암호를 등록하지 않은 상태로 등록화면을 종료하려고 하였습니다." & vbCrLf & _
                    "DB서버 암호를 입력한 후 <확인> 버튼을 클릭하여주십시오.", MsgBoxStyle.Exclamation)
             e.Cancel = True     '종료 취소
