@@ -362,9 +362,9 @@ Partial Public Class VoucherListForm
         With frm0092
             .setMsg("전자세금계산서 상태 수신 중...", False, False)
             ' The progress window is placed relative to the list form, read through the shared
-            ' m_frmMe.
-            .setRightPostion(m_frmMe.Left, m_frmMe.Top, m_frmMe.Width)
-            .Show()
+            ' m_frmMe, and shown on the list form's thread, which then pumps the window.
+            m_frmMe.Invoke(New MethodInvoker(Sub() frm0092.setRightPostion(m_frmMe.Left, m_frmMe.Top, m_frmMe.Width)))
+            m_frmMe.Invoke(New MethodInvoker(AddressOf frm0092.Show))
             Application.DoEvents()
         End With
 
@@ -474,8 +474,15 @@ Partial Public Class VoucherListForm
             Debug.WriteLine(ex.ToString())
         Finally
             '안내창 제거
-            frm0092.Close()
-            frm0092.Dispose()
+            ' A window shown on the list form's thread is closed there too.
+            If frm0092.IsHandleCreated Then
+                frm0092.BeginInvoke(New MethodInvoker(Sub()
+                                                          frm0092.Close()
+                                                          frm0092.Dispose()
+                                                      End Sub))
+            Else
+                frm0092.Dispose()
+            End If
 
             ' Cleared before the event is set, so a waiter that wakes up sees the run as finished.
             m_bRunEBStatusCheckThread = False
