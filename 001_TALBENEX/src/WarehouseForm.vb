@@ -500,6 +500,7 @@ Public Class WarehouseForm
 		With spread창고.ActiveSheet
 			row = .ActiveRowIndex
 			col = .ActiveColumnIndex
+			str = Trim(.Cells(row, col).Text)
 
 			Select Case col
 				Case 2
@@ -531,7 +532,7 @@ Public Class WarehouseForm
 				Case 8
 					.Cells(row, 16).Text = "Y"
 
-					If row >= .RowCount Then
+					If row >= .RowCount - 1 Then
 						process추가()
 					Else
 						row = row + 1

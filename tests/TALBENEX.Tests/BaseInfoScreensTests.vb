@@ -73,6 +73,26 @@ Public Class BaseInfoScreensTests
     End Sub
 
     <Fact>
+    Public Sub WarehouseForm_FlagsANamedRowAndAddsARowAfterTheLastColumnOfTheLastRow()
+        Dim f As WarehouseForm = CType(메뉴("6012"), WarehouseForm)
+        툴클릭(f, "추가")
+        Dim s = f.spread창고.ActiveSheet
+        Dim row As Integer = s.RowCount - 1
+        ' Finishing the name marks the row modified and moves on to the next column.
+        s.Cells(row, 2).Text = "부산창고"
+        f.spread창고.EditMode = False
+        Assert.Equal("Y", s.Cells(row, 16).Text)
+        Assert.Equal(3, s.ActiveColumnIndex)
+        ' Finishing the last column of the last row adds a row and moves to it.
+        s.SetActiveCell(row, 8)
+        f.spread창고.EditMode = True
+        f.spread창고.EditMode = False
+        Assert.Equal(row + 2, s.RowCount)
+        Assert.Equal(row + 1, s.ActiveRowIndex)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub AssetLedgerForm_ShowsAndOpensTheVoucherOfTheRowMovedTo()
         권한("3110") : 권한("2110")
         ' The screen lists the account classes under 15; write계정대분류레코드 writes no 상위분류.
