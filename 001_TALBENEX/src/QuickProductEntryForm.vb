@@ -555,7 +555,7 @@ Public Class QuickProductEntryForm
                         If InStr(cls공통.getSplitValue(CStr(cb상품분류.Items(i)), 0), str분류명, CompareMethod.Binary) <> 0 Then
                             cb상품분류.SelectedIndex = i
 
-                            cb상품분류.SelectedText = str분류명
+                            cb상품분류.Text = CStr(cb상품분류.Items(i))
 
                             Exit Sub
                         End If

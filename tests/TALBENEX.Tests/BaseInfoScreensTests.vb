@@ -144,6 +144,33 @@ Public Class BaseInfoScreensTests
     End Sub
 
     <Fact>
+    Public Sub QuickProductEntryForm_KeepsTheCodeOfTheCategoryChosenByName()
+        권한("6140")
+        Dim f As New QuickProductEntryForm
+        f.Show()
+        대기()
+        f.cb상품분류.Text = "임시"
+        ' The category dialog returns the name of the category chosen.
+        Dim 선택 As EventHandler = Sub(o As Object, e As EventArgs)
+                                     For Each d As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
+                                         If TypeOf d Is ProductCategoryForm AndAlso d.Visible Then
+                                             CType(d, ProductCategoryForm).m_str상품분류명 = cls상품분류.임시분류명
+                                             CType(d, ProductCategoryForm).m_bSelected = True
+                                             d.Close()
+                                         End If
+                                     Next
+                                 End Sub
+        AddHandler Application.Idle, 선택
+        Try
+            호출(f, "cb상품분류_KeyDown", f.cb상품분류, New KeyEventArgs(Keys.Enter))
+        Finally
+            RemoveHandler Application.Idle, 선택
+        End Try
+        Assert.Equal(cls상품분류.임시분류명 & "=" & cls상품분류.임시분류코드, f.cb상품분류.Text)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub ProductCategoryLevelForm_NumbersANewLevelPastTheHighestWhenSortedDescending()
         Assert.True(New cls상품분류단계().writeDefault상품분류단계())
         Dim f As New ProductCategoryLevelForm
