@@ -413,6 +413,7 @@ Partial Public Class OpenMarketProductForm
                 Call DatabaseManager.rollbackTrans()
             End If
             b트랜 = False
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
         End Try
 
         If b트랜 And (Not b성공여부) Then
@@ -456,6 +457,7 @@ Partial Public Class OpenMarketProductForm
                 Call DatabaseManager.rollbackTrans()
             End If
             b트랜 = False
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
         End Try
 
         If b트랜 And (Not b성공여부) Then
@@ -499,6 +501,7 @@ Partial Public Class OpenMarketProductForm
                 Call DatabaseManager.rollbackTrans()
             End If
             b트랜 = False
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
         End Try
 
         If b트랜 And (Not b성공여부) Then
@@ -543,6 +546,7 @@ Partial Public Class OpenMarketProductForm
                 Call DatabaseManager.rollbackTrans()
             End If
             b트랜 = False
+            disErrMsg(ScreenId, "오류가 발생되었습니다.", ex, 0)
         End Try
 
         If b트랜 And (Not b성공여부) Then

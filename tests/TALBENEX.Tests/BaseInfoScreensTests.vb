@@ -171,6 +171,27 @@ Public Class BaseInfoScreensTests
     End Sub
 
     <Fact>
+    Public Sub OpenMarketProductForm_ShowsTheErrorOfAFailedUnlink()
+        권한("2721")
+        Dim f As New OpenMarketProductForm With {.m_str오픈마켓번호 = "01"}
+        f.Show()
+        대기()
+        m_대화상자.Clear()
+        ' A product master field name that the database does not have: the update fails.
+        Dim 필드정보 = g_작업환경.m_cls상품마스터_필드정보
+        Dim 상품코드 As String = 필드정보.상품코드
+        필드정보.상품코드 = "없는상품코드"
+        Try
+            호출(f, "process전체매칭해제")
+        Finally
+            필드정보.상품코드 = 상품코드
+        End Try
+        대기()
+        Assert.Single(m_대화상자)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub ProductCategoryLevelForm_NumbersANewLevelPastTheHighestWhenSortedDescending()
         Assert.True(New cls상품분류단계().writeDefault상품분류단계())
         Dim f As New ProductCategoryLevelForm
