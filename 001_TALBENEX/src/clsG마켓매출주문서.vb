@@ -1001,9 +1001,9 @@ Public Class clsG마켓매출주문서
                     With cls매출주문상품
                         .주문번호 = 주문번호
                         .상품명 = 입금자명
-                        .수량 = CType(cls공통.getSplitValue(Trim(수량), " ", 0), Double)
-                        .단가 = cls공통.checknull(단가, "D")
-                        .금액 = cls공통.checknull(결제금액, "D")
+                        .수량 = CType(cls공통.getSplitValue(Trim(결제금액), " ", 0), Double)
+                        .단가 = cls공통.checknull(주문자아이디, "D")
+                        .금액 = cls공통.checknull(배송방법, "D")
                         .부가세포함여부 = "N"
                         If b부가세포함단가 Then
                             .부가세포함여부 = "Y"

@@ -275,6 +275,29 @@ Public Class ShopImportTests
         Assert.Equal("15000", StartDatabaseFixture.값("select cast(sum(합계금액) as signed) from " & cls오픈마켓매출주문상품.TBLNAME_오픈마켓매출주문상품 & " where 주문번호='O-69'"))
     End Sub
 
+    <Fact>
+    Public Sub GmarketImportExcel_ProductLineTakesItsOwnQuantityAndPrice()
+        ' A G마켓 order sheet: the order, then its product line, whose 입금자명, 결제금액, 주문자아이디
+        ' and 배송방법 hold the product, its quantity, unit price and amount.
+        clsG마켓매출주문서.createDB테이블("") : clsG마켓매출주문상품.createDB테이블("") : clsG마켓상품정보.createDB테이블("") : clsG마켓은행계좌.createDB테이블("")
+        Dim 제목 As String() = {"주문번호", "주문일자", "주문자명", "입금자명", "주문자아이디", "결제방법", "결제금액", "입금일자", "주문상태", "배송방법",
+            "주문자이메일", "주문자전화", "주문자핸드폰", "수령인성명", "수령인전화", "수령인핸드폰", "우편번호", "수령인주소", "주문자메모", "배송메모"}
+        Dim 행 As String()() = {New String() {"G-81", Today.ToString("yyyy-MM-dd"), "김철수", "김철수", "kim01", "국민 811", "2000", "", "입금대기", "택배"},
+            New String() {"G-81", Today.ToString("yyyy-MM-dd"), "(주문 상품)", "볼펜", "1000", "", "2", "", "", "2000"}}
+        Dim strFile As String = Path.Combine(Path.GetTempPath(), "G마켓주문81.xls")
+        Dim spread As New FarPoint.Win.Spread.FpSpread
+        spread.Sheets.Add(New FarPoint.Win.Spread.SheetView With {.SheetName = "G마켓주문81", .ColumnCount = 제목.Length, .RowCount = 3})
+        For c As Integer = 0 To 제목.Length - 1
+            spread.ActiveSheet.Cells(0, c).Text = 제목(c)
+            For r As Integer = 0 To 1
+                If c < 행(r).Length Then spread.ActiveSheet.Cells(r + 1, c).Text = 행(r)(c)
+            Next
+        Next
+        spread.SaveExcel(strFile)
+        Assert.True(New clsG마켓매출주문서("").importExcel(strFile), String.Join(" | ", m_대화상자.ToArray()))
+        Assert.Equal("2/1000/2000", StartDatabaseFixture.값("select concat(cast(수량 as signed), '/', cast(단가 as signed), '/', cast(금액 as signed)) from " & clsG마켓매출주문상품.TBLNAME_G마켓매출주문상품 & " where 주문번호='G-81' and 상품명='볼펜'"))
+    End Sub
+
     ''' <summary>A file of the shop's folder: tab-separated ("|" here), the first line the column labels.</summary>
     Private Shared Sub 파일(ByVal strShop As String, ByVal name As String, ParamArray lines As String())
         File.WriteAllLines(Path.Combine(strShop, name), lines.Select(Function(l) l.Replace("|", vbTab)))
