@@ -1746,6 +1746,8 @@ table_exit:
                             .주문상태 = checknull(spread.ActiveSheet.GetValue(r, EXCEL_COL_LIST2.진행상태), "S").Replace("&nbsp;", "")
 
                             .결제종류 = checknull(spread.ActiveSheet.GetValue(r, EXCEL_COL_LIST2.결제종류), "S").Replace("&nbsp;", "")
+                            .은행명 = ""
+                            .결제방법 = ""
                             Select Case .결제종류
                                 Case "무통장입금"
 

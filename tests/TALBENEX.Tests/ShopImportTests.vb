@@ -298,6 +298,28 @@ Public Class ShopImportTests
         Assert.Equal("2/1000/2000", StartDatabaseFixture.값("select concat(cast(수량 as signed), '/', cast(단가 as signed), '/', cast(금액 as signed)) from " & clsG마켓매출주문상품.TBLNAME_G마켓매출주문상품 & " where 주문번호='G-81' and 상품명='볼펜'"))
     End Sub
 
+    <Fact>
+    Public Sub DanawaImportHTML_AnOrderPaidOtherwiseKeepsNoEarlierBankAccount()
+        ' The new 다나와 list: D-85a paid into a bank account, then D-85b paid by phone.
+        Dim strFile As String = Path.Combine(Path.GetTempPath(), "다나와주문85-" & Process.GetCurrentProcess().Id & ".html")
+        Dim d As String = Today.ToString("yyyy-MM-dd")
+        File.WriteAllLines(strFile, {"<table>",
+            "<tr><td>주문키</td><td>주문일시</td><td>결제일시</td><td>결제종류</td><td>입금계좌</td><td>주문자명</td><td>주문상품명</td><td>단가</td><td>구매갯수</td></tr>",
+            "<tr><td>D-85a</td><td>" & d & "</td><td>" & d & "</td><td>무통장입금</td><td>[국민]851-85(다나와)</td><td>김철수</td><td>볼펜</td><td>1000</td><td>1</td></tr>",
+            "<tr><td>D-85b</td><td>" & d & "</td><td>" & d & "</td><td>휴대폰결제</td><td></td><td>이영희</td><td>공책</td><td>2000</td><td>1</td></tr>",
+            "</table>"}, Text.Encoding.Default)
+        Try
+            Dim spread As New FarPoint.Win.Spread.FpSpread
+            spread.Sheets.Add(New FarPoint.Win.Spread.SheetView With {.ColumnCount = 9})
+            Assert.True(New cls다나와매출주문서("").importHTML(spread, strFile), String.Join(" | ", m_대화상자.ToArray()))
+            Dim str결제방법 As String = "select concat('[', 결제방법, ']') from " & cls다나와매출주문서.TBLNAME_다나와매출주문서 & " where 주문번호="
+            Assert.Equal("[국민 851-85]", StartDatabaseFixture.값(str결제방법 & "'D-85a'"))
+            Assert.Equal("[]", StartDatabaseFixture.값(str결제방법 & "'D-85b'"))
+        Finally
+            File.Delete(strFile)
+        End Try
+    End Sub
+
     ''' <summary>A file of the shop's folder: tab-separated ("|" here), the first line the column labels.</summary>
     Private Shared Sub 파일(ByVal strShop As String, ByVal name As String, ParamArray lines As String())
         File.WriteAllLines(Path.Combine(strShop, name), lines.Select(Function(l) l.Replace("|", vbTab)))
