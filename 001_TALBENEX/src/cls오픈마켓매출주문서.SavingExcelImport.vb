@@ -486,7 +486,11 @@ Partial Public Class cls오픈마켓매출주문서
                     .수량 = Me.수량
                     .단가 = Me.단가
                     .합계금액 = Me.주문금액
-                    .공급가액 = cls작업환경.round_internal(.합계금액 / (100 + Common.g_작업환경.d부가세율) * 100)
+                    If b부가세포함단가 Then
+                        .공급가액 = cls작업환경.round_internal(.합계금액 / (100 + Common.g_작업환경.d부가세율) * 100)
+                    Else
+                        .공급가액 = .합계금액
+                    End If
                     .세액 = .합계금액 - .공급가액
                     .부가세포함여부 = "N"
                     If b부가세포함단가 Then

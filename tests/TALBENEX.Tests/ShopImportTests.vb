@@ -320,6 +320,29 @@ Public Class ShopImportTests
         End Try
     End Sub
 
+    ''' <summary>An open-market (G마켓) order sheet of one order, as cls오픈마켓매출주문서.importExcel reads it.</summary>
+    Private Shared Function 오픈마켓주문시트(ByVal 이름 As String, ByVal 주문번호 As String, ByVal 배송일 As String) As String
+        Dim 제목 As String() = {"주문번호", "체결번호", "체결일", "주문금액", "구매자명", "구매자연락처1", "구매자연락처2", "수취인명", "수취인연락처1", "수취인연락처2",
+            "배송지우편번호", "배송지", "입금예정자", "주문자아이디", "결제카드계좌", "세금계산서요청여부", "배송비형태", "배송상태", "배송일", "택배사", "송장번호", "G마켓메모", "구매자메모"}
+        Dim 행 As String() = {주문번호, 주문번호, Today.ToString("yyyy-MM-dd"), "11000", "김철수", "", "", "김철수", "", "", "", "", "김철수", "kim01", "국민 100", "N", "선불", "", 배송일}
+        Dim strFile As String = Path.Combine(Path.GetTempPath(), 이름 & ".xls")
+        Dim spread As New FarPoint.Win.Spread.FpSpread
+        spread.Sheets.Add(New FarPoint.Win.Spread.SheetView With {.SheetName = 이름, .ColumnCount = 제목.Length, .RowCount = 2})
+        For c As Integer = 0 To 제목.Length - 1
+            spread.ActiveSheet.Cells(0, c).Text = 제목(c)
+            If c < 행.Length Then spread.ActiveSheet.Cells(1, c).Text = 행(c)
+        Next
+        spread.SaveExcel(strFile)
+        Return strFile
+    End Function
+
+    <Fact>
+    Public Sub OpenMarketImportExcel_PricesWithoutVATKeepTheWholeAmountAsSupply()
+        Dim strFile As String = 오픈마켓주문시트("오픈마켓주문86", "O-86", Today.ToString("yyyy-MM-dd"))
+        Assert.True(New cls오픈마켓매출주문서("").importExcel(strFile, False, False), String.Join(" | ", m_대화상자.ToArray()))
+        Assert.Equal("11000/0/N", StartDatabaseFixture.값("select concat(cast(공급가액 as signed), '/', cast(세액 as signed), '/', 부가세포함여부) from " & cls오픈마켓매출주문상품.TBLNAME_오픈마켓매출주문상품 & " where 주문번호='O-86'"))
+    End Sub
+
     ''' <summary>A file of the shop's folder: tab-separated ("|" here), the first line the column labels.</summary>
     Private Shared Sub 파일(ByVal strShop As String, ByVal name As String, ParamArray lines As String())
         File.WriteAllLines(Path.Combine(strShop, name), lines.Select(Function(l) l.Replace("|", vbTab)))
