@@ -446,6 +446,7 @@ Partial Public Class cls오픈마켓매출주문서
 
                     sDate = cls공통.checknull(drR("배송일"), "S")
                     sDate = sDate.Replace("/", "-")
+                    If sDate = "" Then sDate = "0001-01-01"
                     .배송일자 = Date.Parse(sDate)
                     .배송회사 = cls공통.checknull(drR("택배사"), "S")
                     .송장번호 = cls공통.checknull(drR("송장번호"), "S")

@@ -343,6 +343,13 @@ Public Class ShopImportTests
         Assert.Equal("11000/0/N", StartDatabaseFixture.값("select concat(cast(공급가액 as signed), '/', cast(세액 as signed), '/', 부가세포함여부) from " & cls오픈마켓매출주문상품.TBLNAME_오픈마켓매출주문상품 & " where 주문번호='O-86'"))
     End Sub
 
+    <Fact>
+    Public Sub OpenMarketImportExcel_TakesAnOrderNotShippedYet()
+        Dim strFile As String = 오픈마켓주문시트("오픈마켓주문87", "O-87", "")
+        Assert.True(New cls오픈마켓매출주문서("").importExcel(strFile), String.Join(" | ", m_대화상자.ToArray()))
+        Assert.Equal("1", StartDatabaseFixture.값("select count(*) from " & cls오픈마켓매출주문서.TBLNAME_오픈마켓매출주문서 & " where 주문번호='O-87' and 배송일자 is null"))
+    End Sub
+
     ''' <summary>A file of the shop's folder: tab-separated ("|" here), the first line the column labels.</summary>
     Private Shared Sub 파일(ByVal strShop As String, ByVal name As String, ParamArray lines As String())
         File.WriteAllLines(Path.Combine(strShop, name), lines.Select(Function(l) l.Replace("|", vbTab)))
