@@ -1014,6 +1014,9 @@ Public Class clsG마켓매출주문서
                         Else
                             importExcel = .write레코드(DatabaseManager.cls기록종류.추가, False)
                         End If
+                        If Not importExcel Then
+                            Exit Try
+                        End If
 
                         '   상품정보 처리
                         cls상품정보.상품명 = .상품명

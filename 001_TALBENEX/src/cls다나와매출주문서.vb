@@ -1074,6 +1074,9 @@ Public Class cls다나와매출주문서
                         Else
                             bResult = .write레코드(cls기록종류.추가, False)
                         End If
+                        If (bResult = False) Then
+                            Exit Try
+                        End If
 
                         '상품별 주문 가격
                         cls임시다나와상품정보.상품명 = .상품명
