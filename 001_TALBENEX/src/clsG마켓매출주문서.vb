@@ -1070,6 +1070,7 @@ Public Class clsG마켓매출주문서
                 rollbackTrans()
             End If
             bTrans = False
+            importExcel = False
             resetodbcCmd(cmd, dataReader)
             disErrMsg(scrid, "오류가 발생되었습니다.", ex, 0)
         End Try

@@ -1139,6 +1139,7 @@ Public Class cls다나와매출주문서
                 rollbackTrans()
             End If
             bTrans = False
+            bResult = False
             resetodbcCmd(odbccmd, odbcDR)
             disErrMsg(scrid, , ex, 0)
 

@@ -536,6 +536,7 @@ Partial Public Class cls오픈마켓매출주문서
             If bTrans Then Call DatabaseManager.rollbackTrans()
 
             bTrans = False
+            mainflag = False
             Call DatabaseManager.resetodbcCmd(cmd, dr)
             Call Common.disErrMsg(Me.scrid, "오류가 발생되었습니다.", ex, 0)
         End Try

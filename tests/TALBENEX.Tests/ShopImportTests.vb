@@ -299,6 +299,24 @@ Public Class ShopImportTests
     End Sub
 
     <Fact>
+    Public Sub GmarketImportExcel_ARowWithoutAnOrderDateIsNotReportedAsImported()
+        clsG마켓매출주문서.createDB테이블("") : clsG마켓매출주문상품.createDB테이블("") : clsG마켓상품정보.createDB테이블("") : clsG마켓은행계좌.createDB테이블("")
+        Dim 제목 As String() = {"주문번호", "주문일자", "주문자명", "입금자명", "주문자아이디", "결제방법", "결제금액", "입금일자", "주문상태", "배송방법",
+            "주문자이메일", "주문자전화", "주문자핸드폰", "수령인성명", "수령인전화", "수령인핸드폰", "우편번호", "수령인주소", "주문자메모", "배송메모"}
+        Dim 행 As String() = {"G-82", "", "김철수", "김철수", "kim01", "국민 821", "2000"}
+        Dim strFile As String = Path.Combine(Path.GetTempPath(), "G마켓주문82.xls")
+        Dim spread As New FarPoint.Win.Spread.FpSpread
+        spread.Sheets.Add(New FarPoint.Win.Spread.SheetView With {.SheetName = "G마켓주문82", .ColumnCount = 제목.Length, .RowCount = 2})
+        For c As Integer = 0 To 제목.Length - 1
+            spread.ActiveSheet.Cells(0, c).Text = 제목(c)
+            If c < 행.Length Then spread.ActiveSheet.Cells(1, c).Text = 행(c)
+        Next
+        spread.SaveExcel(strFile)
+        Assert.False(New clsG마켓매출주문서("").importExcel(strFile))
+        Assert.Equal("0", StartDatabaseFixture.값("select count(*) from " & clsG마켓매출주문서.TBLNAME_G마켓매출주문서 & " where 주문번호='G-82'"))
+    End Sub
+
+    <Fact>
     Public Sub DanawaImportHTML_AnOrderPaidOtherwiseKeepsNoEarlierBankAccount()
         ' The new 다나와 list: D-85a paid into a bank account, then D-85b paid by phone.
         Dim strFile As String = Path.Combine(Path.GetTempPath(), "다나와주문85-" & Process.GetCurrentProcess().Id & ".html")
