@@ -511,7 +511,7 @@ Public Class clsStateObject
     End Sub
 
     ''' <summary>
-    ''' Uses command byte 49 and the m_rsVerInfo fields, as RSVERINFO does, but writes no VERSION
+    ''' Uses command byte 53 and the m_rsNotice fields. Unlike RSVERINFO it writes no VERSION
     ''' field. Here RESULT lands at 1 + (32 + 128) × 2 = 321, and the message is 64 bytes shorter
     ''' than RSVERINFO.
     ''' </summary>
@@ -522,9 +522,9 @@ Public Class clsStateObject
 
         Dim ms As New MemoryStream(1 + out.Length)
 
-        ms.WriteByte(49)
+        ms.WriteByte(53)
 
-        With m_rsVerInfo
+        With m_rsNotice
 
             pname = .PNAME
             pad = New String(" ", 32 - pname.Length)

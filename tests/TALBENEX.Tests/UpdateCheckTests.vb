@@ -47,6 +47,19 @@ Public Class UpdateCheckTests
     End Sub
 
     <Fact>
+    Public Sub NoticeReplyCarriesTheNoticeUnderItsOwnCommand()
+        Dim state As New clsStateObject
+        state.m_rsNotice.PNAME = "TALBENEX" : state.m_rsNotice.FNAME = "공지.txt"
+        state.m_rsNotice.RESULT = 1 : state.m_rsNotice.CONTENTS = "점검 안내"
+        state.m_rsVerInfo.PNAME = "" : state.m_rsVerInfo.FNAME = "" : state.m_rsVerInfo.CONTENTS = ""
+        Dim out As Byte() = state.RSNOTICE2MemoryStream().ToArray()
+        Assert.Equal(clsRSNOTICE.ID, CInt(out(0)))
+        Assert.Equal("공지.txt", Text.Encoding.Unicode.GetString(out, 65, 256).Trim())
+        Assert.Equal(1, CInt(out(321)))
+        Assert.Equal("점검 안내", Text.Encoding.Unicode.GetString(out, 322, 4096).Trim())
+    End Sub
+
+    <Fact>
     Public Sub AServedFileWithATwoDigitVersionPartIsNewer()
         ' The local file is 1.9.0.0 and the list names 1.10.0.0: compared as text "1.9" sorts after "1.1".
         Dim strDir As String = Path.Combine(Path.GetTempPath(), "talbenex-version-" & Process.GetCurrentProcess().Id)
