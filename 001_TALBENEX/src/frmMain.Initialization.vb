@@ -128,9 +128,12 @@ Partial Public Class frmMain
             Else
                 Dim strUpdateInfo As String
 
-                dlgMain.lbNotice2.Text = "업데이트 검사 중..."
-                dlgMain.lbNotice2.Refresh()
-                Application.DoEvents()
+                ' The window's labels are set, and its messages pumped, on the window's own thread.
+                dlgMain.Invoke(New MethodInvoker(Sub()
+                    dlgMain.lbNotice2.Text = "업데이트 검사 중..."
+                    dlgMain.lbNotice2.Refresh()
+                    Application.DoEvents()
+                End Sub))
 
                 m_update.connect(dlgMain.m_remoteEP, m_client)
                 If Not clsPacket.m_bUpdateError Then
@@ -146,32 +149,34 @@ Partial Public Class frmMain
                         m_validANoDone.WaitOne()
                     End If
 
-                    dlgMain.lbNotice.Text = ""
-                    dlgMain.edNoticeContents.Text = ""
+                    dlgMain.Invoke(New MethodInvoker(Sub()
+                        dlgMain.lbNotice.Text = ""
+                        dlgMain.edNoticeContents.Text = ""
 
 
-                    If m_update.m_listUpdateFile.Count > 0 And m_b업데이트가능 Then
-                        strUpdateInfo = "사용가능한 업데이트가 있습니다."
-                        dlgMain.pnlUpdateInfo.Visible = True
-                        dlgMain.lbUpdateInfo.Text = strUpdateInfo
+                        If m_update.m_listUpdateFile.Count > 0 And m_b업데이트가능 Then
+                            strUpdateInfo = "사용가능한 업데이트가 있습니다."
+                            dlgMain.pnlUpdateInfo.Visible = True
+                            dlgMain.lbUpdateInfo.Text = strUpdateInfo
 
-                        dlgMain.pnl업데이트알림.Visible = True
-                        strMsgSummary = strUpdateInfo
-                        dlgMain.lbNotice.Text = strMsgSummary
+                            dlgMain.pnl업데이트알림.Visible = True
+                            strMsgSummary = strUpdateInfo
+                            dlgMain.lbNotice.Text = strMsgSummary
 
-                        dlgMain.edNoticeContents.Text = String.Concat("업데이트 버전: ", clsUpdate.m_strSourceManSangVersion, ControlChars.CrLf, _
-                                                                      "요약 내용: ", ControlChars.CrLf, _
-                                                                      clsPacket.m_strUpdateContents)
+                            dlgMain.edNoticeContents.Text = String.Concat("업데이트 버전: ", clsUpdate.m_strSourceManSangVersion, ControlChars.CrLf, _
+                                                                          "요약 내용: ", ControlChars.CrLf, _
+                                                                          clsPacket.m_strUpdateContents)
 
-                    ElseIf m_b업데이트가능 Then
-                        dlgMain.pnl업데이트알림.Visible = False
+                        ElseIf m_b업데이트가능 Then
+                            dlgMain.pnl업데이트알림.Visible = False
 
-                        strMsgSummary = "사용가능한 업데이트가 없습니다."
-                        dlgMain.lbNotice2.Text = strMsgSummary
-                    End If
+                            strMsgSummary = "사용가능한 업데이트가 없습니다."
+                            dlgMain.lbNotice2.Text = strMsgSummary
+                        End If
 
 
-                    dlgMain.lbNotice2.Text = "업데이트 검사 완료."
+                        dlgMain.lbNotice2.Text = "업데이트 검사 완료."
+                    End Sub))
                     dlgMain.m_bExplicitUpdateCheck = False
 
                     System.Threading.Thread.Sleep(200)
@@ -179,12 +184,14 @@ Partial Public Class frmMain
                     m_update.close()
                     System.Threading.Thread.Sleep(5000)
 
-                    If dlgMain.lbNotice2.Text <> "" Then
-                        dlgMain.lbNotice2.Text = ""
-                    End If
+                    dlgMain.Invoke(New MethodInvoker(Sub()
+                        If dlgMain.lbNotice2.Text <> "" Then
+                            dlgMain.lbNotice2.Text = ""
+                        End If
+                    End Sub))
                 End If
 
-                dlgMain.lbNotice2.Text = ""
+                dlgMain.Invoke(New MethodInvoker(Sub() dlgMain.lbNotice2.Text = ""))
             End If
 
             '2시간마다 메시지 확인한다.

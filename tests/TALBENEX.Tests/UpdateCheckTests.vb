@@ -36,6 +36,7 @@ Public Class UpdateCheckTests
             g_작업환경.회사정보.사업자번호 = "1234567890" : g_작업환경.회사정보.상호 = "가나다상사"
             Dim frm As New frmMain
             dlgMain = frm
+            Dim h = frm.Handle ' the check sets the window's labels on its thread, which the waits below pump
             Assert.Equal("사용가능한 업데이트가 있습니다.", runCheck(frm, 1))
             Assert.Equal(strNewer, clsUpdate.m_strSourceManSangVersion)
             ' Not behind the gate: the stand-in refuses the account check, so no update shows.
@@ -44,6 +45,28 @@ Public Class UpdateCheckTests
             server.Kill()
             Directory.Delete(strServed, True)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub BackgroundCheckSetsTheNoticeLabelOnTheWindowsThread()
+        ' A port that nothing listens on: the check shows its label, fails to connect and clears it.
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0) : listener.Start()
+        Dim nPort As Integer = CType(listener.LocalEndpoint, Net.IPEndPoint).Port : listener.Stop()
+        cls환경설정.setUpdateServer("127.0.0.1:" & nPort)
+        Dim frm As New frmMain
+        dlgMain = frm
+        Dim h = frm.Handle
+        frm.lbNotice2.Text = ""
+        Dim threads As New List(Of Integer)
+        AddHandler frm.lbNotice2.TextChanged, Sub() threads.Add(Threading.Thread.CurrentThread.ManagedThreadId)
+        GetType(frmMain).GetMethod("createUpdateCheckThread", cFlags).Invoke(frm, Nothing)
+        Dim t0 As Date = Now
+        Do Until threads.Count >= 2 OrElse (Now - t0).TotalSeconds > 30
+            Application.DoEvents() : Threading.Thread.Sleep(20)
+        Loop
+        CType(GetType(frmMain).GetField("m_threadCheckUpdate", cFlags).GetValue(Nothing), Threading.Thread).Abort()
+        Dim nThread As Integer = Threading.Thread.CurrentThread.ManagedThreadId
+        Assert.Equal({nThread, nThread}, threads)
     End Sub
 
     <Fact>
@@ -87,7 +110,7 @@ Public Class UpdateCheckTests
         GetType(frmMain).GetMethod("createUpdateCheckThread", cFlags).Invoke(frm, Nothing)
         Dim t0 As Date = Now
         Do Until frm.lbNotice2.Text = "업데이트 검사 완료." OrElse (Now - t0).TotalSeconds > 30
-            Threading.Thread.Sleep(20)
+            Application.DoEvents() : Threading.Thread.Sleep(20)
         Loop
         Assert.Equal("업데이트 검사 완료.", frm.lbNotice2.Text)
         Threading.Thread.Sleep(1000) ' it logs out and closes, then sleeps
