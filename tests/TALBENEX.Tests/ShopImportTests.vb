@@ -275,43 +275,38 @@ Public Class ShopImportTests
         Assert.Equal("15000", StartDatabaseFixture.값("select cast(sum(합계금액) as signed) from " & cls오픈마켓매출주문상품.TBLNAME_오픈마켓매출주문상품 & " where 주문번호='O-69'"))
     End Sub
 
-    <Fact>
-    Public Sub GmarketImportExcel_ProductLineTakesItsOwnQuantityAndPrice()
-        ' A G마켓 order sheet: the order, then its product line, whose 입금자명, 결제금액, 주문자아이디
-        ' and 배송방법 hold the product, its quantity, unit price and amount.
+    ''' <summary>A G마켓 order sheet of the rows given, as clsG마켓매출주문서.importExcel reads it.</summary>
+    Private Shared Function G마켓주문시트(ByVal 이름 As String, ParamArray 행 As String()()) As String
         clsG마켓매출주문서.createDB테이블("") : clsG마켓매출주문상품.createDB테이블("") : clsG마켓상품정보.createDB테이블("") : clsG마켓은행계좌.createDB테이블("")
         Dim 제목 As String() = {"주문번호", "주문일자", "주문자명", "입금자명", "주문자아이디", "결제방법", "결제금액", "입금일자", "주문상태", "배송방법",
             "주문자이메일", "주문자전화", "주문자핸드폰", "수령인성명", "수령인전화", "수령인핸드폰", "우편번호", "수령인주소", "주문자메모", "배송메모"}
-        Dim 행 As String()() = {New String() {"G-81", Today.ToString("yyyy-MM-dd"), "김철수", "김철수", "kim01", "국민 811", "2000", "", "입금대기", "택배"},
-            New String() {"G-81", Today.ToString("yyyy-MM-dd"), "(주문 상품)", "볼펜", "1000", "", "2", "", "", "2000"}}
-        Dim strFile As String = Path.Combine(Path.GetTempPath(), "G마켓주문81.xls")
+        Dim strFile As String = Path.Combine(Path.GetTempPath(), 이름 & ".xls")
         Dim spread As New FarPoint.Win.Spread.FpSpread
-        spread.Sheets.Add(New FarPoint.Win.Spread.SheetView With {.SheetName = "G마켓주문81", .ColumnCount = 제목.Length, .RowCount = 3})
+        spread.Sheets.Add(New FarPoint.Win.Spread.SheetView With {.SheetName = 이름, .ColumnCount = 제목.Length, .RowCount = 행.Length + 1})
         For c As Integer = 0 To 제목.Length - 1
             spread.ActiveSheet.Cells(0, c).Text = 제목(c)
-            For r As Integer = 0 To 1
+            For r As Integer = 0 To 행.Length - 1
                 If c < 행(r).Length Then spread.ActiveSheet.Cells(r + 1, c).Text = 행(r)(c)
             Next
         Next
         spread.SaveExcel(strFile)
+        Return strFile
+    End Function
+
+    <Fact>
+    Public Sub GmarketImportExcel_ProductLineTakesItsOwnQuantityAndPrice()
+        ' The order, then its product line, whose 입금자명, 결제금액, 주문자아이디 and 배송방법 hold the
+        ' product, its quantity, unit price and amount.
+        Dim strFile As String = G마켓주문시트("G마켓주문81",
+            New String() {"G-81", Today.ToString("yyyy-MM-dd"), "김철수", "김철수", "kim01", "국민 811", "2000", "", "입금대기", "택배"},
+            New String() {"G-81", Today.ToString("yyyy-MM-dd"), "(주문 상품)", "볼펜", "1000", "", "2", "", "", "2000"})
         Assert.True(New clsG마켓매출주문서("").importExcel(strFile), String.Join(" | ", m_대화상자.ToArray()))
         Assert.Equal("2/1000/2000", StartDatabaseFixture.값("select concat(cast(수량 as signed), '/', cast(단가 as signed), '/', cast(금액 as signed)) from " & clsG마켓매출주문상품.TBLNAME_G마켓매출주문상품 & " where 주문번호='G-81' and 상품명='볼펜'"))
     End Sub
 
     <Fact>
     Public Sub GmarketImportExcel_ARowWithoutAnOrderDateIsNotReportedAsImported()
-        clsG마켓매출주문서.createDB테이블("") : clsG마켓매출주문상품.createDB테이블("") : clsG마켓상품정보.createDB테이블("") : clsG마켓은행계좌.createDB테이블("")
-        Dim 제목 As String() = {"주문번호", "주문일자", "주문자명", "입금자명", "주문자아이디", "결제방법", "결제금액", "입금일자", "주문상태", "배송방법",
-            "주문자이메일", "주문자전화", "주문자핸드폰", "수령인성명", "수령인전화", "수령인핸드폰", "우편번호", "수령인주소", "주문자메모", "배송메모"}
-        Dim 행 As String() = {"G-82", "", "김철수", "김철수", "kim01", "국민 821", "2000"}
-        Dim strFile As String = Path.Combine(Path.GetTempPath(), "G마켓주문82.xls")
-        Dim spread As New FarPoint.Win.Spread.FpSpread
-        spread.Sheets.Add(New FarPoint.Win.Spread.SheetView With {.SheetName = "G마켓주문82", .ColumnCount = 제목.Length, .RowCount = 2})
-        For c As Integer = 0 To 제목.Length - 1
-            spread.ActiveSheet.Cells(0, c).Text = 제목(c)
-            If c < 행.Length Then spread.ActiveSheet.Cells(1, c).Text = 행(c)
-        Next
-        spread.SaveExcel(strFile)
+        Dim strFile As String = G마켓주문시트("G마켓주문82", New String() {"G-82", "", "김철수", "김철수", "kim01", "국민 821", "2000"})
         Assert.False(New clsG마켓매출주문서("").importExcel(strFile))
         Assert.Equal("0", StartDatabaseFixture.값("select count(*) from " & clsG마켓매출주문서.TBLNAME_G마켓매출주문서 & " where 주문번호='G-82'"))
     End Sub
